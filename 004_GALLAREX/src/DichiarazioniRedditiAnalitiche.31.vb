@@ -1,0 +1,481 @@
+Imports GALLAREX.Utility
+Imports Init.SIGEDAS.BusinessLogicLayer
+
+Partial Public Class DichiarazioniRedditiAnalitiche
+    ''' <summary>
+    ''' Fills Tracciato_RECORD_I_FrontespizioCNM with the fixed-width layout of the front-page
+    ''' record for the 2008 model, one entry per field. Each entry gives a name, a type, a
+    ''' zero-based start offset and a length in characters. Nothing here clears the collection
+    ''' first, so every call appends the whole set of fields to whatever the collection already
+    ''' holds. Entries go in offset order, with two exceptions noted below: TipoRecord and the
+    ''' QuadroEffettivoCodiceStato run. Fields end at offset 1885.
+    ''' </summary>
+    Public Sub InizializzaTracciato_I_FrontespizioCNM2008()
+        ' Offsets count from zero: CodiceFornitura covers characters 0 to 7, and
+        ' ProgressivoFornitura starts at 8, right after it. From the sixth argument on, every
+        ' entry in this method passes the same values (Nothing, "", Nothing, "", True, "",
+        ' Nothing). Only the name, type, offset, length and fifth flag differ between fields.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFornitura", InfoFieldV2.Tipo.Alfanumerico, 0, 8, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Three characters, so 999 is the largest progressive number that fits.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProgressivoFornitura", InfoFieldV2.Tipo.Numerico, 8, 3, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("TipoModello", InfoFieldV2.Tipo.Alfanumerico, 11, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' A nine-character numeric slot holds at most 999,999,999, so any progressive number above
+        ' that does not fit the record as laid out.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProgressivoDichiarazione", InfoFieldV2.Tipo.Numerico, 12, 9, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' This is the only entry whose offset is a named constant rather than a literal.
+        ' ProgressivoDichiarazione covers 12 to 20 and ProgressivoInteroDichiarazione starts at
+        ' 22, so 21 is the single free character between them. The constant has to resolve to 21
+        ' for this one-character field to fit there without overlapping a neighbour.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("TipoRecord", InfoFieldV2.Tipo.Alfanumerico, INDICE_CARETTERE_ID_TRACCIATO, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Eight characters, from 22 to 29, so the largest value that fits is 99,999,999.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProgressivoInteroDichiarazione", InfoFieldV2.Tipo.Numerico, 22, 8, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione", InfoFieldV2.Tipo.Alfanumerico, 30, 25, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The fifth constructor argument is False only on the codice fiscale and partita IVA
+        ' fields: here, ArchivioAnagrafico at 106, ProduttoreSoftware, PartitaIVA, Fusione, CAF,
+        ' Professionista, StabileOrganizzazione, Rappresentante, SocietaDichiarante, Firma and
+        ' Intermediario. Every other entry passes True. A new field of the same kind should follow
+        ' the same pattern, or it will be configured differently from its siblings.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleDichiarante", InfoFieldV2.Tipo.Alfanumerico, 55, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The block from 71 to 121 repeats the sequence of TipoModello, ProgressivoDichiarazione,
+        ' IdentificativoTelematicoDichiarazione and CodiceFiscaleDichiarante, with the same
+        ' lengths in the same order (1, 9, 25 and 16). Unlike the first copy, it has nothing
+        ' between the progressive number and the identifier. The names end in 2 or
+        ' ArchivioAnagrafico so that no name is repeated.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("TipoModello2", InfoFieldV2.Tipo.Alfanumerico, 71, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProgressivoDichiarazione2", InfoFieldV2.Tipo.Numerico, 72, 9, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Alfanumerico, 81, 25, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleDichiaranteArchivioAnagrafico", InfoFieldV2.Tipo.Alfanumerico, 106, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCF", InfoFieldV2.Tipo.Alfanumerico, 122, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCF", InfoFieldV2.Tipo.Alfanumerico, 123, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceAttivita", InfoFieldV2.Tipo.Alfanumerico, 124, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagPartitaIVAAttiva", InfoFieldV2.Tipo.Alfanumerico, 130, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' DataAAAAMMGG dates are eight characters wide: this one covers 131 to 138. That is two
+        ' fewer than the DataAAAA_MM_GG slots later in the record, so the two date types cannot be
+        ' swapped without moving offsets.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataCessazioneAttivita", InfoFieldV2.Tipo.DataAAAAMMGG, 131, 8, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCodificaCodiceAttivita", InfoFieldV2.Tipo.Alfanumerico, 139, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' No entry covers offsets 140 to 148. FlagCodificaCodiceAttivita ends at 139 and this
+        ' field starts at 149. A field added there must stay within those nine characters so it
+        ' does not overlap either neighbour.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleProduttoreSoftware", InfoFieldV2.Tipo.Alfanumerico, 149, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagConferma", InfoFieldV2.Tipo.Numerico, 165, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCasellaDichiarazioneCorrettiva", InfoFieldV2.Tipo.Alfanumerico, 166, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCasellaDichiarazioneIntegrativa", InfoFieldV2.Tipo.Alfanumerico, 167, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCasellaDichiarazioneIntegrativaFavore", InfoFieldV2.Tipo.Alfanumerico, 168, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagRedditi", InfoFieldV2.Tipo.Alfanumerico, 169, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagPFMini", InfoFieldV2.Tipo.Alfanumerico, 170, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagIVA", InfoFieldV2.Tipo.Alfanumerico, 171, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Offset 172 belongs to no entry: FlagIVA occupies 171 and this flag starts at 173.
+        ' Whatever the record holds in that character is not mapped by this layout.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagPresenzaModuloRW", InfoFieldV2.Tipo.Alfanumerico, 173, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StudiSettore", InfoFieldV2.Tipo.Alfanumerico, 174, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Parametri", InfoFieldV2.Tipo.Alfanumerico, 175, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Indicatori", InfoFieldV2.Tipo.Alfanumerico, 176, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("EventoEccezionale", InfoFieldV2.Tipo.Alfanumerico, 177, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagPresenzaQuadroAC", InfoFieldV2.Tipo.Alfanumerico, 178, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagPresenzaQuadroVO", InfoFieldV2.Tipo.Alfanumerico, 179, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagConsolidato", InfoFieldV2.Tipo.Alfanumerico, 180, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagTrasparenza", InfoFieldV2.Tipo.Alfanumerico, 181, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagTrust", InfoFieldV2.Tipo.Alfanumerico, 182, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("AddizionaleIRES", InfoFieldV2.Tipo.Alfanumerico, 183, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Cognome 24, Nome 20 and Denominazione 60 run contiguously from 184 to 287. Both the
+        ' person-name and the entity-name slots exist in every record, whichever kind of filer it
+        ' describes.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Cognome", InfoFieldV2.Tipo.Alfanumerico, 184, 24, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Nome", InfoFieldV2.Tipo.Alfanumerico, 208, 20, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Denominazione", InfoFieldV2.Tipo.Alfanumerico, 228, 60, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagTipoPersona", InfoFieldV2.Tipo.Alfanumerico, 288, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Eleven characters, the length of an Italian partita IVA. The field ends at 299, five
+        ' characters before the next entry.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("PartitaIVA", InfoFieldV2.Tipo.Alfanumerico, 289, 11, False, Nothing, "", Nothing, "", True, "", Nothing))
+        ' PartitaIVA occupies 289 to 299, so offsets 300 to 304 are covered by no entry before
+        ' this flag at 305. Any field placed in that span must fit in five characters.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagImpresaArtigianaIscrittaAlbo", InfoFieldV2.Tipo.Alfanumerico, 305, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagAmministrazioneStraordinaria", InfoFieldV2.Tipo.Alfanumerico, 306, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("NumeroTelefonico", InfoFieldV2.Tipo.Alfanumerico, 307, 12, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("NumeroFax", InfoFieldV2.Tipo.Alfanumerico, 319, 12, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("IndirizzoPostaElettronica", InfoFieldV2.Tipo.Alfanumerico, 331, 50, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ComuneNascita", InfoFieldV2.Tipo.Alfanumerico, 381, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProvinciaNascita", InfoFieldV2.Tipo.Alfanumerico, 421, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Every DataAAAA_MM_GG entry takes its length from RE_NUMERO_QUADRI. Sesso starts at 433,
+        ' ten characters after 423, so these date slots are ten wide, two more than the eight used
+        ' by the DataAAAAMMGG entries. The offsets of all later fields are literals that assume
+        ' this width. If the constant changed, every such date would grow or shrink while its
+        ' neighbours stayed put.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataNascita", InfoFieldV2.Tipo.DataAAAA_MM_GG, 423, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Sesso", InfoFieldV2.Tipo.Alfanumerico, 433, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StatoCivile", InfoFieldV2.Tipo.Alfanumerico, 434, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DFAAAComune", InfoFieldV2.Tipo.Alfanumerico, 435, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DFAAAProvincia", InfoFieldV2.Tipo.Alfanumerico, 475, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DFAAACAP", InfoFieldV2.Tipo.Alfanumerico, 477, 5, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DFAAACodiceCatastaleComune", InfoFieldV2.Tipo.Alfanumerico, 482, 4, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' DFAAACodiceCatastaleComune ends at 485, so offsets 486 to 500 are covered by no entry.
+        ' DFAAAIndirizzo then takes 35 characters, 501 to 535.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DFAAAIndirizzo", InfoFieldV2.Tipo.Alfanumerico, 501, 35, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' DFAAAIndirizzo ends at 535, leaving offsets 536 to 545 covered by no entry. The five
+        ' six-character activity codes that follow are contiguous, from 546 to 575.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceAttivitaQuadroRD", InfoFieldV2.Tipo.Alfanumerico, 546, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceAttivitaQuadroRE", InfoFieldV2.Tipo.Alfanumerico, 552, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceAttivitaQuadroRF", InfoFieldV2.Tipo.Alfanumerico, 558, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceAttivitaQuadroRG", InfoFieldV2.Tipo.Alfanumerico, 564, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceAttivitaQuadroVAModulo1", InfoFieldV2.Tipo.Alfanumerico, 570, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' CodiceAttivitaQuadroVAModulo1 ends at 575, so 576 to 580 belong to no entry. This date
+        ' then takes ten characters, 581 to 590.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataVariazioneResidenza", InfoFieldV2.Tipo.DataAAAA_MM_GG, 581, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaVedereIstruzioni", InfoFieldV2.Tipo.Alfanumerico, 591, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaDomicilioFiscaleDaResidenzaAnagrafica", InfoFieldV2.Tipo.Alfanumerico, 592, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The three DomicilioFiscale groups share one shape: Comune 40, Provincia 2 and
+        ' CodiceCatastale 4, which is 46 characters each. They start at 593, 639 and 685 and run
+        ' back to back up to 730.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale0101Comune", InfoFieldV2.Tipo.Alfanumerico, 593, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale0101Provincia", InfoFieldV2.Tipo.Alfanumerico, 633, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale0101CodiceCatastale", InfoFieldV2.Tipo.Alfanumerico, 635, 4, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale3112Comune", InfoFieldV2.Tipo.Alfanumerico, 639, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale3112Provincia", InfoFieldV2.Tipo.Alfanumerico, 679, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale3112CodiceCatastale", InfoFieldV2.Tipo.Alfanumerico, 681, 4, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale0101PComune", InfoFieldV2.Tipo.Alfanumerico, 685, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale0101PProvincia", InfoFieldV2.Tipo.Alfanumerico, 725, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DomicilioFiscale0101PCodiceCatastale", InfoFieldV2.Tipo.Alfanumerico, 727, 4, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The foreign-residence block runs contiguously from 731 to 862: tax code 20, state 24,
+        ' state code 3, federated state 24, locality 24 and address 35, then two one-character
+        ' nationality flags.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleEstero", InfoFieldV2.Tipo.Alfanumerico, 731, 20, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StatoEsteroResidenza", InfoFieldV2.Tipo.Alfanumerico, 751, 24, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceStatoEstero", InfoFieldV2.Tipo.Alfanumerico, 775, 3, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StatoFederatoEstero", InfoFieldV2.Tipo.Alfanumerico, 778, 24, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("LocalitaResidenzaEstera", InfoFieldV2.Tipo.Alfanumerico, 802, 24, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("IndirizzoEstero", InfoFieldV2.Tipo.Alfanumerico, 826, 35, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("NazionalitaEstera", InfoFieldV2.Tipo.Alfanumerico, 861, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("NazionalitaItaliana", InfoFieldV2.Tipo.Alfanumerico, 862, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Six characters, from 863 to 868. MeseAnnoDecorrenzaDomicilioFiscale at 955 has the same
+        ' width.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("MeseAnnoDecorrenzaSedeLegale", InfoFieldV2.Tipo.Alfanumerico, 863, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The registered-office address takes comune 40, provincia 2, indirizzo 35, CAP 5 and code
+        ' 4. The DomicilioFiscale block from 961 repeats the same widths in the same order.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ComuneSedeLegale", InfoFieldV2.Tipo.Alfanumerico, 869, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProvinciaSedeLegale", InfoFieldV2.Tipo.Alfanumerico, 909, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("IndirizzoSedeLegale", InfoFieldV2.Tipo.Alfanumerico, 911, 35, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CAPSedeLegale", InfoFieldV2.Tipo.Alfanumerico, 946, 5, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceComuneSedeLegale", InfoFieldV2.Tipo.Alfanumerico, 951, 4, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("MeseAnnoDecorrenzaDomicilioFiscale", InfoFieldV2.Tipo.Alfanumerico, 955, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ComuneDomicilioFiscale", InfoFieldV2.Tipo.Alfanumerico, 961, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ProvinciaDomicilioFiscale", InfoFieldV2.Tipo.Alfanumerico, 1001, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("IndirizzoDomicilioFiscale", InfoFieldV2.Tipo.Alfanumerico, 1003, 35, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CAPDomicilioFiscale", InfoFieldV2.Tipo.Alfanumerico, 1038, 5, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceComuneDomicilioFiscale", InfoFieldV2.Tipo.Alfanumerico, 1043, 4, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Four ten-character dates run back to back: 1047, 1057, 1067 and 1077. The last one ends
+        ' at 1086, just before FlagCasellaStato at 1087.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataInizioPeriodoImposta", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1047, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataFinePeriodoImposta", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1057, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataApprovazioneBilancio", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1067, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataTermineApprovazioneBilancio", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1077, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' FlagCasellaStato, CasellaNaturaGiuridica and CasellaSituazione are numeric and take 1, 2
+        ' and 1 characters, so the nature code fits only up to 99.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCasellaStato", InfoFieldV2.Tipo.Numerico, 1087, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaNaturaGiuridica", InfoFieldV2.Tipo.Numerico, 1088, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaSituazione", InfoFieldV2.Tipo.Numerico, 1090, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' CasellaSituazione occupies 1090 only, so offset 1091 is covered by no entry before this
+        ' eleven-character code starts at 1092.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleFusione", InfoFieldV2.Tipo.Alfanumerico, 1092, 11, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleFusione", InfoFieldV2.Tipo.Alfanumerico, 1103, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleFusione", InfoFieldV2.Tipo.Alfanumerico, 1104, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Sixteen characters, followed by its own correctness and validation flags at 1121 and
+        ' 1122. The same three-part pattern repeats for the Professionista, Rappresentante,
+        ' SocietaDichiarante and Intermediario codes.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1105, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1121, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1122, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StatoDichiarazione", InfoFieldV2.Tipo.Alfanumerico, 1123, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StatoDichiarazione36B", InfoFieldV2.Tipo.Alfanumerico, 1124, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("StatoDichiarazione36T", InfoFieldV2.Tipo.Alfanumerico, 1125, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaGrandiContribuenti", InfoFieldV2.Tipo.Alfanumerico, 1126, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Five characters, from 1127 to 1131. CampoUsoInterno2 at 1150 is a separate two-character
+        ' slot, and the two are not contiguous.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CampoUsoInterno", InfoFieldV2.Tipo.Alfanumerico, 1127, 5, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleProfessionista", InfoFieldV2.Tipo.Alfanumerico, 1132, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleProfessionista", InfoFieldV2.Tipo.Alfanumerico, 1148, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleProfessionista", InfoFieldV2.Tipo.Alfanumerico, 1149, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CampoUsoInterno2", InfoFieldV2.Tipo.Alfanumerico, 1150, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleStabileOrganizzazione", InfoFieldV2.Tipo.Alfanumerico, 1152, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        ' These two ONLUS fields are numeric and take one and two characters, from 1168 to 1170.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceRiservatoONLUS", InfoFieldV2.Tipo.Numerico, 1168, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("SettoreAttivitaONLUS", InfoFieldV2.Tipo.Numerico, 1169, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Another eight-character DataAAAAMMGG date, covering 1171 to 1178. It ends right where
+        ' CodiceFiscaleRappresentante begins.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataCesszioneTassazioneGruppo", InfoFieldV2.Tipo.DataAAAAMMGG, 1171, 8, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleRappresentante", InfoFieldV2.Tipo.Alfanumerico, 1179, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleRappresentante", InfoFieldV2.Tipo.Alfanumerico, 1195, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleRappresentante", InfoFieldV2.Tipo.Alfanumerico, 1196, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Eleven characters rather than the sixteen used for a person's codice fiscale, the length
+        ' an entity's tax code has.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleSocietaDichiarante", InfoFieldV2.Tipo.Alfanumerico, 1197, 11, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleSocietaDichiarante", InfoFieldV2.Tipo.Alfanumerico, 1208, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleSocietaDichiarante", InfoFieldV2.Tipo.Alfanumerico, 1209, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Two numeric characters, so the charge code fits only up to 99.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceCaricaRappresentante", InfoFieldV2.Tipo.Numerico, 1210, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Casella74Bis", InfoFieldV2.Tipo.Alfanumerico, 1212, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteDataNomina", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1213, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The representative's name fields reuse the widths of the filer's name fields, 60, 24 and
+        ' 20, but here Denominazione comes first.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteDenominazioneRappresentante", InfoFieldV2.Tipo.Alfanumerico, 1223, 60, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteCognome", InfoFieldV2.Tipo.Alfanumerico, 1283, 24, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteNome", InfoFieldV2.Tipo.Alfanumerico, 1307, 20, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteSesso", InfoFieldV2.Tipo.Alfanumerico, 1327, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The next field starts at 1338, so this slot is ten characters wide. That matches the
+        ' DataAAAA_MM_GG slots that take the same length constant.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteDataNascita", InfoFieldV2.Tipo.Alfanumerico, 1328, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteComuneNascita", InfoFieldV2.Tipo.Alfanumerico, 1338, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteProvinciaNascita", InfoFieldV2.Tipo.Alfanumerico, 1378, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteComuneDomicilioFiscaleAttuale", InfoFieldV2.Tipo.Alfanumerico, 1380, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteProvinciaDomicilioFiscaleAttuale", InfoFieldV2.Tipo.Alfanumerico, 1420, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteCAPDomicilioFiscaleAttuale", InfoFieldV2.Tipo.Alfanumerico, 1422, 5, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteIndirizzoDomicilioFiscaleAttuale", InfoFieldV2.Tipo.Alfanumerico, 1427, 35, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RappresentanteNumeroTelefonico", InfoFieldV2.Tipo.Alfanumerico, 1462, 12, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Two ten-character dates, 1474 to 1493, followed by six one-character boxes from 1494 to
+        ' 1499.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataInizioProcedura", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1474, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataFineProcedura", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1484, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaProceduraNonTerminata", InfoFieldV2.Tipo.Alfanumerico, 1494, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaAccettazioneEreditaGiacente", InfoFieldV2.Tipo.Alfanumerico, 1495, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaFirmaDichiarazione", InfoFieldV2.Tipo.Alfanumerico, 1496, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagFirmaComponentiOrganiControllo", InfoFieldV2.Tipo.Alfanumerico, 1497, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagFirmaSottoscrizioneEnte", InfoFieldV2.Tipo.Alfanumerico, 1498, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("InvioAvvisoTelemaricoIntermediario", InfoFieldV2.Tipo.Alfanumerico, 1499, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Sixteen characters from 1500 to 1515, followed by the one-digit SoggettoFirma at 1516.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleFirma", InfoFieldV2.Tipo.Alfanumerico, 1500, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("SoggettoFirma", InfoFieldV2.Tipo.Numerico, 1516, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Firma", InfoFieldV2.Tipo.Alfanumerico, 1517, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Three numeric characters, so the module count fits only up to 999.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("NumeroModuli", InfoFieldV2.Tipo.Numerico, 1518, 3, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("Avviso", InfoFieldV2.Tipo.Numerico, 1521, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The 65 QuadroDichiarato slots are two characters each and packed with no separator. Slot
+        ' n starts at 1522 + (n − 1) × 2, so n = 10 gives 1540 and n = 65 gives 1650. The run ends
+        ' at 1651, immediately before QuadroEffettivo01 at 1652, so this run cannot grow without
+        ' moving the whole QuadroEffettivo block.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato01", InfoFieldV2.Tipo.Alfanumerico, 1522, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato02", InfoFieldV2.Tipo.Alfanumerico, 1524, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato03", InfoFieldV2.Tipo.Alfanumerico, 1526, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato04", InfoFieldV2.Tipo.Alfanumerico, 1528, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato05", InfoFieldV2.Tipo.Alfanumerico, 1530, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato06", InfoFieldV2.Tipo.Alfanumerico, 1532, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato07", InfoFieldV2.Tipo.Alfanumerico, 1534, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato08", InfoFieldV2.Tipo.Alfanumerico, 1536, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato09", InfoFieldV2.Tipo.Alfanumerico, 1538, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato10", InfoFieldV2.Tipo.Alfanumerico, 1540, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato11", InfoFieldV2.Tipo.Alfanumerico, 1542, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato12", InfoFieldV2.Tipo.Alfanumerico, 1544, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato13", InfoFieldV2.Tipo.Alfanumerico, 1546, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato14", InfoFieldV2.Tipo.Alfanumerico, 1548, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato15", InfoFieldV2.Tipo.Alfanumerico, 1550, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato16", InfoFieldV2.Tipo.Alfanumerico, 1552, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato17", InfoFieldV2.Tipo.Alfanumerico, 1554, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato18", InfoFieldV2.Tipo.Alfanumerico, 1556, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato19", InfoFieldV2.Tipo.Alfanumerico, 1558, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato20", InfoFieldV2.Tipo.Alfanumerico, 1560, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato21", InfoFieldV2.Tipo.Alfanumerico, 1562, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato22", InfoFieldV2.Tipo.Alfanumerico, 1564, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato23", InfoFieldV2.Tipo.Alfanumerico, 1566, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato24", InfoFieldV2.Tipo.Alfanumerico, 1568, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato25", InfoFieldV2.Tipo.Alfanumerico, 1570, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato26", InfoFieldV2.Tipo.Alfanumerico, 1572, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato27", InfoFieldV2.Tipo.Alfanumerico, 1574, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato28", InfoFieldV2.Tipo.Alfanumerico, 1576, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato29", InfoFieldV2.Tipo.Alfanumerico, 1578, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato30", InfoFieldV2.Tipo.Alfanumerico, 1580, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato31", InfoFieldV2.Tipo.Alfanumerico, 1582, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato32", InfoFieldV2.Tipo.Alfanumerico, 1584, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato33", InfoFieldV2.Tipo.Alfanumerico, 1586, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato34", InfoFieldV2.Tipo.Alfanumerico, 1588, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato35", InfoFieldV2.Tipo.Alfanumerico, 1590, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato36", InfoFieldV2.Tipo.Alfanumerico, 1592, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato37", InfoFieldV2.Tipo.Alfanumerico, 1594, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato38", InfoFieldV2.Tipo.Alfanumerico, 1596, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato39", InfoFieldV2.Tipo.Alfanumerico, 1598, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato40", InfoFieldV2.Tipo.Alfanumerico, 1600, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato41", InfoFieldV2.Tipo.Alfanumerico, 1602, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato42", InfoFieldV2.Tipo.Alfanumerico, 1604, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato43", InfoFieldV2.Tipo.Alfanumerico, 1606, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato44", InfoFieldV2.Tipo.Alfanumerico, 1608, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato45", InfoFieldV2.Tipo.Alfanumerico, 1610, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato46", InfoFieldV2.Tipo.Alfanumerico, 1612, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato47", InfoFieldV2.Tipo.Alfanumerico, 1614, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato48", InfoFieldV2.Tipo.Alfanumerico, 1616, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato49", InfoFieldV2.Tipo.Alfanumerico, 1618, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato50", InfoFieldV2.Tipo.Alfanumerico, 1620, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato51", InfoFieldV2.Tipo.Alfanumerico, 1622, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato52", InfoFieldV2.Tipo.Alfanumerico, 1624, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato53", InfoFieldV2.Tipo.Alfanumerico, 1626, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato54", InfoFieldV2.Tipo.Alfanumerico, 1628, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato55", InfoFieldV2.Tipo.Alfanumerico, 1630, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato56", InfoFieldV2.Tipo.Alfanumerico, 1632, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato57", InfoFieldV2.Tipo.Alfanumerico, 1634, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato58", InfoFieldV2.Tipo.Alfanumerico, 1636, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato59", InfoFieldV2.Tipo.Alfanumerico, 1638, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato60", InfoFieldV2.Tipo.Alfanumerico, 1640, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato61", InfoFieldV2.Tipo.Alfanumerico, 1642, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato62", InfoFieldV2.Tipo.Alfanumerico, 1644, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato63", InfoFieldV2.Tipo.Alfanumerico, 1646, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato64", InfoFieldV2.Tipo.Alfanumerico, 1648, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroDichiarato65", InfoFieldV2.Tipo.Alfanumerico, 1650, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' The QuadroEffettivo run steps by three characters, not two, even though each code is
+        ' only two characters long. The third character of each group is the matching
+        ' QuadroEffettivoCodiceStato entry added further down. Code n starts at 1652 + (n − 1) ×
+        ' 3, so n = 10 gives 1679 and n = 65 gives 1844. Together with the states, the run covers
+        ' offsets 1652 to 1846. Adding or removing a slot shifts every later code and state, and
+        ' CodiceFiscaleIntermediario at 1847 as well.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo01", InfoFieldV2.Tipo.Alfanumerico, 1652, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo02", InfoFieldV2.Tipo.Alfanumerico, 1655, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo03", InfoFieldV2.Tipo.Alfanumerico, 1658, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo04", InfoFieldV2.Tipo.Alfanumerico, 1661, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo05", InfoFieldV2.Tipo.Alfanumerico, 1664, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo06", InfoFieldV2.Tipo.Alfanumerico, 1667, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo07", InfoFieldV2.Tipo.Alfanumerico, 1670, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo08", InfoFieldV2.Tipo.Alfanumerico, 1673, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo09", InfoFieldV2.Tipo.Alfanumerico, 1676, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo10", InfoFieldV2.Tipo.Alfanumerico, 1679, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo11", InfoFieldV2.Tipo.Alfanumerico, 1682, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo12", InfoFieldV2.Tipo.Alfanumerico, 1685, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo13", InfoFieldV2.Tipo.Alfanumerico, 1688, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo14", InfoFieldV2.Tipo.Alfanumerico, 1691, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo15", InfoFieldV2.Tipo.Alfanumerico, 1694, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo16", InfoFieldV2.Tipo.Alfanumerico, 1697, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo17", InfoFieldV2.Tipo.Alfanumerico, 1700, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo18", InfoFieldV2.Tipo.Alfanumerico, 1703, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo19", InfoFieldV2.Tipo.Alfanumerico, 1706, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo20", InfoFieldV2.Tipo.Alfanumerico, 1709, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo21", InfoFieldV2.Tipo.Alfanumerico, 1712, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo22", InfoFieldV2.Tipo.Alfanumerico, 1715, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo23", InfoFieldV2.Tipo.Alfanumerico, 1718, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo24", InfoFieldV2.Tipo.Alfanumerico, 1721, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo25", InfoFieldV2.Tipo.Alfanumerico, 1724, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo26", InfoFieldV2.Tipo.Alfanumerico, 1727, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo27", InfoFieldV2.Tipo.Alfanumerico, 1730, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo28", InfoFieldV2.Tipo.Alfanumerico, 1733, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo29", InfoFieldV2.Tipo.Alfanumerico, 1736, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo30", InfoFieldV2.Tipo.Alfanumerico, 1739, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo31", InfoFieldV2.Tipo.Alfanumerico, 1742, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo32", InfoFieldV2.Tipo.Alfanumerico, 1745, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo33", InfoFieldV2.Tipo.Alfanumerico, 1748, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo34", InfoFieldV2.Tipo.Alfanumerico, 1751, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo35", InfoFieldV2.Tipo.Alfanumerico, 1754, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo36", InfoFieldV2.Tipo.Alfanumerico, 1757, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo37", InfoFieldV2.Tipo.Alfanumerico, 1760, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo38", InfoFieldV2.Tipo.Alfanumerico, 1763, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo39", InfoFieldV2.Tipo.Alfanumerico, 1766, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo40", InfoFieldV2.Tipo.Alfanumerico, 1769, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo41", InfoFieldV2.Tipo.Alfanumerico, 1772, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo42", InfoFieldV2.Tipo.Alfanumerico, 1775, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo43", InfoFieldV2.Tipo.Alfanumerico, 1778, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo44", InfoFieldV2.Tipo.Alfanumerico, 1781, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo45", InfoFieldV2.Tipo.Alfanumerico, 1784, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo46", InfoFieldV2.Tipo.Alfanumerico, 1787, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo47", InfoFieldV2.Tipo.Alfanumerico, 1790, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo48", InfoFieldV2.Tipo.Alfanumerico, 1793, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo49", InfoFieldV2.Tipo.Alfanumerico, 1796, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo50", InfoFieldV2.Tipo.Alfanumerico, 1799, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo51", InfoFieldV2.Tipo.Alfanumerico, 1802, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo52", InfoFieldV2.Tipo.Alfanumerico, 1805, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo53", InfoFieldV2.Tipo.Alfanumerico, 1808, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo54", InfoFieldV2.Tipo.Alfanumerico, 1811, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo55", InfoFieldV2.Tipo.Alfanumerico, 1814, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo56", InfoFieldV2.Tipo.Alfanumerico, 1817, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo57", InfoFieldV2.Tipo.Alfanumerico, 1820, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo58", InfoFieldV2.Tipo.Alfanumerico, 1823, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo59", InfoFieldV2.Tipo.Alfanumerico, 1826, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo60", InfoFieldV2.Tipo.Alfanumerico, 1829, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo61", InfoFieldV2.Tipo.Alfanumerico, 1832, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo62", InfoFieldV2.Tipo.Alfanumerico, 1835, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo63", InfoFieldV2.Tipo.Alfanumerico, 1838, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo64", InfoFieldV2.Tipo.Alfanumerico, 1841, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivo65", InfoFieldV2.Tipo.Alfanumerico, 1844, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' These 65 state characters belong inside the three-character QuadroEffettivo groups. Each
+        ' sits right after its two-character code: 01 at 1654, after the code at 1652–1653, then
+        ' every three characters up to 65 at 1846. In offset terms the codes and states alternate,
+        ' but in this list all 65 codes come first and all 65 states follow. Anything that walks
+        ' the list in order, rather than sorting by offset, meets them in that split order. State
+        ' n sits at 1654 + (n − 1) × 3, for example n = 10 gives 1681.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato01", InfoFieldV2.Tipo.Alfanumerico, 1654, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato02", InfoFieldV2.Tipo.Alfanumerico, 1657, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato03", InfoFieldV2.Tipo.Alfanumerico, 1660, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato04", InfoFieldV2.Tipo.Alfanumerico, 1663, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato05", InfoFieldV2.Tipo.Alfanumerico, 1666, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato06", InfoFieldV2.Tipo.Alfanumerico, 1669, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato07", InfoFieldV2.Tipo.Alfanumerico, 1672, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato08", InfoFieldV2.Tipo.Alfanumerico, 1675, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato09", InfoFieldV2.Tipo.Alfanumerico, 1678, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato10", InfoFieldV2.Tipo.Alfanumerico, 1681, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato11", InfoFieldV2.Tipo.Alfanumerico, 1684, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato12", InfoFieldV2.Tipo.Alfanumerico, 1687, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato13", InfoFieldV2.Tipo.Alfanumerico, 1690, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato14", InfoFieldV2.Tipo.Alfanumerico, 1693, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato15", InfoFieldV2.Tipo.Alfanumerico, 1696, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato16", InfoFieldV2.Tipo.Alfanumerico, 1699, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato17", InfoFieldV2.Tipo.Alfanumerico, 1702, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato18", InfoFieldV2.Tipo.Alfanumerico, 1705, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato19", InfoFieldV2.Tipo.Alfanumerico, 1708, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato20", InfoFieldV2.Tipo.Alfanumerico, 1711, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato21", InfoFieldV2.Tipo.Alfanumerico, 1714, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato22", InfoFieldV2.Tipo.Alfanumerico, 1717, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato23", InfoFieldV2.Tipo.Alfanumerico, 1720, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato24", InfoFieldV2.Tipo.Alfanumerico, 1723, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato25", InfoFieldV2.Tipo.Alfanumerico, 1726, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato26", InfoFieldV2.Tipo.Alfanumerico, 1729, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato27", InfoFieldV2.Tipo.Alfanumerico, 1732, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato28", InfoFieldV2.Tipo.Alfanumerico, 1735, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato29", InfoFieldV2.Tipo.Alfanumerico, 1738, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato30", InfoFieldV2.Tipo.Alfanumerico, 1741, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato31", InfoFieldV2.Tipo.Alfanumerico, 1744, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato32", InfoFieldV2.Tipo.Alfanumerico, 1747, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato33", InfoFieldV2.Tipo.Alfanumerico, 1750, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato34", InfoFieldV2.Tipo.Alfanumerico, 1753, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato35", InfoFieldV2.Tipo.Alfanumerico, 1756, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato36", InfoFieldV2.Tipo.Alfanumerico, 1759, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato37", InfoFieldV2.Tipo.Alfanumerico, 1762, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato38", InfoFieldV2.Tipo.Alfanumerico, 1765, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato39", InfoFieldV2.Tipo.Alfanumerico, 1768, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato40", InfoFieldV2.Tipo.Alfanumerico, 1771, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato41", InfoFieldV2.Tipo.Alfanumerico, 1774, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato42", InfoFieldV2.Tipo.Alfanumerico, 1777, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato43", InfoFieldV2.Tipo.Alfanumerico, 1780, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato44", InfoFieldV2.Tipo.Alfanumerico, 1783, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato45", InfoFieldV2.Tipo.Alfanumerico, 1786, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato46", InfoFieldV2.Tipo.Alfanumerico, 1789, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato47", InfoFieldV2.Tipo.Alfanumerico, 1792, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato48", InfoFieldV2.Tipo.Alfanumerico, 1795, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato49", InfoFieldV2.Tipo.Alfanumerico, 1798, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato50", InfoFieldV2.Tipo.Alfanumerico, 1801, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato51", InfoFieldV2.Tipo.Alfanumerico, 1804, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato52", InfoFieldV2.Tipo.Alfanumerico, 1807, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato53", InfoFieldV2.Tipo.Alfanumerico, 1810, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato54", InfoFieldV2.Tipo.Alfanumerico, 1813, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato55", InfoFieldV2.Tipo.Alfanumerico, 1816, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato56", InfoFieldV2.Tipo.Alfanumerico, 1819, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato57", InfoFieldV2.Tipo.Alfanumerico, 1822, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato58", InfoFieldV2.Tipo.Alfanumerico, 1825, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato59", InfoFieldV2.Tipo.Alfanumerico, 1828, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato60", InfoFieldV2.Tipo.Alfanumerico, 1831, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato61", InfoFieldV2.Tipo.Alfanumerico, 1834, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato62", InfoFieldV2.Tipo.Alfanumerico, 1837, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato63", InfoFieldV2.Tipo.Alfanumerico, 1840, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato64", InfoFieldV2.Tipo.Alfanumerico, 1843, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("QuadroEffettivoCodiceStato65", InfoFieldV2.Tipo.Alfanumerico, 1846, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Starts at 1847, the first character after the last QuadroEffettivoCodiceStato at 1846.
+        ' Resizing the QuadroEffettivo groups therefore moves this field and everything after it.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CodiceFiscaleIntermediario", InfoFieldV2.Tipo.Alfanumerico, 1847, 16, False, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleIntermediario", InfoFieldV2.Tipo.Alfanumerico, 1863, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleIntermediario", InfoFieldV2.Tipo.Alfanumerico, 1864, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Five numeric characters, from 1865 to 1869, so registration numbers above 99,999 do not
+        ' fit.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("NumeroIscrizioneAlbo", InfoFieldV2.Tipo.Numerico, 1865, 5, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("ImpegnoTrasmissioneDichiarazioneTelematica", InfoFieldV2.Tipo.Numerico, 1870, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("RicezioneAvvisoTelematico", InfoFieldV2.Tipo.Alfanumerico, 1871, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' A ten-character date from 1872 to 1881, followed by three one-character flags.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("DataPresentazioneDichiarazioneIntermediario", InfoFieldV2.Tipo.DataAAAA_MM_GG, 1872, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("CasellaFirmaDichiarazioneIntermediario", InfoFieldV2.Tipo.Alfanumerico, 1882, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FirmaVistoConformita", InfoFieldV2.Tipo.Alfanumerico, 1883, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' This is the highest-offset entry in the layout. It occupies 1884, so the fields defined
+        ' here end at 1885.
+        Tracciato_RECORD_I_FrontespizioCNM.Add(New InfoFieldV2("FlagFirma", InfoFieldV2.Tipo.Alfanumerico, 1884, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+    End Sub
+
+End Class

@@ -1,0 +1,433 @@
+Imports Init.SqlManager.SQLLister
+Imports Init.SqlManager.SQLCreator
+Imports Init.Utils
+Imports PluginLibraryDAL.Model
+
+Partial Public Class DichiarazioniRedditiAnalitiche
+
+#Region "INIZIALIZZAZIONE 2012"
+
+    ''' <summary>
+    ''' Builds the field list for the 2012 layout of the R record. The record has an 82-character
+    ''' header at offsets 0 to 81, followed by 56 entries of 32 characters each at offsets 82 to
+    ''' 1873. Together the fields cover 1874 characters. Each InfoFieldV2 gets a name, a kind, a
+    ''' start offset counted from 0 and a length. The method only appends to
+    ''' Tracciato_RECORD_R_DettagliContabiliRedditi and never clears it. It must therefore run once
+    ''' per list, because a second call would add all 347 fields again under the same names.
+    ''' </summary>
+    Public Sub InizializzaTracciato_R_DettagliContabiliRedditi2012()
+#Region "Record R"
+
+        ' Header fields sit back to back with no gaps: each offset is the previous offset plus its
+        ' length. For example, 0 + 8 = 8 for ProgressivoFornitura and 8 + 3 = 11 for TipoModello.
+        ' Changing any header length shifts every later field. That includes all 56 entries, which
+        ' are given as absolute offsets and would each need recomputing.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("CodiceFornitura", InfoFieldV2.Tipo.Alfanumerico, 0, 8, True))
+        ' Three characters at 8 to 10; filled with digits, the largest value it can hold is 999.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ProgressivoFornitura", InfoFieldV2.Tipo.Numerico, 8, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoModello", InfoFieldV2.Tipo.Alfanumerico, 11, 1, True))
+        ' Nine characters at 12 to 20; filled with digits, the largest value it can hold is
+        ' 999,999,999.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ProgressivoDichiarazione", InfoFieldV2.Tipo.Numerico, 12, 9, True))
+
+        ' The offset comes from INDICE_CARETTERE_ID_TRACCIATO rather than a literal.
+        ' ProgressivoDichiarazione ends at 20 and ProgressivoInteroDichiarazione starts at 22.
+        ' Position 21 is therefore the only header position no other field covers, and a
+        ' one-character field at any other header offset would overlap a neighbour.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoRecord", InfoFieldV2.Tipo.Alfanumerico, Me.INDICE_CARETTERE_ID_TRACCIATO, 1, True))
+
+        ' Eight characters at 22 to 29, ending right where IdentificativoTelematicoDichiarazione
+        ' begins.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ProgressivoInteroDichiarazione", InfoFieldV2.Tipo.Numerico, 22, 8, True))
+        ' Twenty-five characters at 30 to 54.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione", InfoFieldV2.Tipo.Alfanumerico, 30, 25, True))
+        ' Sixteen characters at 55 to 70. This is the only field in the layout whose last
+        ' constructor argument is False; every other field passes True.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("CodiceFiscaleDichiarante", InfoFieldV2.Tipo.Alfanumerico, 55, 16, False))
+        ' TipoModello2, ProgressivoDichiarazione2 and TipoRecord2 sit at 71, 72 to 80 and 81. They
+        ' repeat the lengths of TipoModello, ProgressivoDichiarazione and TipoRecord: 1, 9 and 1
+        ' characters. Each is declared with its own offset, so it is read from its own position in
+        ' the line.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoModello2", InfoFieldV2.Tipo.Alfanumerico, 71, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ProgressivoDichiarazione2", InfoFieldV2.Tipo.Numerico, 72, 9, True))
+        ' TipoRecord2 is the last header field, ending the header at 81. The first entry starts
+        ' immediately after it at 82.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoRecord2", InfoFieldV2.Tipo.Alfanumerico, 81, 1, True))
+
+
+        ' The 56 entries follow one another with a stride of 32 characters. Each entry is Quadro
+        ' 2, Riga 3, Colonna 3, Modulo 5, TipoDato 1 and ValoreContabile 18, and 2 + 3 + 3 + 5 + 1
+        ' + 18 = 32. Entry n starts at 82 + 32 × (n − 1). For example, entry 3 starts at 82 + 64 =
+        ' 146 and entry 56 at 82 + 1760 = 1842. Within an entry the six fields start at +0, +2,
+        ' +5, +8, +13 and +14. Every literal offset in the six groups below follows these
+        ' formulas, so any of them can be checked against its entry number. The fields are added
+        ' by kind: all 56 Quadro, then all Riga, and so on. List order therefore does not follow
+        ' position in the line; only the offset argument places a field. A reader that walked the
+        ' list assuming each field follows the previous one in the line would take the wrong
+        ' characters.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro01", InfoFieldV2.Tipo.Alfanumerico, 82, 2, True))
+        ' Each Quadro offset is the one above plus 32, one full entry: 82 + 32 = 114.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro02", InfoFieldV2.Tipo.Alfanumerico, 114, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro03", InfoFieldV2.Tipo.Alfanumerico, 146, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro04", InfoFieldV2.Tipo.Alfanumerico, 178, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro05", InfoFieldV2.Tipo.Alfanumerico, 210, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro06", InfoFieldV2.Tipo.Alfanumerico, 242, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro07", InfoFieldV2.Tipo.Alfanumerico, 274, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro08", InfoFieldV2.Tipo.Alfanumerico, 306, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro09", InfoFieldV2.Tipo.Alfanumerico, 338, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro10", InfoFieldV2.Tipo.Alfanumerico, 370, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro11", InfoFieldV2.Tipo.Alfanumerico, 402, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro12", InfoFieldV2.Tipo.Alfanumerico, 434, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro13", InfoFieldV2.Tipo.Alfanumerico, 466, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro14", InfoFieldV2.Tipo.Alfanumerico, 498, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro15", InfoFieldV2.Tipo.Alfanumerico, 530, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro16", InfoFieldV2.Tipo.Alfanumerico, 562, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro17", InfoFieldV2.Tipo.Alfanumerico, 594, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro18", InfoFieldV2.Tipo.Alfanumerico, 626, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro19", InfoFieldV2.Tipo.Alfanumerico, 658, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro20", InfoFieldV2.Tipo.Alfanumerico, 690, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro21", InfoFieldV2.Tipo.Alfanumerico, 722, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro22", InfoFieldV2.Tipo.Alfanumerico, 754, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro23", InfoFieldV2.Tipo.Alfanumerico, 786, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro24", InfoFieldV2.Tipo.Alfanumerico, 818, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro25", InfoFieldV2.Tipo.Alfanumerico, 850, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro26", InfoFieldV2.Tipo.Alfanumerico, 882, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro27", InfoFieldV2.Tipo.Alfanumerico, 914, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro28", InfoFieldV2.Tipo.Alfanumerico, 946, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro29", InfoFieldV2.Tipo.Alfanumerico, 978, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro30", InfoFieldV2.Tipo.Alfanumerico, 1010, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro31", InfoFieldV2.Tipo.Alfanumerico, 1042, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro32", InfoFieldV2.Tipo.Alfanumerico, 1074, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro33", InfoFieldV2.Tipo.Alfanumerico, 1106, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro34", InfoFieldV2.Tipo.Alfanumerico, 1138, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro35", InfoFieldV2.Tipo.Alfanumerico, 1170, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro36", InfoFieldV2.Tipo.Alfanumerico, 1202, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro37", InfoFieldV2.Tipo.Alfanumerico, 1234, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro38", InfoFieldV2.Tipo.Alfanumerico, 1266, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro39", InfoFieldV2.Tipo.Alfanumerico, 1298, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro40", InfoFieldV2.Tipo.Alfanumerico, 1330, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro41", InfoFieldV2.Tipo.Alfanumerico, 1362, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro42", InfoFieldV2.Tipo.Alfanumerico, 1394, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro43", InfoFieldV2.Tipo.Alfanumerico, 1426, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro44", InfoFieldV2.Tipo.Alfanumerico, 1458, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro45", InfoFieldV2.Tipo.Alfanumerico, 1490, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro46", InfoFieldV2.Tipo.Alfanumerico, 1522, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro47", InfoFieldV2.Tipo.Alfanumerico, 1554, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro48", InfoFieldV2.Tipo.Alfanumerico, 1586, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro49", InfoFieldV2.Tipo.Alfanumerico, 1618, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro50", InfoFieldV2.Tipo.Alfanumerico, 1650, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro51", InfoFieldV2.Tipo.Alfanumerico, 1682, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro52", InfoFieldV2.Tipo.Alfanumerico, 1714, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro53", InfoFieldV2.Tipo.Alfanumerico, 1746, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro54", InfoFieldV2.Tipo.Alfanumerico, 1778, 2, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro55", InfoFieldV2.Tipo.Alfanumerico, 1810, 2, True))
+        ' This is the last entry. Its Quadro starts at 1842 and its ValoreContabile ends at 1856 +
+        ' 18 − 1 = 1873. A 57th entry, if ever added, would start at 1874.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Quadro56", InfoFieldV2.Tipo.Alfanumerico, 1842, 2, True))
+
+        ' Riga n sits at Quadro n + 2, right after the two-character Quadro: 84 = 82 + 2 and 1844
+        ' = 1842 + 2. It is three characters, declared alphanumeric.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga01", InfoFieldV2.Tipo.Alfanumerico, 84, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga02", InfoFieldV2.Tipo.Alfanumerico, 116, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga03", InfoFieldV2.Tipo.Alfanumerico, 148, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga04", InfoFieldV2.Tipo.Alfanumerico, 180, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga05", InfoFieldV2.Tipo.Alfanumerico, 212, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga06", InfoFieldV2.Tipo.Alfanumerico, 244, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga07", InfoFieldV2.Tipo.Alfanumerico, 276, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga08", InfoFieldV2.Tipo.Alfanumerico, 308, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga09", InfoFieldV2.Tipo.Alfanumerico, 340, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga10", InfoFieldV2.Tipo.Alfanumerico, 372, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga11", InfoFieldV2.Tipo.Alfanumerico, 404, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga12", InfoFieldV2.Tipo.Alfanumerico, 436, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga13", InfoFieldV2.Tipo.Alfanumerico, 468, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga14", InfoFieldV2.Tipo.Alfanumerico, 500, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga15", InfoFieldV2.Tipo.Alfanumerico, 532, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga16", InfoFieldV2.Tipo.Alfanumerico, 564, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga17", InfoFieldV2.Tipo.Alfanumerico, 596, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga18", InfoFieldV2.Tipo.Alfanumerico, 628, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga19", InfoFieldV2.Tipo.Alfanumerico, 660, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga20", InfoFieldV2.Tipo.Alfanumerico, 692, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga21", InfoFieldV2.Tipo.Alfanumerico, 724, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga22", InfoFieldV2.Tipo.Alfanumerico, 756, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga23", InfoFieldV2.Tipo.Alfanumerico, 788, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga24", InfoFieldV2.Tipo.Alfanumerico, 820, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga25", InfoFieldV2.Tipo.Alfanumerico, 852, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga26", InfoFieldV2.Tipo.Alfanumerico, 884, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga27", InfoFieldV2.Tipo.Alfanumerico, 916, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga28", InfoFieldV2.Tipo.Alfanumerico, 948, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga29", InfoFieldV2.Tipo.Alfanumerico, 980, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga30", InfoFieldV2.Tipo.Alfanumerico, 1012, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga31", InfoFieldV2.Tipo.Alfanumerico, 1044, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga32", InfoFieldV2.Tipo.Alfanumerico, 1076, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga33", InfoFieldV2.Tipo.Alfanumerico, 1108, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga34", InfoFieldV2.Tipo.Alfanumerico, 1140, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga35", InfoFieldV2.Tipo.Alfanumerico, 1172, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga36", InfoFieldV2.Tipo.Alfanumerico, 1204, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga37", InfoFieldV2.Tipo.Alfanumerico, 1236, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga38", InfoFieldV2.Tipo.Alfanumerico, 1268, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga39", InfoFieldV2.Tipo.Alfanumerico, 1300, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga40", InfoFieldV2.Tipo.Alfanumerico, 1332, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga41", InfoFieldV2.Tipo.Alfanumerico, 1364, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga42", InfoFieldV2.Tipo.Alfanumerico, 1396, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga43", InfoFieldV2.Tipo.Alfanumerico, 1428, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga44", InfoFieldV2.Tipo.Alfanumerico, 1460, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga45", InfoFieldV2.Tipo.Alfanumerico, 1492, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga46", InfoFieldV2.Tipo.Alfanumerico, 1524, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga47", InfoFieldV2.Tipo.Alfanumerico, 1556, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga48", InfoFieldV2.Tipo.Alfanumerico, 1588, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga49", InfoFieldV2.Tipo.Alfanumerico, 1620, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga50", InfoFieldV2.Tipo.Alfanumerico, 1652, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga51", InfoFieldV2.Tipo.Alfanumerico, 1684, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga52", InfoFieldV2.Tipo.Alfanumerico, 1716, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga53", InfoFieldV2.Tipo.Alfanumerico, 1748, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga54", InfoFieldV2.Tipo.Alfanumerico, 1780, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga55", InfoFieldV2.Tipo.Alfanumerico, 1812, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Riga56", InfoFieldV2.Tipo.Alfanumerico, 1844, 3, True))
+
+        ' Colonna n sits at Quadro n + 5, after Quadro (2) and Riga (3): 87 = 82 + 5 and 1847 =
+        ' 1842 + 5. It is three characters, declared alphanumeric.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna01", InfoFieldV2.Tipo.Alfanumerico, 87, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna02", InfoFieldV2.Tipo.Alfanumerico, 119, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna03", InfoFieldV2.Tipo.Alfanumerico, 151, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna04", InfoFieldV2.Tipo.Alfanumerico, 183, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna05", InfoFieldV2.Tipo.Alfanumerico, 215, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna06", InfoFieldV2.Tipo.Alfanumerico, 247, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna07", InfoFieldV2.Tipo.Alfanumerico, 279, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna08", InfoFieldV2.Tipo.Alfanumerico, 311, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna09", InfoFieldV2.Tipo.Alfanumerico, 343, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna10", InfoFieldV2.Tipo.Alfanumerico, 375, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna11", InfoFieldV2.Tipo.Alfanumerico, 407, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna12", InfoFieldV2.Tipo.Alfanumerico, 439, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna13", InfoFieldV2.Tipo.Alfanumerico, 471, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna14", InfoFieldV2.Tipo.Alfanumerico, 503, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna15", InfoFieldV2.Tipo.Alfanumerico, 535, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna16", InfoFieldV2.Tipo.Alfanumerico, 567, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna17", InfoFieldV2.Tipo.Alfanumerico, 599, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna18", InfoFieldV2.Tipo.Alfanumerico, 631, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna19", InfoFieldV2.Tipo.Alfanumerico, 663, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna20", InfoFieldV2.Tipo.Alfanumerico, 695, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna21", InfoFieldV2.Tipo.Alfanumerico, 727, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna22", InfoFieldV2.Tipo.Alfanumerico, 759, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna23", InfoFieldV2.Tipo.Alfanumerico, 791, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna24", InfoFieldV2.Tipo.Alfanumerico, 823, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna25", InfoFieldV2.Tipo.Alfanumerico, 855, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna26", InfoFieldV2.Tipo.Alfanumerico, 887, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna27", InfoFieldV2.Tipo.Alfanumerico, 919, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna28", InfoFieldV2.Tipo.Alfanumerico, 951, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna29", InfoFieldV2.Tipo.Alfanumerico, 983, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna30", InfoFieldV2.Tipo.Alfanumerico, 1015, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna31", InfoFieldV2.Tipo.Alfanumerico, 1047, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna32", InfoFieldV2.Tipo.Alfanumerico, 1079, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna33", InfoFieldV2.Tipo.Alfanumerico, 1111, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna34", InfoFieldV2.Tipo.Alfanumerico, 1143, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna35", InfoFieldV2.Tipo.Alfanumerico, 1175, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna36", InfoFieldV2.Tipo.Alfanumerico, 1207, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna37", InfoFieldV2.Tipo.Alfanumerico, 1239, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna38", InfoFieldV2.Tipo.Alfanumerico, 1271, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna39", InfoFieldV2.Tipo.Alfanumerico, 1303, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna40", InfoFieldV2.Tipo.Alfanumerico, 1335, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna41", InfoFieldV2.Tipo.Alfanumerico, 1367, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna42", InfoFieldV2.Tipo.Alfanumerico, 1399, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna43", InfoFieldV2.Tipo.Alfanumerico, 1431, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna44", InfoFieldV2.Tipo.Alfanumerico, 1463, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna45", InfoFieldV2.Tipo.Alfanumerico, 1495, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna46", InfoFieldV2.Tipo.Alfanumerico, 1527, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna47", InfoFieldV2.Tipo.Alfanumerico, 1559, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna48", InfoFieldV2.Tipo.Alfanumerico, 1591, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna49", InfoFieldV2.Tipo.Alfanumerico, 1623, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna50", InfoFieldV2.Tipo.Alfanumerico, 1655, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna51", InfoFieldV2.Tipo.Alfanumerico, 1687, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna52", InfoFieldV2.Tipo.Alfanumerico, 1719, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna53", InfoFieldV2.Tipo.Alfanumerico, 1751, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna54", InfoFieldV2.Tipo.Alfanumerico, 1783, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna55", InfoFieldV2.Tipo.Alfanumerico, 1815, 3, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Colonna56", InfoFieldV2.Tipo.Alfanumerico, 1847, 3, True))
+
+        ' Modulo is the only field in an entry declared numeric. It is five characters at Quadro n
+        ' + 8 (90 = 82 + 8), so filled with digits it holds at most 99999.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo01", InfoFieldV2.Tipo.Numerico, 90, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo02", InfoFieldV2.Tipo.Numerico, 122, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo03", InfoFieldV2.Tipo.Numerico, 154, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo04", InfoFieldV2.Tipo.Numerico, 186, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo05", InfoFieldV2.Tipo.Numerico, 218, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo06", InfoFieldV2.Tipo.Numerico, 250, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo07", InfoFieldV2.Tipo.Numerico, 282, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo08", InfoFieldV2.Tipo.Numerico, 314, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo09", InfoFieldV2.Tipo.Numerico, 346, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo10", InfoFieldV2.Tipo.Numerico, 378, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo11", InfoFieldV2.Tipo.Numerico, 410, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo12", InfoFieldV2.Tipo.Numerico, 442, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo13", InfoFieldV2.Tipo.Numerico, 474, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo14", InfoFieldV2.Tipo.Numerico, 506, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo15", InfoFieldV2.Tipo.Numerico, 538, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo16", InfoFieldV2.Tipo.Numerico, 570, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo17", InfoFieldV2.Tipo.Numerico, 602, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo18", InfoFieldV2.Tipo.Numerico, 634, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo19", InfoFieldV2.Tipo.Numerico, 666, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo20", InfoFieldV2.Tipo.Numerico, 698, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo21", InfoFieldV2.Tipo.Numerico, 730, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo22", InfoFieldV2.Tipo.Numerico, 762, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo23", InfoFieldV2.Tipo.Numerico, 794, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo24", InfoFieldV2.Tipo.Numerico, 826, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo25", InfoFieldV2.Tipo.Numerico, 858, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo26", InfoFieldV2.Tipo.Numerico, 890, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo27", InfoFieldV2.Tipo.Numerico, 922, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo28", InfoFieldV2.Tipo.Numerico, 954, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo29", InfoFieldV2.Tipo.Numerico, 986, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo30", InfoFieldV2.Tipo.Numerico, 1018, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo31", InfoFieldV2.Tipo.Numerico, 1050, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo32", InfoFieldV2.Tipo.Numerico, 1082, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo33", InfoFieldV2.Tipo.Numerico, 1114, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo34", InfoFieldV2.Tipo.Numerico, 1146, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo35", InfoFieldV2.Tipo.Numerico, 1178, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo36", InfoFieldV2.Tipo.Numerico, 1210, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo37", InfoFieldV2.Tipo.Numerico, 1242, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo38", InfoFieldV2.Tipo.Numerico, 1274, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo39", InfoFieldV2.Tipo.Numerico, 1306, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo40", InfoFieldV2.Tipo.Numerico, 1338, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo41", InfoFieldV2.Tipo.Numerico, 1370, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo42", InfoFieldV2.Tipo.Numerico, 1402, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo43", InfoFieldV2.Tipo.Numerico, 1434, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo44", InfoFieldV2.Tipo.Numerico, 1466, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo45", InfoFieldV2.Tipo.Numerico, 1498, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo46", InfoFieldV2.Tipo.Numerico, 1530, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo47", InfoFieldV2.Tipo.Numerico, 1562, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo48", InfoFieldV2.Tipo.Numerico, 1594, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo49", InfoFieldV2.Tipo.Numerico, 1626, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo50", InfoFieldV2.Tipo.Numerico, 1658, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo51", InfoFieldV2.Tipo.Numerico, 1690, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo52", InfoFieldV2.Tipo.Numerico, 1722, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo53", InfoFieldV2.Tipo.Numerico, 1754, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo54", InfoFieldV2.Tipo.Numerico, 1786, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo55", InfoFieldV2.Tipo.Numerico, 1818, 5, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("Modulo56", InfoFieldV2.Tipo.Numerico, 1850, 5, True))
+
+        ' TipoDato is a single character at Quadro n + 13 (95 = 82 + 13), placed directly before
+        ' the entry's ValoreContabile.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato01", InfoFieldV2.Tipo.Alfanumerico, 95, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato02", InfoFieldV2.Tipo.Alfanumerico, 127, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato03", InfoFieldV2.Tipo.Alfanumerico, 159, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato04", InfoFieldV2.Tipo.Alfanumerico, 191, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato05", InfoFieldV2.Tipo.Alfanumerico, 223, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato06", InfoFieldV2.Tipo.Alfanumerico, 255, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato07", InfoFieldV2.Tipo.Alfanumerico, 287, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato08", InfoFieldV2.Tipo.Alfanumerico, 319, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato09", InfoFieldV2.Tipo.Alfanumerico, 351, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato10", InfoFieldV2.Tipo.Alfanumerico, 383, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato11", InfoFieldV2.Tipo.Alfanumerico, 415, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato12", InfoFieldV2.Tipo.Alfanumerico, 447, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato13", InfoFieldV2.Tipo.Alfanumerico, 479, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato14", InfoFieldV2.Tipo.Alfanumerico, 511, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato15", InfoFieldV2.Tipo.Alfanumerico, 543, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato16", InfoFieldV2.Tipo.Alfanumerico, 575, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato17", InfoFieldV2.Tipo.Alfanumerico, 607, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato18", InfoFieldV2.Tipo.Alfanumerico, 639, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato19", InfoFieldV2.Tipo.Alfanumerico, 671, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato20", InfoFieldV2.Tipo.Alfanumerico, 703, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato21", InfoFieldV2.Tipo.Alfanumerico, 735, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato22", InfoFieldV2.Tipo.Alfanumerico, 767, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato23", InfoFieldV2.Tipo.Alfanumerico, 799, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato24", InfoFieldV2.Tipo.Alfanumerico, 831, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato25", InfoFieldV2.Tipo.Alfanumerico, 863, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato26", InfoFieldV2.Tipo.Alfanumerico, 895, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato27", InfoFieldV2.Tipo.Alfanumerico, 927, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato28", InfoFieldV2.Tipo.Alfanumerico, 959, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato29", InfoFieldV2.Tipo.Alfanumerico, 991, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato30", InfoFieldV2.Tipo.Alfanumerico, 1023, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato31", InfoFieldV2.Tipo.Alfanumerico, 1055, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato32", InfoFieldV2.Tipo.Alfanumerico, 1087, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato33", InfoFieldV2.Tipo.Alfanumerico, 1119, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato34", InfoFieldV2.Tipo.Alfanumerico, 1151, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato35", InfoFieldV2.Tipo.Alfanumerico, 1183, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato36", InfoFieldV2.Tipo.Alfanumerico, 1215, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato37", InfoFieldV2.Tipo.Alfanumerico, 1247, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato38", InfoFieldV2.Tipo.Alfanumerico, 1279, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato39", InfoFieldV2.Tipo.Alfanumerico, 1311, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato40", InfoFieldV2.Tipo.Alfanumerico, 1343, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato41", InfoFieldV2.Tipo.Alfanumerico, 1375, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato42", InfoFieldV2.Tipo.Alfanumerico, 1407, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato43", InfoFieldV2.Tipo.Alfanumerico, 1439, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato44", InfoFieldV2.Tipo.Alfanumerico, 1471, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato45", InfoFieldV2.Tipo.Alfanumerico, 1503, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato46", InfoFieldV2.Tipo.Alfanumerico, 1535, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato47", InfoFieldV2.Tipo.Alfanumerico, 1567, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato48", InfoFieldV2.Tipo.Alfanumerico, 1599, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato49", InfoFieldV2.Tipo.Alfanumerico, 1631, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato50", InfoFieldV2.Tipo.Alfanumerico, 1663, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato51", InfoFieldV2.Tipo.Alfanumerico, 1695, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato52", InfoFieldV2.Tipo.Alfanumerico, 1727, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato53", InfoFieldV2.Tipo.Alfanumerico, 1759, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato54", InfoFieldV2.Tipo.Alfanumerico, 1791, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato55", InfoFieldV2.Tipo.Alfanumerico, 1823, 1, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("TipoDato56", InfoFieldV2.Tipo.Alfanumerico, 1855, 1, True))
+
+        ' ValoreContabile is declared Alfanumerico, unlike Modulo, and takes 18 characters at
+        ' Quadro n + 14 (96 = 82 + 14). It ends at Quadro n + 31 (113 = 82 + 31), the last
+        ' position before the next entry's Quadro at 114. Lengthening it would push every
+        ' following entry out of its fixed 32-character slot.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile01", InfoFieldV2.Tipo.Alfanumerico, 96, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile02", InfoFieldV2.Tipo.Alfanumerico, 128, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile03", InfoFieldV2.Tipo.Alfanumerico, 160, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile04", InfoFieldV2.Tipo.Alfanumerico, 192, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile05", InfoFieldV2.Tipo.Alfanumerico, 224, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile06", InfoFieldV2.Tipo.Alfanumerico, 256, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile07", InfoFieldV2.Tipo.Alfanumerico, 288, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile08", InfoFieldV2.Tipo.Alfanumerico, 320, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile09", InfoFieldV2.Tipo.Alfanumerico, 352, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile10", InfoFieldV2.Tipo.Alfanumerico, 384, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile11", InfoFieldV2.Tipo.Alfanumerico, 416, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile12", InfoFieldV2.Tipo.Alfanumerico, 448, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile13", InfoFieldV2.Tipo.Alfanumerico, 480, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile14", InfoFieldV2.Tipo.Alfanumerico, 512, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile15", InfoFieldV2.Tipo.Alfanumerico, 544, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile16", InfoFieldV2.Tipo.Alfanumerico, 576, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile17", InfoFieldV2.Tipo.Alfanumerico, 608, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile18", InfoFieldV2.Tipo.Alfanumerico, 640, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile19", InfoFieldV2.Tipo.Alfanumerico, 672, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile20", InfoFieldV2.Tipo.Alfanumerico, 704, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile21", InfoFieldV2.Tipo.Alfanumerico, 736, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile22", InfoFieldV2.Tipo.Alfanumerico, 768, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile23", InfoFieldV2.Tipo.Alfanumerico, 800, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile24", InfoFieldV2.Tipo.Alfanumerico, 832, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile25", InfoFieldV2.Tipo.Alfanumerico, 864, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile26", InfoFieldV2.Tipo.Alfanumerico, 896, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile27", InfoFieldV2.Tipo.Alfanumerico, 928, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile28", InfoFieldV2.Tipo.Alfanumerico, 960, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile29", InfoFieldV2.Tipo.Alfanumerico, 992, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile30", InfoFieldV2.Tipo.Alfanumerico, 1024, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile31", InfoFieldV2.Tipo.Alfanumerico, 1056, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile32", InfoFieldV2.Tipo.Alfanumerico, 1088, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile33", InfoFieldV2.Tipo.Alfanumerico, 1120, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile34", InfoFieldV2.Tipo.Alfanumerico, 1152, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile35", InfoFieldV2.Tipo.Alfanumerico, 1184, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile36", InfoFieldV2.Tipo.Alfanumerico, 1216, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile37", InfoFieldV2.Tipo.Alfanumerico, 1248, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile38", InfoFieldV2.Tipo.Alfanumerico, 1280, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile39", InfoFieldV2.Tipo.Alfanumerico, 1312, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile40", InfoFieldV2.Tipo.Alfanumerico, 1344, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile41", InfoFieldV2.Tipo.Alfanumerico, 1376, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile42", InfoFieldV2.Tipo.Alfanumerico, 1408, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile43", InfoFieldV2.Tipo.Alfanumerico, 1440, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile44", InfoFieldV2.Tipo.Alfanumerico, 1472, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile45", InfoFieldV2.Tipo.Alfanumerico, 1504, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile46", InfoFieldV2.Tipo.Alfanumerico, 1536, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile47", InfoFieldV2.Tipo.Alfanumerico, 1568, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile48", InfoFieldV2.Tipo.Alfanumerico, 1600, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile49", InfoFieldV2.Tipo.Alfanumerico, 1632, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile50", InfoFieldV2.Tipo.Alfanumerico, 1664, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile51", InfoFieldV2.Tipo.Alfanumerico, 1696, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile52", InfoFieldV2.Tipo.Alfanumerico, 1728, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile53", InfoFieldV2.Tipo.Alfanumerico, 1760, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile54", InfoFieldV2.Tipo.Alfanumerico, 1792, 18, True))
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile55", InfoFieldV2.Tipo.Alfanumerico, 1824, 18, True))
+        ' ValoreContabile56 ends at 1856 + 17 = 1873, the highest position any field in this
+        ' layout covers.
+        Tracciato_RECORD_R_DettagliContabiliRedditi.Add(New InfoFieldV2("ValoreContabile56", InfoFieldV2.Tipo.Alfanumerico, 1856, 18, True))
+
+#End Region
+
+    End Sub
+
+#End Region
+
+End Class

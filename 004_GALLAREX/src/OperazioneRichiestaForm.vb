@@ -1,0 +1,5 @@
+Public Enum OperazioneRichiestaForm
+    Nuovo
+    Modifica
+    Ricerca
+End Enum

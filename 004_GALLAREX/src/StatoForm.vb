@@ -1,0 +1,4 @@
+Public Enum StatoForm
+    Ricerca
+    Modifica
+End Enum

@@ -1,0 +1,5 @@
+Public Enum TipoConnessioneDatabase
+    Automatica
+    Prodotto
+    Enterprise
+End Enum

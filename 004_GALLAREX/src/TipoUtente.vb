@@ -1,0 +1,5 @@
+Public Enum TipoUtente
+    Amministratore
+    Funzionario
+    Responsabile
+End Enum

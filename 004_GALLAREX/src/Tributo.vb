@@ -1,0 +1,69 @@
+Public Class Tributo
+    Public Property Nome() As String
+        Get
+            Return mNome
+        End Get
+        Set(ByVal value As String)
+            mNome = value
+        End Set
+    End Property
+    Private mNome As String
+
+    Public Property IDTributo() As String
+        Get
+            Return mIDTributo
+        End Get
+        Set(ByVal value As String)
+            mIDTributo = value
+        End Set
+    End Property
+    Private mIDTributo As String
+
+    ''' <summary>
+    ''' The id must exist: with no matching row, Rows(0) throws, and a null nome fails the
+    ''' conversion to String.
+    ''' </summary>
+    Public Sub Carica(ByVal IdTrib As String)
+        Dim Tbl As DataTable = New DataTable
+        GALLAREX.DB.ExecQry("SELECT * FROM tributi WHERE idtributo=" & GALLAREX.DB.fNum(IdTrib), Tbl)
+        Me.Nome = Tbl.Rows(0).Item("nome")
+        Me.IDTributo = IdTrib
+    End Sub
+    Public Sub Elimina(ByVal IdTrib As String)
+
+        ' A tax type referenced by any attivita row is not deleted; the user is warned and nothing
+        ' changes.
+        If DB.IntegrityByField("fidtributo", "attivita", IdTrib) Then
+            MessageBox.Show("Impossibile eliminare il tributo, poichè utilizzato in attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Return
+        End If
+
+        GALLAREX.DB.ExecQry("DELETE FROM tributi WHERE idtributo=" & GALLAREX.DB.fNum(IdTrib))
+        ' The tax type's tributiatti links are removed with it.
+        GALLAREX.DB.ExecQry("DELETE FROM tributiatti WHERE fidtributo=" & GALLAREX.DB.fNum(IdTrib))
+        Log.Registra("Eliminato Tributo con ID=" & IdTrib)
+    End Sub
+
+    Public Sub Modifica()
+        GALLAREX.DB.ExecQry("UPDATE tributi SET nome=" & GALLAREX.DB.fStr(Me.Nome) & " WHERE idtributo=" & GALLAREX.DB.fNum(Me.IDTributo))
+        Log.Registra("Modificato Tributo con ID=" & IDTributo)
+    End Sub
+
+    ''' <summary>
+    ''' The new id is not stored in IDTributo, so a later Modifica targets the previous value.
+    ''' </summary>
+    Public Sub Salva()
+        Dim idtrib As String = GALLAREX.DB.ProssimoID("idtributo", "tributi")
+        GALLAREX.DB.ExecQry("INSERT INTO tributi(idtributo,nome) VALUES (" & GALLAREX.DB.fNum(idtrib) & "," & GALLAREX.DB.fStr(Me.Nome) & ")")
+        Log.Registra("Creato Tributo con ID=" & idtrib)
+    End Sub
+    ''' <summary>
+    ''' An empty filter matches every row with a non-null nome.
+    ''' </summary>
+    Public Function Ricerca(ByVal FiltroLikeNome As String) As DataTable
+        Dim Tbl As DataTable = New DataTable
+        GALLAREX.DB.ExecQry("SELECT * FROM tributi WHERE nome LIKE " & GALLAREX.DB.fStr("%" & FiltroLikeNome & "%"), Tbl)
+        Return Tbl
+    End Function
+
+End Class

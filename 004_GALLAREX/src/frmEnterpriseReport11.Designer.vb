@@ -1,0 +1,439 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmEnterpriseReport11
+    Inherits GallarexForm
+
+    'Form esegue l'override del metodo Dispose per pulire l'elenco dei componenti.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Richiesto da Progettazione Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'NOTA: la procedura che segue è richiesta da Progettazione Windows Form
+    'Può essere modificata in Progettazione Windows Form.  
+    'Non modificarla mediante l'editor del codice.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.txtPVAnnoPartenza = New System.Windows.Forms.TextBox()
+        Me.btnSalvaNome = New System.Windows.Forms.Button()
+        Me.txtNomeFile = New System.Windows.Forms.TextBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox()
+        Me.grdFiltroCasiPerDettaglio = New System.Windows.Forms.DataGridView()
+        Me.SEL = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.Caso = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Descrizione = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Anno1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Anno2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Anno3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Anno4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.StringaControllo = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.txtPVAnnoArrivo = New System.Windows.Forms.TextBox()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.GroupBox2 = New System.Windows.Forms.GroupBox()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.dlgSalvaFile = New System.Windows.Forms.SaveFileDialog()
+        Me.GroupBox3 = New System.Windows.Forms.GroupBox()
+        Me.lblMessaggio = New System.Windows.Forms.Label()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.lblPercentuale = New System.Windows.Forms.Label()
+        Me.pbxStatoElaborazione = New System.Windows.Forms.ProgressBar()
+        Me.btnAvviaElaborazione = New System.Windows.Forms.Button()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.btnAnnullaElaborazione = New System.Windows.Forms.Button()
+        Me.bckElaborazione = New System.ComponentModel.BackgroundWorker()
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.grdFiltroCasiPerDettaglio, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.GroupBox2.SuspendLayout()
+        Me.GroupBox3.SuspendLayout()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Font = New System.Drawing.Font("Verdana", 17.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label1.ForeColor = System.Drawing.Color.DarkBlue
+        Me.Label1.Location = New System.Drawing.Point(12, 9)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(577, 28)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = "REPORT 11 - ANALISI RESIDUI INCASSARE"
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label2.ForeColor = System.Drawing.Color.Red
+        Me.Label2.Location = New System.Drawing.Point(6, 0)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(226, 18)
+        Me.Label2.TabIndex = 1
+        Me.Label2.Text = "1 - PARAMETRI DI VERIFICA"
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label3.Location = New System.Drawing.Point(9, 18)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(115, 17)
+        Me.Label3.TabIndex = 2
+        Me.Label3.Text = "Anno Partenza"
+        '
+        'txtPVAnnoPartenza
+        '
+        Me.txtPVAnnoPartenza.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPVAnnoPartenza.Location = New System.Drawing.Point(12, 38)
+        Me.txtPVAnnoPartenza.MaxLength = 4
+        Me.txtPVAnnoPartenza.Name = "txtPVAnnoPartenza"
+        Me.txtPVAnnoPartenza.Size = New System.Drawing.Size(100, 24)
+        Me.txtPVAnnoPartenza.TabIndex = 3
+        Me.txtPVAnnoPartenza.Text = "2007"
+        '
+        'btnSalvaNome
+        '
+        Me.btnSalvaNome.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnSalvaNome.Location = New System.Drawing.Point(743, 39)
+        Me.btnSalvaNome.Name = "btnSalvaNome"
+        Me.btnSalvaNome.Size = New System.Drawing.Size(108, 26)
+        Me.btnSalvaNome.TabIndex = 29
+        Me.btnSalvaNome.Text = "Salva come..."
+        Me.btnSalvaNome.UseVisualStyleBackColor = True
+        '
+        'txtNomeFile
+        '
+        Me.txtNomeFile.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtNomeFile.Location = New System.Drawing.Point(104, 41)
+        Me.txtNomeFile.Name = "txtNomeFile"
+        Me.txtNomeFile.ReadOnly = True
+        Me.txtNomeFile.Size = New System.Drawing.Size(638, 24)
+        Me.txtNomeFile.TabIndex = 28
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label5.Location = New System.Drawing.Point(24, 44)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(85, 18)
+        Me.Label5.TabIndex = 27
+        Me.Label5.Text = "Nome file:"
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.grdFiltroCasiPerDettaglio)
+        Me.GroupBox1.Controls.Add(Me.Label10)
+        Me.GroupBox1.Controls.Add(Me.txtPVAnnoArrivo)
+        Me.GroupBox1.Controls.Add(Me.Label9)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.txtPVAnnoPartenza)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Location = New System.Drawing.Point(14, 36)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(862, 235)
+        Me.GroupBox1.TabIndex = 30
+        Me.GroupBox1.TabStop = False
+        '
+        'grdFiltroCasiPerDettaglio
+        '
+        Me.grdFiltroCasiPerDettaglio.AllowUserToAddRows = False
+        Me.grdFiltroCasiPerDettaglio.AllowUserToResizeRows = False
+        Me.grdFiltroCasiPerDettaglio.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
+        Me.grdFiltroCasiPerDettaglio.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SEL, Me.Caso, Me.Descrizione, Me.Anno1, Me.Anno2, Me.Anno3, Me.Anno4, Me.StringaControllo})
+        Me.grdFiltroCasiPerDettaglio.Location = New System.Drawing.Point(155, 32)
+        Me.grdFiltroCasiPerDettaglio.Name = "grdFiltroCasiPerDettaglio"
+        Me.grdFiltroCasiPerDettaglio.RowHeadersVisible = False
+        Me.grdFiltroCasiPerDettaglio.RowTemplate.Height = 18
+        Me.grdFiltroCasiPerDettaglio.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.CellSelect
+        Me.grdFiltroCasiPerDettaglio.Size = New System.Drawing.Size(660, 197)
+        Me.grdFiltroCasiPerDettaglio.TabIndex = 9
+        '
+        'SEL
+        '
+        Me.SEL.FalseValue = "0"
+        Me.SEL.HeaderText = "SEL"
+        Me.SEL.Name = "SEL"
+        Me.SEL.TrueValue = "1"
+        Me.SEL.Width = 40
+        '
+        'Caso
+        '
+        Me.Caso.HeaderText = "Caso"
+        Me.Caso.Name = "Caso"
+        Me.Caso.ReadOnly = True
+        Me.Caso.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'Descrizione
+        '
+        Me.Descrizione.HeaderText = "Descrizione"
+        Me.Descrizione.Name = "Descrizione"
+        Me.Descrizione.ReadOnly = True
+        Me.Descrizione.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Descrizione.Width = 220
+        '
+        'Anno1
+        '
+        Me.Anno1.HeaderText = "Anno1"
+        Me.Anno1.Name = "Anno1"
+        Me.Anno1.ReadOnly = True
+        Me.Anno1.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Anno1.Width = 70
+        '
+        'Anno2
+        '
+        Me.Anno2.HeaderText = "Anno2"
+        Me.Anno2.Name = "Anno2"
+        Me.Anno2.ReadOnly = True
+        Me.Anno2.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Anno2.Width = 70
+        '
+        'Anno3
+        '
+        Me.Anno3.HeaderText = "Anno3"
+        Me.Anno3.Name = "Anno3"
+        Me.Anno3.ReadOnly = True
+        Me.Anno3.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Anno3.Width = 70
+        '
+        'Anno4
+        '
+        Me.Anno4.HeaderText = "Anno4"
+        Me.Anno4.Name = "Anno4"
+        Me.Anno4.ReadOnly = True
+        Me.Anno4.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        Me.Anno4.Width = 70
+        '
+        'StringaControllo
+        '
+        Me.StringaControllo.HeaderText = "StringaControllo"
+        Me.StringaControllo.Name = "StringaControllo"
+        Me.StringaControllo.SortMode = System.Windows.Forms.DataGridViewColumnSortMode.NotSortable
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label10.Location = New System.Drawing.Point(152, 15)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(347, 17)
+        Me.Label10.TabIndex = 8
+        Me.Label10.Text = "Casi per cui fare la ricerca in altre banche dati"
+        '
+        'txtPVAnnoArrivo
+        '
+        Me.txtPVAnnoArrivo.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.txtPVAnnoArrivo.Location = New System.Drawing.Point(15, 112)
+        Me.txtPVAnnoArrivo.MaxLength = 4
+        Me.txtPVAnnoArrivo.Name = "txtPVAnnoArrivo"
+        Me.txtPVAnnoArrivo.ReadOnly = True
+        Me.txtPVAnnoArrivo.Size = New System.Drawing.Size(100, 24)
+        Me.txtPVAnnoArrivo.TabIndex = 7
+        Me.txtPVAnnoArrivo.Text = "2010"
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Font = New System.Drawing.Font("Microsoft Sans Serif", 10.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label9.Location = New System.Drawing.Point(12, 92)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(93, 17)
+        Me.Label9.TabIndex = 6
+        Me.Label9.Text = "Anno Arrivo"
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(12, 65)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(128, 13)
+        Me.Label4.TabIndex = 4
+        Me.Label4.Text = "Verranno analizzati 4 anni"
+        '
+        'GroupBox2
+        '
+        Me.GroupBox2.Controls.Add(Me.Label8)
+        Me.GroupBox2.Controls.Add(Me.txtNomeFile)
+        Me.GroupBox2.Controls.Add(Me.btnSalvaNome)
+        Me.GroupBox2.Controls.Add(Me.Label5)
+        Me.GroupBox2.Location = New System.Drawing.Point(14, 274)
+        Me.GroupBox2.Name = "GroupBox2"
+        Me.GroupBox2.Size = New System.Drawing.Size(862, 93)
+        Me.GroupBox2.TabIndex = 31
+        Me.GroupBox2.TabStop = False
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label8.ForeColor = System.Drawing.Color.Red
+        Me.Label8.Location = New System.Drawing.Point(6, 0)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(226, 18)
+        Me.Label8.TabIndex = 1
+        Me.Label8.Text = "2 - DESTINAZIONE OUTPUT"
+        '
+        'dlgSalvaFile
+        '
+        Me.dlgSalvaFile.Filter = "File CSV|*.csv"
+        Me.dlgSalvaFile.Title = "Selezionare il percorso e dare un nome al file CSV"
+        '
+        'GroupBox3
+        '
+        Me.GroupBox3.Controls.Add(Me.lblMessaggio)
+        Me.GroupBox3.Controls.Add(Me.Label6)
+        Me.GroupBox3.Controls.Add(Me.lblPercentuale)
+        Me.GroupBox3.Controls.Add(Me.pbxStatoElaborazione)
+        Me.GroupBox3.Controls.Add(Me.btnAvviaElaborazione)
+        Me.GroupBox3.Controls.Add(Me.Label7)
+        Me.GroupBox3.Controls.Add(Me.btnAnnullaElaborazione)
+        Me.GroupBox3.Location = New System.Drawing.Point(14, 373)
+        Me.GroupBox3.Name = "GroupBox3"
+        Me.GroupBox3.Size = New System.Drawing.Size(862, 122)
+        Me.GroupBox3.TabIndex = 32
+        Me.GroupBox3.TabStop = False
+        '
+        'lblMessaggio
+        '
+        Me.lblMessaggio.AutoSize = True
+        Me.lblMessaggio.Location = New System.Drawing.Point(96, 71)
+        Me.lblMessaggio.Name = "lblMessaggio"
+        Me.lblMessaggio.Size = New System.Drawing.Size(0, 13)
+        Me.lblMessaggio.TabIndex = 34
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label6.ForeColor = System.Drawing.Color.Red
+        Me.Label6.Location = New System.Drawing.Point(6, 0)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(211, 18)
+        Me.Label6.TabIndex = 33
+        Me.Label6.Text = "3 - AVVIO ELABORAZIONE"
+        '
+        'lblPercentuale
+        '
+        Me.lblPercentuale.AutoSize = True
+        Me.lblPercentuale.Location = New System.Drawing.Point(815, 69)
+        Me.lblPercentuale.Name = "lblPercentuale"
+        Me.lblPercentuale.Size = New System.Drawing.Size(0, 13)
+        Me.lblPercentuale.TabIndex = 30
+        '
+        'pbxStatoElaborazione
+        '
+        Me.pbxStatoElaborazione.Location = New System.Drawing.Point(12, 85)
+        Me.pbxStatoElaborazione.Name = "pbxStatoElaborazione"
+        Me.pbxStatoElaborazione.Size = New System.Drawing.Size(839, 23)
+        Me.pbxStatoElaborazione.TabIndex = 26
+        '
+        'btnAvviaElaborazione
+        '
+        Me.btnAvviaElaborazione.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAvviaElaborazione.Location = New System.Drawing.Point(324, 21)
+        Me.btnAvviaElaborazione.Name = "btnAvviaElaborazione"
+        Me.btnAvviaElaborazione.Size = New System.Drawing.Size(215, 50)
+        Me.btnAvviaElaborazione.TabIndex = 25
+        Me.btnAvviaElaborazione.Text = "AVVIA ELABORAZIONE"
+        Me.btnAvviaElaborazione.UseVisualStyleBackColor = True
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.Label7.Location = New System.Drawing.Point(9, 72)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(87, 13)
+        Me.Label7.TabIndex = 27
+        Me.Label7.Text = "Avanzamento:"
+        '
+        'btnAnnullaElaborazione
+        '
+        Me.btnAnnullaElaborazione.Font = New System.Drawing.Font("Verdana", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.btnAnnullaElaborazione.ForeColor = System.Drawing.Color.Red
+        Me.btnAnnullaElaborazione.Location = New System.Drawing.Point(324, 21)
+        Me.btnAnnullaElaborazione.Name = "btnAnnullaElaborazione"
+        Me.btnAnnullaElaborazione.Size = New System.Drawing.Size(215, 50)
+        Me.btnAnnullaElaborazione.TabIndex = 29
+        Me.btnAnnullaElaborazione.Text = "ANNULLA ELABORAZIONE"
+        Me.btnAnnullaElaborazione.UseVisualStyleBackColor = True
+        Me.btnAnnullaElaborazione.Visible = False
+        '
+        'bckElaborazione
+        '
+        '
+        'frmEnterpriseReport11
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(891, 504)
+        Me.Controls.Add(Me.GroupBox3)
+        Me.Controls.Add(Me.GroupBox2)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.Label1)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.Icon = My.Resources.Resources.gallarexIcona
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmEnterpriseReport11"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "Report  11 - Analisi residui incassare"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.grdFiltroCasiPerDettaglio, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.GroupBox2.ResumeLayout(False)
+        Me.GroupBox2.PerformLayout()
+        Me.GroupBox3.ResumeLayout(False)
+        Me.GroupBox3.PerformLayout()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents txtPVAnnoPartenza As System.Windows.Forms.TextBox
+    Friend WithEvents btnSalvaNome As System.Windows.Forms.Button
+    Friend WithEvents txtNomeFile As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents dlgSalvaFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents lblPercentuale As System.Windows.Forms.Label
+    Friend WithEvents btnAnnullaElaborazione As System.Windows.Forms.Button
+    Friend WithEvents pbxStatoElaborazione As System.Windows.Forms.ProgressBar
+    Friend WithEvents btnAvviaElaborazione As System.Windows.Forms.Button
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents bckElaborazione As System.ComponentModel.BackgroundWorker
+    Friend WithEvents lblMessaggio As System.Windows.Forms.Label
+    Friend WithEvents txtPVAnnoArrivo As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents grdFiltroCasiPerDettaglio As System.Windows.Forms.DataGridView
+    Friend WithEvents SEL As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents Caso As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Descrizione As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Anno1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Anno2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Anno3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Anno4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents StringaControllo As System.Windows.Forms.DataGridViewTextBoxColumn
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmMain
+    Inherits GallarexForm
+
+    Friend WithEvents tlsMenu As System.Windows.Forms.ToolStrip
+    Friend WithEvents btnAttivita As System.Windows.Forms.ToolStripButton
+    Friend WithEvents menuStrip As System.Windows.Forms.MenuStrip
+    Friend WithEvents mnuFile As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileEsci As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAzioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAzioniGestisciAttivita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtenti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtentiGestioneUtenti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtentiProfili As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuUtentiSicurezza As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CambioPasswordToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ResetPasswordUtenteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStatistiche As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuStatisticheReportStatistiche As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTipologiche As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTipologicheTipologieAttivita As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTipologicheTributiAtti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents mnuUtentiLogUtenti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileConfigurazioneIniziale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInfo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInfoProgramma As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents lblInfoLicenza As System.Windows.Forms.Label
+    Friend WithEvents lblDescrizioneLogIn As System.Windows.Forms.Label
+    Friend WithEvents btnControllaAggiornamenti As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuTipologicheSettori As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAzioniUtenzeElettriche As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportaDatiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VisualizzaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RiepilogoFlussiToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnUtenzeElettriche As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnRicercaIncrociata As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuAzioniRicercaCodiceFiscale As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuFileConfigurazioneConnessioneProdotti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents btnLocazioni As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btnSuccessioni As System.Windows.Forms.ToolStripButton
+    Friend WithEvents mnuAzioniLocazioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAzioniSuccessioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportaDatiToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VisualizzaToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RiepilogoFlussiToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ImportaDatiToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents VisualizzaToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RiepilogoFlussiToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmRicercaIncrociata
+    Inherits GALLAREX.GallarexForm
+
+    Friend WithEvents bckRicerca As System.ComponentModel.BackgroundWorker
+    Friend WithEvents btnEsportaCSV As System.Windows.Forms.Button
+    Friend WithEvents Label22 As System.Windows.Forms.Label
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents Label23 As System.Windows.Forms.Label
+    Friend WithEvents Label21 As System.Windows.Forms.Label
+    Friend WithEvents pnlIncrocioBancheDati As System.Windows.Forms.Panel
+    Friend WithEvents grdDocfa As System.Windows.Forms.DataGridView
+    Friend WithEvents lblDocfaConnesso As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents lblDocfaNonConnesso As System.Windows.Forms.Label
+    Friend WithEvents lnkDocfa As System.Windows.Forms.Label
+    Friend WithEvents pbxDocfa As System.Windows.Forms.PictureBox
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents txtRDIFiltroDenominatore As System.Windows.Forms.TextBox
+    Friend WithEvents btnDocfaPlanimetrie As System.Windows.Forms.Button
+    Friend WithEvents btnDocfaGeneraPdf As System.Windows.Forms.Button
+    Friend WithEvents grdRuolo As System.Windows.Forms.DataGridView
+    Friend WithEvents lnkRuolo As System.Windows.Forms.Label
+    Friend WithEvents lblRuoloConnesso As System.Windows.Forms.Label
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents pbxRuolo As System.Windows.Forms.PictureBox
+    Friend WithEvents lblRuoloNonConnesso As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox12 As System.Windows.Forms.PictureBox
+    Friend WithEvents ctxTarsuSoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsmnuRicercaSoggettoTarsuCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaSoggettoTarsuDenominazione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxICISoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsmnuRicercaSoggettoICICF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaSoggettoICIDenominazione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxDocfaSoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsmnuRicercaSoggettoDocfaCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaSoggettoDocfaDenominazione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxRedditiSoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsmnuRicercaSoggettoDDRCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaSoggettoDDRDenominazione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ctxRuolo As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsmnuRicercaSoggettoRuoloCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaSoggettoRuoloDenominazione As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tltpDescrizione As System.Windows.Forms.ToolTip
+    Friend WithEvents ctxUtenzeSoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ctxLocazioniSoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ctxSuccessioniSoggetto As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents tlsmnuRicercaUtenzeElettricheCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaUtenzeGasCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaUtenzeIdricheCF As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents tlsmnuRicercaSuccessioniCF As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,36 @@
+Imports Orm.Data
+Public Class frmStampaHtml
+    Inherits GallarexForm
+
+    Private mNomeFile As String
+
+    Property NomeFile() As String
+        Get
+            Return mNomeFile
+        End Get
+        Set(ByVal value As String)
+            mNomeFile = value
+        End Set
+    End Property
+    Private Sub frmStampaGriglie_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
+
+    End Sub
+    ''' <summary>
+    ''' An empty NomeFile leaves the browser as it is; otherwise it must be an absolute path or URI,
+    ''' since New Uri throws on a relative one.
+    ''' </summary>
+    Public Sub VisualizzaDocumento()
+        If NomeFile <> "" Then
+            webBrowser.Url = New Uri(NomeFile)
+        End If
+
+    End Sub
+
+    Private Sub btnStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa.Click
+        webBrowser.ShowPrintDialog()
+    End Sub
+
+    Private Sub btnSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalva.Click
+        webBrowser.ShowSaveAsDialog()
+    End Sub
+End Class

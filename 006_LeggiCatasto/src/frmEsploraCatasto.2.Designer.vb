@@ -1,0 +1,4 @@
+Partial Class frmEsploraCatasto
+    Inherits LeggiCatasto.LeggiCatastoForm
+
+End Class
