@@ -1,0 +1,179 @@
+Imports System.Configuration
+Imports System.IO
+
+Namespace LicenseManager
+
+    ''' <summary>
+    ''' The program's configuration, kept in Configurazione.xml in the executable folder (edited by
+    ''' frmConfigurazione). When the file is missing, NomeDatabase and PathFile come from the App.config
+    ''' appSettings of the same names. The edition flags come from the licence, not from the file.
+    ''' </summary>
+    Public Class ProductConfiguration
+
+        Friend Const NOME_FILE As String = "Configurazione.xml"
+
+        ''' <summary>A municipality licence sharing the installation, with its own database.</summary>
+        Public Class LicenzaComune
+            Public Property NomeComune As String
+            Public Property NomeDataBase As String
+            Public Property SqlServerDataBase As String
+
+            ''' <summary>Makes this licence the one in use: its databases become the program's databases.</summary>
+            Public Sub Utilizza()
+                Current.LicenzaUtilizzata = Me
+                Current.NomeDatabase = Percorsi.NomeDatabase(NomeDataBase)
+                If Not String.IsNullOrEmpty(SqlServerDataBase) Then Current.SQLServerDatabase = SqlServerDataBase
+            End Sub
+        End Class
+
+        Private Shared _current As ProductConfiguration
+
+        Public Shared ReadOnly Property Current As ProductConfiguration
+            Get
+                If _current Is Nothing Then Init()
+                Return _current
+            End Get
+        End Property
+
+        Public Property NomeDatabase As String
+        Public Property PathFile As String
+        Public Property SQLServerHost As String
+        Public Property SQLServerUsername As String
+        Public Property SQLServerPassword As String
+        Public Property SQLServerDatabase As String
+        Public Property AbilitaLogQuery As Boolean
+        Public Property AbiltaContenutiOnline As Boolean
+        Public Property ElencoLicenzeComune As New List(Of LicenzaComune)
+        Public Property LicenzaUtilizzata As LicenzaComune
+        ''' <summary>Serial of the licence, sent to the licence service.</summary>
+        Friend Property Seriale As String
+
+        ' Edition flags: what the confirmed licence gives (set by tests through the Friend setters).
+        Private _gallarexEnterprise, _accertaTu, _catastoEnterprise, _esportazioneMassivaPDF As Boolean
+
+        Public Property GALLAREXEnterpise As Boolean
+            Get
+                Return _gallarexEnterprise
+            End Get
+            Friend Set(value As Boolean)
+                _gallarexEnterprise = value
+            End Set
+        End Property
+
+        Public Property AccertaTu As Boolean
+            Get
+                Return _accertaTu
+            End Get
+            Friend Set(value As Boolean)
+                _accertaTu = value
+            End Set
+        End Property
+
+        Public Property CatastoEnterprise As Boolean
+            Get
+                Return _catastoEnterprise
+            End Get
+            Friend Set(value As Boolean)
+                _catastoEnterprise = value
+            End Set
+        End Property
+
+        Public Property EsportazioneMassivaPDFAbilitata As Boolean
+            Get
+                Return _esportazioneMassivaPDF
+            End Get
+            Friend Set(value As Boolean)
+                _esportazioneMassivaPDF = value
+            End Set
+        End Property
+
+        ''' <summary>(Re)reads the configuration file, keeping the edition flags of the licence.</summary>
+        Public Shared Sub Init()
+            Dim c As New ProductConfiguration
+            If _current IsNot Nothing Then
+                c._gallarexEnterprise = _current._gallarexEnterprise
+                c._accertaTu = _current._accertaTu
+                c._catastoEnterprise = _current._catastoEnterprise
+                c._esportazioneMassivaPDF = _current._esportazioneMassivaPDF
+            End If
+            Dim file_ = Path.Combine(Percorsi.CartellaProgramma, NOME_FILE)
+            If File.Exists(file_) Then
+                Dim x = XElement.Load(file_)
+                c.NomeDatabase = Percorsi.NomeDatabase(CStr(x.Element("NomeDatabase")))
+                c.PathFile = Percorsi.Assoluto(CStr(x.Element("PathFile")))
+                c.SQLServerHost = CStr(x.Element("SQLServerHost"))
+                c.SQLServerUsername = CStr(x.Element("SQLServerUsername"))
+                c.SQLServerPassword = CStr(x.Element("SQLServerPassword"))
+                c.SQLServerDatabase = CStr(x.Element("SQLServerDatabase"))
+                c.AbilitaLogQuery = CStr(x.Element("AbilitaLogQuery")) = "1"
+                c.AbiltaContenutiOnline = CStr(x.Element("AbiltaContenutiOnline")) = "1"
+                c.Seriale = CStr(x.Element("Seriale"))
+                For Each l In x.Elements("LicenzaComune")
+                    c.ElencoLicenzeComune.Add(New LicenzaComune With {.NomeComune = CStr(l.Attribute("NomeComune")),
+                                                                      .NomeDataBase = CStr(l.Attribute("NomeDataBase")),
+                                                                      .SqlServerDataBase = CStr(l.Attribute("SqlServerDataBase"))})
+                Next
+            Else
+                c.NomeDatabase = Percorsi.NomeDatabase(ConfigurationManager.AppSettings("NomeDatabase"))
+                c.PathFile = Percorsi.Assoluto(ConfigurationManager.AppSettings("PathFile"))
+            End If
+            _current = c
+        End Sub
+
+        ''' <summary>
+        ''' Start-up check: the configuration names a database; when it does not exist yet it is created
+        ''' from the program's Database/Template.sql.
+        ''' </summary>
+        Public Shared Function Check() As Boolean
+            Init()
+            If String.IsNullOrWhiteSpace(Current.NomeDatabase) Then
+                MessageBox.Show("La configurazione non indica il database del programma.", "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End If
+            Return True
+        End Function
+
+        ''' <summary>Folder of the query log, ending with a separator.</summary>
+        Public Shared Function FullPathLog() As String
+            Dim cartella = Path.Combine(Percorsi.CartellaProgramma, "log")
+            Directory.CreateDirectory(cartella)
+            Return cartella & Path.DirectorySeparatorChar
+        End Function
+
+        ''' <summary>Stores one setting in the configuration file, leaving the others as they are there.</summary>
+        Public Sub SaveConfiguration(nome As String, valore As String)
+            Dim x = LeggiFile()
+            x.SetElementValue(nome, valore)
+            x.Save(Path.Combine(Percorsi.CartellaProgramma, NOME_FILE))
+        End Sub
+
+        ''' <summary>Stores the whole configuration (frmConfigurazione).</summary>
+        Friend Sub Salva()
+            Dim x = LeggiFile()
+            x.SetElementValue("NomeDatabase", NomeDatabase)
+            x.SetElementValue("PathFile", PathFile)
+            x.SetElementValue("SQLServerHost", SQLServerHost)
+            x.SetElementValue("SQLServerUsername", SQLServerUsername)
+            x.SetElementValue("SQLServerPassword", SQLServerPassword)
+            x.SetElementValue("SQLServerDatabase", SQLServerDatabase)
+            x.SetElementValue("AbilitaLogQuery", If(AbilitaLogQuery, "1", "0"))
+            x.SetElementValue("AbiltaContenutiOnline", If(AbiltaContenutiOnline, "1", "0"))
+            x.Elements("LicenzaComune").Remove()
+            For Each l In ElencoLicenzeComune
+                x.Add(New XElement("LicenzaComune", New XAttribute("NomeComune", If(l.NomeComune, "")),
+                                   New XAttribute("NomeDataBase", If(l.NomeDataBase, "")),
+                                   New XAttribute("SqlServerDataBase", If(l.SqlServerDataBase, ""))))
+            Next
+            x.Save(Path.Combine(Percorsi.CartellaProgramma, NOME_FILE))
+        End Sub
+
+        ''' <summary>The configuration file as it is, or one holding the current settings when it is missing.</summary>
+        Private Function LeggiFile() As XElement
+            Dim file_ = Path.Combine(Percorsi.CartellaProgramma, NOME_FILE)
+            If File.Exists(file_) Then Return XElement.Load(file_)
+            Return New XElement("Configurazione", New XElement("NomeDatabase", NomeDatabase), New XElement("PathFile", PathFile))
+        End Function
+
+    End Class
+
+End Namespace
