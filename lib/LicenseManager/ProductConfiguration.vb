@@ -133,6 +133,11 @@ Namespace LicenseManager
             Return True
         End Function
 
+        ''' <summary>The SQLite file Orm opens for a database name (NomeDatabase or a GetProductConnection value).</summary>
+        Public Shared Function FileDatabase(nome As String) As String
+            Return Percorsi.FileDatabase(nome)
+        End Function
+
         ''' <summary>Folder of the query log, ending with a separator.</summary>
         Public Shared Function FullPathLog() As String
             Dim cartella = Path.Combine(Percorsi.CartellaProgramma, "log")

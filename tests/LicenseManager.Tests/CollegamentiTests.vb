@@ -1,0 +1,65 @@
+Imports System.IO
+Imports Xunit
+Imports LicenseManager
+
+Public Class CollegamentiTests
+    Inherits Ambiente
+
+    <Fact>
+    Public Sub ComandoInviatoLettoEConsumato()
+        ' The receiving program: a script that records the credentials it is started with.
+        Dim ricevente = Path.Combine(Cartella, "Ricevente.exe")
+        File.WriteAllText(ricevente, "#!/bin/sh" & vbLf & "echo ""$@"" > ""$(dirname ""$0"")/avviato.txt""" & vbLf)
+        Process.Start("chmod", "+x """ & ricevente & """").WaitForExit()
+        Dim f As New frmConfigureLink
+        f.Show()
+        CType(f.grdProdotti.DataSource, DataTable).Select("Prodotto = 'ICI'").Single()("Programma") = ricevente
+        f.AcceptButton.PerformClick()
+
+        Dim az As New ProductLink.Azione With {.Comando = "EsploraDati_DEN"}
+        az.Parametri.Add("ROSSI")
+        az.Parametri.Add("MARIO")
+        ProductLink.SendAction(ProductInfo.ProductType.ICI, az, "utente", "segreta")
+
+        Dim letta As ProductLink.Azione = Nothing
+        ProductLink.GetAction(letta)
+        Assert.Equal("EsploraDati_DEN", letta.Comando)
+        Assert.Equal({"ROSSI", "MARIO"}, letta.Parametri)
+        Assert.Equal("utente", letta.Utente)
+        ProductLink.SetActionAsRead()
+        ProductLink.GetAction(letta)
+        Assert.Null(letta)
+        Dim avvio = Path.Combine(Cartella, "avviato.txt")
+        For i = 1 To 50
+            If File.Exists(avvio) AndAlso File.ReadAllText(avvio) <> "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.Equal("utente segreta", File.ReadAllText(avvio).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub SendActionSenzaCollegamentoFallisce()
+        Dim ex = Assert.ThrowsAny(Of Exception)(Sub() ProductLink.SendAction(ProductInfo.ProductType.Tarsu, New ProductLink.Azione With {.Comando = "Apri"}, "u", "p"))
+        Assert.Contains("Configurazione collegamento prodotti", ex.Message)
+    End Sub
+
+    <Fact>
+    Public Sub ConnessioneValidaSoloConIlDatabasePresente()
+        File.WriteAllText(Path.Combine(Cartella, "tarsu.db"), "")
+        Dim f As New frmConfigureConnection
+        f.Show()
+        Dim dati = CType(f.grdProdotti.DataSource, DataTable)
+        dati.Select("Prodotto = 'Tarsu'").Single()("Database") = "tarsu.db"
+        dati.Select("Prodotto = 'Tarsu'").Single()("Password") = "pw"
+        dati.Select("Prodotto = 'ICI'").Single()("Database") = "manca.db"
+        f.AcceptButton.PerformClick()
+        ProductSettings.Ricarica()
+
+        Assert.True(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.TARSU))
+        Assert.Equal(Path.Combine(Cartella, "tarsu.db"), ProductConnection.GetProductConnection(ProductInfo.ProductType.Tarsu))
+        Assert.Equal("pw", ProductSettings.Current.GetProductInfo(ProductInfo.ProductType.Tarsu).DatabasePassword)
+        Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.ICI))
+        Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.Docfa))
+    End Sub
+
+End Class
