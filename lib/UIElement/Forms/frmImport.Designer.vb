@@ -1,4 +1,4 @@
-Namespace Forms
+Namespace UIElement.Forms
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
     Partial Class frmImport
         Inherits System.Windows.Forms.Form

@@ -1,7 +1,7 @@
 Imports SharedUtils.Contracts
 Imports SharedUtils.Utils
 
-Namespace Forms
+Namespace UIElement.Forms
     ''' <summary>
     ''' Generic import screen: the user picks the files, each is checked through the IImport,
     ''' the importable ones are imported one after the other off the UI thread with the

@@ -1,4 +1,4 @@
-Namespace Forms
+Namespace UIElement.Forms
     <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
     Partial Class frmImportResume
         Inherits System.Windows.Forms.Form

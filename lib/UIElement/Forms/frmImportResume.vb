@@ -1,6 +1,6 @@
 Imports SharedUtils.Contracts
 
-Namespace Forms
+Namespace UIElement.Forms
     ''' <summary>
     ''' Lists the supplies an import has brought in (IImport.ImportResume), showing the columns
     ''' ImportResumeDisplayColumns names with their captions and widths, and deletes the selected

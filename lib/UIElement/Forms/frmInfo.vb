@@ -1,4 +1,4 @@
-Namespace Forms
+Namespace UIElement.Forms
     ''' <summary>
     ''' "Informazioni" window: the program's name and version ("v. 2.1 Build 14") and the
     ''' supplier's contacts.

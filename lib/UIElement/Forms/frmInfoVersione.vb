@@ -1,4 +1,4 @@
-Namespace Forms
+Namespace UIElement.Forms
     ''' <summary>
     ''' "Info sulla versione" window: the version of the program and the list of what changed
     ''' in each release.

@@ -1,4 +1,4 @@
-Namespace Forms
+Namespace UIElement.Forms
     ''' <summary>
     ''' "Aggiornamento in corso" window shown while a program applies its database updates.
     ''' The caller drives it from another thread: the first SetProgressBarValue shows it there
