@@ -1,3 +1,5 @@
+Imports SmartETL.Data.FixedLenght
+
 Namespace SmartETL.ETLProvider
 
     ''' <summary>
@@ -18,8 +20,25 @@ Namespace SmartETL.ETLProvider
             models.Add(model)
         End Sub
 
+        ''' <summary>
+        ''' Reads every line of the file (Windows-1252 text) onto the models that take it. A line
+        ''' whose fields cannot be read reaches RecordReadyMethod with no record and the exception.
+        ''' </summary>
         Public Sub Import(fileName As String)
-            Throw New NotImplementedException()
+            Dim lines = IO.File.ReadAllLines(fileName, Text.Encoding.GetEncoding(1252))
+            For i = 0 To lines.Length - 1
+                Dim records As New List(Of Object)
+                Dim err As Exception = Nothing
+                Try
+                    For Each m In models
+                        If FixedLengthParser.Matches(m, lines(i)) Then records.AddRange(FixedLengthParser.Read(m, lines(i)))
+                    Next
+                Catch ex As Exception
+                    records.Clear()
+                    err = ex
+                End Try
+                If RecordReadyMethod IsNot Nothing Then RecordReadyMethod.Invoke(i + 1, lines.Length, records, err)
+            Next
         End Sub
 
     End Class
