@@ -52,9 +52,11 @@ Namespace UIElement.Forms
             SyncLock _lock
                 _chiusuraRichiesta = True
             End SyncLock
-            If IsHandleCreated AndAlso InvokeRequired Then
+            ' Without a window yet, the Shown handler carries out the close.
+            If Not IsHandleCreated OrElse IsDisposed Then Return
+            If InvokeRequired Then
                 BeginInvoke(New Action(AddressOf Close))
-            ElseIf Visible AndAlso Not Disposing AndAlso Not IsDisposed Then
+            Else
                 Close()
             End If
         End Sub
