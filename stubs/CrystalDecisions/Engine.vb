@@ -219,6 +219,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
             Using font As New System.Drawing.Font("Courier New", 8)
                 Using printDoc As New PrintDocument()
                     If PrintOptions.PrinterName <> "" Then printDoc.PrinterSettings.PrinterName = PrintOptions.PrinterName
+                    If Not printDoc.PrinterSettings.IsValid Then Throw New InvalidPrinterException(printDoc.PrinterSettings)
                     printDoc.PrinterSettings.Copies = CShort(Math.Max(1, nCopies))
                     printDoc.PrinterSettings.Collate = collated
                     printDoc.DocumentName = Title
