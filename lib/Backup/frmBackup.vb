@@ -77,6 +77,8 @@ Namespace Backup
             Directory.CreateDirectory(cartella)
             Dim copia = Path.Combine(cartella, prefisso & "_" & Date.Now.ToString("yyyyMMdd_HHmmss") & Path.GetExtension(origine))
             File.Copy(origine, copia, True)
+            ' Orm keeps SQLite databases in WAL mode: changes not yet checkpointed are in the -wal file.
+            If File.Exists(origine & "-wal") Then File.Copy(origine & "-wal", copia & "-wal", True)
             Return copia
         End Function
     End Class
