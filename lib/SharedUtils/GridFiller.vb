@@ -25,11 +25,11 @@ Namespace SharedUtils.Utils
         End Function
 
         ''' <summary>
-        ''' Parses as Int32, so a value outside that range, such as "3000000000", returns False.
+        ''' True when the text is a whole number within the range of Long.
         ''' </summary>
         Public Shared Function isLong(ByVal valore As String) As Boolean
-            Dim n As Integer
-            Return Integer.TryParse(valore, n)
+            Dim n As Long
+            Return Long.TryParse(valore, n)
         End Function
 
         ''' <summary>
