@@ -78,11 +78,9 @@ Public Class FormTests
             frm.AggiungiFile("buono.txt")
             frm.AggiungiFile("scarto.bad")
             frm.AggiungiFile("rotto.txt")
-            Dim terminato = False
-            AddHandler frm.ImportTerminato, Sub() terminato = True
             Using RispondiMessaggi(frm)
                 frm.btnImporta.PerformClick()
-                Attendi(Function() terminato)
+                Attendi(Function() frm.lblMessaggio.Text.StartsWith("Importazione terminata"))
             End Using
 
             Assert.Equal({"buono.txt"}, imp.Eseguiti)

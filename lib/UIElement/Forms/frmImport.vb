@@ -29,9 +29,6 @@ Namespace UIElement.Forms
         ''' <summary>Run before the import starts; False stops it.</summary>
         Protected Friend Property CanContinueImport As Func(Of Boolean)
 
-        ''' <summary>Raised on the UI thread when an import run has ended.</summary>
-        Friend Event ImportTerminato As EventHandler
-
         Private Sub btnAggiungi_Click(sender As Object, e As EventArgs) Handles btnAggiungi.Click
             If OpenFileDialog1.ShowDialog(Me) = DialogResult.OK Then
                 For Each f In OpenFileDialog1.FileNames
@@ -116,7 +113,6 @@ Namespace UIElement.Forms
             If _import.Canceled Then esito = "Importazione annullata. " & esito
             lblMessaggio.Text = esito
             ImpostaInCorso(False)
-            RaiseEvent ImportTerminato(Me, EventArgs.Empty)
             MessageBox.Show(esito, "Importazione", MessageBoxButtons.OK, If(falliti = 0, MessageBoxIcon.Information, MessageBoxIcon.Warning))
         End Sub
 
