@@ -540,7 +540,7 @@ Public Class AnagrafeResidenti
         DB.ExecQry("SELECT DISTINCT ANA_ANNO_ANAGRAFICA FROM ENT_AnagrafeResidenti ORDER BY ANA_ANNO_ANAGRAFICA", dtResult)
         ' Years are sorted ascending, so index 0 is the earliest year, which OttieniAnnoAnagrafica
         ' relies on.
-        AnniAnagraficaDisponibili = dtResult.DatatableToList(Of Integer)("ANA_ANNO_ANAGRAFICA")
+        AnniAnagraficaDisponibili = Fn.DatatableToList(Of Integer)(dtResult, "ANA_ANNO_ANAGRAFICA")
     End Sub
 
     ''' <summary>

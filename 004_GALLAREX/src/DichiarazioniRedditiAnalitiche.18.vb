@@ -4,7 +4,6 @@ Imports OrmUtilities
 Imports DocumentEditor
 Imports System.Data.OleDb
 Partial Public Class DichiarazioniRedditiAnalitiche
-    Inherits CommonDichiarazioniRedditi
 
 
 #Region "Tracciato ENTI 760bis2012"

@@ -76,11 +76,11 @@ Partial Public Class DichiarazioniRedditiAnalitiche
     Select Case filtroTipoDichiarazione
       Case "UPF"
         drs = From x In tblDettaglio
-              Where righeEscludere.Where(Function(y) x("Quadro").Equals(y.Quadro) AndAlso x("Modulo").Equals(y.Modulo) AndAlso x("Riga").Equals(y.Riga)).Count = 0
+              Where righeEscludere.Where(Function(y) y.ElencoRighe.Contains(x("Riga").ToString)).Count = 0
 
       Case "730"
         drs = From x In tblDettaglio
-              Where righeEscludere.Where(Function(y) x("Quadro").Equals(y.Quadro) AndAlso x("Modulo").Equals(y.Modulo) AndAlso x("Riga").Equals(y.Riga)).Count = 0 _
+              Where righeEscludere.Where(Function(y) y.ElencoRighe.Contains(x("Riga").ToString)).Count = 0 _
                     AndAlso (CInt(annoImposta) > 2011 OrElse (CInt(annoImposta) < 2012 AndAlso x("Quadro").ToString.StartsWith("F")))
 
       Case Else

@@ -221,7 +221,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
     ''' rather than Imponibile, and for UPF 2014 it returns Imponibile.
     ''' </summary>
     Public Function OttieniNomeCampoColonna(ByVal quadriMapping As List(Of QuadroColumn), ByVal anno As String, ByVal filtroTipoDichiarazione As String, ByVal colonna As String, ByRef outNomeCampo As String) As Boolean
-        Dim ris = From x In quadriMapping Where x.Mapping.Count(Function(y) y.Anno = anno And y.TipoDichiarazione = filtroTipoDichiarazione And y.Colonna = colonna) > 0
+        Dim ris = From x In quadriMapping Where x.Mapping.AsEnumerable.Count(Function(y) y.Anno = anno And y.TipoDichiarazione = filtroTipoDichiarazione And y.Colonna = colonna) > 0
         If ris.Count = 0 Then
             Return False
         Else

@@ -1,4 +1,4 @@
-Imports GALLAREX.DichiarazioniRedditiAnalitiche.InfoFieldV2
+Imports GALLAREX.InfoFieldV2
 
 Partial Public Class DichiarazioniRedditiAnalitiche
 

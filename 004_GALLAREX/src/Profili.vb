@@ -3,7 +3,7 @@ Imports System.Net
 
 Public Class Log
 
-    Public Shared Sub Registra(operazione As String, datiold As String, datinew As String)
+    Public Shared Sub Registra(operazione As String, Optional datiold As String = "", Optional datinew As String = "")
 
         Dim indirizzoIP As String
         Try

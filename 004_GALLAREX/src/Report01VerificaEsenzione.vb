@@ -78,7 +78,7 @@ Public Class Report01VerificaEsenzione
         ' runs started in the same second would use the same name.
         Dim swLogErroriForm As System.IO.StreamWriter = New System.IO.StreamWriter(String.Format("report1Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss")))
 
-        ConnessionUtilizzare = GetNewConnection()
+        ConnessionUtilizzare = DB.GetNewConnection()
 
         tbl = RicercaDenunceAccertare(tipoEsenzione, annoDenuncia, letteraDa, letteraA, codFiscale, dataDenuncia, dataFineDenuncia)
 
@@ -242,11 +242,11 @@ Public Class Report01VerificaEsenzione
         Dim sql As String
 
         'Anagrafe
-        sql = "  SELECT  ANA_NUM_FAM," & fDateR("ANA_DATA_ISCR") & " AS FANA_DATA_ISCR"
+        sql = "  SELECT  ANA_NUM_FAM," & DB.fDateR("ANA_DATA_ISCR") & " AS FANA_DATA_ISCR"
         sql = sql & " FROM     ENT_AnagrafeResidenti "
-        sql = sql & " WHERE ANA_COD_FIS=" & fStr(codFiscaleContribuente)
-        sql = sql & "    AND ANA_ANNO_ANAGRAFICA=" & fNum(anno)
-        ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+        sql = sql & " WHERE ANA_COD_FIS=" & DB.fStr(codFiscaleContribuente)
+        sql = sql & "    AND ANA_ANNO_ANAGRAFICA=" & DB.fNum(anno)
+        DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
         ' Only the first registry row is read. When the subject is missing or has a blank family
         ' number, the list holds just the subject's CF and tblNucleoFamiliare stays as the caller
         ' passed it.
@@ -353,24 +353,24 @@ Public Class Report01VerificaEsenzione
         Dim tbl As System.Data.DataTable = Nothing
         Dim sql As String
 
-        sql = "  SELECT  ENT_TARSUDenunce.AnnoDenuncia,ENT_TARSUDenunce.NumeroDenuncia,ENT_TARSUDenunce.CodiceContribuenteTARSU," & fDateR("ENT_TARSUDenunce.DataDenuncia") & " FDataDenuncia," & fDateR("ENT_TARSUDenunce.DataVariazioneDenuncia") & " AS FDataVariazioneDenuncia ," & fDateR("ENT_TARSUDenunce.DataFineDenuncia") & " AS FDataFineDenuncia,  "
+        sql = "  SELECT  ENT_TARSUDenunce.AnnoDenuncia,ENT_TARSUDenunce.NumeroDenuncia,ENT_TARSUDenunce.CodiceContribuenteTARSU," & DB.fDateR("ENT_TARSUDenunce.DataDenuncia") & " FDataDenuncia," & DB.fDateR("ENT_TARSUDenunce.DataVariazioneDenuncia") & " AS FDataVariazioneDenuncia ," & DB.fDateR("ENT_TARSUDenunce.DataFineDenuncia") & " AS FDataFineDenuncia,  "
         sql = sql & "        ENT_TARSUDenunce.DescrizioneVecchiaVariazioneCessazione,ENT_TARSUDenunce.CodiceOggetto,ENT_TARSUDenunce.SuperficieDichiarata,ENT_TARSUDenunce.SuperficieAccertata,ENT_TARSUDenunce.AttivitaEconomica,ENT_TARSUDenunce.DescrizioneAttivita,"
         sql = sql & "        ENT_TARSUDenunce.NumeroOccupanti,ENT_TARSUDenunce.TipoEsenzioneRiduzione,ENT_TARSUDenunce.DescrizioneEsenzioneRiduzione,"
-        sql = sql & "        ENT_TARSUAnagraficheContribuenti.Cognome,ENT_TARSUAnagraficheContribuenti.Nome,ENT_TARSUAnagraficheContribuenti.RagioneSociale,ENT_TARSUAnagraficheContribuenti.PartitaIVA,ENT_TARSUAnagraficheContribuenti.CodiceFiscale,ENT_TARSUAnagraficheContribuenti.Cognome,ENT_TARSUAnagraficheContribuenti.Nome," & fDateR("ENT_TARSUAnagraficheContribuenti.DataNascita") & " FDataNascita "
+        sql = sql & "        ENT_TARSUAnagraficheContribuenti.Cognome,ENT_TARSUAnagraficheContribuenti.Nome,ENT_TARSUAnagraficheContribuenti.RagioneSociale,ENT_TARSUAnagraficheContribuenti.PartitaIVA,ENT_TARSUAnagraficheContribuenti.CodiceFiscale,ENT_TARSUAnagraficheContribuenti.Cognome,ENT_TARSUAnagraficheContribuenti.Nome," & DB.fDateR("ENT_TARSUAnagraficheContribuenti.DataNascita") & " FDataNascita "
         sql = sql & " FROM ENT_TARSUDenunce "
         sql = sql & "        INNER JOIN ENT_TARSUAnagraficheContribuenti ON ENT_TARSUDenunce.CodiceContribuenteTARSU= ENT_TARSUAnagraficheContribuenti.CodiceContribuente "
         ' 1=0-style placeholder: 1=1 lets every optional filter below start with AND.
         sql = sql & " WHERE 1=1 "
 
         If dataDenuncia.Trim <> "" Then
-            sql = sql & " AND DataDenuncia=" & fDateCmp(dataDenuncia)
+            sql = sql & " AND DataDenuncia=" & DB.fDateCmp(dataDenuncia)
         End If
         If dataFineDenuncia.Trim <> "" Then
-            sql = sql & " AND DataFineDenuncia=" & fDateCmp(dataFineDenuncia)
+            sql = sql & " AND DataFineDenuncia=" & DB.fDateCmp(dataFineDenuncia)
         End If
 
         If tipoEsenzione.Trim <> "" Then
-            sql = sql & "        AND TipoEsenzioneRiduzione= " & fStr(tipoEsenzione)
+            sql = sql & "        AND TipoEsenzioneRiduzione= " & DB.fStr(tipoEsenzione)
         Else
             ' An empty tipoEsenzione selects every denuncia with a type. Under SQL comparison
             ' rules this test also excludes NULL types.
@@ -381,8 +381,8 @@ Public Class Report01VerificaEsenzione
             ' A denuncia counts for the year when its variation year is not after it and its end
             ' year is not before it or is missing. Example: for 2008, variation 2006 and end 2010
             ' is included; end 2007 is excluded.
-            sql = sql & "        AND " & fNum(filtroAnnoDenuncia) & " >=YEAR(DataVariazioneDenuncia)"
-            sql = sql & "        AND (" & fNum(filtroAnnoDenuncia) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
+            sql = sql & "        AND " & DB.fNum(filtroAnnoDenuncia) & " >=YEAR(DataVariazioneDenuncia)"
+            sql = sql & "        AND (" & DB.fNum(filtroAnnoDenuncia) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
         End If
         If letteraDa.Trim <> "" Then
             For i As Integer = 0 To letteraDa.Length - 1
@@ -390,24 +390,24 @@ Public Class Report01VerificaEsenzione
                 ' the surname as a whole. Example: letteraDa "BE" adds "first letter >= B" and
                 ' "second letter >= E". "BARBIERI" is then excluded even though it sorts after
                 ' "BE". The comparison is on character codes after UPPER.
-                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))>=" & fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
+                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
             Next
         End If
         If letteraA.Trim <> "" Then
             For i As Integer = 0 To letteraA.Length - 1
                 ' The upper bound works the same way: each character of letteraA caps the surname
                 ' character at that position.
-                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))<=" & fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
+                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
             Next
         End If
         If codFiscale.Trim <> "" Then
             ' Matches the typed text anywhere in the CF.
-            sql = sql & " AND ENT_TARSUAnagraficheContribuenti.CodiceFiscale LIKE " & fStr("%" + codFiscale + "%")
+            sql = sql & " AND ENT_TARSUAnagraficheContribuenti.CodiceFiscale LIKE " & DB.fStr("%" + codFiscale + "%")
         End If
 
         ' This order is also the processing and progress order.
         sql = sql & " ORDER BY ENT_TARSUAnagraficheContribuenti.Cognome,ENT_TARSUAnagraficheContribuenti.Nome"
-        ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+        DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
         Return tbl
     End Function
 
@@ -417,12 +417,12 @@ Public Class Report01VerificaEsenzione
         ' IndirizzoResidenza comes from the latest registry year for the CF regardless of anno;
         ' IndirizzoStorico comes from anno. FANA_DATA_PROT_CB_ABIT is the column the output
         ' routines read for the change-of-residence date.
-        sql = "  SELECT ANA_COD_FIS,ANA_NUM_FAM,ANA_COGNOME,ANA_NOME," & fDateR("ANA_DATA_NAS") & " AS FANA_DATA_NAS,ANA_COD_POSIZIONE,ANA_DATA_CANC,ANA_DATA_CB_ABIT AS ANA_DATA_PROT_CB_ABIT,ANA_NUM_COMP_FAM," & fDateR("ANA_DATA_CANC") & " FANA_DATA_CANC," & fDateR("ANA_DATA_CB_ABIT") & " FANA_DATA_PROT_CB_ABIT,ANA_COD_RELAZ_PAR," & fDateR("ANA_DATA_MOR") & " AS FANA_DATA_MOR,(SELECT TOP 1 ar.ANA_INDIRIZZO FROM ENT_AnagrafeResidenti ar WHERE ar.ANA_COD_FIS=ENT_AnagrafeResidenti.ANA_COD_FIS ORDER BY ANA_ANNO_ANAGRAFICA DESC)  AS IndirizzoResidenza,ANA_INDIRIZZO AS IndirizzoStorico "
+        sql = "  SELECT ANA_COD_FIS,ANA_NUM_FAM,ANA_COGNOME,ANA_NOME," & DB.fDateR("ANA_DATA_NAS") & " AS FANA_DATA_NAS,ANA_COD_POSIZIONE,ANA_DATA_CANC,ANA_DATA_CB_ABIT AS ANA_DATA_PROT_CB_ABIT,ANA_NUM_COMP_FAM," & DB.fDateR("ANA_DATA_CANC") & " FANA_DATA_CANC," & DB.fDateR("ANA_DATA_CB_ABIT") & " FANA_DATA_PROT_CB_ABIT,ANA_COD_RELAZ_PAR," & DB.fDateR("ANA_DATA_MOR") & " AS FANA_DATA_MOR,(SELECT TOP 1 ar.ANA_INDIRIZZO FROM ENT_AnagrafeResidenti ar WHERE ar.ANA_COD_FIS=ENT_AnagrafeResidenti.ANA_COD_FIS ORDER BY ANA_ANNO_ANAGRAFICA DESC)  AS IndirizzoResidenza,ANA_INDIRIZZO AS IndirizzoStorico "
         sql = sql & " FROM ENT_AnagrafeResidenti "
-        sql = sql & " WHERE ANA_NUM_FAM=" & fNum(numFam)
-        sql = sql & "    AND ANA_ANNO_ANAGRAFICA=" & fNum(anno)
+        sql = sql & " WHERE ANA_NUM_FAM=" & DB.fNum(numFam)
+        sql = sql & "    AND ANA_ANNO_ANAGRAFICA=" & DB.fNum(anno)
 
-        ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+        DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
         Return tbl
     End Function
 
@@ -441,7 +441,7 @@ Public Class Report01VerificaEsenzione
         sql = sql & "     LEFT JOIN  RDT_Modelli ON RDT_Dichiarazioni.TipoModello = RDT_Modelli.CodiceModello"
 
         ' The year is compared as a string through fStr here, unlike the fNum used elsewhere.
-        sql = sql & " WHERE   RDT_Flussi.Anno= " & fStr(annoRedditi)
+        sql = sql & " WHERE   RDT_Flussi.Anno= " & DB.fStr(annoRedditi)
         ' An empty household list returns no income rows.
         sql = sql & "        AND " & PreparaFiltroCF(lisCF, "RDT_Dichiarazioni.CodiceFiscaleDichiarante")
 
@@ -449,7 +449,7 @@ Public Class Report01VerificaEsenzione
         ' arrive grouped by IdentificativoTelematico in ascending order, so the identifier seen
         ' last is the highest one. Changing this ORDER BY changes which declaration is kept.
         sql = sql & " ORDER BY   RDT_Dichiarazioni.CodiceFiscaleDichiarante,IdentificativoTelematico,RDT_DichiarazioniQuadri.NumeroOrdine "
-        ExecQry(sql, tb, Me.ConnessionUtilizzare)
+        DB.ExecQry(sql, tb, Me.ConnessionUtilizzare)
 
         ' In this order a 730 or UNICO always wins over a 770 of the same declarant. With the two
         ' passes swapped, a 770 sorting after a 730 in the same declarant and substitute pair
@@ -543,8 +543,8 @@ Public Class Report01VerificaEsenzione
         Dim tb As System.Data.DataTable = Nothing
         Dim sql As String
 
-        sql = "  SELECT CAT_TerrenoDati.fIDImport, CAT_SoggettiPF.IdentificativoSoggetto, CAT_SoggettiPF.CodiceFiscale, " & Concat("CAT_SoggettiPF.Cognome", "' '", "CAT_SoggettiPF.Nome") & " Denominazione, "
-        sql = sql & "        CAT_SoggettiPF.DataNascita,CAT_TerrenoDati.IdentificativoImmobile,CAT_TerrenoDati.Foglio,CAT_TerrenoDati.Numero,CAT_TerrenoDati.Subalterno,Qualita,CAT_QualitaTerreni.DescrizioneQualita,Classe,Ettari,Are,Centiare,RedditoDominicaleLire,RedditoAgrarioLire,RedditoDominicaleEuro,RedditoAgrarioEuro,Annotazione," & fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
+        sql = "  SELECT CAT_TerrenoDati.fIDImport, CAT_SoggettiPF.IdentificativoSoggetto, CAT_SoggettiPF.CodiceFiscale, " & DB.Concat("CAT_SoggettiPF.Cognome", "' '", "CAT_SoggettiPF.Nome") & " Denominazione, "
+        sql = sql & "        CAT_SoggettiPF.DataNascita,CAT_TerrenoDati.IdentificativoImmobile,CAT_TerrenoDati.Foglio,CAT_TerrenoDati.Numero,CAT_TerrenoDati.Subalterno,Qualita,CAT_QualitaTerreni.DescrizioneQualita,Classe,Ettari,Are,Centiare,RedditoDominicaleLire,RedditoAgrarioLire,RedditoDominicaleEuro,RedditoAgrarioEuro,Annotazione," & DB.fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
         sql = sql & " FROM CAT_SoggettiPF "
         ' The LEFT JOINs keep a subject that has no titolarita and give it a row with empty
         ' property columns. Rows.Count can therefore be non-zero for someone who owns nothing in
@@ -562,7 +562,7 @@ Public Class Report01VerificaEsenzione
         ' in the second half.
         sql = sql & " UNION "
         sql = sql & " SELECT CAT_TerrenoDati.fIDImport, CAT_SoggettiPG.IdentificativoSoggetto, CAT_SoggettiPG.CodiceFiscale, CAT_SoggettiPG.Denominazione,  "
-        sql = sql & "         '' AS DataNascita,CAT_TerrenoDati.IdentificativoImmobile,CAT_TerrenoDati.Foglio,CAT_TerrenoDati.Numero,CAT_TerrenoDati.Subalterno,Qualita,CAT_QualitaTerreni.DescrizioneQualita,Classe,Ettari,Are,Centiare,RedditoDominicaleLire,RedditoAgrarioLire,RedditoDominicaleEuro,RedditoAgrarioEuro,Annotazione," & fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
+        sql = sql & "         '' AS DataNascita,CAT_TerrenoDati.IdentificativoImmobile,CAT_TerrenoDati.Foglio,CAT_TerrenoDati.Numero,CAT_TerrenoDati.Subalterno,Qualita,CAT_QualitaTerreni.DescrizioneQualita,Classe,Ettari,Are,Centiare,RedditoDominicaleLire,RedditoAgrarioLire,RedditoDominicaleEuro,RedditoAgrarioEuro,Annotazione," & DB.fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
         sql = sql & " FROM CAT_SoggettiPG "
         sql = sql & "      LEFT JOIN CAT_Titolarita ON CAT_SoggettiPG.fIDImport = CAT_Titolarita.fIDImport AND CAT_SoggettiPG.IdentificativoSoggetto = CAT_Titolarita.IdentificativoSoggetto "
         sql = sql & "      LEFT JOIN CAT_TerrenoDati ON CAT_Titolarita.fIDImport = CAT_TerrenoDati.fIDImport AND CAT_Titolarita.IdentificativoImmobile=CAT_TerrenoDati.IdentificativoImmobile"
@@ -570,7 +570,7 @@ Public Class Report01VerificaEsenzione
         sql = sql & " WHERE " & PreparaFiltroCF(lisCF, "CAT_SoggettiPG.CodiceFiscale ")
         If fIDImportFabbricati.Trim <> "" Then sql = sql & " AND  CAT_SoggettiPG.fIDImport IN (" + String.Join(",", fIDImportFabbricati.Split(","c).Select(Function(idImport) CLng(Val(idImport)).ToString())) + ")"
 
-        ExecQry(sql, tb)
+        DB.ExecQry(sql, tb)
         Return tb
     End Function
 
@@ -580,9 +580,9 @@ Public Class Report01VerificaEsenzione
         Dim tb As System.Data.DataTable = New System.Data.DataTable
         Dim sql As String
 
-        sql = "  SELECT CAT_SoggettiPF.fIDImport, CAT_SoggettiPF.IdentificativoSoggetto, CAT_SoggettiPF.CodiceFiscale, " & Concat("CAT_SoggettiPF.Cognome", "' '", "CAT_SoggettiPF.Nome") & " Denominazione, "
+        sql = "  SELECT CAT_SoggettiPF.fIDImport, CAT_SoggettiPF.IdentificativoSoggetto, CAT_SoggettiPF.CodiceFiscale, " & DB.Concat("CAT_SoggettiPF.Cognome", "' '", "CAT_SoggettiPF.Nome") & " Denominazione, "
         sql = sql & "        CAT_SoggettiPF.DataNascita,  CAT_FabbricatiIdentificativi.SezioneUrbana, CAT_FabbricatiIdentificativi.Foglio, CAT_FabbricatiIdentificativi.Numero, CAT_FabbricatiIdentificativi.Denominatore, CAT_FabbricatiIdentificativi.Subalterno, "
-        sql = sql & "        " & Concat("CAT_Toponimi.DescrizioneToponimo", "' '", "CAT_FabbricatiIndirizzi.Indirizzo") & " Indirizzo, CAT_FabbricatiIndirizzi.Civico1,CAT_FabbricatiDati.Superficie,CAT_FabbricatiDati.Categoria," & fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
+        sql = sql & "        " & DB.Concat("CAT_Toponimi.DescrizioneToponimo", "' '", "CAT_FabbricatiIndirizzi.Indirizzo") & " Indirizzo, CAT_FabbricatiIndirizzi.Civico1,CAT_FabbricatiDati.Superficie,CAT_FabbricatiDati.Categoria," & DB.fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
         sql = sql & " FROM CAT_SoggettiPF "
         sql = sql & "      LEFT JOIN CAT_Titolarita ON CAT_SoggettiPF.fIDImport = CAT_Titolarita.fIDImport AND CAT_SoggettiPF.IdentificativoSoggetto = CAT_Titolarita.IdentificativoSoggetto  "
         sql = sql & "      LEFT JOIN CAT_FabbricatiDati ON CAT_Titolarita.fIDImport = CAT_FabbricatiDati.fIDImport AND CAT_Titolarita.IdentificativoImmobile=CAT_FabbricatiDati.IdentificativoImmobile "
@@ -592,14 +592,14 @@ Public Class Report01VerificaEsenzione
         sql = sql & " WHERE " & PreparaFiltroCF(lisCF, "CAT_SoggettiPF.CodiceFiscale ")
         ' The whole filter string goes to fNum as one value, so this query takes a single import
         ' ID, unlike the land query.
-        If fIDImportFabbricati.Trim <> "" Then sql = sql & "          AND  CAT_SoggettiPF.fIDImport=" & fNum(fIDImportFabbricati)
+        If fIDImportFabbricati.Trim <> "" Then sql = sql & "          AND  CAT_SoggettiPF.fIDImport=" & DB.fNum(fIDImportFabbricati)
 
         ' Same column list and order as the first half, as UNION requires.
         sql = sql & "  UNION "
 
         sql = sql & "  SELECT CAT_SoggettiPG.fIDImport, CAT_SoggettiPG.IdentificativoSoggetto, CAT_SoggettiPG.CodiceFiscale, CAT_SoggettiPG.Denominazione,  "
         sql = sql & "         '' AS DataNascita,  CAT_FabbricatiIdentificativi.SezioneUrbana, CAT_FabbricatiIdentificativi.Foglio, CAT_FabbricatiIdentificativi.Numero, CAT_FabbricatiIdentificativi.Denominatore, CAT_FabbricatiIdentificativi.Subalterno, "
-        sql = sql & "         " & Concat("CAT_Toponimi.DescrizioneToponimo", "' '", "CAT_FabbricatiIndirizzi.Indirizzo") & " Indirizzo, CAT_FabbricatiIndirizzi.Civico1,CAT_FabbricatiDati.Superficie,CAT_FabbricatiDati.Categoria," & fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
+        sql = sql & "         " & DB.Concat("CAT_Toponimi.DescrizioneToponimo", "' '", "CAT_FabbricatiIndirizzi.Indirizzo") & " Indirizzo, CAT_FabbricatiIndirizzi.Civico1,CAT_FabbricatiDati.Superficie,CAT_FabbricatiDati.Categoria," & DB.fDateR("CAT_Titolarita.DataRegistrazioneAtti1") & " DataReg,CAT_Titolarita.NumeroNota1 NumNota,QuotaNumeratore/QuotaDenominatore * 100 AS Quota "
         sql = sql & " FROM CAT_SoggettiPG "
         sql = sql & "      LEFT JOIN CAT_Titolarita ON CAT_SoggettiPG.fIDImport = CAT_Titolarita.fIDImport AND CAT_SoggettiPG.IdentificativoSoggetto = CAT_Titolarita.IdentificativoSoggetto  "
         sql = sql & "      LEFT JOIN CAT_FabbricatiDati ON CAT_Titolarita.fIDImport = CAT_FabbricatiDati.fIDImport AND CAT_Titolarita.IdentificativoImmobile=CAT_FabbricatiDati.IdentificativoImmobile "
@@ -607,13 +607,13 @@ Public Class Report01VerificaEsenzione
         sql = sql & "      LEFT JOIN CAT_FabbricatiIdentificativi ON CAT_FabbricatiDati.fIDImport = CAT_FabbricatiIdentificativi.fIDImport AND CAT_FabbricatiDati.IdentificativoImmobile=CAT_FabbricatiIdentificativi.IdentificativoImmobile "
         sql = sql & "      LEFT JOIN CAT_Toponimi ON CAT_FabbricatiIndirizzi.Toponimo = CAT_Toponimi.CodToponimo "
         sql = sql & " WHERE " & PreparaFiltroCF(lisCF, "CAT_SoggettiPG.CodiceFiscale ")
-        If fIDImportFabbricati.Trim <> "" Then sql = sql & "          AND  CAT_SoggettiPG.fIDImport=" & fNum(fIDImportFabbricati)
+        If fIDImportFabbricati.Trim <> "" Then sql = sql & "          AND  CAT_SoggettiPG.fIDImport=" & DB.fNum(fIDImportFabbricati)
 
         ' This ORDER BY applies to the whole UNION, not only to the second SELECT.
         sql = sql & " ORDER BY "
         sql = sql & "      CAT_FabbricatiIdentificativi.SezioneUrbana,CAT_FabbricatiIdentificativi.Foglio,CAT_FabbricatiIdentificativi.Numero,CAT_FabbricatiIdentificativi.Denominatore,CAT_FabbricatiIdentificativi.Subalterno "
 
-        ExecQry(sql, tb)
+        DB.ExecQry(sql, tb)
         Return tb
     End Function
 
@@ -628,7 +628,7 @@ Public Class Report01VerificaEsenzione
         Dim qualcheCF As Boolean = False
         For i As Integer = 0 To lstCF.Count - 1
             If lstCF(i) <> "" Then
-                filtroCF = filtroCF & campo & "=" & fStr(lstCF(i)) & " OR "
+                filtroCF = filtroCF & campo & "=" & DB.fStr(lstCF(i)) & " OR "
                 qualcheCF = True
             End If
         Next
@@ -743,8 +743,8 @@ Public Class Report01VerificaEsenzione
             Dim tbToAdd As System.Data.DataRow = tblCodiceFiscaleBancheDati.Rows.Add(cf)
 
             'VERIFICA LOCAZIONI
-            sql = " SELECT * FROM GDT_locazionicontrattitelematicisoggetti WHERE CodiceFiscale=" & fStr(cf) & " AND TipoSoggetto='D'"
-            ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+            sql = " SELECT * FROM GDT_locazionicontrattitelematicisoggetti WHERE CodiceFiscale=" & DB.fStr(cf) & " AND TipoSoggetto='D'"
+            DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
                 tbToAdd.Item("LocazioniPresente") = "S"
@@ -752,8 +752,8 @@ Public Class Report01VerificaEsenzione
             End If
 
             'VERIFICA GESTINALE ICI
-            sql = " SELECT * FROM ENT_ICIAnagraficheContribuenti WHERE CodiceFiscale=" & fStr(cf)
-            ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+            sql = " SELECT * FROM ENT_ICIAnagraficheContribuenti WHERE CodiceFiscale=" & DB.fStr(cf)
+            DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
                 tbToAdd.Item("GestionaleICIPresente") = "S"
@@ -761,8 +761,8 @@ Public Class Report01VerificaEsenzione
             End If
 
             'VERIFICA UTENZE ELETTRICHE
-            sql = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & fStr(cf)
-            ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+            sql = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & DB.fStr(cf)
+            DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
                 tbToAdd.Item("UtenzeElettrichePresente") = "S"
@@ -770,8 +770,8 @@ Public Class Report01VerificaEsenzione
             End If
 
             'VERIFICA UTENZE GAS
-            sql = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & fStr(cf)
-            ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+            sql = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & DB.fStr(cf)
+            DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
                 tbToAdd.Item("UtenzeGasPresente") = "S"
@@ -779,10 +779,10 @@ Public Class Report01VerificaEsenzione
             End If
 
             'VERIFICA CATASTO
-            sql = " SELECT IDSoggettoPF FROM CAT_SoggettiPF WHERE CodiceFiscale=" & fStr(cf)
+            sql = " SELECT IDSoggettoPF FROM CAT_SoggettiPF WHERE CodiceFiscale=" & DB.fStr(cf)
             sql = sql & " UNION"
-            sql = sql & " SELECT IDSoggettoPG FROM CAT_SoggettiPG WHERE CodiceFiscale=" & fStr(cf)
-            ExecQry(sql, tbl, Me.ConnessionUtilizzare)
+            sql = sql & " SELECT IDSoggettoPG FROM CAT_SoggettiPG WHERE CodiceFiscale=" & DB.fStr(cf)
+            DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
                 tbToAdd.Item("CatastoPresente") = "S"
@@ -1201,7 +1201,7 @@ Public Class Report01VerificaEsenzione
     ''' </summary>
     Function OttieniTipiEsenzione() As System.Data.DataTable
         Dim tbl As System.Data.DataTable = Nothing
-        ExecQry("SELECT * FROM ENT_TARSUTipiEsenzione ORDER BY TipoEsenzioneRiduzione ", tbl)
+        DB.ExecQry("SELECT * FROM ENT_TARSUTipiEsenzione ORDER BY TipoEsenzioneRiduzione ", tbl)
         Return tbl
     End Function
 

@@ -4,11 +4,6 @@ Imports System.IO
 
 Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
-    ''' <summary>
-    ''' Percentage of the cadastral surface taken as taxable by Elaborazione2ImmobiliSupArt15D1201;
-    ''' changing it changes every computed surface and every gap in the reports.
-    ''' </summary>
-    Private Const PERCENTUALE_SUPERFICIE_TASSARE As Double = 80
 
 
 #Region "Report 15 " 'Stampa Comparativa dei contribuenti presenti nei datti Metrici Sister e nelle denunce di occupazione Tarsu

@@ -22,7 +22,6 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
             Me.mConnessioneUtilizzare = value
         End Set
     End Property
-    Const PERCENTUALE_SUPERFICIE_TASSARE As Double = 80.0
 
     Private Const ICI_TIPO_RicercaIdent As String = "RicercaIdentificativo"
     Private Const ICI_TIPO_RicercaCFPIVA As String = "RicercaCodiceFiscalePIVA"

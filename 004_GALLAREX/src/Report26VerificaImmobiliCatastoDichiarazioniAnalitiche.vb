@@ -382,7 +382,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
 
         Dim deterNot As Boolean = False
 
-        Dim dic As New Dichiarazioni.DichiarazioniRedditiAnalitiche
+        Dim dic As New DichiarazioniRedditiAnalitiche
 
         ' The value is "SI" when the anagrafe supplied a current address, otherwise "NO".
         Dim haResidenzaAttuale As String = IIf(rigaSogg("IndirizzoAttuale").ToString.Trim <> "", "SI", "NO")

@@ -64,10 +64,10 @@ Public Class TARSUGestionaleImportPiuTipologie
         ' dato il valore "1.000,00" in input, lo trasliamo in "00100000" e lo memorizziamo sul DB
         ' in un campo di tipo numerico e di dimensione 10
         '-----------------------------------------------------------------------------
-        Dim OpList As List(Of cOpList) = Nothing
+        Dim OpList As String() = Nothing
         ' These three stay Nothing and the same values are passed to every field below.
-        Dim OpValue As cOpValore = Nothing
-        Dim Regola As InfoFieldV2.cRegola = Nothing
+        Dim OpValue As Integer() = Nothing
+        Dim Regola As ValidationRules = Nothing
 
         'tracciato TARSU OGGETTI
         Tracciato_TARSU_OGGETTI = New List(Of InfoFieldV2)

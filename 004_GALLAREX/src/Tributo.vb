@@ -25,7 +25,7 @@ Public Class Tributo
     ''' </summary>
     Public Sub Carica(ByVal IdTrib As String)
         Dim Tbl As DataTable = New DataTable
-        GALLAREX.DB.ExecQry("SELECT * FROM tributi WHERE idtributo=" & GALLAREX.DB.fNum(IdTrib), Tbl)
+        Dichiarazioni.DB.ExecQry("SELECT * FROM tributi WHERE idtributo=" & Dichiarazioni.DB.fNum(IdTrib), Tbl)
         Me.Nome = Tbl.Rows(0).Item("nome")
         Me.IDTributo = IdTrib
     End Sub
@@ -38,14 +38,14 @@ Public Class Tributo
             Return
         End If
 
-        GALLAREX.DB.ExecQry("DELETE FROM tributi WHERE idtributo=" & GALLAREX.DB.fNum(IdTrib))
+        Dichiarazioni.DB.ExecQry("DELETE FROM tributi WHERE idtributo=" & Dichiarazioni.DB.fNum(IdTrib))
         ' The tax type's tributiatti links are removed with it.
-        GALLAREX.DB.ExecQry("DELETE FROM tributiatti WHERE fidtributo=" & GALLAREX.DB.fNum(IdTrib))
+        Dichiarazioni.DB.ExecQry("DELETE FROM tributiatti WHERE fidtributo=" & Dichiarazioni.DB.fNum(IdTrib))
         Log.Registra("Eliminato Tributo con ID=" & IdTrib)
     End Sub
 
     Public Sub Modifica()
-        GALLAREX.DB.ExecQry("UPDATE tributi SET nome=" & GALLAREX.DB.fStr(Me.Nome) & " WHERE idtributo=" & GALLAREX.DB.fNum(Me.IDTributo))
+        Dichiarazioni.DB.ExecQry("UPDATE tributi SET nome=" & Dichiarazioni.DB.fStr(Me.Nome) & " WHERE idtributo=" & Dichiarazioni.DB.fNum(Me.IDTributo))
         Log.Registra("Modificato Tributo con ID=" & IDTributo)
     End Sub
 
@@ -53,8 +53,8 @@ Public Class Tributo
     ''' The new id is not stored in IDTributo, so a later Modifica targets the previous value.
     ''' </summary>
     Public Sub Salva()
-        Dim idtrib As String = GALLAREX.DB.ProssimoID("idtributo", "tributi")
-        GALLAREX.DB.ExecQry("INSERT INTO tributi(idtributo,nome) VALUES (" & GALLAREX.DB.fNum(idtrib) & "," & GALLAREX.DB.fStr(Me.Nome) & ")")
+        Dim idtrib As String = Dichiarazioni.DB.ProssimoID("idtributo", "tributi")
+        Dichiarazioni.DB.ExecQry("INSERT INTO tributi(idtributo,nome) VALUES (" & Dichiarazioni.DB.fNum(idtrib) & "," & Dichiarazioni.DB.fStr(Me.Nome) & ")")
         Log.Registra("Creato Tributo con ID=" & idtrib)
     End Sub
     ''' <summary>
@@ -62,7 +62,7 @@ Public Class Tributo
     ''' </summary>
     Public Function Ricerca(ByVal FiltroLikeNome As String) As DataTable
         Dim Tbl As DataTable = New DataTable
-        GALLAREX.DB.ExecQry("SELECT * FROM tributi WHERE nome LIKE " & GALLAREX.DB.fStr("%" & FiltroLikeNome & "%"), Tbl)
+        Dichiarazioni.DB.ExecQry("SELECT * FROM tributi WHERE nome LIKE " & Dichiarazioni.DB.fStr("%" & FiltroLikeNome & "%"), Tbl)
         Return Tbl
     End Function
 

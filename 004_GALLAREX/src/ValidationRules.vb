@@ -11,7 +11,7 @@ Public Class ValidationRules
     Private _DataType As ValidationType
     Private _Required As Boolean
 
-    Public Sub New(ByVal mName As String, ByVal mMaxLenght As Integer, ByVal mDataType As ValidationType, ByVal mRequired As Boolean)
+    Public Sub New(ByVal mName As String, ByVal mMaxLenght As Integer, Optional ByVal mDataType As ValidationType = ValidationType.StringType, Optional ByVal mRequired As Boolean = False)
         Me.Name = mName
         Me.MaxLenght = mMaxLenght
         Me.DataType = mDataType

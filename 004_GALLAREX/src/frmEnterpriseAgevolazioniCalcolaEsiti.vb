@@ -148,7 +148,7 @@ Public Class frmEnterpriseAgevolazioniCalcolaEsiti
 
                 ' If any earlier step of this row throws, this line is skipped. The outcome then
                 ' stays as the reset left it, even though the CS values may already be stored.
-                DB.ExecQry("UPDATE ENT_AgevolazioniRichieste SET EsitoCalcolatoAutomatico=" & DB.fNum(Fn.cnInt(If(fle, Enterprise.Agevolazioni.Richieste.EsitoCalcolatoAutomaticoValori.EsitoPositivo, Enterprise.Agevolazioni.Richieste.EsitoCalcolatoAutomaticoValori.EsitoNegativo))) & " WHERE IDRichiestaAgevolazione=" & DB.fNum(dtmp.Rows(i)("IDRichiestaAgevolazione").ToString))
+                DB.ExecQry("UPDATE ENT_AgevolazioniRichieste SET EsitoCalcolatoAutomatico=" & DB.fNum(Fn.cnInt(If(fle, Enterprise.Agevolazioni.Richieste.EsitoCalcolatoAutomaticoValori.Accettato, Enterprise.Agevolazioni.Richieste.EsitoCalcolatoAutomaticoValori.Rifiutato))) & " WHERE IDRichiestaAgevolazione=" & DB.fNum(dtmp.Rows(i)("IDRichiestaAgevolazione").ToString))
 
                 ' Cancellation is checked only after a row's outcome is written, so the current
                 ' row always finishes first.

@@ -304,9 +304,9 @@ Public Class frmEnterpriseReport10
 
         ' The connections are opened before RiempiCombo, which loads the categories through
         ' Catasto.
-        InizializzaConnessioneDatabase(DBCatasto, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
-        InizializzaConnessioneDatabaseProdotti(DBCatasto, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
         'Gestisce l'evento inizializzazione
         RiempiCombo()

@@ -42,8 +42,8 @@ Public Class frmEnterpriseReport15
     Private Sub frmEnterpriseReport15_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The connections must be open before RiempiCombo runs its queries.
-        InizializzaConnessioneDatabase(DB_ORM)
-        InizializzaConnessioneDatabaseProdotti(DB_ORM)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise)
         RiempiCombo()
 
     End Sub

@@ -9,7 +9,7 @@ Public Class frmEnterpriseReport19
     RiempiCombo()
   End Sub
   Public Sub RiempiCombo()
-    GrigliaRiempi(grdFiltroFlussoTerreni, RicercaRiepilogoFlussi("IDImport," & DB.Concat("TipologiaEstrazione", DB.IIf("DataSelezione IS NULL", DB.Concat("' del '", DB.fCnStr(DB.fDateR("DataElaborazione"))), DB.Concat("' al '", DB.fCnStr(DB.fDateR("DataSelezione")))), "' ('", DB.fCnStr("NumeroRecord"), "' record)'") & " AS Descrizione", "DataElaborazione", "terr"))
+    GrigliaRiempi(grdFiltroFlussoTerreni, Catasto.RicercaRiepilogoFlussi("IDImport," & DB.Concat("TipologiaEstrazione", DB.IIf("DataSelezione IS NULL", DB.Concat("' del '", DB.fCnStr(DB.fDateR("DataElaborazione"))), DB.Concat("' al '", DB.fCnStr(DB.fDateR("DataSelezione")))), "' ('", DB.fCnStr("NumeroRecord"), "' record)'") & " AS Descrizione", "DataElaborazione", "terr"))
     ' IDImport is hidden but still read when the filter is built.
     grdFiltroFlussoTerreni.Columns("IDImport").Visible = False
     grdFiltroFlussoTerreni.Columns("Descrizione").Width = 145

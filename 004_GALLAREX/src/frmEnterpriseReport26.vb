@@ -182,7 +182,7 @@ Public Class frmEnterpriseReport26
 
         'Riempimento combo riepilogo caricamenti
         ComboRiempi(cmbPVFlussoCatastoFabbricati, _
-                    RicercaRiepilogoFlussi("IDImport," & DB.Concat("TipologiaEstrazione", _
+                    Catasto.RicercaRiepilogoFlussi("IDImport," & DB.Concat("TipologiaEstrazione", _
                                                                    DB.IIf("DataSelezione IS NULL", DB.Concat("' del '", DB.fCnStr(DB.fDateR("DataElaborazione"))), _
                                                                                                   DB.Concat("' al '", DB.fCnStr(DB.fDateR("DataSelezione")))), _
                                                                    "' ('", DB.fCnStr("NumeroRecord"), "' record)'") & " AS Descrizione", "DataElaborazione", "fabb"), "Descrizione", "IDImport", False, True)

@@ -42,7 +42,7 @@ Public Class frmEnterpriseReport30
     Public Function ControllaParametri() As Boolean
 
         ' An empty date is accepted. Text that is present must be a complete valid date.
-        If txtPVDataPresaCaricoRuolo.Text.Trim <> "" And Not Fn.IsDate(txtPVDataPresaCaricoRuolo, Fn.FormatoData.Completo) Then
+        If txtPVDataPresaCaricoRuolo.Text.Trim <> "" And Not Fn.IsDate(txtPVDataPresaCaricoRuolo.Text, Fn.FormatoData.Completo) Then
             MessageBox.Show("Data presa in carico del ruolo non valida", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
             txtPVDataPresaCaricoRuolo.Focus()
             Return False

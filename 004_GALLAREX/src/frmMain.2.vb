@@ -607,7 +607,6 @@ Partial Public Class frmMain
     '========================================================================================================================================
 
     Public disconnessione As Boolean = False
-    Public FeedAlreadyShown As Boolean = False
 
     '========================================================================================================================================
     '    FINE DEL CODICE DICHIARAZIONI VARIABILI

@@ -265,7 +265,7 @@ Partial Public Class frmMain
         ' against the enterprise database.
         InizializzaConnessioneDatabase(TipoConnessioneDatabase.DataBaseGallarexEnterprise, Nothing)
 
-        Dim frm As New UtenzeAcqua.frmUtenzeAcquaImportFileUnicoExcel(New Model.Base.UtenzaAcqua.UtenzaAcquaImport)
+        Dim frm As New Forms.Base.UtenzeAcqua.frmUtenzeAcquaImportFileUnicoExcel(New Model.Base.UtenzaAcqua.UtenzaAcquaImport)
         frm.ShowDialog()
     End Sub
 

@@ -6,11 +6,6 @@ Partial Public Class frmRicercaIncrociata
 
 #Region "Proprietà"
 
-    Public Enum TipoAperturaConFiltro
-        CodiceFiscale
-        Denominazione
-        Identificativo
-    End Enum
 
 #End Region
 

@@ -220,6 +220,6 @@ Public Class frmUtenzeAcquaImport
 
     Private Sub frmUtenzeAcquaImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The water database connection must exist before CaricaFile or ImportaDati run.
-        Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.Utility.TipoConnessioneDatabase.Acqua, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Acqua, Nothing)
     End Sub
 End Class

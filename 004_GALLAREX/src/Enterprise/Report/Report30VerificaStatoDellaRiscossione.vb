@@ -489,7 +489,7 @@ Public Class Report30VerificaStatoDellaRiscossione
             ' The result is SI when the difference exceeds numeroAnniSegnalaNonMovimentato, which
             ' is converted from text. This column and NumeroAnni below both need an R3A row and an
             ' FR1 event date; otherwise they hold Inf.mancanti.
-            UnoSDRRowR7A.RuoloDataSottoscrizioneNonConformeDataNotifica = If(tblR3A.Rows.Count > 0 And tblfr1_120.HasValue, If(DateDiff(DateInterval.Year, tblR3A.Rows(0).Item("DataConsegnaRuoli"), tblfr1_120) > numeroAnniSegnalaNonMovimentato, "SI", "NO"), "Inf.mancanti")
+            UnoSDRRowR7A.RuoloDataSottoscrizioneNonConformeDataNotifica = If(tblR3A.Rows.Count > 0 And tblfr1_120.HasValue, If(DateDiff(DateInterval.Year, tblR3A.Rows(0).Item("DataConsegnaRuoli"), tblfr1_120.Value) > numeroAnniSegnalaNonMovimentato, "SI", "NO"), "Inf.mancanti")
 
             '''''''''''''''''''''''''' '136 presenza Evento_N '''''''''''''''''''
             UnoSDRRowR7A.PresenzaEventoN = If((From x In tblFR1 Where x.Field(Of String)("TipoEvento").Trim = "N").Count > 0, "SI", "NO")
@@ -501,7 +501,7 @@ Public Class Report30VerificaStatoDellaRiscossione
             UnoSDRRowR7A.Soglia = If(Fn.isDouble(UnoSDRRowR7A.TotImportoCarico) And Fn.isDouble(diffImportiEntroSoglia), If(Fn.cnDouble(UnoSDRRowR7A.TotImportoCarico) <= Fn.cnDouble(diffImportiEntroSoglia), "<=" & diffImportiEntroSoglia, ">" & diffImportiEntroSoglia), "")
 
             ''''''''''''''''''''''''''''''137 Num ANNI''''''''''''''''''''''''''
-            UnoSDRRowR7A.NumeroAnni = If(tblR3A.Rows.Count > 0 And tblfr1_120.HasValue, DateDiff(DateInterval.Year, tblR3A.Rows(0).Item("DataConsegnaRuoli"), tblfr1_120), "Inf.mancanti")
+            UnoSDRRowR7A.NumeroAnni = If(tblR3A.Rows.Count > 0 And tblfr1_120.HasValue, DateDiff(DateInterval.Year, tblR3A.Rows(0).Item("DataConsegnaRuoli"), tblfr1_120.Value), "Inf.mancanti")
 
             ''''''''''''''''''''''''''''''138 Presenza SDR'''''''''''''''''''''''''''''''
             UnoSDRRowR7A.PresenzaSDR = "SI"

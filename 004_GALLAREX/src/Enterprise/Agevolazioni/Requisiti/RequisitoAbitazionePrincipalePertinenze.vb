@@ -7,34 +7,34 @@ Namespace Enterprise.Agevolazioni.Requisiti
 Public Class RequisitoAbitazionePrincipalePertinenze
     Implements IRequisito
 
-    Property Abilitato As String Implements Agevolazioni.Requisiti.IRequisito.Abilitato
-    Property AltriDati As System.Collections.Generic.Dictionary(Of String, Object) Implements Agevolazioni.Requisiti.IRequisito.AltriDati
-    Property Altro As String Implements Agevolazioni.Requisiti.IRequisito.Altro
-    Property Esito As String Implements Agevolazioni.Requisiti.IRequisito.Esito
+    Property Abilitato As String Implements IRequisito.Abilitato
+    Property AltriDati As System.Collections.Generic.Dictionary(Of String, Object) Implements IRequisito.AltriDati
+    Property Altro As String Implements IRequisito.Altro
+    Property Esito As String Implements IRequisito.Esito
 
-    Sub AltriDatiInitialize() Implements Agevolazioni.Requisiti.IRequisito.AltriDatiInitialize
+    Sub AltriDatiInitialize() Implements IRequisito.AltriDatiInitialize
 
     End Sub
 
-    Public ReadOnly Property EsitoStringaErr As String Implements Agevolazioni.Requisiti.IRequisito.EsitoStringaErr
+    Public ReadOnly Property EsitoStringaErr As String Implements IRequisito.EsitoStringaErr
         Get
             Return "Non conforme"
         End Get
     End Property
 
-    Public ReadOnly Property EsitoStringaOk As String Implements Agevolazioni.Requisiti.IRequisito.EsitoStringaOk
+    Public ReadOnly Property EsitoStringaOk As String Implements IRequisito.EsitoStringaOk
         Get
             Return "Conforme"
         End Get
     End Property
 
-    Property NomeRequisito As String Implements Agevolazioni.Requisiti.IRequisito.NomeRequisito
-    Property NomeRequisitoBreve As String Implements Agevolazioni.Requisiti.IRequisito.NomeRequisitoBreve
-    Property Ordinamento As String Implements Agevolazioni.Requisiti.IRequisito.Ordinamento
-    Property Parametri As String Implements Agevolazioni.Requisiti.IRequisito.Parametri
-    Property RequisitoAltroDescrizioneAbilitato As Boolean Implements Agevolazioni.Requisiti.IRequisito.RequisitoAltroDescrizioneAbilitato
+    Property NomeRequisito As String Implements IRequisito.NomeRequisito
+    Property NomeRequisitoBreve As String Implements IRequisito.NomeRequisitoBreve
+    Property Ordinamento As String Implements IRequisito.Ordinamento
+    Property Parametri As String Implements IRequisito.Parametri
+    Property RequisitoAltroDescrizioneAbilitato As Boolean Implements IRequisito.RequisitoAltroDescrizioneAbilitato
 
-    Sub SvuotaDati() Implements Agevolazioni.Requisiti.IRequisito.SvuotaDati
+    Sub SvuotaDati() Implements IRequisito.SvuotaDati
         Altro = ""
         Esito = "-"
     End Sub
@@ -42,7 +42,7 @@ Public Class RequisitoAbitazionePrincipalePertinenze
     ''' <summary>
     ''' Every path ends in EsitoOk or EsitoErr, so Esito is always set; Altro is never written here.
     ''' </summary>
-    Function Verifica(rdi As RequisitoDatiInput, rpc As RequisitoParametriControllo, rdc As RequisitoDatiCalcolati) As Boolean Implements Agevolazioni.Requisiti.IRequisito.Verifica
+    Function Verifica(rdi As RequisitoDatiInput, rpc As RequisitoParametriControllo, rdc As RequisitoDatiCalcolati) As Boolean Implements IRequisito.Verifica
 
         ' No cadastral rows counts as passing, before the main-home count is looked at.
         If rdc.Dc.DatiCatasto.Rows.Count = 0 Then Return EsitoOk()

@@ -6,10 +6,10 @@ Public Class RequisitoConfrontoNucleoAnagDichAna
     Public Const AD_NUM_COM_ANAGRAFE As String = "NumeroComponentiAnagrafe"
     Public Const AD_NUM_COM_DICH_ANA As String = "NumeroComponentiDichiarazioniAnalitiche"
 
-    Property Abilitato As String Implements Agevolazioni.Requisiti.IRequisito.Abilitato
-    Property AltriDati As System.Collections.Generic.Dictionary(Of String, Object) Implements Agevolazioni.Requisiti.IRequisito.AltriDati
-    Property Altro As String Implements Agevolazioni.Requisiti.IRequisito.Altro
-    Property Esito As String Implements Agevolazioni.Requisiti.IRequisito.Esito
+    Property Abilitato As String Implements IRequisito.Abilitato
+    Property AltriDati As System.Collections.Generic.Dictionary(Of String, Object) Implements IRequisito.AltriDati
+    Property Altro As String Implements IRequisito.Altro
+    Property Esito As String Implements IRequisito.Esito
 
 
     ''' <summary>
@@ -19,31 +19,31 @@ Public Class RequisitoConfrontoNucleoAnagDichAna
         SvuotaDati()
     End Sub
 
-    Sub AltriDatiInitialize() Implements Agevolazioni.Requisiti.IRequisito.AltriDatiInitialize
+    Sub AltriDatiInitialize() Implements IRequisito.AltriDatiInitialize
         AltriDati = New Dictionary(Of String, Object)
         AltriDati(AD_NUM_COM_ANAGRAFE) = ""
         AltriDati(AD_NUM_COM_DICH_ANA) = ""
     End Sub
 
-    Public ReadOnly Property EsitoStringaErr As String Implements Agevolazioni.Requisiti.IRequisito.EsitoStringaErr
+    Public ReadOnly Property EsitoStringaErr As String Implements IRequisito.EsitoStringaErr
         Get
             Return "Non conforme"
         End Get
     End Property
 
-    Public ReadOnly Property EsitoStringaOk As String Implements Agevolazioni.Requisiti.IRequisito.EsitoStringaOk
+    Public ReadOnly Property EsitoStringaOk As String Implements IRequisito.EsitoStringaOk
         Get
             Return "Conforme"
         End Get
     End Property
 
-    Property NomeRequisito As String Implements Agevolazioni.Requisiti.IRequisito.NomeRequisito
-    Property NomeRequisitoBreve As String Implements Agevolazioni.Requisiti.IRequisito.NomeRequisitoBreve
-    Property Ordinamento As String Implements Agevolazioni.Requisiti.IRequisito.Ordinamento
-    Property Parametri As String Implements Agevolazioni.Requisiti.IRequisito.Parametri
-    Property RequisitoAltroDescrizioneAbilitato As Boolean Implements Agevolazioni.Requisiti.IRequisito.RequisitoAltroDescrizioneAbilitato
+    Property NomeRequisito As String Implements IRequisito.NomeRequisito
+    Property NomeRequisitoBreve As String Implements IRequisito.NomeRequisitoBreve
+    Property Ordinamento As String Implements IRequisito.Ordinamento
+    Property Parametri As String Implements IRequisito.Parametri
+    Property RequisitoAltroDescrizioneAbilitato As Boolean Implements IRequisito.RequisitoAltroDescrizioneAbilitato
 
-    Sub SvuotaDati() Implements Agevolazioni.Requisiti.IRequisito.SvuotaDati
+    Sub SvuotaDati() Implements IRequisito.SvuotaDati
         Altro = ""
         Esito = "-"
         AltriDatiInitialize()
@@ -53,7 +53,7 @@ Public Class RequisitoConfrontoNucleoAnagDichAna
     ''' Passes when the registry household and the declared household have the same members, in any
     ''' order.
     ''' </summary>
-    Function Verifica(rdi As RequisitoDatiInput, rpc As RequisitoParametriControllo, rdc As RequisitoDatiCalcolati) As Boolean Implements Agevolazioni.Requisiti.IRequisito.Verifica
+    Function Verifica(rdi As RequisitoDatiInput, rpc As RequisitoParametriControllo, rdc As RequisitoDatiCalcolati) As Boolean Implements IRequisito.Verifica
 
         ' Clears Esito, Altro and AltriDati so nothing carries over from the previous applicant.
         SvuotaDati()

@@ -155,8 +155,8 @@ Public Class frmLettere
     Public Sub RiempiCombo()
         ' This differs from the detail combo only in the fourth argument. btnSvuotaFiltri later
         ' selects String.Empty in this combo.
-        ComboRiempi(cmbFiltroMotivazione, New Model.Moduli.Accertamenti.Motivazione(DB).Cerca("IDMotivazione,DescrizioneMotivazione", "DescrizioneMotivazione"), "DescrizioneMotivazione", "IDMotivazione", True, True)
-        ComboRiempi(cmbMotivazione, New Model.Moduli.Accertamenti.Motivazione(DB).Cerca("IDMotivazione,DescrizioneMotivazione", "DescrizioneMotivazione"), "DescrizioneMotivazione", "IDMotivazione", False, True)
+        ComboRiempi(cmbFiltroMotivazione, New Model.Moduli.Accertamenti.Motivazione(DB).Cerca("IDMotivazione,DescrizioneMotivazione", "DescrizioneMotivazione", "", "", ""), "DescrizioneMotivazione", "IDMotivazione", True, True)
+        ComboRiempi(cmbMotivazione, New Model.Moduli.Accertamenti.Motivazione(DB).Cerca("IDMotivazione,DescrizioneMotivazione", "DescrizioneMotivazione", "", "", ""), "DescrizioneMotivazione", "IDMotivazione", False, True)
     End Sub
 
     ''' <summary>

@@ -37,7 +37,7 @@ Partial Class frmStati
         Me.GroupBox3 = New System.Windows.Forms.GroupBox()
         Me.Label2 = New System.Windows.Forms.Label()
         Me.txtDescrizione = New System.Windows.Forms.TextBox()
-        Me.crud = New GALLAREX.UIElement.CRUDContainer()
+        Me.crud = New GALLAREX.CRUDContainer()
         Me.chkPredefinito = New System.Windows.Forms.CheckBox()
         Me.GroupBox1.SuspendLayout()
         Me.GroupBox2.SuspendLayout()
@@ -190,8 +190,8 @@ Partial Class frmStati
         Me.crud.Anchor = System.Windows.Forms.AnchorStyles.Bottom
         Me.crud.Location = New System.Drawing.Point(185, 433)
         Me.crud.Name = "crud"
-        Me.crud.OldOperazioneRichiesta = GALLAREX.UIElement.OperazioneRichiestaForm.Ricerca
-        Me.crud.OperazioneRichiesta = GALLAREX.UIElement.OperazioneRichiestaForm.Ricerca
+        Me.crud.OldOperazioneRichiesta = GALLAREX.OperazioneRichiestaForm.Ricerca
+        Me.crud.OperazioneRichiesta = GALLAREX.OperazioneRichiestaForm.Ricerca
         Me.crud.Size = New System.Drawing.Size(371, 53)
         Me.crud.TabIndex = 4
         '
@@ -232,7 +232,7 @@ Partial Class frmStati
     Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
     Friend WithEvents grdStati As System.Windows.Forms.DataGridView
     Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
-    Friend WithEvents crud As GALLAREX.UIElement.CRUDContainer
+    Friend WithEvents crud As GALLAREX.CRUDContainer
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Friend WithEvents txtFiltroDescrizione As System.Windows.Forms.TextBox
     Friend WithEvents Label2 As System.Windows.Forms.Label

@@ -9,7 +9,7 @@ Public Class frmStati
 
     Private Sub frmStati_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connection must exist before Cerca queries the database.
-        InizializzaConnessioneDatabase(BDBComuneConnection, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         RiempiCombo()
         AbilitaComandiOggetti()
         Cerca()

@@ -43,7 +43,7 @@ Namespace Model.Base.AnagrafeResidenti
                 etl.RecordReadyMethod =
                 Sub(curr, num, rec, ex)
                     ' The message reads "row curr of num" and is tagged with the file name.
-                    ImportMessage(String.Format("Import riga {0} di {1}", curr.ToString, num.ToString), fileName)
+                    ImportMessage.Invoke(String.Format("Import riga {0} di {1}", curr.ToString, num.ToString), fileName)
                     ' Each record is pointed at the shared open connection before SaveChanges.
                     For Each c As OrmTable In rec
                         c.Db = Dichiarazioni.DB

@@ -388,7 +388,7 @@ Namespace Model.Moduli.Accertamenti
         ''' </summary>
         Public Shared Sub SostituisciSegnaposto(tbl As DataTable, ByRef str As String)
 
-            Dim ente As New DatiEnte(DB, Nothing, Nothing)
+            Dim ente As New DatiEnte(Dichiarazioni.DB, Nothing, Nothing)
 
             ' Office details always come from the first row that DatiEnte.Cerca returns. With no
             ' configuration row, Rows(0) throws before any placeholder is replaced.
@@ -483,20 +483,20 @@ Namespace Model.Moduli.Accertamenti
             strSQL = "  SELECT IDAccertamento,fIDMotivazione,DescrizioneMotivazione,accertamenti.CodiceFiscale,accertamenti.Cognome,accertamenti.Nome,accertamenti.Denominazione,"
             ' DB.fDateR returns date expressions under the FDataNascita and FDataLettera aliases.
             ' SostituisciSegnaposto reads those aliases, not the raw date columns.
-            strSQL &= DB.fDateR("accertamenti.DataNascita") & " AS FDataNascita,accertamenti.LuogoNascita,accertamenti.Indirizzo,accertamenti.IndirizzoStorico,accertamenti.CAP,accertamenti.Comune,accertamenti.Provincia,NoteAggiuntive,AnnoRiferimento,Sezione,Foglio,Numero,Denominatore,Subalterno,Categoria,Rendita,IndirizzoImmobile,CivicoImmobile,Sezione2,Foglio2,Numero2,Denominatore2,Subalterno2,Categoria2,Rendita2,IndirizzoImmobile2,CivicoImmobile2,Sezione3,Foglio3,Numero3,Denominatore3,Subalterno3,Categoria3,Rendita3,IndirizzoImmobile3,CivicoImmobile3,Sezione4,Foglio4,Numero4,Denominatore4,Subalterno4,Categoria4,Rendita4,IndirizzoImmobile4,CivicoImmobile4,"
-            strSQL &= DB.fDateR("DataLettera") & " AS FDataLettera,Protocollo,DenominazioneResponsabile,AnnoDa,AnnoA,Anni  "
+            strSQL &= Dichiarazioni.DB.fDateR("accertamenti.DataNascita") & " AS FDataNascita,accertamenti.LuogoNascita,accertamenti.Indirizzo,accertamenti.IndirizzoStorico,accertamenti.CAP,accertamenti.Comune,accertamenti.Provincia,NoteAggiuntive,AnnoRiferimento,Sezione,Foglio,Numero,Denominatore,Subalterno,Categoria,Rendita,IndirizzoImmobile,CivicoImmobile,Sezione2,Foglio2,Numero2,Denominatore2,Subalterno2,Categoria2,Rendita2,IndirizzoImmobile2,CivicoImmobile2,Sezione3,Foglio3,Numero3,Denominatore3,Subalterno3,Categoria3,Rendita3,IndirizzoImmobile3,CivicoImmobile3,Sezione4,Foglio4,Numero4,Denominatore4,Subalterno4,Categoria4,Rendita4,IndirizzoImmobile4,CivicoImmobile4,"
+            strSQL &= Dichiarazioni.DB.fDateR("DataLettera") & " AS FDataLettera,Protocollo,DenominazioneResponsabile,AnnoDa,AnnoA,Anni  "
             strSQL &= " FROM (accertamenti "
             strSQL &= "     LEFT JOIN accertamenti_motivazioni ON accertamenti.fIDMotivazione=accertamenti_motivazioni.IDMotivazione) "
-            strSQL &= " WHERE IDAccertamento=" & DB.fNum(idaccertamento)
+            strSQL &= " WHERE IDAccertamento=" & Dichiarazioni.DB.fNum(idaccertamento)
             ' The query filters on the primary key, so it returns at most one row. An unknown id
             ' leaves no row, and the Rows(0) on the next line throws.
-            DB.ExecQry(strSQL, tblAcc, Nothing, Nothing)
+            Dichiarazioni.DB.ExecQry(strSQL, tblAcc, Nothing, Nothing)
 
             ' The template is chosen by both motivation and reference year, and only the first
             ' matching row is used. A record with no motivation or no year finds no template and
             ' fails with the exception below.
-            strSQL = " SELECT * FROM accertamenti_motivazioni_modelli WHERE fIDMotivazione=" & DB.fNum(tblAcc.Rows(0).Item("fIDMotivazione").ToString) & " AND AnnoRiferimento=" & DB.fNum(tblAcc.Rows(0).Item("AnnoRiferimento").ToString)
-            DB.ExecQry(strSQL, tblMot, Nothing, Nothing)
+            strSQL = " SELECT * FROM accertamenti_motivazioni_modelli WHERE fIDMotivazione=" & Dichiarazioni.DB.fNum(tblAcc.Rows(0).Item("fIDMotivazione").ToString) & " AND AnnoRiferimento=" & Dichiarazioni.DB.fNum(tblAcc.Rows(0).Item("AnnoRiferimento").ToString)
+            Dichiarazioni.DB.ExecQry(strSQL, tblMot, Nothing, Nothing)
 
             If (tblMot.Rows.Count = 0) Then Throw New Exception("Impossibile trovare un modello per l'anno e la motivazione corrente ")
             idMazzoModelli = tblMot.Rows(0).Item("IDMotivazioneModello").ToString
@@ -552,15 +552,15 @@ Namespace Model.Moduli.Accertamenti
             Dim idMazzoModelli As String
 
             strSQL = "  SELECT IDAccertamento,fIDMotivazione,DescrizioneMotivazione,accertamenti.CodiceFiscale,accertamenti.Cognome,accertamenti.Nome,accertamenti.Denominazione,"
-            strSQL &= DB.fDateR("accertamenti.DataNascita") & " AS FDataNascita,accertamenti.LuogoNascita,accertamenti.Indirizzo,accertamenti.IndirizzoStorico,accertamenti.CAP,accertamenti.Comune,accertamenti.Provincia,NoteAggiuntive,AnnoRiferimento,Sezione,Foglio,Numero,Denominatore,Subalterno,Categoria,Rendita,IndirizzoImmobile,CivicoImmobile,Sezione2,Foglio2,Numero2,Denominatore2,Subalterno2,Categoria2,Rendita2,IndirizzoImmobile2,CivicoImmobile2,Sezione3,Foglio3,Numero3,Denominatore3,Subalterno3,Categoria3,Rendita3,IndirizzoImmobile3,CivicoImmobile3,Sezione4,Foglio4,Numero4,Denominatore4,Subalterno4,Categoria4,Rendita4,IndirizzoImmobile4,CivicoImmobile4,"
-            strSQL &= DB.fDateR("DataLettera") & " AS FDataLettera,Protocollo,DenominazioneResponsabile,AnnoDa,AnnoA,Anni  "
+            strSQL &= Dichiarazioni.DB.fDateR("accertamenti.DataNascita") & " AS FDataNascita,accertamenti.LuogoNascita,accertamenti.Indirizzo,accertamenti.IndirizzoStorico,accertamenti.CAP,accertamenti.Comune,accertamenti.Provincia,NoteAggiuntive,AnnoRiferimento,Sezione,Foglio,Numero,Denominatore,Subalterno,Categoria,Rendita,IndirizzoImmobile,CivicoImmobile,Sezione2,Foglio2,Numero2,Denominatore2,Subalterno2,Categoria2,Rendita2,IndirizzoImmobile2,CivicoImmobile2,Sezione3,Foglio3,Numero3,Denominatore3,Subalterno3,Categoria3,Rendita3,IndirizzoImmobile3,CivicoImmobile3,Sezione4,Foglio4,Numero4,Denominatore4,Subalterno4,Categoria4,Rendita4,IndirizzoImmobile4,CivicoImmobile4,"
+            strSQL &= Dichiarazioni.DB.fDateR("DataLettera") & " AS FDataLettera,Protocollo,DenominazioneResponsabile,AnnoDa,AnnoA,Anni  "
             strSQL &= " FROM (accertamenti "
             strSQL &= "     LEFT JOIN accertamenti_motivazioni ON accertamenti.fIDMotivazione=accertamenti_motivazioni.IDMotivazione) "
-            strSQL &= " WHERE IDAccertamento=" & DB.fNum(idAccertamento)
-            DB.ExecQry(strSQL, tblAcc, Nothing, Nothing)
+            strSQL &= " WHERE IDAccertamento=" & Dichiarazioni.DB.fNum(idAccertamento)
+            Dichiarazioni.DB.ExecQry(strSQL, tblAcc, Nothing, Nothing)
 
-            strSQL = " SELECT * FROM accertamenti_motivazioni_modelli WHERE fIDMotivazione=" & DB.fNum(tblAcc.Rows(0).Item("fIDMotivazione").ToString) & " AND AnnoRiferimento=" & DB.fNum(tblAcc.Rows(0).Item("AnnoRiferimento").ToString)
-            DB.ExecQry(strSQL, tblMot, Nothing, Nothing)
+            strSQL = " SELECT * FROM accertamenti_motivazioni_modelli WHERE fIDMotivazione=" & Dichiarazioni.DB.fNum(tblAcc.Rows(0).Item("fIDMotivazione").ToString) & " AND AnnoRiferimento=" & Dichiarazioni.DB.fNum(tblAcc.Rows(0).Item("AnnoRiferimento").ToString)
+            Dichiarazioni.DB.ExecQry(strSQL, tblMot, Nothing, Nothing)
 
             If (tblMot.Rows.Count = 0) Then Throw New Exception("Impossibile trovare un modello per l'anno e la motivazione corrente ")
             idMazzoModelli = tblMot.Rows(0).Item("IDMotivazioneModello").ToString

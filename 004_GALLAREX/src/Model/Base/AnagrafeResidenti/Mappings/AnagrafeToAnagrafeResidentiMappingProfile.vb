@@ -6,7 +6,7 @@ Namespace Model.Base.AnagrafeResidenti.Mappings
         Protected Overrides Sub Configure()
 
             ' Ignored, so a mapped copy never takes the source's EntityFromDatabase value.
-            AutoMapper.Mapper.CreateMap(Of Base.ENT_Anagrafe.Anagrafe, AnagrafeResidenti) _
+            AutoMapper.Mapper.CreateMap(Of Anagrafe, AnagrafeResidenti) _
                  .ForMember(Function(s As AnagrafeResidenti) s.EntityFromDatabase, Sub(t) t.Ignore())
 
         End Sub
