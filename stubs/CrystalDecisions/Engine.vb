@@ -145,7 +145,7 @@ Namespace CrystalDecisions.CrystalReports.Engine
         End Property
 
         ''' <summary>The report's title: the name of its class (rptContitolari, ...).</summary>
-        Public ReadOnly Property Title As String
+        Friend ReadOnly Property Title As String
             Get
                 Return Me.GetType().Name
             End Get
