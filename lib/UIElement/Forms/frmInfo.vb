@@ -20,7 +20,7 @@ Namespace UIElement.Forms
         ''' <summary>Version and supplier taken from the running program.</summary>
         Public Sub New()
             InitializeComponent()
-            Dim v = New Version(Application.ProductVersion)
+            Dim v = Reflection.Assembly.GetEntryAssembly().GetName().Version
             lblVersione.Text = String.Format("v. {0}.{1} Build {2}", v.Major, v.Minor, v.Build)
             lblContatti.Text = Application.CompanyName
         End Sub

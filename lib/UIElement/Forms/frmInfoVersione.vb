@@ -19,7 +19,7 @@ Namespace UIElement.Forms
         ''' <summary>Version of the running program.</summary>
         Public Sub New()
             InitializeComponent()
-            Dim v = New Version(Application.ProductVersion)
+            Dim v = Reflection.Assembly.GetEntryAssembly().GetName().Version
             lblVersione.Text = String.Format("{0} v. {1}.{2} Build {3}", Application.ProductName, v.Major, v.Minor, v.Build)
         End Sub
 
