@@ -29,13 +29,18 @@ Namespace LicenseManager
 
         ''' <summary>A database name with a folder or an extension is a file path; a bare name is a server database name.</summary>
         Friend Shared Function NomeDatabase(nome As String) As String
-            If String.IsNullOrEmpty(nome) OrElse (Path.GetDirectoryName(nome) = "" AndAlso Not Path.HasExtension(nome)) Then Return nome
+            If String.IsNullOrEmpty(nome) OrElse Not InCartella(nome) Then Return nome
             Return Assoluto(nome)
+        End Function
+
+        Private Shared Function InCartella(nome As String) As Boolean
+            Return nome.Contains("/") OrElse nome.Contains("") OrElse Path.HasExtension(nome)
         End Function
 
         ''' <summary>The SQLite file Orm opens for a database name (a bare name lives in the Orm.SqliteFolder folder).</summary>
         Friend Shared Function FileDatabase(nome As String) As String
-            If Path.GetDirectoryName(nome) <> "" OrElse Path.HasExtension(nome) Then Return Assoluto(nome)
+            nome = nome.Trim().Replace("\"c, "/"c)
+            If InCartella(nome) Then Return Assoluto(nome)
             Dim cartella = ConfigurationManager.AppSettings("Orm.SqliteFolder")
             If String.IsNullOrEmpty(cartella) Then cartella = "Database"
             Return Path.Combine(Assoluto(cartella), nome & ".db")

@@ -1,5 +1,7 @@
 Imports System.Configuration
 Imports System.IO
+Imports System.Text.RegularExpressions
+Imports Orm.Data
 
 Namespace LicenseManager
 
@@ -130,7 +132,53 @@ Namespace LicenseManager
                 MessageBox.Show("La configurazione non indica il database del programma.", "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
-            Return True
+            Dim mysql = String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase)
+            Dim file_ = FileDatabase(Current.NomeDatabase)
+            If Not mysql AndAlso File.Exists(file_) Then Return True
+            Dim modello = Path.Combine(Percorsi.CartellaProgramma, "Database", "Template.sql")
+            Try
+                Dim istruzioni = IstruzioniModello(modello)
+                Dim db As New OrmDb With {.SelctedSQLDialect = If(mysql, OrmDb.SqlDialect.MYSQL, OrmDb.SqlDialect.Sqlite),
+                                          .DatabaseName = Current.NomeDatabase, .Password = License.CurrentProductInfo.DatabasePassword}
+                If mysql Then
+                    ' The server database exists when the first table of the template is there.
+                    Dim tabella = Regex.Match(String.Join(vbLf, istruzioni), "CREATE\s+TABLE\s+[\[`""]?(\w+)", RegexOptions.IgnoreCase).Groups(1).Value
+                    Try
+                        db.ExecQry("SELECT COUNT(*) FROM " & tabella)
+                        Return True
+                    Catch
+                    End Try
+                End If
+                For Each istruzione In istruzioni
+                    db.ExecQry(istruzione)
+                Next
+                Return True
+            Catch ex As Exception
+                If Not mysql Then
+                    For Each f In {file_, file_ & "-wal", file_ & "-shm"}
+                        File.Delete(f)
+                    Next
+                End If
+                MessageBox.Show("Impossibile creare il database " & Current.NomeDatabase & " dal modello " & modello & ":" & vbCrLf & ex.Message,
+                                "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>The statements of a template: each ends with ";" at the end of a line; "--" lines are comments.</summary>
+        Private Shared Function IstruzioniModello(modello As String) As List(Of String)
+            Dim istruzioni As New List(Of String)
+            Dim corrente As New Text.StringBuilder
+            For Each riga In File.ReadAllLines(modello)
+                If riga.Trim().StartsWith("--") Then Continue For
+                corrente.AppendLine(riga)
+                If riga.TrimEnd().EndsWith(";") Then
+                    istruzioni.Add(corrente.ToString().Trim().TrimEnd(";"c))
+                    corrente.Clear()
+                End If
+            Next
+            If corrente.ToString().Trim() <> "" Then istruzioni.Add(corrente.ToString().Trim())
+            Return istruzioni
         End Function
 
         ''' <summary>The SQLite file Orm opens for a database name (NomeDatabase or a GetProductConnection value).</summary>

@@ -1,0 +1,40 @@
+Imports System.IO
+Imports Xunit
+Imports LicenseManager
+Imports Orm.Data
+
+Public Class AvvioTests
+    Inherits Ambiente
+
+    Private Sub ScriviModello(ParamArray righe As String())
+        Directory.CreateDirectory(Path.Combine(Cartella, "Database"))
+        File.WriteAllLines(Path.Combine(Cartella, "Database", "Template.sql"), righe)
+    End Sub
+
+    <Fact>
+    Public Sub CheckCreaIlDatabaseDalModello()
+        ScriviModello("-- utenti del programma",
+                      "CREATE TABLE Utenti (Username TEXT(50),",
+                      "  Password TEXT(50));",
+                      "INSERT INTO Utenti (Username, Password) VALUES ('admin', 'admin');")
+        Assert.True(ProductConfiguration.Check())
+
+        Dim db As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.Sqlite, .DatabaseName = ProductConfiguration.Current.NomeDatabase}
+        Dim dt As DataTable = Nothing
+        db.ExecQry("SELECT Username FROM Utenti", dt)
+        Assert.Equal("admin", dt.Rows(0)("Username"))
+        ' An existing database is left as it is.
+        ScriviModello("CREATE TABLE Altro (X TEXT(5));")
+        Assert.True(ProductConfiguration.Check())
+    End Sub
+
+    <Fact>
+    Public Sub CheckConModelloErratoFermaLAvvio()
+        ScriviModello("CREATE TABLE Utenti (Username TEXT(50));", "INSERT INTO Manca (X) VALUES (1);")
+        ChiudiFinestre()
+        Assert.False(ProductConfiguration.Check())
+        Assert.Contains("Configurazione", Chiuse)
+        Assert.False(File.Exists(ProductConfiguration.FileDatabase(ProductConfiguration.Current.NomeDatabase)))
+    End Sub
+
+End Class
