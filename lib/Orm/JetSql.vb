@@ -1,19 +1,526 @@
+Imports System.Text
+Imports System.Text.RegularExpressions
+
 Namespace Orm.Data
 
+    ''' <summary>
+    ''' Turns the Jet/Access-flavoured SQL the parts write into SQLite or MariaDB SQL: quoted names,
+    ''' #date# literals, &amp; concatenation, TOP n, DELETE *, Jet functions, Jet DDL types and
+    ''' ALTER TABLE ADD/ALTER COLUMN. Works on a token tree (parenthesised groups nested).
+    ''' </summary>
     Friend Module JetSql
-        Friend Function Translate(sql As String, mariaDB As Boolean) As List(Of String)
-            Return New List(Of String) From {sql}
+
+        Private Enum K
+            Ws
+            Str
+            Num
+            Word
+            QId
+            Op
+            Group
+            Raw
+        End Enum
+
+        Private Class Tok
+            Public Kind As K
+            Public Text As String
+            Public Items As List(Of Tok)
+            Public Sub New(kind As K, text As String, Optional items As List(Of Tok) = Nothing)
+                Me.Kind = kind : Me.Text = text : Me.Items = items
+            End Sub
+            Public Function IsWord(ParamArray words() As String) As Boolean
+                Return Kind = K.Word AndAlso words.Any(Function(w) String.Equals(w, Text, StringComparison.OrdinalIgnoreCase))
+            End Function
+            Public Function IsOp(ParamArray ops() As String) As Boolean
+                Return Kind = K.Op AndAlso ops.Contains(Text)
+            End Function
+        End Class
+
+        Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
+        Private Const AlterMark As Char = ChrW(1)
+
+#Region "Tokens"
+
+        Private Function Tokenize(s As String) As List(Of Tok)
+            Dim root As New List(Of Tok), stack As New Stack(Of List(Of Tok)), cur = root
+            Dim i = 0
+            While i < s.Length
+                Dim c = s(i)
+                Dim j = i + 1
+                If Char.IsWhiteSpace(c) Then
+                    While j < s.Length AndAlso Char.IsWhiteSpace(s(j)) : j += 1 : End While
+                    cur.Add(New Tok(K.Ws, " "))
+                ElseIf c = "'"c OrElse c = """"c Then
+                    ' Jet takes "..." as a string literal too.
+                    Dim sb As New StringBuilder
+                    While j < s.Length
+                        If s(j) = c Then
+                            If j + 1 < s.Length AndAlso s(j + 1) = c Then sb.Append(c) : j += 2 : Continue While
+                            Exit While
+                        End If
+                        sb.Append(s(j)) : j += 1
+                    End While
+                    j += 1
+                    cur.Add(New Tok(K.Str, "'" & sb.ToString().Replace("'", "''") & "'"))
+                ElseIf c = "["c OrElse c = "`"c Then
+                    j = s.IndexOf(If(c = "["c, "]"c, "`"c), i + 1)
+                    If j < 0 Then j = s.Length
+                    cur.Add(New Tok(K.QId, s.Substring(i + 1, j - i - 1)))
+                    j += 1
+                ElseIf c = "#"c AndAlso DateLiteral(s, i, j, cur) Then
+                ElseIf Char.IsDigit(c) OrElse (c = "."c AndAlso j < s.Length AndAlso Char.IsDigit(s(j)) AndAlso (cur.Count = 0 OrElse cur.Last().Kind <> K.Word)) Then
+                    Dim m = Regex.Match(s.Substring(i), "^(\d*\.?\d+|\d+\.)([eE][-+]?\d+)?")
+                    j = i + Math.Max(1, m.Length)
+                    cur.Add(New Tok(K.Num, s.Substring(i, j - i)))
+                ElseIf Char.IsLetter(c) OrElse c = "_"c OrElse c = "@"c Then
+                    While j < s.Length AndAlso (Char.IsLetterOrDigit(s(j)) OrElse s(j) = "_"c) : j += 1 : End While
+                    cur.Add(New Tok(K.Word, s.Substring(i, j - i)))
+                ElseIf c = "("c Then
+                    Dim g As New Tok(K.Group, "", New List(Of Tok))
+                    cur.Add(g) : stack.Push(cur) : cur = g.Items
+                ElseIf c = ")"c Then
+                    If stack.Count > 0 Then cur = stack.Pop()
+                ElseIf c = "-"c AndAlso j < s.Length AndAlso s(j) = "-"c Then
+                    j = s.IndexOf(ChrW(10), i)
+                    If j < 0 Then j = s.Length
+                Else
+                    Dim two = If(j < s.Length, s.Substring(i, 2), "")
+                    If {"<>", "<=", ">=", "!=", "||"}.Contains(two) Then j += 1 : cur.Add(New Tok(K.Op, two)) Else cur.Add(New Tok(K.Op, c.ToString()))
+                End If
+                i = j
+            End While
+            Return root
         End Function
-        Friend Function IsAlterColumn(stmt As String) As Boolean
+
+        ''' <summary>#m/d/yyyy [h:mm:ss]# (Jet writes dates US-style) becomes a 'yyyy-MM-dd HH:mm:ss' literal.</summary>
+        Private Function DateLiteral(s As String, i As Integer, ByRef j As Integer, cur As List(Of Tok)) As Boolean
+            Dim e = s.IndexOf("#"c, i + 1)
+            If e < 0 Then Return False
+            Dim d As Date
+            If Not Date.TryParse(s.Substring(i + 1, e - i - 1), CultureInfo.GetCultureInfo("en-US"), DateTimeStyles.None, d) Then Return False
+            cur.Add(New Tok(K.Str, "'" & d.ToString("yyyy-MM-dd HH:mm:ss", Inv) & "'"))
+            j = e + 1
+            Return True
+        End Function
+
+        Private Function Render(items As IEnumerable(Of Tok), my As Boolean) As String
+            Dim sb As New StringBuilder
+            For Each t In items
+                Select Case t.Kind
+                    Case K.QId : sb.Append(If(my, "`" & t.Text & "`", "[" & t.Text & "]"))
+                    Case K.Group : sb.Append("(").Append(Render(t.Items, my)).Append(")")
+                    Case Else : sb.Append(t.Text)
+                End Select
+            Next
+            Return sb.ToString()
+        End Function
+
+        ''' <summary>Splits a token list at the given top-level operator (comma or semicolon).</summary>
+        Private Function SplitAt(items As List(Of Tok), op As String) As List(Of List(Of Tok))
+            Dim parts As New List(Of List(Of Tok)) From {New List(Of Tok)}
+            For Each t In items
+                If t.IsOp(op) Then parts.Add(New List(Of Tok)) Else parts.Last().Add(t)
+            Next
+            Return parts
+        End Function
+
+        Private Function Sig(items As List(Of Tok)) As List(Of Tok)
+            Return items.Where(Function(t) t.Kind <> K.Ws).ToList()
+        End Function
+
+#End Region
+
+        ''' <summary>The engine statements for one Jet SQL text (statements split at top-level ';').</summary>
+        Friend Function Translate(sql As String, my As Boolean) As List(Of String)
+            Dim result As New List(Of String)
+            For Each stmt In SplitAt(Tokenize(sql), ";")
+                Dim s = Sig(stmt)
+                If s.Count = 0 Then Continue For
+                If s.Count > 2 AndAlso s(0).IsWord("ALTER") AndAlso s(1).IsWord("TABLE") Then
+                    result.AddRange(AlterTable(s, my))
+                ElseIf s.Count > 2 AndAlso s(0).IsWord("CREATE") AndAlso s(1).IsWord("TABLE") Then
+                    result.Add(CreateTable(s, my))
+                Else
+                    result.Add(Render(Xform(stmt, my), my).Trim())
+                End If
+            Next
+            If result.Count = 0 Then result.Add(sql)
+            Return result
+        End Function
+
+#Region "Queries"
+
+        Private ReadOnly StopWords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+            "AND", "OR", "NOT", "LIKE", "IS", "IN", "BETWEEN", "AS", "FROM", "WHERE", "ORDER", "GROUP", "BY", "HAVING",
+            "SELECT", "ON", "JOIN", "LEFT", "RIGHT", "INNER", "OUTER", "FULL", "CROSS", "UNION", "ALL", "DISTINCT", "SET",
+            "VALUES", "INTO", "THEN", "ELSE", "WHEN", "END", "CASE", "ASC", "DESC", "LIMIT", "TOP", "UPDATE", "DELETE", "INSERT", "ESCAPE"}
+
+        ''' <summary>Rewrites one token list (a statement or a parenthesised group), groups first.</summary>
+        Private Function Xform(items As List(Of Tok), my As Boolean) As List(Of Tok)
+            Dim list = New List(Of Tok)(items)
+            For Each t In list
+                If t.Kind = K.Group Then t.Items = Xform(t.Items, my)
+            Next
+            Dim s = Sig(list)
+            ' MariaDB takes no LIMIT in an IN subquery, but does in a derived table inside it.
+            For x = 1 To s.Count - 1
+                If my AndAlso s(x).Kind = K.Group AndAlso s(x - 1).IsWord("IN") AndAlso s(x).Items.Any(Function(t) t.Kind = K.Raw AndAlso t.Text.StartsWith(" LIMIT ")) Then
+                    s(x).Items.Insert(0, New Tok(K.Raw, "SELECT * FROM ("))
+                    s(x).Items.Add(New Tok(K.Raw, ") AS orm_in"))
+                End If
+            Next
+            ' DELETE * FROM t
+            If s.Count > 2 AndAlso s(0).IsWord("DELETE") AndAlso s(1).IsOp("*") Then list.Remove(s(1))
+            ' SELECT [DISTINCT] TOP n ... becomes ... LIMIT n
+            If s.Count > 3 AndAlso s(0).IsWord("SELECT") Then
+                Dim at = If(s(1).IsWord("DISTINCT"), 2, 1)
+                If s.Count > at + 1 AndAlso s(at).IsWord("TOP") AndAlso s(at + 1).Kind = K.Num Then
+                    list.Remove(s(at)) : list.Remove(s(at + 1))
+                    list.Add(New Tok(K.Raw, " LIMIT " & s(at + 1).Text))
+                End If
+            End If
+            ' Jet functions
+            For i = list.Count - 1 To 0 Step -1
+                If list(i).Kind <> K.Word Then Continue For
+                Dim g = i + 1
+                While g < list.Count AndAlso list(g).Kind = K.Ws : g += 1 : End While
+                If g >= list.Count OrElse list(g).Kind <> K.Group Then Continue For
+                Dim args = SplitAt(list(g).Items, ",").Select(Function(a) Render(a, my).Trim()).ToList()
+                If args.Count = 1 AndAlso args(0) = "" Then args.Clear()
+                Dim f = CallOf(list(i).Text.ToUpperInvariant(), args, list(g).Items, my)
+                ' Any other call (not a keyword before a parenthesis) becomes one operand as written.
+                If f Is Nothing AndAlso (Not StopWords.Contains(list(i).Text) OrElse list(i).IsWord("LEFT", "RIGHT")) Then f = list(i).Text & Render({list(g)}, my)
+                If f IsNot Nothing Then
+                    list.RemoveRange(i, g - i + 1)
+                    list.Insert(i, New Tok(K.Raw, f))
+                End If
+            Next
+            If Not my Then
+                For i = 0 To list.Count - 1
+                    If list(i).IsWord("MOD") Then list(i) = New Tok(K.Op, "%")
+                Next
+            End If
+            Concatenations(list, "&", my)
+            Concatenations(list, "+", my)
+            Return list
+        End Function
+
+        Private Function IsAtom(t As Tok) As Boolean
+            Select Case t.Kind
+                Case K.Str, K.Num, K.QId, K.Group, K.Raw : Return True
+                Case K.Word : Return Not StopWords.Contains(t.Text)
+            End Select
             Return False
         End Function
-        Friend Sub AlterSqliteColumn(stmt As String, conn As DbConnection, trans As DbTransaction)
-        End Sub
-    End Module
 
-    Friend Module SqliteJetFunctions
-        Friend Sub Register()
+        Private Function IsArith(t As Tok) As Boolean
+            Return t.IsOp(".", "+", "-", "*", "/", "\", "^", "%") OrElse t.IsWord("MOD")
+        End Function
+
+        ''' <summary>Index just past (right) or at the start of (left) the operand next to position p.</summary>
+        Private Function OperandEnd(list As List(Of Tok), p As Integer, dirn As Integer, atomsOnly As Boolean) As Integer
+            Dim i = p, last = -1, wantAtom = True
+            While i >= 0 AndAlso i < list.Count
+                Dim t = list(i)
+                If t.Kind = K.Ws Then
+                ElseIf wantAtom AndAlso IsAtom(t) Then
+                    last = i : wantAtom = False
+                ElseIf wantAtom AndAlso t.IsOp("-", "+") AndAlso dirn > 0 Then
+                ElseIf Not wantAtom AndAlso IsArith(t) AndAlso (Not atomsOnly OrElse t.IsOp(".")) Then
+                    wantAtom = True
+                Else
+                    Exit While
+                End If
+                i += dirn
+            End While
+            Return last
+        End Function
+
+        ''' <summary>a &amp; b &amp; c (Jet: Null counts as '') and, where a string literal takes part,
+        ''' a + 'x' + b become the engine's concatenation.</summary>
+        Private Sub Concatenations(list As List(Of Tok), op As String, my As Boolean)
+            Dim i = 0
+            While i < list.Count
+                If Not list(i).IsOp(op) Then i += 1 : Continue While
+                Dim atomsOnly = op = "+"
+                Dim first = OperandEnd(list, i - 1, -1, atomsOnly)
+                If first < 0 Then i += 1 : Continue While
+                Dim operands As New List(Of String) From {Render(list.GetRange(first, i - first), my).Trim()}
+                Dim hasString = list(first).Kind = K.Str
+                Dim pos = i, lastEnd = i - 1
+                While pos < list.Count AndAlso list(pos).IsOp(op)
+                    Dim e = OperandEnd(list, pos + 1, 1, atomsOnly)
+                    If e < 0 Then Exit While
+                    operands.Add(Render(list.GetRange(pos + 1, e - pos), my).Trim())
+                    hasString = hasString OrElse Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.Kind = K.Str)
+                    lastEnd = e
+                    pos = e + 1
+                    While pos < list.Count AndAlso list(pos).Kind = K.Ws : pos += 1 : End While
+                End While
+                If lastEnd < i OrElse (op = "+" AndAlso Not hasString) Then i = Math.Max(pos, i + 1) : Continue While
+                Dim text As String
+                If op = "&" Then
+                    text = If(my, "CONCAT_WS(''," & String.Join(",", operands) & ")",
+                              "(" & String.Join(" || ", operands.Select(Function(o) "IFNULL(" & o & ",'')")) & ")")
+                Else
+                    text = If(my, "CONCAT(" & String.Join(",", operands) & ")", "(" & String.Join(" || ", operands) & ")")
+                End If
+                list.RemoveRange(first, lastEnd - first + 1)
+                list.Insert(first, New Tok(K.Raw, text))
+                i = first + 1
+            End While
         End Sub
+
+        Private Function Unquote(a As String) As String
+            Return a.Trim().Trim("'"c).Trim().ToLowerInvariant()
+        End Function
+
+        ''' <summary>The engine form of a Jet (or T-SQL) function call, or Nothing to keep it as written.</summary>
+        Private Function CallOf(name As String, a As List(Of String), raw As List(Of Tok), my As Boolean) As String
+            Dim n = a.Count
+            Select Case name
+                Case "IIF"
+                    If n = 3 Then Return "(CASE WHEN " & a(0) & " THEN " & a(1) & " ELSE " & a(2) & " END)"
+                Case "MID", "SUBSTRING"
+                    Return If(my, "SUBSTRING(", "SUBSTR(") & String.Join(",", a) & ")"
+                Case "LEN"
+                    Return If(my, "CHAR_LENGTH(", "LENGTH(") & a(0) & ")"
+                Case "LEFT"
+                    If Not my AndAlso n = 2 Then Return "SUBSTR(" & a(0) & ",1," & a(1) & ")"
+                Case "RIGHT"
+                    If Not my AndAlso n = 2 Then Return "JRIGHT(" & a(0) & "," & a(1) & ")"
+                Case "NZ", "ISNULL"
+                    If n = 2 Then Return "IFNULL(" & a(0) & "," & a(1) & ")"
+                    If n = 1 AndAlso Not my Then Return "(" & a(0) & " IS NULL)"
+                Case "UCASE" : Return "UPPER(" & a(0) & ")"
+                Case "LCASE" : Return "LOWER(" & a(0) & ")"
+                Case "ASCII"
+                    If Not my Then Return "UNICODE(" & a(0) & ")"
+                Case "GETDATE" : Return "NOW()"
+                Case "CHARINDEX"
+                    If n = 2 Then Return "INSTR(" & a(1) & "," & a(0) & ")"
+                Case "LTRIMZERI"
+                    Return If(my, "TRIM(LEADING '0' FROM " & a(0) & ")", "LTRIM(" & a(0) & ",'0')")
+            End Select
+            If Not my Then Return Nothing ' SQLite: the rest are registered functions (SqliteJetFunctions)
+            Select Case name
+                Case "ISNUMERIC"
+                    Return "(" & a(0) & " REGEXP '^[[:space:]]*[-+]?([0-9]+[.,]?[0-9]*|[.,][0-9]+)([eE][-+]?[0-9]+)?[[:space:]]*$')"
+                Case "CLNG", "CINT" : Return "CAST(ROUND(" & a(0) & ") AS SIGNED)"
+                Case "CSTR" : Return "CAST(" & a(0) & " AS CHAR)"
+                Case "CDBL" : Return "CAST(" & a(0) & " AS DOUBLE)"
+                Case "CDATE" : Return "COALESCE(STR_TO_DATE(" & a(0) & ",'%d/%m/%Y'),CAST(" & a(0) & " AS DATETIME))"
+                Case "VAL" : Return "(" & a(0) & "+0)"
+                Case "CAST"
+                    Dim s = Sig(raw)
+                    Dim asAt = s.FindIndex(Function(t) t.IsWord("AS"))
+                    If asAt > 0 AndAlso asAt < s.Count - 1 Then
+                        Dim target As String = Nothing
+                        Select Case s(asAt + 1).Text.ToUpperInvariant()
+                            Case "VARCHAR", "NVARCHAR", "CHAR", "NCHAR", "TEXT" : target = "CHAR"
+                            Case "INT", "INTEGER", "BIGINT", "LONG", "SMALLINT" : target = "SIGNED"
+                            Case "FLOAT", "REAL", "DOUBLE" : target = "DOUBLE"
+                        End Select
+                        If target IsNot Nothing Then Return "CAST(" & Render(raw.GetRange(0, raw.IndexOf(s(asAt))), True) & " AS " & target & ")"
+                    End If
+                Case "DATEDIFF"
+                    If n = 3 Then
+                        Dim x = a(1), y = a(2)
+                        Select Case Unquote(a(0))
+                            Case "yyyy", "yy", "year" : Return "(YEAR(" & y & ")-YEAR(" & x & "))"
+                            Case "q", "quarter" : Return "((YEAR(" & y & ")-YEAR(" & x & "))*4+QUARTER(" & y & ")-QUARTER(" & x & "))"
+                            Case "m", "mm", "month" : Return "((YEAR(" & y & ")-YEAR(" & x & "))*12+MONTH(" & y & ")-MONTH(" & x & "))"
+                            Case "w", "ww", "wk", "week" : Return "FLOOR(DATEDIFF(" & y & "," & x & ")/7)"
+                            Case "h", "hh", "hour" : Return "TIMESTAMPDIFF(HOUR," & x & "," & y & ")"
+                            Case "n", "mi", "minute" : Return "TIMESTAMPDIFF(MINUTE," & x & "," & y & ")"
+                            Case "s", "ss", "second" : Return "TIMESTAMPDIFF(SECOND," & x & "," & y & ")"
+                            Case Else : Return "DATEDIFF(" & y & "," & x & ")"
+                        End Select
+                    End If
+                Case "DATEADD"
+                    If n = 3 Then
+                        Dim unit = "DAY"
+                        Select Case Unquote(a(0))
+                            Case "yyyy", "yy", "year" : unit = "YEAR"
+                            Case "q", "quarter" : unit = "QUARTER"
+                            Case "m", "mm", "month" : unit = "MONTH"
+                            Case "ww", "wk", "week" : unit = "WEEK"
+                            Case "h", "hh", "hour" : unit = "HOUR"
+                            Case "n", "mi", "minute" : unit = "MINUTE"
+                            Case "s", "ss", "second" : unit = "SECOND"
+                        End Select
+                        Return "DATE_ADD(" & a(2) & ",INTERVAL (" & a(1) & ") " & unit & ")"
+                    End If
+                Case "FORMAT"
+                    If n = 2 AndAlso a(1).StartsWith("'") Then
+                        Dim f = a(1).Trim("'"c)
+                        If f.Equals("Percent", StringComparison.OrdinalIgnoreCase) Then Return "CONCAT(FORMAT((" & a(0) & ")*100,2,'it_IT'),'%')"
+                        If f.Equals("Standard", StringComparison.OrdinalIgnoreCase) OrElse f.Equals("Fixed", StringComparison.OrdinalIgnoreCase) Then Return "FORMAT(" & a(0) & ",2,'it_IT')"
+                        If f.Trim("0"c) = "" Then Return "LPAD(" & a(0) & "," & f.Length & ",'0')"
+                        Return "DATE_FORMAT(" & a(0) & ",'" & MySqlDateFormat(f) & "')"
+                    End If
+            End Select
+            Return Nothing
+        End Function
+
+        ''' <summary>Jet date format (dd/mm/yyyy hh:nn:ss) to MariaDB's DATE_FORMAT codes.</summary>
+        Private Function MySqlDateFormat(f As String) As String
+            Return Regex.Replace(f, "yyyy|yy|mm|m|dd|d|hh|h|nn|ss", Function(m)
+                                                                        Select Case m.Value.ToLowerInvariant()
+                                                                            Case "yyyy" : Return "%Y"
+                                                                            Case "yy" : Return "%y"
+                                                                            Case "mm" : Return If(m.Index > 0 AndAlso f(m.Index - 1) = ":"c, "%i", "%m")
+                                                                            Case "m" : Return "%c"
+                                                                            Case "dd" : Return "%d"
+                                                                            Case "d" : Return "%e"
+                                                                            Case "hh", "h" : Return "%H"
+                                                                            Case "nn" : Return "%i"
+                                                                            Case Else : Return "%s"
+                                                                        End Select
+                                                                    End Function, RegexOptions.IgnoreCase)
+        End Function
+
+#End Region
+
+#Region "DDL"
+
+        ''' <summary>A Jet, T-SQL or MariaDB column type as the engine's type.</summary>
+        Private Function MapType(word As String, size As String, my As Boolean) As String
+            Dim text = If(my, "", " COLLATE NOCASE")
+            Select Case word.ToUpperInvariant()
+                Case "TEXT", "VARCHAR", "CHAR", "NVARCHAR", "NCHAR", "CHARACTER", "STRING", "VARCHAR2"
+                    If size Is Nothing AndAlso word.ToUpperInvariant() <> "TEXT" Then size = "(255)"
+                    If size Is Nothing OrElse size.ToUpperInvariant().Contains("MAX") Then Return If(my, "LONGTEXT", "TEXT" & text)
+                    Return If(word.ToUpperInvariant().EndsWith("CHAR") AndAlso my, "CHAR", "VARCHAR") & size & text
+                Case "MEMO", "LONGTEXT", "NTEXT", "LONGCHAR", "NOTE", "CLOB" : Return If(my, "LONGTEXT", "TEXT" & text)
+                Case "LONG", "INTEGER", "INT", "COUNTER", "AUTOINCREMENT", "INT4", "INTEGER4" : Return "INT"
+                Case "SHORT", "SMALLINT", "INT2", "INTEGER2" : Return "SMALLINT"
+                Case "BYTE", "TINYINT", "INTEGER1" : Return If(my, "TINYINT UNSIGNED", "TINYINT")
+                Case "DOUBLE", "FLOAT", "FLOAT8", "NUMBER", "IEEEDOUBLE" : Return "DOUBLE"
+                Case "REAL", "SINGLE", "FLOAT4", "IEEESINGLE" : Return If(my, "FLOAT", "REAL")
+                Case "CURRENCY", "MONEY", "SMALLMONEY" : Return "DECIMAL(19,4)"
+                Case "DATETIME", "DATE", "TIME", "TIMESTAMP", "SMALLDATETIME", "DATETIME2" : Return "DATETIME"
+                Case "YESNO", "BIT", "BOOLEAN", "LOGICAL", "LOGICAL1" : Return If(my, "TINYINT(1)", "BIT")
+                Case "GUID", "UNIQUEIDENTIFIER" : Return "CHAR(38)"
+                Case "IMAGE", "OLEOBJECT", "LONGBINARY", "BINARY", "VARBINARY", "BLOB" : Return If(my, "LONGBLOB", "BLOB")
+            End Select
+            Return word & size
+        End Function
+
+        ''' <summary>A column definition "name type[(size)] rest" with its type mapped; Nothing for a
+        ''' table constraint. With forAdd (SQLite ADD COLUMN) a NOT NULL without DEFAULT is dropped.</summary>
+        Private Function ColumnDef(item As List(Of Tok), my As Boolean, Optional forAdd As Boolean = False) As String
+            Dim s = Sig(item)
+            If s.Count = 0 Then Return ""
+            If s(0).Kind = K.Word AndAlso {"CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN", "CHECK", "INDEX", "KEY"}.Contains(s(0).Text.ToUpperInvariant()) Then
+                Return Render(s.Where(Function(t) Not t.IsWord("CLUSTERED", "NONCLUSTERED")), my)
+            End If
+            Dim sb As New StringBuilder(Render({s(0)}, my))
+            Dim i = 1
+            If i < s.Count AndAlso (s(i).Kind = K.Word OrElse s(i).Kind = K.QId) Then
+                Dim size As String = Nothing
+                If i + 1 < s.Count AndAlso s(i + 1).Kind = K.Group Then size = Render({s(i + 1)}, my)
+                sb.Append(" ").Append(MapType(s(i).Text, size, my))
+                i += If(size Is Nothing, 1, 2)
+            End If
+            Dim rest = s.Skip(i).ToList()
+            If forAdd AndAlso Not my AndAlso Not rest.Any(Function(t) t.IsWord("DEFAULT")) Then
+                Dim nn = rest.FindIndex(Function(t) t.IsWord("NOT"))
+                If nn >= 0 AndAlso nn + 1 < rest.Count AndAlso rest(nn + 1).IsWord("NULL") Then rest.RemoveRange(nn, 2)
+            End If
+            For Each t In rest
+                sb.Append(" ").Append(Render({t}, my))
+            Next
+            Return sb.ToString()
+        End Function
+
+        ''' <summary>The table name tokens of "... TABLE name": drops a T-SQL owner ([dbo].).</summary>
+        Private Function TableName(s As List(Of Tok), ByRef i As Integer, my As Boolean) As String
+            If i + 2 < s.Count AndAlso s(i + 1).IsOp(".") Then i += 2
+            Dim name = Render({s(i)}, my)
+            i += 1
+            Return name
+        End Function
+
+        Private Function CreateTable(s As List(Of Tok), my As Boolean) As String
+            Dim i = 2
+            Dim name = TableName(s, i, my)
+            If i >= s.Count OrElse s(i).Kind <> K.Group Then Return Render(s, my)
+            ' Anything after the column list (ON [PRIMARY]) is SQL Server storage.
+            Return "CREATE TABLE " & name & " (" & String.Join(", ", SplitAt(s(i).Items, ",").Select(Function(c) ColumnDef(c, my))) & ")"
+        End Function
+
+        Private Function AlterTable(s As List(Of Tok), my As Boolean) As List(Of String)
+            Dim i = 2
+            Dim name = TableName(s, i, my)
+            Dim result As New List(Of String)
+            If i < s.Count AndAlso s(i).IsWord("ADD") Then
+                i += 1
+                If i < s.Count AndAlso s(i).IsWord("COLUMN") Then i += 1
+                If i < s.Count AndAlso s(i).IsWord("CONSTRAINT") Then
+                    result.Add("ALTER TABLE " & name & " ADD " & ColumnDef(s.Skip(i).ToList(), my))
+                Else
+                    For Each def In SplitAt(s.Skip(i).ToList(), ",")
+                        result.Add("ALTER TABLE " & name & " ADD COLUMN " & ColumnDef(def, my, True))
+                    Next
+                End If
+                Return result
+            End If
+            If i + 1 < s.Count AndAlso s(i).IsWord("ALTER") AndAlso s(i + 1).IsWord("COLUMN") Then
+                Dim def = ColumnDef(s.Skip(i + 2).ToList(), my)
+                If my Then
+                    result.Add("ALTER TABLE " & name & " MODIFY COLUMN " & def)
+                Else
+                    result.Add(AlterMark & s(2 + If(s(3).IsOp("."), 2, 0)).Text & AlterMark & s(i + 2).Text & AlterMark & def)
+                End If
+                Return result
+            End If
+            result.Add(Render(s, my))
+            Return result
+        End Function
+
+        Friend Function IsAlterColumn(stmt As String) As Boolean
+            Return stmt.Length > 0 AndAlso stmt(0) = AlterMark
+        End Function
+
+        ''' <summary>SQLite has no ALTER COLUMN: the table is rebuilt with the new column definition
+        ''' (data copied, indexes recreated), so the new type applies to the stored values too.</summary>
+        Friend Sub AlterSqliteColumn(stmt As String, conn As DbConnection, trans As DbTransaction)
+            Dim p = stmt.Split(AlterMark)
+            Dim table = p(1), column = p(2), def = p(3)
+            Dim run = Function(sql As String, scalar As Boolean) As Object
+                          Using cmd = conn.CreateCommand()
+                              cmd.Transaction = trans
+                              cmd.CommandText = sql
+                              Dim v = cmd.CreateParameter()
+                              v.ParameterName = "@t" : v.Value = table
+                              cmd.Parameters.Add(v)
+                              If scalar Then Return cmd.ExecuteScalar()
+                              Dim l As New List(Of String)
+                              Using r = cmd.ExecuteReader()
+                                  While r.Read() : l.Add(r.GetString(0)) : End While
+                              End Using
+                              Return l
+                          End Using
+                      End Function
+            Dim create = TryCast(run("SELECT sql FROM sqlite_master WHERE type='table' AND name=@t COLLATE NOCASE", True), String)
+            If create Is Nothing Then Throw New InvalidOperationException("ALTER TABLE: no such table: " & table)
+            Dim indexes = DirectCast(run("SELECT sql FROM sqlite_master WHERE type='index' AND tbl_name=@t COLLATE NOCASE AND sql IS NOT NULL", False), List(Of String))
+            Dim group = Tokenize(create).First(Function(t) t.Kind = K.Group)
+            Dim cols = SplitAt(group.Items, ",")
+            Dim at = cols.FindIndex(Function(c) Sig(c).Count > 0 AndAlso String.Equals(Sig(c)(0).Text, column, StringComparison.OrdinalIgnoreCase))
+            If at < 0 Then Throw New InvalidOperationException("ALTER TABLE " & table & ": no such column: " & column)
+            Dim defs = cols.Select(Function(c) Render(c, False).Trim()).ToList()
+            defs(at) = def
+            Dim q = "[" & table & "]", tmp = "[" & table & "_orm_rebuild]"
+            For Each stmtSql In {"DROP TABLE IF EXISTS " & tmp, "CREATE TABLE " & tmp & " (" & String.Join(", ", defs) & ")",
+                             "INSERT INTO " & tmp & " SELECT * FROM " & q, "DROP TABLE " & q, "ALTER TABLE " & tmp & " RENAME TO " & q}.Concat(indexes)
+                run(stmtSql, True)
+            Next
+        End Sub
+
+#End Region
+
     End Module
 
 End Namespace

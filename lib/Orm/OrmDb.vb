@@ -162,7 +162,7 @@ Namespace Orm.Data
                         If fill AndAlso i = stmts.Count - 1 Then
                             Dim t As New DataTable
                             Using rdr = cmd.ExecuteReader()
-                                ReaderAdapter.Fill(t, rdr)
+                                ReaderAdapter.FillTable(t, rdr)
                             End Using
                             dt = t
                             n = t.Rows.Count
@@ -197,7 +197,7 @@ Namespace Orm.Data
         ''' <summary>Fills a DataTable from a reader without key constraints (joins repeat keys).</summary>
         Private Class ReaderAdapter
             Inherits DbDataAdapter
-            Friend Shared Sub Fill(t As DataTable, rdr As IDataReader)
+            Friend Shared Sub FillTable(t As DataTable, rdr As IDataReader)
                 Call New ReaderAdapter().Fill(t, rdr)
             End Sub
         End Class

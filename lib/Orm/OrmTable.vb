@@ -169,7 +169,9 @@ Namespace Orm.Data
                 Dim cm = MapOf(itemType)
                 Dim dt = Query(cm, New List(Of String) From {ch.Value.ChildColumn}, New List(Of Object) From {m.Column(ch.Value.ParentColumn).Prop.GetValue(Me)})
                 For Each r As DataRow In dt.Rows
-                    Dim child = DirectCast(Activator.CreateInstance(itemType), OrmTable)
+                    ' The model classes have New() or New(db, conn, trans) with optional arguments.
+                    Dim child = DirectCast(If(itemType.GetConstructor(Type.EmptyTypes) IsNot Nothing, Activator.CreateInstance(itemType),
+                                              Activator.CreateInstance(itemType, Db, Connection, Transaction)), OrmTable)
                     child.Db = Db : child.Connection = Connection : child.Transaction = Transaction
                     Load(child, r, cm)
                     child.LoadChildren(cm)

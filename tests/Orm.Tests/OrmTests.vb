@@ -1,0 +1,284 @@
+Imports System.IO
+Imports MySqlConnector
+
+' The shape of the parts' mapped classes (004 AccertamentiImport/Accertamento, UtenzaAcqua).
+<OrmTableDefinition("prova_import")>
+Public Class ProvaImport
+    Inherits OrmTable
+    Public Sub New(Optional db As OrmDb = Nothing, Optional dbConn As DbConnection = Nothing, Optional dbTrans As DbTransaction = Nothing)
+        MyBase.New(db, dbConn, dbTrans)
+    End Sub
+    <OrmColumnDefinition("IDImport", GetType(Integer), True)>
+    Public Property IDImport As Integer?
+    <OrmColumnDefinition("NomeFile", GetType(String))>
+    Public Property NomeFile As String
+    <OrmColumnDefinition()>
+    Public Property DataImport As Date?
+    <OrmForeignKey("IDImport", "fIDImport")>
+    Public Property Righe As List(Of ProvaRiga) = New List(Of ProvaRiga)
+End Class
+
+<OrmTableDefinition("")>
+Public Class ProvaRiga
+    Inherits OrmTable
+    Public Sub New(Optional db As OrmDb = Nothing, Optional dbConn As DbConnection = Nothing, Optional dbTrans As DbTransaction = Nothing)
+        MyBase.New(db, dbConn, dbTrans)
+    End Sub
+    <OrmColumnDefinition(PrimaryKey:=True)>
+    Public Property IDRiga As Long?
+    <OrmColumnDefinition()>
+    Public Property fIDImport As Integer?
+    <OrmColumnDefinition()>
+    Public Property Cognome As String
+    <OrmColumnDefinition()>
+    Public Property Nome As String
+    <OrmColumnDefinition()>
+    Public ReadOnly Property Denominazione As String
+        Get
+            Return Cognome & " " & Nome
+        End Get
+    End Property
+    <OrmColumnDefinition()>
+    Public Property Importo As Double?
+    Public Property NonMappata As String
+End Class
+
+''' <summary>The same rules run on each engine (see the two classes below).</summary>
+Public MustInherit Class OrmContract
+    Implements IDisposable
+
+    Protected DB As OrmDb
+
+    Public MustOverride Sub Dispose() Implements IDisposable.Dispose
+
+    Private Function Query(sql As String) As DataTable
+        Dim dt As DataTable = Nothing
+        DB.ExecQry(sql, dt)
+        Return dt
+    End Function
+
+    <Fact>
+    Public Sub JetDdlAndLiteralsRoundTrip()
+        ' 001 AggiornamentiVersione: backtick DDL with Jet types; values through the formatters.
+        DB.ExecQry("CREATE TABLE `DocfaPratiche`( `IDPratica` INTEGER, `Protocollo` VARCHAR(255) , `IntestatariCF` MEMO , `Rendita` DOUBLE, `DataRealizzazione` DATETIME, `Annullata` YESNO )")
+        DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
+                   DB.fNum(1) & "," & DB.fStr("D'Angelo") & "," & DB.fStr("") & "," & DB.fDbl("1234,56") & "," & DB.fDate("15/04/2023") & "," & DB.fBool(True) & ")")
+        DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
+                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(Nothing) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
+        Dim dt = Query("SELECT * FROM DocfaPratiche WHERE Protocollo='d''angelo'")
+        Assert.Equal(1, dt.Rows.Count) ' text compares without case, as in Jet
+        DB.ExecQry("SELECT * FROM DocfaPratiche ORDER BY IDPratica", dt)
+        Assert.Equal(2, dt.Rows.Count) ' the table is replaced, not appended to
+        Dim r = dt.Rows(0)
+        Assert.Equal(1, r.Field(Of Integer)("IDPratica"))
+        Assert.Equal("D'Angelo", r("Protocollo"))
+        Assert.Equal("", r("IntestatariCF"))
+        Assert.Equal(1234.56, r.Field(Of Double)("Rendita"))
+        Assert.Equal(New Date(2023, 4, 15), r.Field(Of Date)("DataRealizzazione"))
+        Assert.True(DB.Bool(r("Annullata")))
+        r = dt.Rows(1)
+        Assert.True(IsDBNull(r("IntestatariCF")) AndAlso IsDBNull(r("Rendita")) AndAlso IsDBNull(r("DataRealizzazione")))
+        Assert.False(DB.Bool(r("Annullata")))
+        Assert.Equal(1, Query("SELECT IDPratica FROM DocfaPratiche WHERE DataRealizzazione=" & DB.fDateCmp("15/04/2023")).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AlterTableAddsSeveralColumnsAndChangesATypeKeepingTheData()
+        DB.ExecQry("CREATE TABLE `UnitaImmobiliari`( `IDUnita` INTEGER, `RenditaCatastaleTonda` VARCHAR(20), `Numero` VARCHAR(5) NOT NULL)")
+        DB.ExecQry("CREATE INDEX IX_Unita ON UnitaImmobiliari (IDUnita)")
+        DB.ExecQry("INSERT INTO UnitaImmobiliari (IDUnita,RenditaCatastaleTonda,Numero) VALUES (1,'12.5','7')")
+        DB.ExecQry("ALTER TABLE `UnitaImmobiliari` ADD COLUMN `FMD` Varchar(1),`FMDOrigSez` VARCHAR(255),`fIDFMDImmobile` INTEGER")
+        DB.ExecQry("ALTER TABLE UnitaImmobiliari ALTER COLUMN RenditaCatastaleTonda DOUBLE")
+        DB.ExecQry("ALTER TABLE UnitaImmobiliari ALTER COLUMN Numero varchar(12) NULL")
+        DB.ExecQry("INSERT INTO UnitaImmobiliari (IDUnita,RenditaCatastaleTonda,FMD,fIDFMDImmobile) VALUES (2,3,'S',9)")
+        Dim dt = Query("SELECT * FROM UnitaImmobiliari ORDER BY IDUnita")
+        Assert.Equal(12.5, dt.Rows(0).Field(Of Double)("RenditaCatastaleTonda"))
+        Assert.Equal("7", dt.Rows(0)("Numero"))
+        Assert.Equal(9, dt.Rows(1).Field(Of Integer)("fIDFMDImmobile"))
+        Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("ALTER TABLE UnitaImmobiliari ALTER COLUMN NonEsiste DOUBLE"))
+    End Sub
+
+    <Fact>
+    Public Sub JetStringFunctionsRunAsWritten()
+        DB.ExecQry("CREATE TABLE PosteDati (fIDImport INTEGER, IDRigaPoste INTEGER, CODFISC VARCHAR(16), NOME1 VARCHAR(50), Indirizzo VARCHAR(80), CAP VARCHAR(5), DEST VARCHAR(5), PROV VARCHAR(2))")
+        DB.ExecQry("INSERT INTO PosteDati (fIDImport,IDRigaPoste,Indirizzo) VALUES (1,1,'VIA ROMA, 12')")
+        DB.ExecQry("INSERT INTO PosteDati (fIDImport,IDRigaPoste,Indirizzo) VALUES (1,2,'PIAZZA DUOMO')")
+        ' 007 RuoloEsplora: the address split at the first comma.
+        Dim dt = Query("  SELECT fIDImport,IDRigaPoste,CODFISC,NOME1,LEFT(Indirizzo,IIF(INSTR(indirizzo,',')=0,LEN(indirizzo),IIF(INSTR(indirizzo,',')-1>0,INSTR(indirizzo,','),1)-1)) AS IndirizzoDenominazione,RIGHT(Indirizzo,IIF(INSTR(indirizzo,',')=0,0, IIF(LEN(Indirizzo)-INSTR(indirizzo,',') -1>0,LEN(Indirizzo)-INSTR(indirizzo,','),1) -1)) AS IndirizzoCivico,CAP,DEST,PROV " &
+                       " FROM PosteDati  WHERE 1=1  ORDER BY IDRigaPoste")
+        Assert.Equal("VIA ROMA", dt.Rows(0)("IndirizzoDenominazione"))
+        Assert.Equal("12", dt.Rows(0)("IndirizzoCivico"))
+        Assert.Equal("PIAZZA DUOMO", dt.Rows(1)("IndirizzoDenominazione"))
+        Assert.Equal("", dt.Rows(1)("IndirizzoCivico"))
+        ' 009 Stradario: "123-45" gives "1123045".
+        DB.ExecQry("CREATE TABLE Indirizzo (Uiu_Id VARCHAR(20), Toponimo VARCHAR(10), Denom VARCHAR(50))")
+        DB.ExecQry("INSERT INTO Indirizzo VALUES ('123-45','VIA','ROMA')")
+        DB.ExecQry("CREATE TABLE STRD_StradarioDatiMetrici (IDStrada VARCHAR(20), Specifica VARCHAR(10), Denominazione VARCHAR(50), fIDStradaUnione VARCHAR(20))")
+        DB.ExecQry("  INSERT INTO STRD_StradarioDatiMetrici(IDStrada,Specifica,Denominazione,fIDStradaUnione)     SELECT MAX('1' & MID(Uiu_Id,1,Instr(Uiu_Id,'-')-1) & '0' &  RIGHT(Uiu_Id,LEN(Uiu_id)- Instr(Uiu_Id,'-'))), Toponimo,Denom,MAX('1' & MID(Uiu_Id,1,Instr(Uiu_Id,'-')-1) & '0' &  RIGHT(Uiu_Id,LEN(Uiu_id)- Instr(Uiu_Id,'-')))     FROM Indirizzo     GROUP BY Toponimo,Denom")
+        Assert.Equal("1123045", Query("SELECT IDStrada FROM STRD_StradarioDatiMetrici").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub JetConcatenationTopDeleteStarAndJoinChains()
+        DB.ExecQry("CREATE TABLE Intestatario (ID INTEGER, Cognome VARCHAR(50), Nome VARCHAR(50), NumeroCivico INTEGER, LetteraCivico VARCHAR(5), IDComune INTEGER)")
+        DB.ExecQry("CREATE TABLE Comuni (IDComune INTEGER, comune VARCHAR(50), provincia VARCHAR(2))")
+        DB.ExecQry("CREATE TABLE Note (ID INTEGER, Testo MEMO)")
+        DB.ExecQry("INSERT INTO Intestatario VALUES (1,'ROSSI',NULL,12,'A',1)")
+        DB.ExecQry("INSERT INTO Intestatario VALUES (2,'BIANCHI','ANNA',NULL,NULL,2)")
+        DB.ExecQry("INSERT INTO Comuni VALUES (1,'ROMA','RM')")
+        DB.ExecQry("INSERT INTO Note VALUES (1,'x')")
+        ' 007 RuoloEsplora: & treats Null as empty text; parenthesised join chain (003 EncExplorer).
+        Dim dt = Query("SELECT Intestatario.Cognome & ' ' & Intestatario.Nome AS Denominazione," &
+            "IIF(Intestatario.NumeroCivico IS NULL,'',CStr(Intestatario.NumeroCivico)) & IIf(Intestatario.LetteraCivico IS NULL OR Intestatario.LetteraCivico='','','\' & Intestatario.LetteraCivico) AS Civico, " &
+            "Comuni.comune & IIF(Comuni.provincia IS NOT NULL,' (','') & Comuni.provincia & IIF(Comuni.provincia IS NOT NULL,')','') AS RecapitoComune " &
+            "FROM (Intestatario LEFT JOIN Comuni ON Intestatario.IDComune=Comuni.IDComune) LEFT JOIN Note ON Note.ID=Intestatario.ID ORDER BY [Intestatario].[ID]")
+        Assert.Equal("ROSSI ", dt.Rows(0)("Denominazione"))
+        Assert.Equal("12\A", dt.Rows(0)("Civico"))
+        Assert.Equal("ROMA (RM)", dt.Rows(0)("RecapitoComune"))
+        Assert.Equal("", dt.Rows(1)("Civico"))
+        Assert.Equal("BIANCHI", Query("SELECT TOP 1 Cognome FROM Intestatario WHERE Cognome IN (SELECT TOP 1 Cognome FROM Intestatario ORDER BY Cognome) ORDER BY ID DESC").Rows(0)(0))
+        DB.ExecQry("DELETE * FROM Note")
+        Assert.Equal(0, Query("SELECT * FROM Note").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub JetDateFunctionsAndDateLiterals()
+        DB.ExecQry("CREATE TABLE attivita (idattivita INTEGER, dataassegnazione DATETIME, datascadenza DATETIME)")
+        DB.ExecQry("INSERT INTO attivita VALUES (1," & DB.fDate("15/01/2020") & "," & DB.fDate("31/03/2020") & ")")
+        DB.ExecQry("INSERT INTO attivita VALUES (2,#12/24/2099#," & DB.fDate(New Date(2099, 12, 31)) & ")")
+        ' 004 StatisticheRicerca / Attivita.vb shapes.
+        Dim dt = Query("SELECT DateDiff('m',dataassegnazione,DateAdd('d',1,datascadenza)) AS mesi, Month(dataassegnazione) AS mese, Format(datascadenza,'dd/mm/yyyy') AS scad FROM attivita WHERE datascadenza< Now() AND dataassegnazione>=" & DB.fDateCmp("01/01/2020"))
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(3, Convert.ToInt32(dt.Rows(0)("mesi")))
+        Assert.Equal(1, Convert.ToInt32(dt.Rows(0)("mese")))
+        Assert.Equal("31/03/2020", dt.Rows(0)("scad"))
+        Assert.Equal("24/12/2099", Query("SELECT " & DB.fDateR("dataassegnazione") & " AS FData FROM attivita WHERE idattivita=2").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub NumericTextComparesByValue()
+        ' 006 Sincronizzazione: "0012" compares as "12", NULL and '0' as ''.
+        DB.ExecQry("CREATE TABLE CAT_Dati (ID INTEGER, Denominatore VARCHAR(10))")
+        For Each v In {"'0012'", "'A'", "NULL", "'0'"}
+            DB.ExecQry("INSERT INTO CAT_Dati VALUES (" & DB.ProssimoID("ID", "CAT_Dati") & "," & v & ")")
+        Next
+        Dim d = "CAT_Dati.Denominatore"
+        Dim expr = DB.ValueIfValue(DB.ValueIfNull(DB.IIf(DB.IsNumeric(d), DB.fCnStr(DB.fCnLng(d)), d), "''", True), "'0'", "''")
+        Dim dt = Query("SELECT " & DB.Concat("'<'", expr, "'>'") & " AS v FROM CAT_Dati ORDER BY ID")
+        Assert.Equal({"<12>", "<A>", "<>", "<>"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("v").ToString()).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub FilterListsSpliceAfterIn()
+        DB.ExecQry("CREATE TABLE Soggetto (IDImport INTEGER, soggetto_id INTEGER, CodiceFiscale VARCHAR(16))")
+        DB.ExecQry("INSERT INTO Soggetto VALUES (1,7,'RSSMRA')")
+        DB.ExecQry("INSERT INTO Soggetto VALUES (2,8,'BNCNNA')")
+        ' 005 Esplora: JoinCode keys spliced after IN.
+        Dim lista = DB.JoinCode("Soggetto", "Soggetto.IDImport & '-' & soggetto_id AS Chiave", " WHERE CodiceFiscale=" & DB.fStr("RSSMRA"), True)
+        Assert.Equal(1, Query("SELECT * FROM Soggetto WHERE Soggetto.IDImport & '-' & soggetto_id IN " & lista).Rows.Count)
+        Assert.Equal(0, Query("SELECT * FROM Soggetto WHERE soggetto_id IN " & DB.JoinCode("Soggetto", "soggetto_id", " WHERE 1=0", False)).Rows.Count)
+        Assert.Equal(2, Query("SELECT * FROM Soggetto WHERE " & DB.InFilter(New List(Of String) From {"RSSMRA", "BNCNNA"}, "CodiceFiscale", False, False)).Rows.Count)
+        Assert.Equal(0, Query("SELECT * FROM Soggetto WHERE " & DB.InFilter(New List(Of String), "CodiceFiscale", False, False)).Rows.Count)
+        Assert.Equal(1, Query("SELECT * FROM Soggetto WHERE " & DB.OrFilter(New List(Of String) From {"BNCNNA"}, "CodiceFiscale")).Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub AProbeOnAMissingTableThrows()
+        ' 001 AggiornamentiVersione creates the table in the Catch of this probe.
+        Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("SELECT COUNT(*) FROM DocfaIndicizzazione "))
+    End Sub
+
+    <Fact>
+    Public Sub ProssimoIDReadsInsideTheTransactionAndRollbackUndoes()
+        DB.ExecQry("CREATE TABLE DatiCensuari (IDDatiCensuari INTEGER, Foglio VARCHAR(5))")
+        Using conn = DB.GetNewConnection()
+            Dim trans = conn.BeginTransaction()
+            Dim id = DB.ProssimoID("IDDatiCensuari", "DatiCensuari", conn, trans)
+            Assert.Equal("1", id)
+            DB.ExecQry("INSERT INTO DatiCensuari (IDDatiCensuari,Foglio) VALUES (" & DB.fNum(id) & "," & DB.fStr("12") & ")", conn, trans)
+            Assert.Equal("2", DB.ProssimoID("IDDatiCensuari", "DatiCensuari", conn, trans))
+            trans.Rollback()
+        End Using
+        Assert.Equal("1", DB.ProssimoID("IDDatiCensuari", "DatiCensuari"))
+    End Sub
+
+    <Fact>
+    Public Sub OrmTableSavesLoadsWithChildrenAndDeletes()
+        DB.ExecQry("CREATE TABLE prova_import (IDImport INTEGER NOT NULL, NomeFile VARCHAR(255), DataImport DATETIME)")
+        DB.ExecQry("CREATE TABLE ProvaRiga (IDRiga LONG, fIDImport INTEGER, Cognome VARCHAR(50), Nome VARCHAR(50), Denominazione VARCHAR(101), Importo DOUBLE)")
+        Dim imp As New ProvaImport(DB) With {.NomeFile = "ruolo.txt", .DataImport = New Date(2024, 2, 1)}
+        imp.SaveChanges(False)
+        Assert.Equal(1, imp.IDImport) ' the key is assigned and written back
+        For Each c In {"ROSSI", "BIANCHI"}
+            Call New ProvaRiga(DB) With {.fIDImport = imp.IDImport, .Cognome = c, .Nome = "ANNA", .Importo = 1.5}.SaveChanges()
+        Next
+
+        Dim letto As New ProvaImport(DB, Nothing, Nothing)
+        letto.GetFromDatabase(New ProvaImport() With {.IDImport = imp.IDImport}, True)
+        Assert.Equal("ruolo.txt", letto.NomeFile)
+        Assert.Equal(New Date(2024, 2, 1), letto.DataImport.Value)
+        Assert.Equal({"ROSSI ANNA", "BIANCHI ANNA"}, letto.Righe.OrderBy(Function(r) r.IDRiga).Select(Function(r) r.Denominazione).ToArray())
+        Assert.Equal("BIANCHI ANNA", Query("SELECT Denominazione FROM ProvaRiga WHERE IDRiga=2").Rows(0)(0))
+
+        letto.NomeFile = "ruolo2.txt"
+        letto.SaveChanges()
+        Assert.Equal("ruolo2.txt", Query("SELECT NomeFile FROM prova_import").Rows.Cast(Of DataRow).Single()(0))
+
+        letto.Delete(True)
+        letto.SaveChanges(False) ' a deleted object is not written again
+        Assert.Equal(0, Query("SELECT * FROM prova_import").Rows.Count)
+        Assert.Equal(0, Query("SELECT * FROM ProvaRiga").Rows.Count)
+    End Sub
+
+End Class
+
+Public Class SqliteOrmTests
+    Inherits OrmContract
+
+    Private ReadOnly _file As String = Path.Combine(Path.GetTempPath(), "orm-tests-" & Guid.NewGuid().ToString("N") & ".mdb")
+
+    Public Sub New()
+        DB = New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.Jet, .DatabaseName = _file}
+    End Sub
+
+    Public Overrides Sub Dispose()
+        For Each f In {_file, _file & "-wal", _file & "-shm"}
+            File.Delete(f)
+        Next
+    End Sub
+
+End Class
+
+Public Class MariaDbOrmTests
+    Inherits OrmContract
+
+    Public Sub New()
+        DB = New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.MYSQL, .IP = "127.0.0.1", .Username = "tax", .Password = "tax",
+                             .DatabaseName = "orm_tests_" & Guid.NewGuid().ToString("N").Substring(0, 12)}
+    End Sub
+
+    Public Overrides Sub Dispose()
+        DB.ExecQry("DROP DATABASE `" & DB.DatabaseName & "`")
+    End Sub
+
+End Class
+
+Public Class OrmEngineSettingTests
+
+    <Fact>
+    Public Sub TheEngineOfADialectIsAnAppConfigSetting()
+        ' App.config of the tests serves Builder with MariaDB; a bare name for Jet is a file in Orm.SqliteFolder.
+        Dim builder As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.Builder, .Username = "tax", .Password = "tax", .DatabaseName = "orm_tests_builder"}
+        Using conn = builder.GetNewConnection()
+            Assert.IsType(Of MySqlConnection)(conn)
+        End Using
+        builder.ExecQry("DROP DATABASE orm_tests_builder")
+
+        Dim jet As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.SQLServer, .DatabaseName = "OrmTestsGallarex"}
+        jet.ExecQry("CREATE TABLE t (a INTEGER)")
+        Dim file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OrmTestsDatabase", "OrmTestsGallarex.db")
+        Assert.True(IO.File.Exists(file))
+        IO.Directory.Delete(Path.GetDirectoryName(file), True)
+    End Sub
+
+End Class
