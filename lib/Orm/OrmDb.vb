@@ -71,7 +71,7 @@ Namespace Orm.Data
             SqliteJetFunctions.Register()
             Dim file = SqliteFile()
             Directory.CreateDirectory(Path.GetDirectoryName(file))
-            Dim conn As New SqliteConnection("Data Source=" & file & ";Version=3;")
+            Dim conn As New SqliteConnection("Data Source=" & file & ";Version=3;Journal Mode=WAL;")
             conn.Open()
             Using cmd = conn.CreateCommand()
                 ' WAL lets other connections read while an import holds a write transaction.
