@@ -196,8 +196,10 @@ Namespace Orm.Data
                 End If
             Next
             If Not my Then
+                ' Jet divides as floating point, SQLite as integers when both sides are.
                 For i = 0 To list.Count - 1
                     If list(i).IsWord("MOD") Then list(i) = New Tok(K.Op, "%")
+                    If list(i).IsOp("/") Then list(i) = New Tok(K.Op, "*1.0/")
                 Next
             End If
             Concatenations(list, "&", my)
@@ -214,7 +216,7 @@ Namespace Orm.Data
         End Function
 
         Private Function IsArith(t As Tok) As Boolean
-            Return t.IsOp(".", "+", "-", "*", "/", "\", "^", "%") OrElse t.IsWord("MOD")
+            Return t.IsOp(".", "+", "-", "*", "/", "*1.0/", "\", "^", "%") OrElse t.IsWord("MOD")
         End Function
 
         ''' <summary>Index just past (right) or at the start of (left) the operand next to position p.</summary>
@@ -391,7 +393,7 @@ Namespace Orm.Data
                 Case "TEXT", "VARCHAR", "CHAR", "NVARCHAR", "NCHAR", "CHARACTER", "STRING", "VARCHAR2"
                     If size Is Nothing AndAlso word.ToUpperInvariant() <> "TEXT" Then size = "(255)"
                     If size Is Nothing OrElse size.ToUpperInvariant().Contains("MAX") Then Return If(my, "LONGTEXT", "TEXT" & text)
-                    Return If(word.ToUpperInvariant().EndsWith("CHAR") AndAlso my, "CHAR", "VARCHAR") & size & text
+                    Return If(my AndAlso {"CHAR", "NCHAR"}.Contains(word.ToUpperInvariant()), "CHAR", "VARCHAR") & size & text
                 Case "MEMO", "LONGTEXT", "NTEXT", "LONGCHAR", "NOTE", "CLOB" : Return If(my, "LONGTEXT", "TEXT" & text)
                 Case "LONG", "INTEGER", "INT", "COUNTER", "AUTOINCREMENT", "INT4", "INTEGER4" : Return "INT"
                 Case "SHORT", "SMALLINT", "INT2", "INTEGER2" : Return "SMALLINT"

@@ -80,6 +80,7 @@ Public MustInherit Class OrmContract
         Assert.True(IsDBNull(r("IntestatariCF")) AndAlso IsDBNull(r("Rendita")) AndAlso IsDBNull(r("DataRealizzazione")))
         Assert.False(DB.Bool(r("Annullata")))
         Assert.Equal(1, Query("SELECT IDPratica FROM DocfaPratiche WHERE DataRealizzazione=" & DB.fDateCmp("15/04/2023")).Rows.Count)
+        Assert.Equal(0.5, Convert.ToDouble(Query("SELECT IDPratica/2 AS Quota FROM DocfaPratiche WHERE IDPratica=1").Rows(0)(0))) ' Jet divides as floating point
     End Sub
 
     <Fact>
