@@ -404,7 +404,7 @@ Partial Public Class frmMain
     ''' the form closes and the application keeps running.
     ''' </summary>
     Private Sub frmGePra_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Not disconnessione Then
+        If Not disconnessione AndAlso e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub

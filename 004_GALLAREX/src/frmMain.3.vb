@@ -123,7 +123,7 @@ Riprova:
                 Case "RicercaIncrociata_IDENTIFICATIVO"
                     AvviaThread(Sub(par)
                                     EseguiThreadForm(Me, Sub()
-                                                             Dim fi As New frmRicercaIncrociata(Me, , par.ToString, )
+                                                             Dim fi As New frmRicercaIncrociata(Me, , , par.ToString)
                                                              fi.ShowDialog()
                                                          End Sub)
                                 End Sub, az.Parametri)
@@ -531,7 +531,7 @@ Riprova:
         Dim frm As New frmBonificiBancariImport
         ' Selects the file layout this import expects; the same form is used for other layouts
         ' through this property.
-        frm.TipoImportTracciato = Model.BonificiBancari.TipoTracciato.Fino2012
+        frm.TipoImportTracciato = BonificiBancari.TipoTracciato.Fino2012
         frm.ShowDialog()
     End Sub
 
@@ -641,14 +641,14 @@ Riprova:
         Dim frm As New frmLocazioniImport
         ' Both rental imports share frmLocazioniImport and differ only in ChiamanteTipoImport.
         ' This entry selects the first-version layout with identifiers.
-        frm.ChiamanteTipoImport = Model.Locazioni.TipoImport.ContrattiTelematiciConIdentificativi_PrimaVersione
+        frm.ChiamanteTipoImport = Locazioni.TipoImport.ContrattiTelematiciConIdentificativi_PrimaVersione
         frm.ShowDialog()
     End Sub
 
     Private Sub ContrattiTelematiciConIdentificativoImmobileIlFileIniziaConLaSiglaACCLOCToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ContrattiTelematiciConIdentificativoImmobileIlFileIniziaConLaSiglaACCLOCToolStripMenuItem.Click
         Dim frm As New frmLocazioniImport
         ' Selects the current layout for online contracts with property identifiers.
-        frm.ChiamanteTipoImport = Model.Locazioni.TipoImport.ContrattiTelematiciConIdentificativi
+        frm.ChiamanteTipoImport = Locazioni.TipoImport.ContrattiTelematiciConIdentificativi
         frm.ShowDialog()
     End Sub
 

@@ -1,0 +1,8 @@
+''' <summary>CSV export of the benefit requests found (frmEsportCSV); the caller also passes the motivation, the year and the first row.</summary>
+Public Class frmEnterpriseAgevolazioniEsportCSVReportComuneDettaglioRedditi
+    Inherits frmEsportCSV
+
+    Public Property IDMotivazione As String
+    Public Property AnnoRiferimento As String
+    Public Property NumeroRigPartenza As String
+End Class
