@@ -162,7 +162,7 @@ Namespace Orm.Data
                         If fill AndAlso i = stmts.Count - 1 Then
                             Dim t As New DataTable
                             Using rdr = cmd.ExecuteReader()
-                                ReaderAdapter.FillTable(t, rdr)
+                                FillTable(t, rdr)
                             End Using
                             dt = t
                             n = t.Rows.Count
@@ -194,13 +194,37 @@ Namespace Orm.Data
             Return cmd
         End Function
 
-        ''' <summary>Fills a DataTable from a reader without key constraints (joins repeat keys).</summary>
-        Private Class ReaderAdapter
-            Inherits DbDataAdapter
-            Friend Shared Sub FillTable(t As DataTable, rdr As IDataReader)
-                Call New ReaderAdapter().Fill(t, rdr)
-            End Sub
-        End Class
+        ''' <summary>Fills a DataTable from a reader, without key constraints (joins repeat keys). A column
+        ''' whose rows hold different types (an SQLite expression such as IIF(x, 12, 'A')) becomes
+        ''' Double when they are all numbers, else String, as a Jet expression column.</summary>
+        Private Shared Sub FillTable(t As DataTable, rdr As DbDataReader)
+            Dim n = rdr.FieldCount
+            Dim types = Enumerable.Range(0, n).Select(Function(i) rdr.GetFieldType(i)).ToArray()
+            Dim rows As New List(Of Object())
+            While rdr.Read()
+                Dim v(n - 1) As Object
+                rdr.GetValues(v)
+                rows.Add(v)
+            End While
+            For i = 0 To n - 1
+                Dim c = i
+                Dim seen = rows.Select(Function(r) r(c)).Where(Function(x) Not IsDBNull(x)).Select(Function(x) x.GetType()).Distinct().ToList()
+                Dim ty = If(types(i), GetType(Object))
+                If seen.Count = 1 Then ty = seen(0)
+                If seen.Count > 1 Then ty = If(seen.All(Function(x) x Is GetType(Long) OrElse x Is GetType(Integer) OrElse x Is GetType(Double)), GetType(Double), GetType(String))
+                If ty Is GetType(Object) Then ty = GetType(String)
+                Dim name = rdr.GetName(i), k = 1
+                While t.Columns.Contains(name)
+                    name = rdr.GetName(i) & k : k += 1
+                End While
+                t.Columns.Add(name, ty)
+            Next
+            t.BeginLoadData()
+            For Each r In rows
+                t.Rows.Add(r)
+            Next
+            t.EndLoadData()
+        End Sub
 
         Public Function ExecDataReader(sql As String, conn As DbConnection, Optional trans As DbTransaction = Nothing) As DbDataReader
             If EnableLog AndAlso LogMethod IsNot Nothing Then LogMethod.Invoke(sql)
