@@ -6,10 +6,12 @@ Imports Xunit
 
 ''' <summary>A program folder of its own for each test, and closing of the message boxes a job shows.</summary>
 Public MustInherit Class Ambiente
+    Implements IDisposable
 
     Protected ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
     ''' <summary>Titles of the forms closed by ChiudiFinestre.</summary>
     Protected ReadOnly Chiuse As New List(Of String)
+    Private ReadOnly chiusura As New Timer With {.Interval = 200}
 
     Protected Sub New()
         Directory.CreateDirectory(Cartella)
@@ -18,18 +20,19 @@ Public MustInherit Class Ambiente
         LicenseManager.ProductSettings.Ricarica()
     End Sub
 
-    ''' <summary>Closes, from a timer, every open form but the one the test drives.</summary>
-    Protected Sub ChiudiFinestre(Optional tranne As Form = Nothing)
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If f IsNot tranne Then
-                                       Chiuse.Add(f.Text)
-                                       f.Close()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
+    ''' <summary>Closes, from a timer, every open form (the message boxes a job shows).</summary>
+    Protected Sub ChiudiFinestre()
+        AddHandler chiusura.Tick, Sub()
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                          Chiuse.Add(f.Text)
+                                          f.Close()
+                                      Next
+                                  End Sub
+        chiusura.Start()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        chiusura.Dispose()
     End Sub
 
 End Class
