@@ -140,6 +140,8 @@ Namespace Orm.Data
                     result.AddRange(AlterTable(s, my))
                 ElseIf s.Count > 2 AndAlso s(0).IsWord("CREATE") AndAlso s(1).IsWord("TABLE") Then
                     result.Add(CreateTable(s, my))
+                ElseIf s(0).IsWord("SELECT") AndAlso s.FindIndex(Function(t) t.IsWord("INTO")) > 0 Then
+                    result.AddRange(SelectInto(stmt, my))
                 Else
                     result.Add(Render(Xform(stmt, my), my).Trim())
                 End If
@@ -386,6 +388,20 @@ Namespace Orm.Data
 
 #Region "DDL"
 
+        ''' <summary>Jet SELECT ... INTO new FROM ...: a new table holding the rows. SELECT * INTO new FROM
+        ''' old takes old's column definitions on SQLite (CREATE TABLE AS would lose the date types).</summary>
+        Private Function SelectInto(stmt As List(Of Tok), my As Boolean) As List(Of String)
+            Dim s = Sig(stmt)
+            Dim at = s.FindIndex(Function(t) t.IsWord("INTO"))
+            Dim target = s(at + 1)
+            Dim rest = stmt.Where(Function(t) t IsNot s(at) AndAlso t IsNot target).ToList()
+            Dim query = Render(Xform(rest, my), my).Trim()
+            If Not my AndAlso at = 2 AndAlso s(1).IsOp("*") AndAlso s.Count > 5 AndAlso s(4).IsWord("FROM") AndAlso (s(5).Kind = K.Word OrElse s(5).Kind = K.QId) Then
+                Return New List(Of String) From {AlterMark & "LIKE" & AlterMark & s(5).Text & AlterMark & target.Text, "INSERT INTO " & Render({target}, my) & " " & query}
+            End If
+            Return New List(Of String) From {"CREATE TABLE " & Render({target}, my) & " AS " & query}
+        End Function
+
         ''' <summary>A Jet, T-SQL or MariaDB column type as the engine's type.</summary>
         Private Function MapType(word As String, size As String, my As Boolean) As String
             Dim text = If(my, "", " COLLATE NOCASE")
@@ -473,7 +489,7 @@ Namespace Orm.Data
                 If my Then
                     result.Add("ALTER TABLE " & name & " MODIFY COLUMN " & def)
                 Else
-                    result.Add(AlterMark & s(2 + If(s(3).IsOp("."), 2, 0)).Text & AlterMark & s(i + 2).Text & AlterMark & def)
+                    result.Add(AlterMark & "ALTER" & AlterMark & s(2 + If(s(3).IsOp("."), 2, 0)).Text & AlterMark & s(i + 2).Text & AlterMark & def)
                 End If
                 Return result
             End If
@@ -481,15 +497,17 @@ Namespace Orm.Data
             Return result
         End Function
 
-        Friend Function IsAlterColumn(stmt As String) As Boolean
+        Friend Function IsSqliteStep(stmt As String) As Boolean
             Return stmt.Length > 0 AndAlso stmt(0) = AlterMark
         End Function
 
-        ''' <summary>SQLite has no ALTER COLUMN: the table is rebuilt with the new column definition
-        ''' (data copied, indexes recreated), so the new type applies to the stored values too.</summary>
-        Friend Sub AlterSqliteColumn(stmt As String, conn As DbConnection, trans As DbTransaction)
+        ''' <summary>Runs what SQLite has no statement for, from the table's stored definition:
+        ''' ALTER (Jet ALTER COLUMN) rebuilds the table with the new column definition (data copied,
+        ''' indexes recreated, so the new type applies to the stored values too); LIKE (Jet SELECT *
+        ''' INTO) creates a new empty table with the columns of another.</summary>
+        Friend Sub RunSqliteStep(stmt As String, conn As DbConnection, trans As DbTransaction)
             Dim p = stmt.Split(AlterMark)
-            Dim table = p(1), column = p(2), def = p(3)
+            Dim kind = p(1), table = p(2)
             Dim run = Function(sql As String, scalar As Boolean) As Object
                           Using cmd = conn.CreateCommand()
                               cmd.Transaction = trans
@@ -506,14 +524,17 @@ Namespace Orm.Data
                           End Using
                       End Function
             Dim create = TryCast(run("SELECT sql FROM sqlite_master WHERE type='table' AND name=@t COLLATE NOCASE", True), String)
-            If create Is Nothing Then Throw New InvalidOperationException("ALTER TABLE: no such table: " & table)
-            Dim indexes = DirectCast(run("SELECT sql FROM sqlite_master WHERE type='index' AND tbl_name=@t COLLATE NOCASE AND sql IS NOT NULL", False), List(Of String))
-            Dim group = Tokenize(create).First(Function(t) t.Kind = K.Group)
-            Dim cols = SplitAt(group.Items, ",")
-            Dim at = cols.FindIndex(Function(c) Sig(c).Count > 0 AndAlso String.Equals(Sig(c)(0).Text, column, StringComparison.OrdinalIgnoreCase))
-            If at < 0 Then Throw New InvalidOperationException("ALTER TABLE " & table & ": no such column: " & column)
+            If create Is Nothing Then Throw New InvalidOperationException("no such table: " & table)
+            Dim cols = SplitAt(Tokenize(create).First(Function(t) t.Kind = K.Group).Items, ",")
             Dim defs = cols.Select(Function(c) Render(c, False).Trim()).ToList()
-            defs(at) = def
+            If kind = "LIKE" Then
+                run("CREATE TABLE [" & p(3) & "] (" & String.Join(", ", defs) & ")", True)
+                Return
+            End If
+            Dim at = cols.FindIndex(Function(c) Sig(c).Count > 0 AndAlso String.Equals(Sig(c)(0).Text.Trim("'"c), p(3), StringComparison.OrdinalIgnoreCase))
+            If at < 0 Then Throw New InvalidOperationException("ALTER TABLE " & table & ": no such column: " & p(3))
+            defs(at) = p(4)
+            Dim indexes = DirectCast(run("SELECT sql FROM sqlite_master WHERE type='index' AND tbl_name=@t COLLATE NOCASE AND sql IS NOT NULL", False), List(Of String))
             Dim q = "[" & table & "]", tmp = "[" & table & "_orm_rebuild]"
             For Each stmtSql In {"DROP TABLE IF EXISTS " & tmp, "CREATE TABLE " & tmp & " (" & String.Join(", ", defs) & ")",
                              "INSERT INTO " & tmp & " SELECT * FROM " & q, "DROP TABLE " & q, "ALTER TABLE " & tmp & " RENAME TO " & q}.Concat(indexes)

@@ -154,8 +154,8 @@ Namespace Orm.Data
                 Dim stmts = JetSql.Translate(sql, TypeOf conn Is MySqlConnection)
                 Dim n As Integer
                 For i = 0 To stmts.Count - 1
-                    If JetSql.IsAlterColumn(stmts(i)) Then
-                        JetSql.AlterSqliteColumn(stmts(i), conn, trans)
+                    If JetSql.IsSqliteStep(stmts(i)) Then
+                        JetSql.RunSqliteStep(stmts(i), conn, trans)
                         Continue For
                     End If
                     Using cmd = NewCommand(stmts(i), values, conn, trans)

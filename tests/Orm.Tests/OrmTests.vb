@@ -184,6 +184,19 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub SelectIntoCopiesTheTableWithItsTypes()
+        ' 004 AggiornamentiVersione.4: the rows wait in a copy while the table is rebuilt.
+        DB.ExecQry("CREATE TABLE ENT_AnagrafeResidenti(ANA_COD_FIS varchar(16) NULL, ANA_DATA_NAS date NULL)")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES ('RSSMRA', " & DB.fDate("15/03/1960") & ")")
+        Using conn = DB.GetNewConnection(), trans = conn.BeginTransaction()
+            DB.ExecQry("SELECT * INTO ENT_AnagrafeResidentiTemp FROM ENT_AnagrafeResidenti", conn, trans)
+            DB.ExecQry("DROP TABLE ENT_AnagrafeResidenti", conn, trans)
+            trans.Commit()
+        End Using
+        Assert.Equal(New Date(1960, 3, 15), Query("SELECT * FROM ENT_AnagrafeResidentiTemp").Rows(0).Field(Of Date)("ANA_DATA_NAS"))
+    End Sub
+
+    <Fact>
     Public Sub AProbeOnAMissingTableThrows()
         ' 001 AggiornamentiVersione creates the table in the Catch of this probe.
         Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("SELECT COUNT(*) FROM DocfaIndicizzazione "))
