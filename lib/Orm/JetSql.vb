@@ -25,6 +25,7 @@ Namespace Orm.Data
             Public Kind As K
             Public Text As String
             Public Items As List(Of Tok)
+            Public IsText As Boolean ' a string literal or an expression that gives text
             Public Sub New(kind As K, text As String, Optional items As List(Of Tok) = Nothing)
                 Me.Kind = kind : Me.Text = text : Me.Items = items
             End Sub
@@ -61,7 +62,7 @@ Namespace Orm.Data
                         sb.Append(s(j)) : j += 1
                     End While
                     j += 1
-                    cur.Add(New Tok(K.Str, "'" & sb.ToString().Replace("'", "''") & "'"))
+                    cur.Add(New Tok(K.Str, "'" & sb.ToString().Replace("'", "''") & "'") With {.IsText = True})
                 ElseIf c = "["c OrElse c = "`"c Then
                     j = s.IndexOf(If(c = "["c, "]"c, "`"c), i + 1)
                     If j < 0 Then j = s.Length
@@ -136,7 +137,12 @@ Namespace Orm.Data
             For Each stmt In SplitAt(Tokenize(sql), ";")
                 Dim s = Sig(stmt)
                 If s.Count = 0 Then Continue For
-                If s.Count > 2 AndAlso s(0).IsWord("ALTER") AndAlso s(1).IsWord("TABLE") Then
+                If s.Count > 8 AndAlso s(0).IsWord("IF") AndAlso s(1).IsWord("OBJECT_ID") AndAlso s(6).IsWord("DROP") AndAlso s(7).IsWord("TABLE") Then
+                    ' T-SQL IF OBJECT_ID('x', 'U') IS NOT NULL DROP TABLE x
+                    result.Add("DROP TABLE IF EXISTS " & Render(s.Skip(8), my))
+                ElseIf s.Count = 4 AndAlso s(0).IsWord("sp_rename") AndAlso s(2).IsOp(",") Then
+                    result.Add("ALTER TABLE " & Render({s(1)}, my) & " RENAME TO " & Render({s(3)}, my))
+                ElseIf s.Count > 2 AndAlso s(0).IsWord("ALTER") AndAlso s(1).IsWord("TABLE") Then
                     result.AddRange(AlterTable(s, my))
                 ElseIf s.Count > 2 AndAlso s(0).IsWord("CREATE") AndAlso s(1).IsWord("TABLE") Then
                     result.Add(CreateTable(s, my))
@@ -157,6 +163,9 @@ Namespace Orm.Data
             "SELECT", "ON", "JOIN", "LEFT", "RIGHT", "INNER", "OUTER", "FULL", "CROSS", "UNION", "ALL", "DISTINCT", "SET",
             "VALUES", "INTO", "THEN", "ELSE", "WHEN", "END", "CASE", "ASC", "DESC", "LIMIT", "TOP", "UPDATE", "DELETE", "INSERT", "ESCAPE"}
 
+        Private ReadOnly TextFunctions As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
+            "CSTR", "MID", "SUBSTRING", "LEFT", "RIGHT", "TRIM", "LTRIM", "RTRIM", "UPPER", "LOWER", "UCASE", "LCASE", "REPLACE", "FORMAT"}
+
         ''' <summary>Rewrites one token list (a statement or a parenthesised group), groups first.</summary>
         Private Function Xform(items As List(Of Tok), my As Boolean) As List(Of Tok)
             Dim list = New List(Of Tok)(items)
@@ -169,6 +178,15 @@ Namespace Orm.Data
                 If my AndAlso s(x).Kind = K.Group AndAlso s(x - 1).IsWord("IN") AndAlso s(x).Items.Any(Function(t) t.Kind = K.Raw AndAlso t.Text.StartsWith(" LIMIT ")) Then
                     s(x).Items.Insert(0, New Tok(K.Raw, "SELECT * FROM ("))
                     s(x).Items.Add(New Tok(K.Raw, ") AS orm_in"))
+                End If
+            Next
+            ' INFORMATION_SCHEMA.COLUMNS: SQLite's table_info of every table; MariaDB's own, for this database.
+            For x = list.Count - 3 To 0 Step -1
+                If list(x).IsWord("INFORMATION_SCHEMA") AndAlso list(x + 1).IsOp(".") AndAlso list(x + 2).IsWord("COLUMNS") Then
+                    list.RemoveRange(x, 3)
+                    list.Insert(x, New Tok(K.Raw, If(my, "(SELECT * FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_SCHEMA=DATABASE()) AS orm_cols",
+                        "(SELECT m.name AS TABLE_NAME, p.name AS COLUMN_NAME, LOWER(CASE WHEN INSTR(p.type,'(')>0 THEN SUBSTR(p.type,1,INSTR(p.type,'(')-1) ELSE p.type END) AS DATA_TYPE, " &
+                        "CASE WHEN INSTR(p.type,'(')>0 THEN CAST(SUBSTR(p.type,INSTR(p.type,'(')+1) AS INTEGER) END AS CHARACTER_MAXIMUM_LENGTH FROM sqlite_master m, pragma_table_info(m.name) p WHERE m.type='table')")))
                 End If
             Next
             ' DELETE * FROM t
@@ -193,8 +211,10 @@ Namespace Orm.Data
                 ' Any other call (not a keyword before a parenthesis) becomes one operand as written.
                 If f Is Nothing AndAlso (Not StopWords.Contains(list(i).Text) OrElse list(i).IsWord("LEFT", "RIGHT")) Then f = list(i).Text & Render({list(g)}, my)
                 If f IsNot Nothing Then
+                    Dim asText = TextFunctions.Contains(list(i).Text) OrElse
+                        (list(i).IsWord("CAST") AndAlso Sig(list(g).Items).Any(Function(t) t.IsWord("VARCHAR", "NVARCHAR", "CHAR", "NCHAR", "TEXT")))
                     list.RemoveRange(i, g - i + 1)
-                    list.Insert(i, New Tok(K.Raw, f))
+                    list.Insert(i, New Tok(K.Raw, f) With {.IsText = asText})
                 End If
             Next
             If Not my Then
@@ -250,13 +270,13 @@ Namespace Orm.Data
                 Dim first = OperandEnd(list, i - 1, -1, atomsOnly)
                 If first < 0 Then i += 1 : Continue While
                 Dim operands As New List(Of String) From {Render(list.GetRange(first, i - first), my).Trim()}
-                Dim hasString = list(first).Kind = K.Str
+                Dim hasString = list(first).IsText
                 Dim pos = i, lastEnd = i - 1
                 While pos < list.Count AndAlso list(pos).IsOp(op)
                     Dim e = OperandEnd(list, pos + 1, 1, atomsOnly)
                     If e < 0 Then Exit While
                     operands.Add(Render(list.GetRange(pos + 1, e - pos), my).Trim())
-                    hasString = hasString OrElse Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.Kind = K.Str)
+                    hasString = hasString OrElse Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.IsText)
                     lastEnd = e
                     pos = e + 1
                     While pos < list.Count AndAlso list(pos).Kind = K.Ws : pos += 1 : End While
@@ -270,7 +290,7 @@ Namespace Orm.Data
                     text = If(my, "CONCAT(" & String.Join(",", operands) & ")", "(" & String.Join(" || ", operands) & ")")
                 End If
                 list.RemoveRange(first, lastEnd - first + 1)
-                list.Insert(first, New Tok(K.Raw, text))
+                list.Insert(first, New Tok(K.Raw, text) With {.IsText = True})
                 i = first + 1
             End While
         End Sub
@@ -431,7 +451,8 @@ Namespace Orm.Data
             Dim s = Sig(item)
             If s.Count = 0 Then Return ""
             If s(0).Kind = K.Word AndAlso {"CONSTRAINT", "PRIMARY", "UNIQUE", "FOREIGN", "CHECK", "INDEX", "KEY"}.Contains(s(0).Text.ToUpperInvariant()) Then
-                Return Render(s.Where(Function(t) Not t.IsWord("CLUSTERED", "NONCLUSTERED")), my)
+                Dim upTo = s.FindIndex(Function(t) t.IsWord("WITH", "ON"))
+                Return String.Join(" ", s.Take(If(upTo < 0, s.Count, upTo)).Where(Function(t) Not t.IsWord("CLUSTERED", "NONCLUSTERED")).Select(Function(t) Render({t}, my)))
             End If
             Dim sb As New StringBuilder(Render({s(0)}, my))
             Dim i = 1
@@ -475,7 +496,10 @@ Namespace Orm.Data
             If i < s.Count AndAlso s(i).IsWord("ADD") Then
                 i += 1
                 If i < s.Count AndAlso s(i).IsWord("COLUMN") Then i += 1
-                If i < s.Count AndAlso s(i).IsWord("CONSTRAINT") Then
+                If i + 3 < s.Count AndAlso s(i).IsWord("CONSTRAINT") AndAlso Not my AndAlso s(i + 2).IsWord("PRIMARY", "UNIQUE") Then
+                    ' SQLite adds no constraint to a table: a unique index keeps the keys apart.
+                    result.Add("CREATE UNIQUE INDEX " & Render({s(i + 1)}, my) & " ON " & name & " " & Render({s.Skip(i).First(Function(t) t.Kind = K.Group)}, my))
+                ElseIf i < s.Count AndAlso s(i).IsWord("CONSTRAINT") Then
                     result.Add("ALTER TABLE " & name & " ADD " & ColumnDef(s.Skip(i).ToList(), my))
                 Else
                     For Each def In SplitAt(s.Skip(i).ToList(), ",")

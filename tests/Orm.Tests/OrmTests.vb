@@ -197,6 +197,42 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub EnterpriseTSqlDdlRuns()
+        ' 004 AggiornamentiVersione.3/.4/.9 (GALLAREX Enterprise): SQL Server DDL.
+        DB.ExecQry("IF OBJECT_ID('GDT_utenzeacquabonifica', 'U') IS NOT NULL
+                                  DROP TABLE GDT_utenzeacquabonifica; ")
+        DB.ExecQry("CREATE TABLE [GDT_utenzeacquabonifica](	[FIDUtenzaAcqua] [bigint] NOT NULL,	[codfiscBonificato] [varchar](15) NULL," &
+                   " CONSTRAINT [PK_GDT_utenzeelettrichebonifica] PRIMARY KEY CLUSTERED (	[FIDUtenzaAcqua] ASC)WITH (PAD_INDEX = OFF, STATISTICS_NORECOMPUTE = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS = ON, ALLOW_PAGE_LOCKS = ON) ON [PRIMARY]) ON [PRIMARY]")
+        DB.ExecQry("INSERT INTO GDT_utenzeacquabonifica VALUES (5000000000,'RSSMRA')")
+        Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("INSERT INTO GDT_utenzeacquabonifica VALUES (5000000000,'X')"))
+        Dim dt As DataTable = Nothing
+        DB.ExecQrySchema("SELECT  TABLE_NAME, COLUMN_NAME, DATA_TYPE, CHARACTER_MAXIMUM_LENGTH  From INFORMATION_SCHEMA.Columns  WHERE TABLE_NAME = 'GDT_utenzeacquabonifica'  And COLUMN_NAME = 'codfiscBonificato' ", dt)
+        Assert.Equal(15, Convert.ToInt32(dt.Rows(0).Item("CHARACTER_MAXIMUM_LENGTH")))
+        DB.ExecQry("sp_rename GDT_utenzeacquabonifica, GDT_utenzeacquabonificaTemp")
+        DB.ExecQry("CREATE TABLE ENT_Motivazioni (IDMotivazione bigint NOT NULL, Descrizione nvarchar(50))")
+        DB.ExecQry("ALTER TABLE ENT_Motivazioni ADD CONSTRAINT  PK_ENT_Motivazioni PRIMARY KEY CLUSTERED  (  IDMotivazione ) WITH( STATISTICS_NORECOMPUTE = OFF, IGNORE_DUP_KEY = OFF, ALLOW_ROW_LOCKS = ON, ALLOW_PAGE_LOCKS = ON) ON [PRIMARY]")
+        DB.ExecQry("INSERT INTO ENT_Motivazioni VALUES (1,'a')")
+        Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("INSERT INTO ENT_Motivazioni VALUES (1,'b')"))
+        Assert.Equal(5000000000L, Query("SELECT FIDUtenzaAcqua FROM GDT_utenzeacquabonificaTemp").Rows(0).Field(Of Long)(0))
+    End Sub
+
+    <Fact>
+    Public Sub EnterpriseTSqlQueriesRun()
+        DB.ExecQry("CREATE TABLE ENT_AnagrafeResidenti (ANA_NUM_FAM bigint, ANA_COD_FIS varchar(16), ANA_COGNOME varchar(50), ANA_NOME varchar(40), ANA_DATA_NAS date, bonificaRimandata int)")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (7,'RSSMRA','ROSSI','MARIO'," & DB.fDate("15/03/1960") & ",1)")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (8,'BNCNNA','BIANCHI',NULL,NULL,0)")
+        ' AnagrafeResidentiFilesAnnuali, UtenzeAcquaBonifica, Report17, RiscossioneStato shapes.
+        Dim dt = Query("SELECT ANA_COGNOME + ' ' + ANA_NOME AS Nome, CASE WHEN bonificaRimandata = 1 THEN 'S' ELSE 'N' END [Rimandato], ISNULL(ANA_NOME,'') AS N, SUBSTRING([ANA_COD_FIS],1,3) AS Cf " &
+                       "FROM ENT_AnagrafeResidenti WHERE (cast(ENT_AnagrafeResidenti.ANA_NUM_FAM as varchar) + ENT_AnagrafeResidenti.ANA_COD_FIS) IN (SELECT '7RSSMRA') AND ANA_DATA_NAS < GETDATE() AND " &
+                       DB.fTutteLeParoleInLike("mario rossi", "ANA_COGNOME + ' ' + ANA_NOME"))
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("ROSSI MARIO", dt.Rows(0)("Nome"))
+        Assert.Equal("S", dt.Rows(0)("Rimandato"))
+        Assert.Equal("RSS", dt.Rows(0)("Cf"))
+        Assert.Equal("", Query("SELECT ISNULL(ANA_NOME,'') FROM ENT_AnagrafeResidenti WHERE ANA_NUM_FAM=8").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub AProbeOnAMissingTableThrows()
         ' 001 AggiornamentiVersione creates the table in the Catch of this probe.
         Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("SELECT COUNT(*) FROM DocfaIndicizzazione "))
