@@ -213,9 +213,11 @@ Namespace Orm.Data
                 If seen.Count = 1 Then ty = seen(0)
                 If seen.Count > 1 Then ty = If(seen.All(Function(x) x Is GetType(Long) OrElse x Is GetType(Integer) OrElse x Is GetType(Double)), GetType(Double), GetType(String))
                 If ty Is GetType(Object) Then ty = GetType(String)
-                Dim name = rdr.GetName(i), k = 1
+                ' SQLite names a column of a flattened join subquery "IDImport:1"; Jet names it IDImport.
+                Dim baseName = Text.RegularExpressions.Regex.Replace(rdr.GetName(i), ":\d+$", "")
+                Dim name = baseName, k = 1
                 While t.Columns.Contains(name)
-                    name = rdr.GetName(i) & k : k += 1
+                    name = baseName & k : k += 1
                 End While
                 t.Columns.Add(name, ty)
             Next

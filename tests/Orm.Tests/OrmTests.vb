@@ -138,6 +138,9 @@ Public MustInherit Class OrmContract
         Assert.Equal("ROMA (RM)", dt.Rows(0)("RecapitoComune"))
         Assert.Equal("", dt.Rows(1)("Civico"))
         Assert.Equal("BIANCHI", Query("SELECT TOP 1 Cognome FROM Intestatario WHERE Cognome IN (SELECT TOP 1 Cognome FROM Intestatario ORDER BY Cognome) ORDER BY ID DESC").Rows(0)(0))
+        ' 009 Tarsu.OttieniRiepilogoFlussi: RIGHT JOIN of a parenthesised join; columns keep their names.
+        dt = Query("SELECT Intestatario.ID, Comuni.comune FROM Comuni RIGHT JOIN (Intestatario INNER JOIN Note ON Note.ID = Intestatario.ID) ON Comuni.IDComune = Intestatario.IDComune")
+        Assert.Equal(1, dt.Rows(0).Field(Of Integer)("ID"))
         DB.ExecQry("DELETE * FROM Note")
         Assert.Equal(0, Query("SELECT * FROM Note").Rows.Count)
     End Sub
