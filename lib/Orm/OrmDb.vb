@@ -203,7 +203,14 @@ Namespace Orm.Data
             Dim rows As New List(Of Object())
             While rdr.Read()
                 Dim v(n - 1) As Object
-                rdr.GetValues(v)
+                For i = 0 To n - 1
+                    Try
+                        v(i) = rdr.GetValue(i)
+                    Catch ex As FormatException
+                        ' SQLite keeps any text in a date column: read it as Jet would take it, else Null.
+                        v(i) = If(CObj(ToDate(rdr.GetString(i))), DBNull.Value)
+                    End Try
+                Next
                 rows.Add(v)
             End While
             For i = 0 To n - 1

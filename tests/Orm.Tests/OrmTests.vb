@@ -294,6 +294,18 @@ Public Class SqliteOrmTests
         DB = New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.Jet, .DatabaseName = _file}
     End Sub
 
+    <Fact>
+    Public Sub DateTextStoredInADateColumnReadsAsJetTakesIt()
+        ' SQLite keeps a text written into a date column as it is (Jet converts it on writing).
+        DB.ExecQry("CREATE TABLE Testata (IDTestata INTEGER, DataImport DATETIME)")
+        DB.ExecQry("INSERT INTO Testata VALUES (1,'15/04/2023')")
+        DB.ExecQry("INSERT INTO Testata VALUES (2,'')")
+        Dim dt As DataTable = Nothing
+        DB.ExecQry("SELECT DataImport FROM Testata ORDER BY IDTestata", dt)
+        Assert.Equal(New Date(2023, 4, 15), dt.Rows(0).Field(Of Date)(0))
+        Assert.True(IsDBNull(dt.Rows(1)(0)))
+    End Sub
+
     Public Overrides Sub Dispose()
         For Each f In {_file, _file & "-wal", _file & "-shm"}
             File.Delete(f)
