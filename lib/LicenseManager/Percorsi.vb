@@ -34,7 +34,7 @@ Namespace LicenseManager
         End Function
 
         Private Shared Function InCartella(nome As String) As Boolean
-            Return nome.Contains("/") OrElse nome.Contains("") OrElse Path.HasExtension(nome)
+            Return nome.Contains("/") OrElse nome.Contains("\") OrElse Path.HasExtension(nome)
         End Function
 
         ''' <summary>The SQLite file Orm opens for a database name (a bare name lives in the Orm.SqliteFolder folder).</summary>

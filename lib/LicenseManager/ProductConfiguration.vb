@@ -23,7 +23,7 @@ Namespace LicenseManager
             ''' <summary>Makes this licence the one in use: its databases become the program's databases.</summary>
             Public Sub Utilizza()
                 Current.LicenzaUtilizzata = Me
-                Current.NomeDatabase = Percorsi.NomeDatabase(NomeDataBase)
+                Current.NomeDatabase = NomeDataBase
                 If Not String.IsNullOrEmpty(SqlServerDataBase) Then Current.SQLServerDatabase = SqlServerDataBase
             End Sub
         End Class
@@ -112,7 +112,7 @@ Namespace LicenseManager
                 c.Seriale = CStr(x.Element("Seriale"))
                 For Each l In x.Elements("LicenzaComune")
                     c.ElencoLicenzeComune.Add(New LicenzaComune With {.NomeComune = CStr(l.Attribute("NomeComune")),
-                                                                      .NomeDataBase = CStr(l.Attribute("NomeDataBase")),
+                                                                      .NomeDataBase = Percorsi.NomeDatabase(CStr(l.Attribute("NomeDataBase"))),
                                                                       .SqlServerDataBase = CStr(l.Attribute("SqlServerDataBase"))})
                 Next
             Else

@@ -13,7 +13,7 @@ Public Class ConfigurazioneTests
         f.txtPathFile.Text = Path.Combine(Cartella, "Archivi")
         f.txtSQLServerHost.Text = "127.0.0.1"
         Dim licenze = CType(f.grdLicenze.DataSource, DataTable)
-        licenze.Rows.Add("Prova", "Database/Comune.db", "")
+        licenze.Rows.Add("Prova", "Comune", "")
         f.btnOK.PerformClick()
         Assert.Equal(DialogResult.OK, f.DialogResult)
         ProductConfiguration.Current.SaveConfiguration("AbilitaLogQuery", "1")
@@ -24,7 +24,8 @@ Public Class ConfigurazioneTests
         Assert.Equal("127.0.0.1", c.SQLServerHost)
         Assert.True(c.AbilitaLogQuery)
         c.ElencoLicenzeComune.Single().Utilizza()
-        Assert.Equal(Path.Combine(Cartella, "Database/Comune.db"), c.NomeDatabase)
+        ' A bare name is a server database name: it stays as it is.
+        Assert.Equal("Comune", c.NomeDatabase)
         Assert.Equal("Prova", c.LicenzaUtilizzata.NomeComune)
     End Sub
 
