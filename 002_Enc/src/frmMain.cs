@@ -187,8 +187,10 @@ namespace Enc
             {
                 global::Enc.Common.RisorseGlobali.frmLogIn.Visible = true;
             }
-            else
+            else if (e.CloseReason != CloseReason.ApplicationExitCall)
             {
+                // Application.Exit closes every form again (under Mono without a guard), so this
+                // form's own closing from it must not call it once more.
                 System.Windows.Forms.Application.Exit();
             }
         }

@@ -1,0 +1,69 @@
+using System;
+using System.Windows.Forms;
+using LicenseManager;
+using Enc.Common;
+using EncModel.Common;
+
+namespace Enc
+{
+    static class Program
+    {
+        /// <summary>
+        /// Licence check, configuration check (the database is created from Database\Template.sql
+        /// when missing), first-login updates, then the connection the login form uses. A failed
+        /// check ends the program before the login form opens.
+        /// </summary>
+        [STAThread]
+        static void Main()
+        {
+            Application.EnableVisualStyles();
+            Application.SetCompatibleTextRenderingDefault(false);
+            try
+            {
+                if (!License.Validate(RisorseGlobali.ID_PRODOTTO, false))
+                    throw new Exception("");
+                Avvia();
+            }
+            catch (Exception ex)
+            {
+                // Failed checks thrown with an empty message end the program silently (they have
+                // told the user already).
+                if (ex.Message != "")
+                    MessageBox.Show("Si è verificato il seguente errore:\n" + ex.Message, "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error);
+                return;
+            }
+            Application.Run(new frmLogin());
+        }
+
+        /// <summary>
+        /// What the start-up runs once the licence is valid.
+        /// </summary>
+        internal static void Avvia()
+        {
+            if (!ProductConfiguration.Check())
+                throw new Exception("");
+            ApplicaAggiornamentiPrimaLogin();
+            Declarations.InizializzaConnessioneDatabase();
+        }
+
+        private static void ApplicaAggiornamentiPrimaLogin()
+        {
+            if (ProductConfiguration.Current.ElencoLicenzeComune.Count > 0)
+            {
+                foreach (ProductConfiguration.LicenzaComune l in ProductConfiguration.Current.ElencoLicenzeComune)
+                {
+                    // Each licence is selected before connecting, so the first-login updates run on
+                    // that municipality's database.
+                    l.Utilizza();
+                    Declarations.InizializzaConnessioneDatabase();
+                    AggiornamentiVersione.ApplicaPrimaLogin();
+                }
+            }
+            else
+            {
+                Declarations.InizializzaConnessioneDatabase();
+                AggiornamentiVersione.ApplicaPrimaLogin();
+            }
+        }
+    }
+}
