@@ -183,7 +183,7 @@ Partial Class frmEsplora
         Me.grdDatiMetriciTarsu.Name = "grdDatiMetriciTarsu"
         Me.grdDatiMetriciTarsu.ReadOnly = True
         Me.grdDatiMetriciTarsu.RowHeadersVisible = False
-        Me.grdDatiMetriciTarsu.RowTemplate.Height = 16
+        Me.grdDatiMetriciTarsu.RowTemplate.Height = 20
         Me.grdDatiMetriciTarsu.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDatiMetriciTarsu.Size = New System.Drawing.Size(968, 102)
         Me.grdDatiMetriciTarsu.TabIndex = 22
@@ -294,7 +294,7 @@ Partial Class frmEsplora
         Me.grdCointestatari.Name = "grdCointestatari"
         Me.grdCointestatari.ReadOnly = True
         Me.grdCointestatari.RowHeadersVisible = False
-        Me.grdCointestatari.RowTemplate.Height = 16
+        Me.grdCointestatari.RowTemplate.Height = 20
         Me.grdCointestatari.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdCointestatari.Size = New System.Drawing.Size(968, 70)
         Me.grdCointestatari.TabIndex = 22
@@ -350,7 +350,7 @@ Partial Class frmEsplora
         Me.grdDatiContabili.Name = "grdDatiContabili"
         Me.grdDatiContabili.ReadOnly = True
         Me.grdDatiContabili.RowHeadersVisible = False
-        Me.grdDatiContabili.RowTemplate.Height = 16
+        Me.grdDatiContabili.RowTemplate.Height = 20
         Me.grdDatiContabili.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDatiContabili.Size = New System.Drawing.Size(968, 74)
         Me.grdDatiContabili.TabIndex = 22
@@ -1086,7 +1086,7 @@ Partial Class frmEsplora
         Me.grdIntestatari.Name = "grdIntestatari"
         Me.grdIntestatari.ReadOnly = True
         Me.grdIntestatari.RowHeadersVisible = False
-        Me.grdIntestatari.RowTemplate.Height = 16
+        Me.grdIntestatari.RowTemplate.Height = 20
         Me.grdIntestatari.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIntestatari.Size = New System.Drawing.Size(970, 165)
         Me.grdIntestatari.TabIndex = 22

@@ -615,8 +615,8 @@ Public Class frmEsplora
         Me.grdCointestatari.Columns("Sesso").Width = 45
         Me.grdCointestatari.Columns("DataNascita").HeaderText = "Data nasc."
         Me.grdCointestatari.Columns("DataNascita").Width = 87
-        Me.grdCointestatari.Columns("ComuneNascita").HeaderText = "Luogo nasc"
-        Me.grdCointestatari.Columns("ComuneNascita").Width = 105
+        Me.grdCointestatari.Columns("comuneNascita").HeaderText = "Luogo nasc"
+        Me.grdCointestatari.Columns("comuneNascita").Width = 105
         Me.grdCointestatari.Columns("Indirizzo").HeaderText = "Rec.Indirizzo"
         Me.grdCointestatari.Columns("Indirizzo").Width = 110
         Me.grdCointestatari.Columns("Civico").HeaderText = "Civico"

@@ -230,8 +230,8 @@ Partial Class frmMain
         '
         'bckComandi
         '
-        Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.tlsMenu)
+        Me.Controls.Add(Me.MenuStrip1)
         Me.Controls.Add(Me.PictureBox1)
         Me.Controls.Add(Me.lblDescrizioneLogIn)
         Me.Controls.Add(Me.lblInfoLicenza)

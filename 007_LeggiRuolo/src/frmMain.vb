@@ -156,12 +156,13 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Only a logout brings the login form back; any other close ends the program.
+    ''' Only a logout brings the login form back; any other close ends the program (a close that
+    ''' Application.Exit itself asks for is already ending it).
     ''' </summary>
     Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Disconnetti Then
             RisorseGlobali.frmLogIn.Visible = True
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub
