@@ -371,7 +371,7 @@ Partial Public Class Catasto
         DB.ExecQry(sSQL, DTTitolarita)
 
         ' Example: years 1998 and 2005 give "1998,2005". With no rows the result is "".
-        For Each val In DTTitolarita.Rows
+        For Each val As DataRow In DTTitolarita.Rows
             sAnni = sAnni & val("AnnoDataReg").ToString & ","
         Next
 
@@ -412,7 +412,7 @@ Partial Public Class Catasto
 
         DB.ExecQry(sSQL, DTTitolarita)
 
-        For Each val In DTTitolarita.Rows
+        For Each val As DataRow In DTTitolarita.Rows
             sAnni = sAnni & val("AnnoDataReg").ToString & ","
         Next
 

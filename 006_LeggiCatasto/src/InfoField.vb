@@ -391,7 +391,7 @@ Public Class InfoField
     ''' By default leading zeros are removed, values are trimmed and IgnoraOffset is on, so an
     ''' offset applies only to fields built with pIgnoraOffset False.
     ''' </summary>
-    Public Sub New(ByVal pNome As String, ByVal pTipo As Tipo, ByVal pInizioCampo As Integer, ByVal pLunghezza As Integer, Optional ByVal pRimuoviZeroIniziali As Boolean = True, Optional ByVal pValoriSeNulli As String() = Nothing, Optional ByVal EseguiTrim As Boolean = True, Optional ByVal pIniziCampiRipetuti As Boolean = False, Optional ByVal pNumeroCampiRipetuti As Integer = 1, Optional ByVal pNumeroRipetizioni As Integer = 1, Optional ByVal psostituisciCoppie As String() = Nothing, Optional ByVal pNomeDataBase As String = "", Optional pIgnoraOffset As Boolean = True)
+    Public Sub New(ByVal pNome As String, ByVal pTipo As Tipo, ByVal pInizioCampo As Integer, Optional ByVal pLunghezza As Integer = 0, Optional ByVal pRimuoviZeroIniziali As Boolean = True, Optional ByVal pValoriSeNulli As String() = Nothing, Optional ByVal EseguiTrim As Boolean = True, Optional ByVal pIniziCampiRipetuti As Boolean = False, Optional ByVal pNumeroCampiRipetuti As Integer = 1, Optional ByVal pNumeroRipetizioni As Integer = 1, Optional ByVal psostituisciCoppie As String() = Nothing, Optional ByVal pNomeDataBase As String = "", Optional pIgnoraOffset As Boolean = True)
         Nome = pNome
         TipoDato = pTipo
         InizioCampo = pInizioCampo

@@ -160,7 +160,7 @@ Public Class Planimetrie
 
         ' Marks the planimetries as not synchronized. This update runs in the same transaction, so
         ' it only takes effect if the import commits.
-        DB.ExecQry("UPDATE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) & " SET CatastoPlanimetrieSincronizzati=" & fStr("N"), connJob, trans)
+        DB.ExecQry("UPDATE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) & " SET CatastoPlanimetrieSincronizzati=" & DB.fStr("N"), connJob, trans)
 
         sr.Close()
         trans.Commit()

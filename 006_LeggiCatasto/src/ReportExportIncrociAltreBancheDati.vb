@@ -123,11 +123,11 @@ Public Class ReportExportIncrociAltreBancheDati
                             ' declaration block nor its holder codes take part.
                             datiGestionale = Catasto.OttieniDettaglioGestionaleICI_TracciatoProprietario(DatiExport.Rows(i).Item("Sezione").ToString, _
                                                                 DatiExport.Rows(i).Item("Foglio").ToString, DatiExport.Rows(i).Item("Numero").ToString, DatiExport.Rows(i).Item("Subalterno").ToString, _
-                                                                datiimmobile:=DatiExport.Rows(i).Item("IndirizzoGestionale").ToString(), condizioneAggiuntiva:=Nothing, EscludiImmobiliSoggettiSenzaCF:=EscludiImmobiliSoggettiSenzaCF)
+                                                                indirizzo:=DatiExport.Rows(i).Item("IndirizzoGestionale").ToString(), EscludiSoggettiSenzaCF:=EscludiImmobiliSoggettiSenzaCF)
                         ElseIf tipoSincronizzazione = 1 Then
                             datiGestionale = Catasto.OttieniDettaglioGestionaleICI_TracciatoAnciCNC(DatiExport.Rows(i).Item("Sezione").ToString, _
                                                                 DatiExport.Rows(i).Item("Foglio").ToString, DatiExport.Rows(i).Item("Numero").ToString, DatiExport.Rows(i).Item("Subalterno").ToString, _
-                                                                datiimmobile:=DatiExport.Rows(i).Item("IndirizzoGestionale").ToString(), condizioneAggiuntiva:=Nothing, EscludiImmobiliSoggettiSenzaCF:=EscludiImmobiliSoggettiSenzaCF)
+                                                                indirizzo:=DatiExport.Rows(i).Item("IndirizzoGestionale").ToString(), EscludiSoggettiSenzaCF:=EscludiImmobiliSoggettiSenzaCF)
                         End If
                     End If
 
@@ -165,14 +165,14 @@ Public Class ReportExportIncrociAltreBancheDati
 
                     ' Family members found in the registry widen the search for supplies, leases
                     ' and waste tax. Residence and payments use only the holder codes.
-                    Dim familiari As List(Of String) = AnagrafeResidenti.IntegraFamiliari(AnnoAnagrafeResidenti, codiciFiscali)
+                    Dim familiari As List(Of String) = AnagrafeResidenti.IntegraFamiliari(AnnoAnagrafeResidenti, codiciFiscali, Nothing)
 
                     ' The summary electricity lookup passes an empty year. The per-holder lookup
                     ' further down uses AnnoUtenzeElettriche instead.
-                    Dim UteEle As DataTable = UtenzeElettriche.DettaglioBancaDati("", familiari)
-                    Dim UteGas As DataTable = UtenzeGas.DettaglioBancaDati(AnnoUtenzeGas, familiari)
-                    Dim AnaRes As DataTable = AnagrafeResidenti.DettaglioBancaDati(AnnoAnagrafeResidenti, codiciFiscali)
-                    Dim Locaz As DataTable = Locazioni.DettaglioBancaDati(familiari)
+                    Dim UteEle As DataTable = UtenzeElettriche.DettaglioBancaDati("", familiari, Nothing)
+                    Dim UteGas As DataTable = UtenzeGas.DettaglioBancaDati(AnnoUtenzeGas, familiari, Nothing)
+                    Dim AnaRes As DataTable = AnagrafeResidenti.DettaglioBancaDati(AnnoAnagrafeResidenti, codiciFiscali, Nothing)
+                    Dim Locaz As DataTable = Locazioni.DettaglioBancaDati(familiari, Nothing)
                     Dim datiTarsu As DataTable = Nothing
                     Dim Versamenti As DataTable = Nothing
                     Dim TASIVersamenti As DataTable = Nothing
@@ -183,9 +183,9 @@ Public Class ReportExportIncrociAltreBancheDati
                     ' columns are also left out, so the number of fields on a line depends on the
                     ' license.
                     If LicenseManager.ProductConfiguration.Current.CatastoEnterprise Then
-                        datiTarsu = Tarsu.DettaglioBancaDati(familiari)
-                        Versamenti = ICIGestionaleImportPiuTipologie.VersamentiDettaglioBancaDati(codiciFiscali)
-                        TASIVersamenti = TASIGestionaleImportPiuTipologie.VersamentiDettaglioBancaDati(codiciFiscali)
+                        datiTarsu = Tarsu.DettaglioBancaDati(familiari, Nothing)
+                        Versamenti = ICIGestionaleImportPiuTipologie.VersamentiDettaglioBancaDati(codiciFiscali, Nothing)
+                        TASIVersamenti = TASIGestionaleImportPiuTipologie.VersamentiDettaglioBancaDati(codiciFiscali, Nothing)
                     End If
 
                     Dim intestaDaAnagrafico As Boolean = False
@@ -586,8 +586,8 @@ Public Class ReportExportIncrociAltreBancheDati
 
                             ' Each cadastre holder gets its own registry and electricity lookup,
                             ' which adds two queries per holder.
-                            Dim codiciFiscaliResidenti As List(Of String) = AnagrafeResidenti.IntegraFamiliari(AnnoAnagrafeResidenti, New List(Of String) From {rowCatasto("CodiceFiscale").ToString})
-                            Dim UteElCreb As DataTable = UtenzeElettriche.DettaglioBancaDati(AnnoUtenzeElettriche, codiciFiscaliResidenti)
+                            Dim codiciFiscaliResidenti As List(Of String) = AnagrafeResidenti.IntegraFamiliari(AnnoAnagrafeResidenti, New List(Of String) From {rowCatasto("CodiceFiscale").ToString}, Nothing)
+                            Dim UteElCreb As DataTable = UtenzeElettriche.DettaglioBancaDati(AnnoUtenzeElettriche, codiciFiscaliResidenti, Nothing)
                             ' Blank when the lookup returns Nothing, otherwise the number of
                             ' supplies found for the holder and family.
                             Riga2 &= Fn.FormattaValoreCsv(If(UteElCreb Is Nothing, "", UteElCreb.Rows.Count)) & ";"

@@ -73,7 +73,7 @@ Partial Public Class frmEsploraIncrocio
 
 
     Sub Cerca()
-        Dim l As List(Of Incroci)
+        Dim l As DataTable
 
         ' The incrocio, empty-identifier and data-source filters are passed by SelectedIndex, so
         ' reordering their items changes the query. The other combos are passed by Text, so
@@ -84,7 +84,7 @@ Partial Public Class frmEsploraIncrocio
                                              cmbFiltroDiffPossesso.Text, cmbFiltroDiffRendita.Text, txtFiltroTolleranzaRendita.Text, Me.cmbFiltroDocfa.Text, txtFiltroAnnoDataReg.Text, cmbFiltroPlanimetrie.Text, cmbFiltroUtenzeElettriche.Text, cmbFiltroAnagrafeResidenti.Text, cmbFiltroUtenzeGas.Text, cmbFiltroLocazioni.Text, cmbFiltroVersamentiICI.Text, cmbFiltroGestionaleTarsu.Text, cmbFiltroVersamentiTASI.Text)
 
         GrigliaRiempi(grdIncroci, l)
-        ' The count is taken from the grid rows after filling, not from the list.
+        ' The count is taken from the grid rows after filling, not from the table.
         lblNumeroIncroci.Text = grdIncroci.Rows.Count.ToString + " incroci visualizzati"
 
     End Sub

@@ -198,7 +198,7 @@ Public Class frmMain
     Private Sub btnSuggerimenti_Click(sender As System.Object, e As System.EventArgs) Handles btnSuggerimenti.Click
         Process.Start("http://misanor.example/index.php?option=com_resource&view=article&article=19143&Itemid=353")
     End Sub
-    Private Sub btnImportGestionaleICI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnImportGestionaleICI_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tlsEseguiImportGestionale.Click
         Dim f As New frmGestionaleICIImport
         f.ShowDialog()
     End Sub
@@ -248,7 +248,7 @@ Public Class frmMain
         f.ShowDialog()
     End Sub
 
-    Private Sub ImportaFlussiDelCatastoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ImportaFlussiDelCatastoToolStripMenuItem.Click
+    Private Sub ImportaFlussiDelCatastoToolStripMenuItem_Click(sender As System.Object, e As System.EventArgs) Handles ImportaFlussiDelCatastoToolStripMenuItem.Click, tlsEseguiImportCatasto.Click
         Dim fImportaCatasto As New frmCatastoImport
         fImportaCatasto.ShowDialog()
     End Sub

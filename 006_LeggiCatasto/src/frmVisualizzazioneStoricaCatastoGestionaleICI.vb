@@ -19,7 +19,7 @@ Public Class frmVisualizzazioneStoricaCatastoGestionaleICI
 
         ' A partial identifier is rejected before any grid is filled. The False return lets the
         ' caller skip showing the window.
-        If IdentificativoValido(foglio, numero) = False Then
+        If Catasto.IdentificativoValido(foglio, numero) = False Then
             MessageBox.Show("La visualizzazione storica di un immobile avente identificativo parziale/incompleto potrebbe essere non valida. L'operazione verrà annullata.", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Return False
         End If
@@ -50,7 +50,7 @@ Public Class frmVisualizzazioneStoricaCatastoGestionaleICI
         ' the column names in SettaGrigliaGestionaleICI will not be found.
         Dim tp As Catasto.TipoFlussoGestionaleICI = Catasto.OttieniTipoFlussoGestionale()
 
-        If tp = Catasto.TipoFlussoGestionaleICI.TracciatoAnciCNC Then
+        If tp = Catasto.TipoFlussoGestionaleICI.AnciCNC Then
             GrigliaRiempi(Me.grdICI, Catasto.GestionaleICI_TracciatoAnciCNCRiepilogoStorico(sez, foglio, numero, subalt))
         Else
             GrigliaRiempi(Me.grdICI, Catasto.GestionaleICI_TracciatoProprietarioRiepilogoStorico(sez, foglio, numero, subalt))
@@ -71,7 +71,7 @@ Public Class frmVisualizzazioneStoricaCatastoGestionaleICI
     Public Sub SettaGrigliaGestionaleICI(ByVal tipoFlusso As Catasto.TipoFlussoGestionaleICI)
 
         With Me.grdICI
-            If tipoFlusso = Catasto.TipoFlussoGestionaleICI.TracciatoAnciCNC Then
+            If tipoFlusso = Catasto.TipoFlussoGestionaleICI.PiuTipologieFile Then
                 .Columns("AnnoDichiarazione").HeaderText = "AnnoDich."
                 .Columns("AnnoDichiarazione").Width = 75
                 .Columns("NumeroDichiarazione").HeaderText = "N.Dich."
@@ -100,7 +100,7 @@ Public Class frmVisualizzazioneStoricaCatastoGestionaleICI
                 .Columns("FDataFine").Width = 100
                 .Columns("CodiceFiscaleComodatario").HeaderText = "C.F.Comodatario"
                 .Columns("CodiceFiscaleComodatario").Width = 135
-            ElseIf tipoFlusso = Catasto.TipoFlussoGestionaleICI.PiuTipologieFile Then
+            ElseIf tipoFlusso = Catasto.TipoFlussoGestionaleICI.AnciCNC Then
                 .Columns("Anno").HeaderText = "Anno denunc."
                 .Columns("Anno").Width = 100
                 .Columns("Protocollo").HeaderText = "N.Prot."
@@ -275,7 +275,7 @@ Public Class frmVisualizzazioneStoricaCatastoGestionaleICI
         ' The ownership list is reloaded for each selected row, keyed by the import id and the
         ' property identifier. This is why those two columns are hidden but must stay in the land
         ' and building layouts.
-        GrigliaRiempi(Me.grdCatastoTitolarita, ImmobileRicercaTitolarita(grdCatasto.SelectedRows(0).Cells("fIDImport").Value.ToString, grdCatasto.SelectedRows(0).Cells("IdentificativoImmobile").Value.ToString))
+        GrigliaRiempi(Me.grdCatastoTitolarita, Catasto.ImmobileRicercaTitolarita(grdCatasto.SelectedRows(0).Cells("fIDImport").Value.ToString, grdCatasto.SelectedRows(0).Cells("IdentificativoImmobile").Value.ToString))
 
         Me.lblCatastoTitNumeroRisultati.Text = Me.grdCatastoTitolarita.Rows.Count.ToString & " elementi visualizzati"
 
