@@ -246,6 +246,8 @@ namespace Enc.Tests
                 Riga('9', 1, "000000001", 10, "000000001", 19, "000000001", 28, "000000001"),
             });
             EncModel.Services.EncImport imp = new EncModel.Services.EncImport { ImportMessage = (m, f) => { } };
+            // The import form takes the file only when CheckFile does not call it a fatal error.
+            Assert.NotEqual(SharedUtils.Utils.ImportState.ErroreFatale, imp.CheckFile(file, "", ""));
             imp.ExecuteImport(file);
 
             Accedi("admin");

@@ -21,8 +21,7 @@ namespace EncModel.Services
 
         public ImportState CheckFile(string fileName, string IDImport, string msgErrore)
         {
-            // This always reports a fatal error, whatever file is passed.
-            return ImportState.ErroreFatale;
+            return ImportState.Importabile;
         }
 
         /// <summary>

@@ -241,7 +241,7 @@ namespace Enc.Forms.Enc
 
         private Button Pulsante(Control padre, string testo, int x, int y, EventHandler click)
         {
-            Button b = new Button { Text = testo, Location = new Point(x, y), Size = new Size(130, 28) };
+            Button b = new Button { Text = testo, Location = new Point(x, y), Size = new Size(120, 28) };
             b.Click += click;
             padre.Controls.Add(b);
             return b;
@@ -283,10 +283,10 @@ namespace Enc.Forms.Enc
             btnCerca = Pulsante(grpFiltri, "Cerca", 310, 158, btnCerca_Click);
             btnCerca.Image = global::Enc.Properties.Resources.Search_64;
             btnCerca.ImageAlign = ContentAlignment.MiddleLeft;
-            btnSvuotaFiltri = Pulsante(grpFiltri, "Svuota filtri", 450, 158, btnSvuotaFiltri_Click);
-            btnStampa = Pulsante(grpFiltri, "Stampa dichiarazione", 590, 158, btnStampa_Click);
-            btnEsportaCSV = Pulsante(grpFiltri, "Esporta CSV", 730, 158, btnEsportaCSV_Click);
-            btnChiudi = Pulsante(grpFiltri, "Chiudi", 870, 158, btnChiudi_Click);
+            btnSvuotaFiltri = Pulsante(grpFiltri, "Svuota filtri", 440, 158, btnSvuotaFiltri_Click);
+            btnStampa = Pulsante(grpFiltri, "Stampa dichiarazione", 570, 158, btnStampa_Click);
+            btnEsportaCSV = Pulsante(grpFiltri, "Esporta CSV", 700, 158, btnEsportaCSV_Click);
+            btnChiudi = Pulsante(grpFiltri, "Chiudi", 830, 158, btnChiudi_Click);
 
             lblRisultati = new Label { Dock = DockStyle.Top, Height = 20, Text = "", TextAlign = ContentAlignment.MiddleLeft };
 
