@@ -111,7 +111,7 @@ Public Class frmDettaglioFabbricato
 
     End Sub
 
-    Private Sub frmDettaglioFabbricato_Load(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub frmDettaglioFabbricato_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
 
     End Sub
 End Class

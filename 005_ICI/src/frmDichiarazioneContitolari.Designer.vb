@@ -57,7 +57,7 @@ Partial Class frmDichiarazioneContitolari
         Me.txtProvinciaNascita = New System.Windows.Forms.TextBox
         Me.Label6 = New System.Windows.Forms.Label
         Me.txtComuneNascita = New System.Windows.Forms.TextBox
-        Me.txtDataNascita = New ICI.cntMaskedDateTimePicker
+        Me.txtDataNascita = New Global.GALLAREX.cntMaskedDateTimePicker
         Me.Label7 = New System.Windows.Forms.Label
         Me.rdbMaschio = New System.Windows.Forms.RadioButton
         Me.rdbFemmina = New System.Windows.Forms.RadioButton
@@ -500,7 +500,7 @@ Partial Class frmDichiarazioneContitolari
     Friend WithEvents txtProvinciaNascita As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents txtComuneNascita As System.Windows.Forms.TextBox
-    Friend WithEvents txtDataNascita As ICI.cntMaskedDateTimePicker
+    Friend WithEvents txtDataNascita As Global.GALLAREX.cntMaskedDateTimePicker
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents rdbMaschio As System.Windows.Forms.RadioButton
     Friend WithEvents rdbFemmina As System.Windows.Forms.RadioButton

@@ -14,7 +14,7 @@ Partial Class frmDichiarazioneICI
     Friend WithEvents txtIntestatarioFiltroComune As System.Windows.Forms.TextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents txtIntestatarioFiltroDataNascita As Global.ICI.cntMaskedDateTimePicker
+    Friend WithEvents txtIntestatarioFiltroDataNascita As Global.GALLAREX.cntMaskedDateTimePicker
     Friend WithEvents txtIntestatarioFiltroNome As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents txtIntestatarioFiltroCognome As System.Windows.Forms.TextBox
@@ -38,7 +38,7 @@ Partial Class frmDichiarazioneICI
     Friend WithEvents txtCodiceFiscale As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label
-    Friend WithEvents txtDataNascita As Global.ICI.cntMaskedDateTimePicker
+    Friend WithEvents txtDataNascita As Global.GALLAREX.cntMaskedDateTimePicker
     Friend WithEvents Label13 As System.Windows.Forms.Label
     Friend WithEvents txtNome As System.Windows.Forms.TextBox
     Friend WithEvents Label15 As System.Windows.Forms.Label

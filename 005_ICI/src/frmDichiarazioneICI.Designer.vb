@@ -8,7 +8,7 @@ Partial Class frmDichiarazioneICI
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmDichiarazioneICI))
         Dim DataGridViewCellStyle1 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle
-        Me.tabcEsterno = New ICI.cntTabWizard
+        Me.tabcEsterno = New Global.GALLAREX.cntTabWizard
         Me.TabPage1 = New System.Windows.Forms.TabPage
         Me.btnEsportazionePDFAvvia = New System.Windows.Forms.Button
         Me.btnStampaIntestatari = New System.Windows.Forms.Button
@@ -36,7 +36,7 @@ Partial Class frmDichiarazioneICI
         Me.txtIntestatarioFiltroComune = New System.Windows.Forms.TextBox
         Me.Label5 = New System.Windows.Forms.Label
         Me.Label4 = New System.Windows.Forms.Label
-        Me.txtIntestatarioFiltroDataNascita = New ICI.cntMaskedDateTimePicker
+        Me.txtIntestatarioFiltroDataNascita = New Global.GALLAREX.cntMaskedDateTimePicker
         Me.txtIntestatarioFiltroNome = New System.Windows.Forms.TextBox
         Me.Label3 = New System.Windows.Forms.Label
         Me.txtIntestatarioFiltroCognome = New System.Windows.Forms.TextBox
@@ -102,7 +102,7 @@ Partial Class frmDichiarazioneICI
         Me.rdbFemmina = New System.Windows.Forms.RadioButton
         Me.rdbMaschio = New System.Windows.Forms.RadioButton
         Me.Label14 = New System.Windows.Forms.Label
-        Me.txtDataNascita = New ICI.cntMaskedDateTimePicker
+        Me.txtDataNascita = New Global.GALLAREX.cntMaskedDateTimePicker
         Me.Label13 = New System.Windows.Forms.Label
         Me.txtNome = New System.Windows.Forms.TextBox
         Me.Label12 = New System.Windows.Forms.Label

@@ -29,7 +29,7 @@ Partial Public Class frmDichiarazioneICI
     'Richiesto da Progettazione Windows Form
     Private components As System.ComponentModel.IContainer
 
-    Friend WithEvents tabcEsterno As ICI.cntTabWizard
+    Friend WithEvents tabcEsterno As Global.GALLAREX.cntTabWizard
     Friend WithEvents btnEsportazionePDFAvvia As System.Windows.Forms.Button
     Friend WithEvents cmbFiltroReport31Casistica As System.Windows.Forms.ComboBox
     Friend WithEvents lblFiltroReport31 As System.Windows.Forms.Label

@@ -46,7 +46,7 @@ Partial Class frmExportTracciatoCNC
         Me.Label10 = New System.Windows.Forms.Label()
         Me.txtNomeComune = New System.Windows.Forms.TextBox()
         Me.Label8 = New System.Windows.Forms.Label()
-        Me.txtDataInvio = New ICI.cntMaskedDateTimePicker()
+        Me.txtDataInvio = New Global.GALLAREX.cntMaskedDateTimePicker()
         Me.Label7 = New System.Windows.Forms.Label()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
         Me.chkEscludiContitolari = New System.Windows.Forms.CheckBox()
@@ -617,7 +617,7 @@ Partial Class frmExportTracciatoCNC
     Friend WithEvents GroupBox4 As System.Windows.Forms.GroupBox
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents Label8 As System.Windows.Forms.Label
-    Friend WithEvents txtDataInvio As ICI.cntMaskedDateTimePicker
+    Friend WithEvents txtDataInvio As Global.GALLAREX.cntMaskedDateTimePicker
     Friend WithEvents Label10 As System.Windows.Forms.Label
     Friend WithEvents txtNomeComune As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label

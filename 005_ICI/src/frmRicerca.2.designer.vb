@@ -21,7 +21,7 @@ Partial Class frmRicerca
     Friend WithEvents txtIntestatarioFiltroComune As System.Windows.Forms.TextBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
     Friend WithEvents Label4 As System.Windows.Forms.Label
-    Friend WithEvents txtIntestatarioFiltroDataNascita As ICI.cntMaskedDateTimePicker
+    Friend WithEvents txtIntestatarioFiltroDataNascita As Global.GALLAREX.cntMaskedDateTimePicker
     Friend WithEvents txtIntestatarioFiltroNome As System.Windows.Forms.TextBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents txtIntestatarioFiltroCognome As System.Windows.Forms.TextBox

@@ -370,7 +370,7 @@ Partial Public Class frmRicerca
         End If
     End Sub
 
-    Private Sub frmRicerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmRicerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.CaricaCombo()
     End Sub
 

@@ -19,7 +19,7 @@ Partial Class frmRicerca
     Friend WithEvents Label50 As System.Windows.Forms.Label
     Friend WithEvents txtNotaNumero As System.Windows.Forms.TextBox
     Friend WithEvents Label44 As System.Windows.Forms.Label
-    Friend WithEvents txtNotaDataAtto As ICI.cntMaskedDateTimePicker
+    Friend WithEvents txtNotaDataAtto As Global.GALLAREX.cntMaskedDateTimePicker
     Friend WithEvents Label48 As System.Windows.Forms.Label
     Friend WithEvents txtNotaNomeRogante As System.Windows.Forms.TextBox
     Friend WithEvents Label49 As System.Windows.Forms.Label

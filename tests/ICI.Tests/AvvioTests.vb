@@ -1,0 +1,81 @@
+Imports System.IO
+Imports Xunit
+
+' The licence, the configuration and the connection are shared state: the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Start-up behind the licence check: a program folder of its own with the template, what a valid
+''' licence gives, then what the program's start-up runs after the check (configuration check,
+''' first-login updates, connection).
+''' </summary>
+Public Class AvvioTests
+    Implements IDisposable
+
+    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.Combine(Cartella, "Database"))
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "Template.sql"), Path.Combine(Cartella, "Database", "Template.sql"))
+        LicenseManager.Percorsi.CartellaProgramma = Cartella
+        LicenseManager.ProductSettings.Ricarica()
+        LicenseManager.License.ImpostaLicenzaPerTest("ICI-TEST", "Comune di Prova", Nothing)
+        Assert.True(LicenseManager.ProductConfiguration.Check())
+        Call New ICI.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
+        ICI.Dichiarazioni.InizializzaConnessioneDatabase()
+    End Sub
+
+    ''' <summary>Closes, from a timer, the message boxes a job shows (every open form but the login and the main window).</summary>
+    Private Shared Function ChiudiMessaggi() As Timer
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If TypeOf f IsNot ICI.frmLogin AndAlso TypeOf f IsNot ICI.frmMain Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Return t
+    End Function
+
+    Private Shared Function Accedi(password As String) As ICI.frmLogin
+        Dim login As New ICI.frmLogin
+        login.Show()
+        login.txtUsername.Text = "admin"
+        login.txtPassword.Text = password
+        Dim t = ChiudiMessaggi()
+        login.btnAccedi.PerformClick()
+        t.Stop()
+        Return login
+    End Function
+
+    <Fact>
+    Public Sub LoginApreLaFinestraPrincipaleSulDatabaseAggiornato()
+        Assert.True(File.Exists(Path.Combine(Cartella, "Database", "ICI.db")))
+        Dim login = Accedi("admin")
+
+        Dim principale = Application.OpenForms.OfType(Of ICI.frmMain).Single()
+        Assert.False(login.Visible)
+        Assert.Same(login, ICI.RisorseGlobali.frmLogIn)
+        ' The main window applied every version step to the template database.
+        Dim dt As DataTable = Nothing
+        ICI.Dichiarazioni.DB.ExecQry("SELECT Versione, VersionePrimaLogin FROM DatabaseInfo", dt)
+        Assert.Equal({56, 56}, dt.Rows(0).ItemArray.Select(Function(v) CInt(v)))
+        ICI.Dichiarazioni.DB.ExecQry("SELECT COUNT(*) FROM MoltiplicatoriTerreni", dt)
+        Assert.Equal(9, CInt(dt.Rows(0)(0)))
+        principale.Dispose()
+        login.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PasswordErrataRifiutata()
+        Dim login = Accedi("sbagliata")
+        Assert.True(login.Visible)
+        Assert.Empty(Application.OpenForms.OfType(Of ICI.frmMain))
+        login.Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LicenseManager.Percorsi.CartellaProgramma = Nothing
+    End Sub
+
+End Class
