@@ -273,10 +273,14 @@ namespace Enc.Tests
             Assert.Equal(new[] { "F", "A", "B", "C", "D" },
                 File.ReadAllLines(csv).Where(l => l.StartsWith("1;")).Select(l => l.Split(';')[2]));
 
-            // Another kind of declaration finds nothing.
+            // Another kind of declaration finds nothing; the category of its property finds it.
             esplora.cmbTipoQuadro.SelectedValue = 1;
             esplora.Cerca();
             Assert.Equal(0, esplora.dgvFrontespizio.Rows.Count);
+            esplora.cmbTipoQuadro.SelectedIndex = 0;
+            esplora.cmbCategoria.SelectedValue = "A02";
+            esplora.Cerca();
+            Assert.Equal(1, esplora.dgvFrontespizio.Rows.Count);
         }
 
         [Fact]

@@ -1,4 +1,4 @@
--- Empty database of Leggi ENC (MariaDB, dialect MYSQL; Jet-style DDL translated by Orm).
+-- Empty database of Leggi ENC (MariaDB, dialect MYSQL; translated by Orm). BIGINT holds the 64-bit fields.
 -- Attivita, TipologiaQuadro, TipologiaImmobili and DatabaseInfo are created by AggiornamentiVersione.
 -- QuadroB.ValoreConsiderareFiniEsenzImuTasiArt4 becomes DOUBLE there (release 2016-02-16).
 CREATE TABLE `Import` (
