@@ -127,20 +127,19 @@ Public Class AggiornamentiVersione
   ''' <summary>
   ''' The probe selects the column with WHERE 1=0, so it returns no rows and fails only when the
   ''' table or the column is absent. Like every probe in this class, it works only because ExecQry
-  ''' raises an exception when the SQL fails. Only the CAT_Incrocio name is used, with no
-  ''' CatastoEnterprise branch.
+  ''' raises an exception when the SQL fails.
   ''' </summary>
   Private Shared Sub ApplicaRelease20170808()
 
     Try
 
-      Dichiarazioni.DB.ExecQry("SELECT abitazioneprincipale FROM CAT_Incrocio WHERE 1=0 ")
+      Dichiarazioni.DB.ExecQry("SELECT abitazioneprincipale FROM " & Enterprise.MappaTabella("Incrocio", Enterprise.BancaDati.Catasto) & " WHERE 1=0 ")
 
     Catch ex As Exception
 
       Dim sb As New System.Text.StringBuilder()
 
-      sb.AppendLine("ALTER TABLE CAT_Incrocio ADD abitazioneprincipale varchar(1)")
+      sb.AppendLine("ALTER TABLE " & Enterprise.MappaTabella("Incrocio", Enterprise.BancaDati.Catasto) & " ADD abitazioneprincipale varchar(1)")
 
       Dichiarazioni.DB.ExecQry(sb.ToString)
 
@@ -152,8 +151,8 @@ Public Class AggiornamentiVersione
   ''' Runs nine probe-and-create sub-steps in order. Each sub-step handles its own failed probe, so
   ''' only a failing CREATE or ALTER reaches the empty Catch here. That exception skips the
   ''' sub-steps after it and is not reported. Applica still stamps 47, which is above the threshold
-  ''' of 43, so the skipped sub-steps do not run again on a later start. No sub-step branches on
-  ''' CatastoEnterprise: the same statement is sent whatever the license says.
+  ''' of 43, so the skipped sub-steps do not run again on a later start.
+  ''' The CREATE statements are sent the same whatever the license says.
   ''' </summary>
   Private Shared Sub ApplicaRelease20170726()
 
@@ -446,11 +445,11 @@ Public Class AggiornamentiVersione
 
     Try
 
-      Dichiarazioni.DB.ExecQry("Select CatastoGestionaleTASISincronizzati FROM CAT_Sincronizzazione Where 1=0 ")
+      Dichiarazioni.DB.ExecQry("Select CatastoGestionaleTASISincronizzati FROM " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) & " Where 1=0 ")
 
     Catch ex As Exception
 
-      Dichiarazioni.DB.ExecQry("ALTER TABLE CAT_Sincronizzazione ADD CatastoGestionaleTASISincronizzati VARCHAR(1), AnnoVersamentiTASI INT ")
+      Dichiarazioni.DB.ExecQry("ALTER TABLE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) & " ADD CatastoGestionaleTASISincronizzati VARCHAR(1), AnnoVersamentiTASI INT ")
 
     End Try
 
@@ -464,11 +463,11 @@ Public Class AggiornamentiVersione
 
     Try
 
-      Dichiarazioni.DB.ExecQry("Select IncrociaVersamentiTASI FROM CAT_Incrocio Where 1=0 ")
+      Dichiarazioni.DB.ExecQry("Select IncrociaVersamentiTASI FROM " & Enterprise.MappaTabella("Incrocio", Enterprise.BancaDati.Catasto) & " Where 1=0 ")
 
     Catch ex As Exception
 
-      Dichiarazioni.DB.ExecQry("ALTER TABLE CAT_Incrocio ADD IncrociaVersamentiTASI VARCHAR(1) ")
+      Dichiarazioni.DB.ExecQry("ALTER TABLE " & Enterprise.MappaTabella("Incrocio", Enterprise.BancaDati.Catasto) & " ADD IncrociaVersamentiTASI VARCHAR(1) ")
 
     End Try
 
