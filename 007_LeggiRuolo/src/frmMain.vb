@@ -197,14 +197,15 @@ Public Class frmMain
 #Region "Comandi da altri prodotti (Comandi.dat)"
 
     ''' <summary>
-    ''' Polls every 800 ms for the life of the program. A command is marked read before it is
-    ''' dispatched, so unknown commands are consumed and ignored; the dispatch runs on this form's
-    ''' thread while polling goes on.
+    ''' Polls every 800 ms while this window exists (a logout closes it, the next login starts a new
+    ''' one). A command is marked read before it is dispatched, so unknown commands are consumed
+    ''' and ignored; the dispatch runs on this form's thread while polling goes on.
     ''' </summary>
     Private Sub bckComandi_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bckComandi.DoWork
         Dim comando As New ProductLink.Azione
         While True
             Threading.Thread.Sleep(800)
+            If Me.IsDisposed Then Exit While
             ProductLink.GetAction(comando)
             If comando Is Nothing Then Continue While
             ProductLink.SetActionAsRead()

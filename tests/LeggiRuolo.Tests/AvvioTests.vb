@@ -69,6 +69,60 @@ Public Class AvvioTests
         login.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub CambioPasswordValeAlProssimoAccesso()
+        Dim login = Accedi("admin")
+        Dim principale = Application.OpenForms.OfType(Of LeggiRuolo.frmMain).Single()
+        Dim frm As New LeggiRuolo.frmModificaPassword
+        frm.Show(principale)
+        frm.txtPasswordAttuale.Text = "admin"
+        frm.txtNuovaPassword.Text = "ruolo2"
+        frm.txtConfermaPassword.Text = "ruolo2"
+        Dim t = ChiudiMessaggi()
+        frm.btnConferma.PerformClick()
+        t.Stop()
+        Assert.False(LeggiRuolo.Sicurezza.ControllaUsername("admin", "admin"))
+        Assert.True(LeggiRuolo.Sicurezza.ControllaUsername("admin", "ruolo2"))
+        frm.Dispose()
+        principale.Dispose()
+        login.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ComandoEsploraDatiCFApreLaRicercaConIlCodice()
+        ' The sending product finds Leggi Ruolo through its configured link (a do-nothing program here).
+        Dim programma = Path.Combine(Cartella, "LeggiRuolo.sh")
+        File.WriteAllText(programma, "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x """ & programma & """").WaitForExit()
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.Ruolo, LicenseManager.ProductSettings.PROGRAMMA, programma)
+        Dim login = Accedi("admin")
+        Dim principale = Application.OpenForms.OfType(Of LeggiRuolo.frmMain).Single()
+        Dim az As New LicenseManager.ProductLink.Azione With {.Comando = "EsploraDati_CF"}
+        az.Parametri.Add("RSSMRA60C15H501X")
+        LicenseManager.ProductLink.SendAction(LicenseManager.ProductInfo.ProductType.Ruolo, az, "admin", "admin")
+
+        ' The search opens modally from the command listener: its filter is read, then it is closed.
+        Dim filtro As String = Nothing
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   Dim esplora = TryCast(f, LeggiRuolo.frmEsplora)
+                                   If esplora IsNot Nothing Then filtro = esplora.txtFiltroIntestatarioCodiceFiscale.Text
+                                   If TypeOf f IsNot LeggiRuolo.frmLogin AndAlso TypeOf f IsNot LeggiRuolo.frmMain Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        Dim fine = Date.Now.AddSeconds(20)
+        While filtro Is Nothing AndAlso Date.Now < fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
+        t.Stop()
+        principale.Dispose()
+        login.Dispose()
+        Assert.Equal("RSSMRA60C15H501X", filtro)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         LicenseManager.Percorsi.CartellaProgramma = Nothing
     End Sub
