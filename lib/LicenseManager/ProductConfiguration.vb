@@ -123,8 +123,8 @@ Namespace LicenseManager
         End Sub
 
         ''' <summary>
-        ''' Start-up check: the configuration names a database; when it does not exist yet it is created
-        ''' from the program's Database/Template.sql.
+        ''' Start-up check: the configuration names a database; when it (or the database of a municipality
+        ''' licence) does not exist yet it is created from the program's Database/Template.sql.
         ''' </summary>
         Public Shared Function Check() As Boolean
             Init()
@@ -132,14 +132,21 @@ Namespace LicenseManager
                 MessageBox.Show("La configurazione non indica il database del programma.", "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End If
+            ' Each municipality licence has a database of its own, created the same way.
+            Return {Current.NomeDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.NomeDataBase)) _
+                .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct().All(AddressOf CreaSeManca)
+        End Function
+
+        ''' <summary>Creates a database from Database/Template.sql when it does not exist yet; tells the user when that fails.</summary>
+        Private Shared Function CreaSeManca(nomeDatabase As String) As Boolean
             Dim mysql = String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase)
-            Dim file_ = FileDatabase(Current.NomeDatabase)
+            Dim file_ = FileDatabase(nomeDatabase)
             If Not mysql AndAlso File.Exists(file_) Then Return True
             Dim modello = Path.Combine(Percorsi.CartellaProgramma, "Database", "Template.sql")
             Try
                 Dim istruzioni = IstruzioniModello(modello)
                 Dim db As New OrmDb With {.SelctedSQLDialect = If(mysql, OrmDb.SqlDialect.MYSQL, OrmDb.SqlDialect.Sqlite),
-                                          .DatabaseName = Current.NomeDatabase, .Password = License.CurrentProductInfo.DatabasePassword}
+                                          .DatabaseName = nomeDatabase, .Password = License.CurrentProductInfo.DatabasePassword}
                 If mysql Then
                     ' The server database exists when the first table of the template is there.
                     Dim tabella = Regex.Match(String.Join(vbLf, istruzioni), "CREATE\s+TABLE\s+[\[`""]?(\w+)", RegexOptions.IgnoreCase).Groups(1).Value
@@ -159,7 +166,7 @@ Namespace LicenseManager
                         File.Delete(f)
                     Next
                 End If
-                MessageBox.Show("Impossibile creare il database " & Current.NomeDatabase & " dal modello " & modello & ":" & vbCrLf & ex.Message,
+                MessageBox.Show("Impossibile creare il database " & nomeDatabase & " dal modello " & modello & ":" & vbCrLf & ex.Message,
                                 "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End Try

@@ -17,7 +17,10 @@ Public Class AvvioTests
                       "CREATE TABLE Utenti (Username TEXT(50),",
                       "  Password TEXT(50));",
                       "INSERT INTO Utenti (Username, Password) VALUES ('admin', 'admin');")
+        ProductConfiguration.Current.ElencoLicenzeComune.Add(New ProductConfiguration.LicenzaComune With {.NomeComune = "Prova", .NomeDataBase = "Database/Comune.db"})
+        ProductConfiguration.Current.Salva()
         Assert.True(ProductConfiguration.Check())
+        Assert.True(File.Exists(Path.Combine(Cartella, "Database", "Comune.db")))
 
         Dim db As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.Sqlite, .DatabaseName = ProductConfiguration.Current.NomeDatabase}
         Dim dt As DataTable = Nothing
