@@ -19,7 +19,8 @@ Partial Public Class frmEsploraCatasto
                 ' Only "SI" cells become buttons, so the Docfa and Planimetria cross-checks can be
                 ' clicked only when they exist.
                 Dim btnDocfa As New DataGridViewButtonCell
-                btnDocfa.FlatStyle = FlatStyle.Popup
+                ' Flat, not Popup: the button cell under Mono refuses the Popup style.
+                btnDocfa.FlatStyle = FlatStyle.Flat
                 ' The button cell replaces the original cell, so the style and value must be set
                 ' after this assignment. Anything set before it would be lost with the old cell.
                 r.Cells("IncrociaDocfa") = btnDocfa
@@ -32,7 +33,7 @@ Partial Public Class frmEsploraCatasto
 
             If r.Cells("IncrociaPlanimetria").Value.ToString = "S" Or r.Cells("IncrociaPlanimetria").Value.ToString = "SI" Then
                 Dim btnPlanimetria As New DataGridViewButtonCell
-                btnPlanimetria.FlatStyle = FlatStyle.Popup
+                btnPlanimetria.FlatStyle = FlatStyle.Flat
                 ' Same replacement as for Docfa; the colour and value below apply to the new
                 ' button cell.
                 r.Cells("IncrociaPlanimetria") = btnPlanimetria

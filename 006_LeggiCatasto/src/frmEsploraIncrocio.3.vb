@@ -30,7 +30,8 @@ Partial Public Class frmEsploraIncrocio
                 ' Only Docfa and Planimetrie "SI" cells become popup buttons, because these are
                 ' the only two columns the CellClick handler opens a window for.
                 cell = New DataGridViewButtonCell()
-                cell.FlatStyle = FlatStyle.Popup
+                ' Flat, not Popup: the button cell under Mono refuses the Popup style.
+                cell.FlatStyle = FlatStyle.Flat
                 ' Assigning a new cell replaces the old one along with its value and style. That
                 ' is why the colour and the "SI" text are set only after this line: anything set
                 ' on the old cell would be lost.
@@ -45,7 +46,7 @@ Partial Public Class frmEsploraIncrocio
             ' Planimetrie
             If riga.Cells("IncrociaPlanimetrie").Value.ToString = "S" Or riga.Cells("IncrociaPlanimetrie").Value.ToString = "SI" Then
                 cell = New DataGridViewButtonCell()
-                cell.FlatStyle = FlatStyle.Popup
+                cell.FlatStyle = FlatStyle.Flat
                 riga.Cells("IncrociaPlanimetrie") = cell
                 riga.Cells("IncrociaPlanimetrie").Style.ForeColor = ColorPlanimetrieSI
                 riga.Cells("IncrociaPlanimetrie").Value = "SI"
