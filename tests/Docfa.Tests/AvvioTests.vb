@@ -22,12 +22,12 @@ Public Class AvvioTests
         Docfa.My.MyApplication.Avvia()
     End Sub
 
-    ''' <summary>Closes, from a timer, the message boxes a job shows (every open form but the login and the main window).</summary>
+    ''' <summary>Closes, from a timer, the message boxes a job shows (the open forms that are not the program's).</summary>
     Private Shared Function ChiudiMessaggi() As Timer
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-                                   If TypeOf f IsNot Docfa.frmLogin AndAlso TypeOf f IsNot Docfa.frmMain Then f.Close()
+                                   If f.GetType().Assembly IsNot GetType(Docfa.frmMain).Assembly Then f.Close()
                                Next
                            End Sub
         t.Start()
@@ -151,6 +151,58 @@ Public Class AvvioTests
         Dim file_ = Path.Combine(Cartella, "export.csv")
         frm.Esporta(file_)
         Assert.Equal({"Sezione;Indirizzo", "A;""VIA ROMA; 1"""}, File.ReadAllLines(file_))
+    End Sub
+
+    ''' <summary>A DOCFA record of the given type: 350 characters, the common header, blanks elsewhere but the given fields.</summary>
+    Private Shared Function Record(tipo As Char, ParamArray campi As Object()) As String
+        Dim riga = ("00010011001" & "00000" & tipo).PadRight(350).ToCharArray()
+        For i = 0 To campi.Length - 1 Step 2
+            CStr(campi(i + 1)).ToCharArray().CopyTo(riga, CInt(campi(i)))
+        Next
+        Return New String(riga)
+    End Function
+
+    Private Shared Sub Zip(file_ As String, ParamArray voci As String())
+        Using zs As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(file_))
+            For i = 0 To voci.Length - 1 Step 2
+                zs.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry(voci(i)))
+                Dim b = System.Text.Encoding.ASCII.GetBytes(voci(i + 1))
+                zs.Write(b, 0, b.Length)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' A supply with every record type goes into the tables of the template database; the
+    ''' synchronisation then builds the search index from them. (The program writes its archive
+    ''' paths with backslashes: Mono runs this with MONO_IOMAP=all.)
+    ''' </summary>
+    <Fact>
+    Public Sub FornituraDocfaImportataESincronizzataNellIndice()
+        Docfa.AggiornamentiVersione.Applica()
+        Dim fornitura = Path.Combine(Cartella, "Fornitura")
+        Directory.CreateDirectory(fornitura)
+        ' Record 9 (notes) is the one layout shorter than 350 characters.
+        Dim righe As New List(Of String) From {Record("1"c, 17, "01022015", 25, "VAR", 28, "00001234"), Record("3"c, 24, "V", 162, "A02"), Record("9"c).Substring(0, 317)}
+        righe.AddRange("245678ABCHILMNOPQR".Select(Function(c) Record(c)))
+        Zip(Path.Combine(fornitura, "A123P000001_1.zip"), "A123P000001_DOC.LIS", New String(" "c, 24) & "01/2015        A123", "12345678.DAT", String.Join(vbCrLf, righe))
+        Zip(Path.Combine(fornitura, "A123P000001_2.zip"), "A123P000001_DC.LIS", "A123|15032015|1", "A123P000001_DC.DAT", "A123||1|12345678|15032015|1|A02|3|5|80|500||||||1|||||12|345||6|||VIA|ROMA|1|||")
+        Zip(Path.Combine(fornitura, "A123P000001_3.zip"), "A123P000001_DM_PL.LIS", "A123|x|1|1|1|1|1", "A123P000001_DM.DAT", "A123||1|12345678|15032015|1|50|Cucina|270|300", "A123P000001_SC.DAT", "A123||1|12345678|15032015|PLAN001|1|A4|200")
+
+        Dim imp As New Docfa.DocfaImport
+        Dim prefisso = imp.NomiFileImportDistinti(Directory.GetFiles(fornitura)).Single()
+        Dim id As String = "", errore As String = ""
+        Assert.Equal(Docfa.DocfaImport.StatoControllo.Ok, imp.ControllaFile(id, prefisso, fornitura, errore))
+        imp.EseguiImport(fornitura, prefisso, Docfa.DocfaImport.TipoImport.File)
+        Assert.Equal(Docfa.DocfaImport.StatoControllo.Importato, imp.ControllaFile(id, prefisso, fornitura, errore))
+
+        Dim t = ChiudiMessaggi()
+        Call New Docfa.frmSincronizza().ShowDialog()
+        t.Stop()
+        Dim dt As DataTable = Nothing
+        Docfa.Dichiarazioni.DB.ExecQry("SELECT ProtocolloDOCFA, Categoria, CausalePresentazione, NumeroMappale, TipoOperazione FROM DocfaIndicizzazione", dt)
+        Assert.Equal("12345678|A02|VAR|1234|V", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+        Assert.True(Docfa.DocfaEsplora.DatiSincronizzati)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
