@@ -37,13 +37,7 @@ Public Class AvvioTests
     <Fact>
     Public Sub LoginApreLaFinestraPrincipaleSulDatabaseAggiornato()
         Assert.True(File.Exists(Path.Combine(Cartella, "Database", "Docfa.db")))
-        Dim login As New Docfa.frmLogin
-        login.Show()
-        login.txtUsername.Text = "admin"
-        login.txtPassword.Text = "admin"
-        Dim t = ChiudiMessaggi()
-        login.btnAccedi.PerformClick()
-        t.Stop()
+        Dim login = Accedi("admin")
 
         Dim principale = Application.OpenForms.OfType(Of Docfa.frmMain).Single()
         Assert.False(login.Visible)
@@ -60,13 +54,7 @@ Public Class AvvioTests
 
     <Fact>
     Public Sub PasswordErrataRifiutata()
-        Dim login As New Docfa.frmLogin
-        login.Show()
-        login.txtUsername.Text = "admin"
-        login.txtPassword.Text = "sbagliata"
-        Dim t = ChiudiMessaggi()
-        login.btnAccedi.PerformClick()
-        t.Stop()
+        Dim login = Accedi("sbagliata")
         Assert.True(login.Visible)
         Assert.Empty(Application.OpenForms.OfType(Of Docfa.frmMain))
         login.Dispose()
