@@ -193,6 +193,34 @@ Public Class AvvioTests
         Assert.True(Docfa.DocfaEsplora.DatiSincronizzati)
     End Sub
 
+    ''' <summary>
+    ''' With municipality licences each one's database gets the first-login updates; the main window
+    ''' then works on the licence start-up left in use and shows it.
+    ''' </summary>
+    <Fact>
+    Public Sub LicenzeComunaliOgniDatabaseAggiornatoAllaPrimaLogin()
+        Dim configurazione = LicenseManager.ProductConfiguration.Current
+        For Each comune In {"Alfa", "Beta"}
+            configurazione.ElencoLicenzeComune.Add(New LicenseManager.ProductConfiguration.LicenzaComune With {.NomeComune = comune, .NomeDataBase = Path.Combine(Cartella, comune & ".db")})
+        Next
+        configurazione.Salva()
+        Docfa.My.MyApplication.Avvia()
+        Dim login = Accedi("admin")
+        Dim principale = Application.OpenForms.OfType(Of Docfa.frmMain).Single()
+        Assert.Equal("Licenza Selezionata: BETA", principale.lblLicenzaSelezionata.Text)
+        principale.Dispose()
+        login.Dispose()
+
+        Dim versioni As New List(Of String)
+        For Each comune In {"Alfa", "Beta"}
+            Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Jet, .DatabaseName = Path.Combine(Cartella, comune & ".db")}
+            Dim dt As DataTable = Nothing
+            db.ExecQry("SELECT Versione, VersionePrimaLogin FROM DatabaseInfo", dt)
+            versioni.Add(comune & " " & dt.Rows(0)("Versione").ToString & "/" & dt.Rows(0)("VersionePrimaLogin").ToString)
+        Next
+        Assert.Equal({"Alfa 1/35", "Beta 35/35"}, versioni)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         LicenseManager.Percorsi.CartellaProgramma = Nothing
     End Sub
