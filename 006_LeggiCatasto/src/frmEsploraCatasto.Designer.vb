@@ -261,7 +261,7 @@ Partial Class frmEsploraCatasto
         Me.grdRIElencoTitolarita.Name = "grdRIElencoTitolarita"
         Me.grdRIElencoTitolarita.ReadOnly = True
         Me.grdRIElencoTitolarita.RowHeadersVisible = False
-        Me.grdRIElencoTitolarita.RowTemplate.Height = 16
+        Me.grdRIElencoTitolarita.RowTemplate.Height = 20
         Me.grdRIElencoTitolarita.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRIElencoTitolarita.Size = New System.Drawing.Size(956, 95)
         Me.grdRIElencoTitolarita.TabIndex = 30
@@ -352,7 +352,7 @@ Partial Class frmEsploraCatasto
         Me.grdRIElencoImmobiliTerreni.Name = "grdRIElencoImmobiliTerreni"
         Me.grdRIElencoImmobiliTerreni.ReadOnly = True
         Me.grdRIElencoImmobiliTerreni.RowHeadersVisible = False
-        Me.grdRIElencoImmobiliTerreni.RowTemplate.Height = 16
+        Me.grdRIElencoImmobiliTerreni.RowTemplate.Height = 20
         Me.grdRIElencoImmobiliTerreni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRIElencoImmobiliTerreni.Size = New System.Drawing.Size(956, 73)
         Me.grdRIElencoImmobiliTerreni.TabIndex = 32
@@ -384,7 +384,7 @@ Partial Class frmEsploraCatasto
         Me.grdRIElencoImmobiliFabbricati.Name = "grdRIElencoImmobiliFabbricati"
         Me.grdRIElencoImmobiliFabbricati.ReadOnly = True
         Me.grdRIElencoImmobiliFabbricati.RowHeadersVisible = False
-        Me.grdRIElencoImmobiliFabbricati.RowTemplate.Height = 16
+        Me.grdRIElencoImmobiliFabbricati.RowTemplate.Height = 20
         Me.grdRIElencoImmobiliFabbricati.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRIElencoImmobiliFabbricati.Size = New System.Drawing.Size(956, 84)
         Me.grdRIElencoImmobiliFabbricati.TabIndex = 30
@@ -511,7 +511,7 @@ Partial Class frmEsploraCatasto
         Me.grdRIIntestatari.Name = "grdRIIntestatari"
         Me.grdRIIntestatari.ReadOnly = True
         Me.grdRIIntestatari.RowHeadersVisible = False
-        Me.grdRIIntestatari.RowTemplate.Height = 16
+        Me.grdRIIntestatari.RowTemplate.Height = 20
         Me.grdRIIntestatari.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRIIntestatari.Size = New System.Drawing.Size(951, 143)
         Me.grdRIIntestatari.TabIndex = 26
@@ -760,7 +760,7 @@ Partial Class frmEsploraCatasto
         Me.grdRFElencoPlanimetrie.Name = "grdRFElencoPlanimetrie"
         Me.grdRFElencoPlanimetrie.ReadOnly = True
         Me.grdRFElencoPlanimetrie.RowHeadersVisible = False
-        Me.grdRFElencoPlanimetrie.RowTemplate.Height = 16
+        Me.grdRFElencoPlanimetrie.RowTemplate.Height = 20
         Me.grdRFElencoPlanimetrie.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRFElencoPlanimetrie.Size = New System.Drawing.Size(928, 71)
         Me.grdRFElencoPlanimetrie.TabIndex = 30
@@ -838,7 +838,7 @@ Partial Class frmEsploraCatasto
         Me.grdRFElencoTitolarita.Name = "grdRFElencoTitolarita"
         Me.grdRFElencoTitolarita.ReadOnly = True
         Me.grdRFElencoTitolarita.RowHeadersVisible = False
-        Me.grdRFElencoTitolarita.RowTemplate.Height = 16
+        Me.grdRFElencoTitolarita.RowTemplate.Height = 20
         Me.grdRFElencoTitolarita.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRFElencoTitolarita.Size = New System.Drawing.Size(956, 137)
         Me.grdRFElencoTitolarita.TabIndex = 30
@@ -1029,7 +1029,7 @@ Partial Class frmEsploraCatasto
         Me.grdRFFabbricati.Name = "grdRFFabbricati"
         Me.grdRFFabbricati.ReadOnly = True
         Me.grdRFFabbricati.RowHeadersVisible = False
-        Me.grdRFFabbricati.RowTemplate.Height = 16
+        Me.grdRFFabbricati.RowTemplate.Height = 20
         Me.grdRFFabbricati.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRFFabbricati.Size = New System.Drawing.Size(951, 227)
         Me.grdRFFabbricati.TabIndex = 26
@@ -1257,7 +1257,7 @@ Partial Class frmEsploraCatasto
         Me.grdRTElencoPlanimetrie.Name = "grdRTElencoPlanimetrie"
         Me.grdRTElencoPlanimetrie.ReadOnly = True
         Me.grdRTElencoPlanimetrie.RowHeadersVisible = False
-        Me.grdRTElencoPlanimetrie.RowTemplate.Height = 16
+        Me.grdRTElencoPlanimetrie.RowTemplate.Height = 20
         Me.grdRTElencoPlanimetrie.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRTElencoPlanimetrie.Size = New System.Drawing.Size(928, 71)
         Me.grdRTElencoPlanimetrie.TabIndex = 30
@@ -1315,7 +1315,7 @@ Partial Class frmEsploraCatasto
         Me.grdRTElencoTitolarita.Name = "grdRTElencoTitolarita"
         Me.grdRTElencoTitolarita.ReadOnly = True
         Me.grdRTElencoTitolarita.RowHeadersVisible = False
-        Me.grdRTElencoTitolarita.RowTemplate.Height = 16
+        Me.grdRTElencoTitolarita.RowTemplate.Height = 20
         Me.grdRTElencoTitolarita.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRTElencoTitolarita.Size = New System.Drawing.Size(956, 136)
         Me.grdRTElencoTitolarita.TabIndex = 30
@@ -1568,7 +1568,7 @@ Partial Class frmEsploraCatasto
         Me.grdRTTerreno.Name = "grdRTTerreno"
         Me.grdRTTerreno.ReadOnly = True
         Me.grdRTTerreno.RowHeadersVisible = False
-        Me.grdRTTerreno.RowTemplate.Height = 16
+        Me.grdRTTerreno.RowTemplate.Height = 20
         Me.grdRTTerreno.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRTTerreno.Size = New System.Drawing.Size(951, 233)
         Me.grdRTTerreno.TabIndex = 26

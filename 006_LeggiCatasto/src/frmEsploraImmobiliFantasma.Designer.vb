@@ -353,7 +353,7 @@ Partial Class frmEsploraImmobiliFantasma
         Me.grdImmobiliFantasma.Name = "grdImmobiliFantasma"
         Me.grdImmobiliFantasma.ReadOnly = True
         Me.grdImmobiliFantasma.RowHeadersVisible = False
-        Me.grdImmobiliFantasma.RowTemplate.Height = 16
+        Me.grdImmobiliFantasma.RowTemplate.Height = 20
         Me.grdImmobiliFantasma.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdImmobiliFantasma.Size = New System.Drawing.Size(940, 526)
         Me.grdImmobiliFantasma.TabIndex = 25

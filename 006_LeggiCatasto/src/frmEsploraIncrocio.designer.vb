@@ -1006,7 +1006,7 @@ Partial Class frmEsploraIncrocio
         Me.grdDatiGestionaleICI.Name = "grdDatiGestionaleICI"
         Me.grdDatiGestionaleICI.ReadOnly = True
         Me.grdDatiGestionaleICI.RowHeadersVisible = False
-        Me.grdDatiGestionaleICI.RowTemplate.Height = 16
+        Me.grdDatiGestionaleICI.RowTemplate.Height = 20
         Me.grdDatiGestionaleICI.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDatiGestionaleICI.Size = New System.Drawing.Size(970, 98)
         Me.grdDatiGestionaleICI.TabIndex = 22
@@ -1083,7 +1083,7 @@ Partial Class frmEsploraIncrocio
         Me.grdDatiCatasto.Name = "grdDatiCatasto"
         Me.grdDatiCatasto.ReadOnly = True
         Me.grdDatiCatasto.RowHeadersVisible = False
-        Me.grdDatiCatasto.RowTemplate.Height = 16
+        Me.grdDatiCatasto.RowTemplate.Height = 20
         Me.grdDatiCatasto.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDatiCatasto.Size = New System.Drawing.Size(968, 113)
         Me.grdDatiCatasto.TabIndex = 22
@@ -1167,7 +1167,7 @@ Partial Class frmEsploraIncrocio
         Me.grdIncroci.Name = "grdIncroci"
         Me.grdIncroci.ReadOnly = True
         Me.grdIncroci.RowHeadersVisible = False
-        Me.grdIncroci.RowTemplate.Height = 16
+        Me.grdIncroci.RowTemplate.Height = 20
         Me.grdIncroci.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIncroci.Size = New System.Drawing.Size(984, 172)
         Me.grdIncroci.TabIndex = 25

@@ -120,7 +120,7 @@ Partial Class frmVisualizzazioneStoricaCatastoGestionaleICI
         Me.grdCatastoTitolarita.Name = "grdCatastoTitolarita"
         Me.grdCatastoTitolarita.ReadOnly = True
         Me.grdCatastoTitolarita.RowHeadersVisible = False
-        Me.grdCatastoTitolarita.RowTemplate.Height = 16
+        Me.grdCatastoTitolarita.RowTemplate.Height = 20
         Me.grdCatastoTitolarita.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdCatastoTitolarita.Size = New System.Drawing.Size(818, 123)
         Me.grdCatastoTitolarita.TabIndex = 31
@@ -141,7 +141,7 @@ Partial Class frmVisualizzazioneStoricaCatastoGestionaleICI
         Me.grdCatasto.Name = "grdCatasto"
         Me.grdCatasto.ReadOnly = True
         Me.grdCatasto.RowHeadersVisible = False
-        Me.grdCatasto.RowTemplate.Height = 16
+        Me.grdCatasto.RowTemplate.Height = 20
         Me.grdCatasto.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdCatasto.Size = New System.Drawing.Size(818, 93)
         Me.grdCatasto.TabIndex = 30
@@ -222,7 +222,7 @@ Partial Class frmVisualizzazioneStoricaCatastoGestionaleICI
         Me.grdICI.Name = "grdICI"
         Me.grdICI.ReadOnly = True
         Me.grdICI.RowHeadersVisible = False
-        Me.grdICI.RowTemplate.Height = 16
+        Me.grdICI.RowTemplate.Height = 20
         Me.grdICI.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdICI.Size = New System.Drawing.Size(818, 257)
         Me.grdICI.TabIndex = 30
