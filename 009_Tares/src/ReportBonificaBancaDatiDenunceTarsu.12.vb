@@ -34,6 +34,15 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
     AltreCasistiche = 3
   End Enum
 
+  ''' <summary>
+  ''' How addresses are compared (the index of the screen's comparison combo): by street name, or
+  ''' by the municipality's street code.
+  ''' </summary>
+  Public Enum eTipoConfrontoIndirizzo
+    ConfrontoNomeVia = 0
+    ConfrontoCodificaVia = 1
+  End Enum
+
   Public Function Elaborazione2OttieniImmobileDatiMetriciTarsu(uiuID As String) As DataTable
     Dim strSQL As String
     Dim dt As DataTable = Nothing

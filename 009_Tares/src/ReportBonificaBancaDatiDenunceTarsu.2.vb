@@ -10,11 +10,6 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 #Region "Elaborazione1"
 
     ''' <summary>
-    ''' Share of the cadastral surface, in percent, that Elaborazione1ImmobiliSupArt15D1201 returns.
-    ''' </summary>
-    Private Const PERCENTUALE_SUPERFICIE_TASSARE As Double = 80.0
-
-    ''' <summary>
     ''' Controlla se il soggetto ha un'ICI con abitazione principale
     ''' Tabella istat primo ritorno
     ''' </summary>

@@ -6,12 +6,6 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
 #Region "Iterazione Errori Banca Dati"
     ''' <summary>
-    ''' Proprietà che identifica il numero delle verifiche sui dati dei metrici delle denunce
-    ''' </summary>
-    ''' <remarks></remarks>
-    Public Property Elaborazione1NumeroVerificheReport4() As Integer
-
-    ''' <summary>
     ''' Funzione che entra nel dettaglio sulla natura della differenza tra incrocio immobili
     ''' </summary>
     ''' <param name="sw"></param>

@@ -2,8 +2,6 @@ Imports System.IO
 
 Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
-    Public Property ConnessionUtilizzare As Common.DbConnection
-
     Public ReadOnly Property Elaborazione2Annullata As Boolean
         Get
             Return mElaborazione2Annullata

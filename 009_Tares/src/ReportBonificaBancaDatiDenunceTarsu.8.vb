@@ -1,7 +1,5 @@
 Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
-    Private Const PERCENTUALE_SUPERFICIE_TASSARE As Double = 80.0
-
     ''' <summary>
     ''' Only the first row's Superficie is used. For example, 120 becomes 96 at 80%.
     ''' </summary>

@@ -120,7 +120,7 @@ Partial Class frmEsploraGestionaleTarsu
             Exit Sub
         End If
 
-        Dim d As New Docfa
+        Dim d As New DocfaEsplora
 
         ' This is only the column list handed to Docfa.Ricerca. The aliases FabMD, Provenienza and
         ' CF, and the unqualified DescrizioneVariazione, are the names

@@ -21,7 +21,7 @@ Partial Public Class frmEsploraGestionaleTarsu
             Exit Sub
         End If
 
-        Dim Docfa As New Docfa
+        Dim Docfa As New DocfaEsplora
 
         ' Alias names are part of the contract: ImmobileDatiDocfaSettaGriglia addresses columns
         ' FabMD, Provenienza, DescrizioneVariazione and CF by name, and btnRDApriLeggiDocfa reads

@@ -62,7 +62,7 @@ Partial Public Class frmEsploraGestionaleTarsu
 
 #Region "Controlli ed inizializzazioni"
 
-    Private Sub frmEsploraGestionaleTarsu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmEsploraGestionaleTarsu_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The two labels are toggled together so exactly one of them is visible.
         If TARSUGestionale.DatiSincronizzati Then

@@ -16,11 +16,11 @@ Public Class frmMain
     Public Sub EstraiConvertitorePDF()
         Try
             ' The existing directory alone counts as extracted; its contents are not checked.
-            If Not IO.Directory.Exists(Docfa.PathConverterPdf) Then
+            If Not IO.Directory.Exists(DocfaEsplora.PathConverterPdf) Then
                 Dim fastZipNetFramework As New ICSharpCode.SharpZipLib.Zip.FastZip()
                 ' The zip path is built from the entry assembly's folder, not the working
                 ' directory. An empty filter extracts every entry.
-                fastZipNetFramework.ExtractZip(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) & "\Tools\PDFConverter.zip", Docfa.PathConverterPdf, "")
+                fastZipNetFramework.ExtractZip(IO.Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) & "\Tools\PDFConverter.zip", DocfaEsplora.PathConverterPdf, "")
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -318,8 +318,7 @@ Public Class frmMain
     End Sub
 
     Private Sub btnImportDatiMetrici_Click(sender As Object, e As EventArgs) Handles btnImportDatiMetrici.Click
-        Dim frm As New frmImportDatiMetriciTarsu
-        frm.ShowDialog()
+        btnImportFlussiTarsu_Click(sender, e)
     End Sub
 
     Private Sub btnImportCatasto_Click(sender As Object, e As EventArgs) Handles btnImportCatasto.Click
@@ -338,7 +337,7 @@ Public Class frmMain
     Private Sub btnSync_Click(sender As Object, e As EventArgs) Handles btnSync.Click
         'Controllo sincronizzazione Docfa
         If LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.Docfa) Then
-            If Not Docfa.DatiSincronizzati Then
+            If Not DocfaEsplora.DatiSincronizzati Then
                 Me.btnSincronizzaDOCFA.Text = "Sincronizzazione DOCFA (dati non sincronizzati)"
             Else
                 Me.btnSincronizzaDOCFA.Text = "Sincronizzazione DOCFA (dati sincronizzati)"
@@ -355,7 +354,7 @@ Public Class frmMain
     Private Sub btnSincronizzaDOCFA_Click(sender As Object, e As EventArgs) Handles btnSincronizzaDOCFA.Click
         'Controllo sincronizzazione Docfa
         If LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.Docfa) Then
-            If Not Docfa.DatiSincronizzati Then
+            If Not DocfaEsplora.DatiSincronizzati Then
                 Select Case MessageBox.Show("La sincronizzazione per i dati Docfa non risulta aggiornata." & vbNewLine & "Avviare la sincronizzazione ora?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     Case Windows.Forms.DialogResult.Yes
                         Dim frm As New frmSincronizzaDocfa
@@ -373,7 +372,7 @@ Public Class frmMain
 
     Private Sub btnSincronizzaBancheDati_Click(sender As Object, e As EventArgs) Handles btnSincronizzaBancheDati.Click
         'Controllo sincronizzazione Docfa
-        If LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.Docfa) And Not Docfa.DatiSincronizzati Then
+        If LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.Docfa) And Not DocfaEsplora.DatiSincronizzati Then
             MessageBox.Show("Effettuare prima la sincronizzazione dei dati DOCFA", "Completato", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -409,8 +408,7 @@ Public Class frmMain
     End Sub
 
     Private Sub btnMenuImportDatiMetrici_Click(sender As Object, e As EventArgs) Handles btnMenuImportDatiMetrici.Click
-        Dim frm As New frmImportDatiMetriciTarsu
-        frm.ShowDialog()
+        btnImportFlussiTarsu_Click(sender, e)
     End Sub
 
     Private Sub btnMenuImportDocfa_Click(sender As Object, e As EventArgs) Handles btnMenuImportDocfa.Click

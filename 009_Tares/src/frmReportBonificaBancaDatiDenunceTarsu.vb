@@ -353,7 +353,7 @@ Public Class frmReportBonificaBancaDatiDenunceTarsu
         End If
     End Sub
 
-    Private Sub grdElaborazione2FiltroCategorie_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub grdElaborazione2FiltroCategorie_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdElaborazione2FiltroCategorie.CellDoubleClick
 
         If e.RowIndex = -1 Then
 

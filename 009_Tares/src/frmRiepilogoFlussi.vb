@@ -25,7 +25,7 @@ Public Class frmRiepilogoFlussi
             Fn.GrigliaRiempi(grdIDatiMetriciFlusso, T.OttieniRiepilogoFlussi)
             lblDatiMetriciNumeroFlussiImportati.Text = grdIDatiMetriciFlusso.Rows.Count.ToString
 
-            Dim doc As New Docfa
+            Dim doc As New DocfaEsplora
             Fn.GrigliaRiempi(grdDocfaFlussi, doc.OttieniRiepilogoFlussi)
             lblDocfaNumeroFlussiImportati.Text = grdDocfaFlussi.Rows.Count.ToString
 
@@ -139,7 +139,7 @@ Public Class frmRiepilogoFlussi
     End Sub
     Private Sub btnDocfaEliminaFlusso_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDocfaEliminaFlusso.Click
         If Me.grdDocfaFlussi.SelectedRows.Count > 0 AndAlso MessageBox.Show("Eliminare il flusso/i selezionati?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-            Dim D As New Docfa
+            Dim D As New DocfaEsplora
             For Each riga As DataGridViewRow In Me.grdDocfaFlussi.SelectedRows
                 D.EliminaFlusso(riga.Cells("IDImport").Value.ToString)
             Next
