@@ -139,7 +139,7 @@ Public Class AggiornamentiVersione
 
       Dim sb As New System.Text.StringBuilder()
 
-      sb.AppendLine("ALTER TABLE " & Enterprise.MappaTabella("Incrocio", Enterprise.BancaDati.Catasto) & " ADD abitazioneprincipale varchar(1)")
+      sb.AppendLine("ALTER TABLE " & Enterprise.MappaTabella("Incrocio", Enterprise.BancaDati.Catasto) & " ADD AbitazionePrincipale varchar(1)")
 
       Dichiarazioni.DB.ExecQry(sb.ToString)
 
