@@ -133,21 +133,28 @@ Namespace LicenseManager
                 Return False
             End If
             ' Each municipality licence has a database of its own, created the same way.
-            Return {Current.NomeDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.NomeDataBase)) _
-                .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct().All(AddressOf CreaSeManca)
+            Dim dialetto = If(String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase),
+                              OrmDb.SqlDialect.MYSQL, OrmDb.SqlDialect.Sqlite)
+            If Not {Current.NomeDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.NomeDataBase)) _
+                .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct().All(Function(n) CreaSeManca(n, dialetto, "Template.sql")) Then Return False
+            ' The Enterprise edition has its SQL Server databases too, where the program ships their template.
+            If Not Current.GALLAREXEnterpise OrElse Not File.Exists(Path.Combine(Percorsi.CartellaProgramma, "Database", "TemplateEnterprise.sql")) Then Return True
+            Return {Current.SQLServerDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.SqlServerDataBase)) _
+                .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct() _
+                .All(Function(n) CreaSeManca(n, OrmDb.SqlDialect.SQLServer, "Template.sql", "TemplateEnterprise.sql"))
         End Function
 
-        ''' <summary>Creates a database from Database/Template.sql when it does not exist yet; tells the user when that fails.</summary>
-        Private Shared Function CreaSeManca(nomeDatabase As String) As Boolean
-            Dim mysql = String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase)
+        ''' <summary>Creates a database from the templates in Database/ when it does not exist yet; tells the user when that fails.</summary>
+        Private Shared Function CreaSeManca(nomeDatabase As String, dialetto As OrmDb.SqlDialect, ParamArray modelli As String()) As Boolean
+            ' The engine serving the dialect, chosen as Orm chooses it (Orm.Engine.<dialect>).
+            Dim motore = ConfigurationManager.AppSettings("Orm.Engine." & dialetto.ToString())
+            Dim mariaDB = If(String.IsNullOrWhiteSpace(motore), dialetto = OrmDb.SqlDialect.MYSQL, motore.Trim().Equals("MariaDB", StringComparison.OrdinalIgnoreCase))
             Dim file_ = FileDatabase(nomeDatabase)
-            If Not mysql AndAlso File.Exists(file_) Then Return True
-            Dim modello = Path.Combine(Percorsi.CartellaProgramma, "Database", "Template.sql")
+            If Not mariaDB AndAlso File.Exists(file_) Then Return True
             Try
-                Dim istruzioni = IstruzioniModello(modello)
-                Dim db As New OrmDb With {.SelctedSQLDialect = If(mysql, OrmDb.SqlDialect.MYSQL, OrmDb.SqlDialect.Sqlite),
-                                          .DatabaseName = nomeDatabase, .Password = License.CurrentProductInfo.DatabasePassword}
-                If mysql Then
+                Dim istruzioni = modelli.SelectMany(Function(m) IstruzioniModello(Path.Combine(Percorsi.CartellaProgramma, "Database", m))).ToList()
+                Dim db As New OrmDb With {.SelctedSQLDialect = dialetto, .DatabaseName = nomeDatabase, .Password = License.CurrentProductInfo.DatabasePassword}
+                If mariaDB Then
                     ' The server database exists when the first table of the template is there.
                     Dim tabella = Regex.Match(String.Join(vbLf, istruzioni), "CREATE\s+TABLE\s+[\[`""]?(\w+)", RegexOptions.IgnoreCase).Groups(1).Value
                     Try
@@ -161,12 +168,12 @@ Namespace LicenseManager
                 Next
                 Return True
             Catch ex As Exception
-                If Not mysql Then
+                If Not mariaDB Then
                     For Each f In {file_, file_ & "-wal", file_ & "-shm"}
                         File.Delete(f)
                     Next
                 End If
-                MessageBox.Show("Impossibile creare il database " & nomeDatabase & " dal modello " & modello & ":" & vbCrLf & ex.Message,
+                MessageBox.Show("Impossibile creare il database " & nomeDatabase & " dal modello " & String.Join(", ", modelli) & ":" & vbCrLf & ex.Message,
                                 "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return False
             End Try

@@ -40,4 +40,27 @@ Public Class AvvioTests
         Assert.False(File.Exists(ProductConfiguration.FileDatabase(ProductConfiguration.Current.NomeDatabase)))
     End Sub
 
+    <Fact>
+    Public Sub CheckCreaIlDatabaseEnterpriseSoloConLEdizione()
+        ScriviModello("CREATE TABLE Utenti (Username TEXT(50));")
+        File.WriteAllLines(Path.Combine(Cartella, "Database", "TemplateEnterprise.sql"), {"CREATE TABLE ENT_Anagrafe (CF TEXT(16));"})
+        Dim enterprise = Path.Combine(Cartella, "Database", "Enterprise.db")
+        ProductConfiguration.Current.SQLServerDatabase = enterprise
+        ProductConfiguration.Current.Salva()
+        Assert.True(ProductConfiguration.Check())
+        Assert.False(File.Exists(enterprise))
+
+        ProductConfiguration.Current.GALLAREXEnterpise = True
+        Try
+            Assert.True(ProductConfiguration.Check())
+        Finally
+            ProductConfiguration.Current.GALLAREXEnterpise = False
+        End Try
+        Dim db As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.SQLServer, .DatabaseName = enterprise}
+        Dim dt As DataTable = Nothing
+        db.ExecQry("SELECT COUNT(*) AS N FROM ENT_Anagrafe", dt)
+        Assert.Equal(0L, CLng(dt.Rows(0)("N")))
+        db.ExecQry("SELECT COUNT(*) AS N FROM Utenti", dt)
+    End Sub
+
 End Class
