@@ -201,7 +201,7 @@ CREATE TABLE `PosteDettagli` (
   `RIDUZIONE` DOUBLE,
   `MAGGIORAZIONE` DOUBLE,
   `CAUSALE` VARCHAR(255),
-  `IMPORTO` DOUBLE
+  `Importo` DOUBLE
 );
 -- PosteRate: instalments 1-20 (FlagRataTotale N) and the single payment (S) of a Postel row
 CREATE TABLE `PosteRate` (
