@@ -420,7 +420,7 @@ Public Class Sincronizzazione
             tipoconn = TipoConnessioneDatabase.Gallarex
             InizializzaConnessioneDatabaseProdotti(tipoconn)
 
-            sql = "SELECT COUNT(*) FROM " & tabella
+            sql = "SELECT COUNT(*) FROM " & prefissoUtilizzare & tabella
             classeDbUtilizzare.ExecQry(sql, dt)
             ' COUNT(*) always yields exactly one row, so Rows(0) is present when the query
             ' succeeds.
@@ -437,7 +437,7 @@ Public Class Sincronizzazione
             InizializzaConnessioneDatabaseProdotti(tipoconn)
 
 
-            sql = "SELECT COUNT(*) FROM " & prefissoUtilizzare & tabella
+            sql = "SELECT COUNT(*) FROM " & tabella
             classeDbUtilizzare.ExecQry(sql, dt)
             Dim countUitpDB2 As Integer = cnInt(dt.Rows(0)(0).ToString)
 

@@ -20,6 +20,19 @@ Public Class cntMaskedDateTimePicker
         End Set
     End Property
 
+    ''' <summary>
+    ''' While True the date is shown but cannot be typed or picked.
+    ''' </summary>
+    Public Property [ReadOnly] As Boolean
+        Get
+            Return MaskedTextBox1.ReadOnly
+        End Get
+        Set(value As Boolean)
+            MaskedTextBox1.ReadOnly = value
+            DateTimePicker1.Enabled = Not value
+        End Set
+    End Property
+
     Private Sub MaskedDateTimePicker_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         ' Applies only when the OS major version is below 6. The picker lies under the masked box,
         ' leaving only its drop-down button visible.

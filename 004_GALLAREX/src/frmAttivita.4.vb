@@ -269,7 +269,7 @@ Partial Public Class frmAttivita
 
 #Region "Eventi Form"
 
-    Private Sub frmAttivita_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmAttivita_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim connDb As Orm.Data.OrmDb = Nothing
         Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.NonSpecificato, connDb)
 

@@ -41,7 +41,7 @@ Partial Public Class frmAttivita
     ''' Closing is refused while the form is in Modifica state, so an edit or insert in progress
     ''' must be saved or abandoned first.
     ''' </summary>
-    Private Sub frmAttivita_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmAttivita_FormClosing(sender As System.Object, e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
         If statoForm = StatoForm.Modifica Then
             e.Cancel = True
             MessageBox.Show("E necessario completare la modifica o l'inserimento prima di poter proseguire", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)

@@ -468,7 +468,7 @@ Public Class frmEnterpriseReport15
 
     End Sub
 
-    Private Sub grdElaborazione2FiltroCategorie_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub grdElaborazione2FiltroCategorie_CellDoubleClick(sender As Object, e As DataGridViewCellEventArgs) Handles grdElaborazione2FiltroCategorie.CellDoubleClick
         If e.RowIndex <> -1 Then Exit Sub
         SelezionaDeseleziona(grdElaborazione2FiltroCategorie, elaborazione2Selezionate)
     End Sub

@@ -19,6 +19,7 @@ Partial Class frmMain
     Friend WithEvents mnuTipologiche As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuTipologicheTipologieAttivita As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuTipologicheTributiAtti As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatiAvanzamentoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
     Friend WithEvents mnuUtentiLogUtenti As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuFileConfigurazioneIniziale As System.Windows.Forms.ToolStripMenuItem

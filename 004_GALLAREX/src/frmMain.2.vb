@@ -383,7 +383,7 @@ Partial Public Class frmMain
         frm.ShowDialog()
     End Sub
 
-    Private Sub StatiAvanzamentoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub StatiAvanzamentoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles StatiAvanzamentoToolStripMenuItem.Click
         Dim frm As New frmStatiAvanzamento
         frm.ShowDialog()
     End Sub

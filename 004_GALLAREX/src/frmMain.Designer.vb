@@ -93,6 +93,7 @@ Partial Class frmMain
         Me.mnuTipologicheSettori = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuTipologicheTipologieAttivita = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuTipologicheTributiAtti = New System.Windows.Forms.ToolStripMenuItem()
+        Me.StatiAvanzamentoToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAccertamenti = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuAccertamentiTipologiche = New System.Windows.Forms.ToolStripMenuItem()
         Me.MotivazioniToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -848,7 +849,7 @@ Partial Class frmMain
         '
         'mnuTipologiche
         '
-        Me.mnuTipologiche.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTipologicheSettori, Me.mnuTipologicheTipologieAttivita, Me.mnuTipologicheTributiAtti})
+        Me.mnuTipologiche.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTipologicheSettori, Me.mnuTipologicheTipologieAttivita, Me.mnuTipologicheTributiAtti, Me.StatiAvanzamentoToolStripMenuItem})
         Me.mnuTipologiche.Name = "mnuTipologiche"
         Me.mnuTipologiche.Size = New System.Drawing.Size(82, 20)
         Me.mnuTipologiche.Text = "Tipologiche"
@@ -870,6 +871,12 @@ Partial Class frmMain
         Me.mnuTipologicheTributiAtti.Name = "mnuTipologicheTributiAtti"
         Me.mnuTipologicheTributiAtti.Size = New System.Drawing.Size(163, 22)
         Me.mnuTipologicheTributiAtti.Text = "Tributi e atti"
+        '
+        'StatiAvanzamentoToolStripMenuItem
+        '
+        Me.StatiAvanzamentoToolStripMenuItem.Name = "StatiAvanzamentoToolStripMenuItem"
+        Me.StatiAvanzamentoToolStripMenuItem.Size = New System.Drawing.Size(163, 22)
+        Me.StatiAvanzamentoToolStripMenuItem.Text = "Stati avanzamento"
         '
         'mnuAccertamenti
         '

@@ -56,7 +56,7 @@ Partial Public Class frmRicercaIncrociata
         End If
     End Sub
 
-    Private Sub frmRicercaIncrociata_Load(sender As Object, e As System.EventArgs)
+    Private Sub frmRicercaIncrociata_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Me.SettaInterfacciaEnterprise()
         InizializzaLarghezzaGriglie()
         Me.InizializzaConnessioneProdotti()

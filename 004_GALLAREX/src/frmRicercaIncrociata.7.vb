@@ -1,6 +1,8 @@
 Partial Public Class frmRicercaIncrociata
 
     Public Sub New()
+        InitializeComponent()
+        frmERI = New frmEnterpriseRicercaIncrociata
     End Sub
 
     ''' <summary>

@@ -15,7 +15,9 @@ Public Class AvvioTests
 
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(Cartella, "Database"))
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "Template.sql"), Path.Combine(Cartella, "Database", "Template.sql"))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(AvvioTests).Assembly.Location), "Database", "Template.sql"), Path.Combine(Cartella, "Database", "Template.sql"))
+        ' The runner's configuration file is the one read here, so the program's settings come from its configuration file.
+        File.WriteAllText(Path.Combine(Cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile></Configurazione>")
         LicenseManager.Percorsi.CartellaProgramma = Cartella
         LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
         Assert.True(LicenseManager.ProductConfiguration.Check())
@@ -63,6 +65,8 @@ Public Class AvvioTests
         Assert.Equal("GE.DA.T  v. 7.5 Build 178", principale.Text)
         Assert.True(principale.mnuUtenti.Enabled)
         Assert.False(principale.mnuGallarexPlus.Available)
+        ' The administrator's profile opens the cross search at start (its window was closed by the timer).
+        Assert.Contains("Ricerca incrociata", chiusi)
         Dim dt As DataTable = Nothing
         GALLAREX.Dichiarazioni.DB.ExecQry("SELECT Versione, VersionePrimaLogin FROM DatabaseInfo", dt)
         Assert.Equal(178, CInt(dt.Rows(0)("Versione")))
