@@ -74,6 +74,15 @@ Public Class EsploraCatastoTests
         Assert.Equal("SI", griglia.Rows(0).Cells("IncrociaPlanimetria").Value.ToString)
     End Sub
 
+    <Fact>
+    Public Sub FabbricatiDelProprietarioPerCodiceFiscale()
+        Dim dt = LeggiCatasto.Catasto.FabbricatoRicerca("RSSMRA60B01H501U", "", "", "", "", "")
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("345", dt.Rows(0)("Numero").ToString)
+        Assert.Equal("RSSMRA60B01H501U", dt.Rows(0)("CF").ToString)
+        Assert.Equal(0, LeggiCatasto.Catasto.FabbricatoRicerca("01234567890", "", "", "", "", "").Rows.Count)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Form.Dispose()
         LicenseManager.Percorsi.CartellaProgramma = Nothing
