@@ -339,8 +339,8 @@ Public Class frmEsplora
             gr.Columns("DataNascita").HeaderText = "Data nasc."
             gr.Columns("DataNascita").Width = 87
 
-            gr.Columns("ComuneNascita").HeaderText = "Luogo nasc."
-            gr.Columns("ComuneNascita").Width = 105
+            gr.Columns("comuneNascita").HeaderText = "Luogo nasc."
+            gr.Columns("comuneNascita").Width = 105
 
             gr.Columns("Indirizzo").HeaderText = "Rec.Indirizzo"
             gr.Columns("Indirizzo").Width = 90
