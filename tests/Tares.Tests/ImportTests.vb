@@ -1,0 +1,100 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>Imports of the management data and of the metric data, and what the screens then find.</summary>
+Public Class ImportTests
+    Implements IDisposable
+
+    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Ambiente.Prepara(Cartella)
+    End Sub
+
+    ''' <summary>A supply of metric data: one unit with its identifier, address, surfaces and owner.</summary>
+    Private Const FornituraDatiMetrici As String =
+        "<Fornitura><DatiRichiesta><DataIniziale>20130101</DataIniziale><N_File>1</N_File><N_File_Tot>1</N_File_Tot></DatiRichiesta>" &
+        "<DatiOut><Comune>H501</Comune><Uiu><Categoria>A02</Categoria><Superficie>85</Superficie>" &
+        "<Identificativo><Foglio>10</Foglio><Numero>200</Numero><Denominatore>0</Denominatore><Sub>3</Sub></Identificativo>" &
+        "<Indirizzo><Toponimo>VIA</Toponimo><Denom>ROMA</Denom><Civico>12</Civico></Indirizzo>" &
+        "<DatiMetrici><Ambiente>A</Ambiente><SuperficieA>80</SuperficieA></DatiMetrici>" &
+        "<Soggetti><Pf><CF>RSSMRA60C15H501X</CF><Cognome>ROSSI</Cognome><Nome>MARIO</Nome><Sesso>1</Sesso><DataNascita>15031960</DataNascita><Comune>H501</Comune></Pf></Soggetti>" &
+        "</Uiu></DatiOut></Fornitura>"
+
+    <Fact>
+    Public Sub TreFileTestoImportatiSiTrovanoNellaRicercaIntestatari()
+        Dim denunce = Path.Combine(Cartella, "denunce.txt"), oggetti = Path.Combine(Cartella, "oggetti.txt"), contribuenti = Path.Combine(Cartella, "contribuenti.txt")
+        File.WriteAllText(denunce, "2012;15;1001;01/02/2012;;;;7;8550;;A01;ABITAZIONE;3;;" & vbCrLf)
+        File.WriteAllText(oggetti, "2012;15;01/02/2012;1001;7;VIA ROMA;12;;;;10;200;3;A02;2;;;500,00;85" & vbCrLf)
+        File.WriteAllText(contribuenti, "1001;ROSSI;MARIO;;M;RSSMRA60C15H501X;;15/03/1960;58091;VIA ROMA;00012;;58091;00100;RM" & vbCrLf &
+                                        "1002;BIANCHI;ANNA;;F;BNCNNA70A41F205Y;;01/01/1970;15146;VIA MILANO;3;;15146;20100;MI" & vbCrLf)
+        Dim import As New Tares.TARSUGestionale
+        import.ImportaDati(Path.Combine(Cartella, "errori.log"), denunce, oggetti, contribuenti)
+        Assert.Equal(0, import.ImportNumeroErrori)
+
+        Dim riepilogo = Tares.TARSUGestionale.OttieniRiepilogoDati()
+        Assert.Equal({2, 1, 1}, {CInt(riepilogo.Rows(0)("NContribuenti")), CInt(riepilogo.Rows(0)("NDenunce")), CInt(riepilogo.Rows(0)("NOggetti"))})
+        Dim dt As DataTable = Nothing
+        ' 8550 has two implied decimals; leading zeros of numbers go.
+        Tares.Dichiarazioni.DB.ExecQry("SELECT SuperficieDichiarata FROM ENT_TARSUDenunce", dt)
+        Assert.Equal(85.5, CDbl(dt.Rows(0)(0)))
+
+        ' The same taxpayer in the metric data of Leggi Tarsu.
+        Dim xml = Path.Combine(Cartella, "datimetrici.xml")
+        File.WriteAllText(xml, FornituraDatiMetrici)
+        Call New Tares.TarsuImport().ImportaFile(xml)
+
+        Dim frm As New Tares.frmEsploraGestionaleTarsu
+        frm.Show()
+        frm.txtRIFiltroCodFiscale.Text = "RSSMRA60C15H501X"
+        frm.btnRICerca.PerformClick()
+        Assert.Equal(1, frm.grdRIIntestatari.Rows.Count)
+        Assert.Equal("ROMA", frm.grdRIIntestatari.Rows(0).Cells("ComuneResidenza").Value.ToString)
+
+        ' A double click brings the declarations and the data of the other products.
+        frm.grdRIIntestatari.Rows(0).Selected = True
+        GetType(DataGridView).GetMethod("OnCellDoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm.grdRIIntestatari, {New DataGridViewCellEventArgs(0, 0)})
+        Assert.Equal(1, frm.grdRIDenunceImmobili.Rows.Count)
+        Assert.Equal(1, frm.grdRIDatiMetrici.Rows.Count)
+        Assert.Equal("DATI METRICI - 1 elementi visualizzati", frm.tabRIDatiMetrici.Text)
+        Assert.Equal("CATASTO - 0 elementi visualizzati", frm.tabRICatasto.Text)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub FlussoDatiMetriciImportatoEdEliminato()
+        Dim xml = Path.Combine(Cartella, "datimetrici.xml")
+        File.WriteAllText(xml, FornituraDatiMetrici)
+        Dim import As New Tares.TarsuImport
+        Assert.Equal("1", import.ImportaFile(xml))
+        Assert.Equal("2", import.ImportaFile(xml))
+
+        ' The nested elements stay linked through their keys, made unique for each supply.
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DBTarsu.ExecQry("SELECT Uiu.Uiu_Id, Identificativo.Foglio, Indirizzo.Denom, DatiMetrici.SuperficieA FROM ((Uiu INNER JOIN Identificativo ON Uiu.Uiu_Id = Identificativo.Uiu_Id) INNER JOIN Indirizzo ON Uiu.Uiu_Id = Indirizzo.Uiu_Id) INNER JOIN DatiMetrici ON Uiu.Uiu_Id = DatiMetrici.Uiu_Id WHERE Uiu.IDImport=2", dt)
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("2-0", dt.Rows(0)("Uiu_Id").ToString)
+        Assert.Equal("10", dt.Rows(0)("Foglio").ToString)
+        Assert.Equal(2, import.OttieniRiepilogoFlussi().Rows.Count)
+
+        import.EliminaFlusso("1")
+        Dim flussi = import.OttieniRiepilogoFlussi()
+        Assert.Equal("2", flussi.Rows.Cast(Of DataRow).Single()("IDImport").ToString)
+        Tares.Dichiarazioni.DBTarsu.ExecQry("SELECT COUNT(*) FROM Uiu", dt)
+        Assert.Equal(1, CInt(dt.Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub FileSenzaDatiMetriciRifiutato()
+        Dim xml = Path.Combine(Cartella, "altro.xml")
+        File.WriteAllText(xml, "<Elenco><Voce><Nome>x</Nome></Voce></Elenco>")
+        Dim ex = Assert.Throws(Of Exception)(Function() New Tares.TarsuImport().ImportaFile(xml))
+        Assert.Contains("dati metrici", ex.Message)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LicenseManager.Percorsi.CartellaProgramma = Nothing
+        LicenseManager.ProductSettings.Ricarica()
+    End Sub
+
+End Class
