@@ -15,6 +15,9 @@ Friend Module Ambiente
     ''' creates the database from the template), first-login updates, connections.
     ''' </summary>
     Friend Sub Prepara(cartella As String)
+        ' The offices work in the Italian culture (dates dd/MM/yyyy, decimal comma).
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("it-IT")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         Directory.CreateDirectory(Path.Combine(cartella, "Database"))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Database", "Template.sql"), Path.Combine(cartella, "Database", "Template.sql"))
         Percorsi.CartellaProgramma = cartella

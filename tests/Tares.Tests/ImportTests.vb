@@ -9,6 +9,8 @@ Public Class ImportTests
 
     Public Sub New()
         Ambiente.Prepara(Cartella)
+        ' What the main window applies when it opens (CodiceStradario, street register).
+        Tares.AggiornamentiVersione.Applica()
     End Sub
 
     ''' <summary>A supply of metric data: one unit with its identifier, address, surfaces and owner.</summary>
@@ -90,6 +92,35 @@ Public Class ImportTests
         File.WriteAllText(xml, "<Elenco><Voce><Nome>x</Nome></Voce></Elenco>")
         Dim ex = Assert.Throws(Of Exception)(Function() New Tares.TarsuImport().ImportaFile(xml))
         Assert.Contains("dati metrici", ex.Message)
+    End Sub
+
+    ''' <summary>A record of the L290 layout: 290 characters with the fields at their offsets.</summary>
+    Private Shared Function RecordL290(ParamArray campi() As Object) As String
+        Dim riga As New Text.StringBuilder(New String(" "c, 290))
+        For i = 0 To campi.Length - 1 Step 2
+            Dim valore = CStr(campi(i + 1))
+            riga.Remove(CInt(campi(i)), valore.Length).Insert(CInt(campi(i)), valore)
+        Next
+        Return riga.ToString()
+    End Function
+
+    <Fact>
+    Public Sub RuoloL290ImportatoNelleTabelleDelGestionale()
+        Dim ruolo = Path.Combine(Cartella, "ruolo.txt")
+        File.WriteAllLines(ruolo, {
+            RecordL290(0, "N0", 2, "12345", 7, "20130415"),
+            RecordL290(0, "N2", 24, "RSSMRA60C15H501X", 56, "VIA ROMA", 86, "00012", 99, "00100", 104, "H501", 208, "1", 209, "ROSSI", 233, "MARIO", 253, "M", 254, "15031960", 262, "H501"),
+            RecordL290(0, "N4", 24, "2012", 158, "008550", 167, "0010", 171, "000000200", 180, "0003", 184, "A02", 198, "VIA", 208, "ROMA", 238, "00123", 243, "12")})
+        Call New Tares.TARSUGestionaleImport3().EseguiImport(ruolo)
+
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DB.ExecQry("SELECT Cognome, Nome, CodiceFiscale, ComuneIstat FROM ENT_TARSUAnagraficheContribuenti", dt)
+        Assert.Equal({"ROSSI", "MARIO", "RSSMRA60C15H501X", "58091"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
+        ' The year of the supply date is the year of the declaration; the surface is in hundredths.
+        Tares.Dichiarazioni.DB.ExecQry("SELECT AnnoDichiarazione, DescrizioneVia, FoglioCatastale, NumeroMappaleCatastale, SubalternoCatastale, CodiceStradario FROM ENT_TARSUOggetti", dt)
+        Assert.Equal({"2013", "VIA ROMA", "10", "200", "3", "123"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
+        Tares.Dichiarazioni.DB.ExecQry("SELECT SuperficieDichiarata FROM ENT_TARSUDenunce", dt)
+        Assert.Equal(85.5, CDbl(dt.Rows.Cast(Of DataRow).Single()(0)))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
