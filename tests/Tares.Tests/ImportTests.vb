@@ -94,6 +94,20 @@ Public Class ImportTests
         Assert.Contains("dati metrici", ex.Message)
     End Sub
 
+    <Fact>
+    Public Sub StradarioGeneratoDagliIndirizziDeiDatiMetrici()
+        Dim xml = Path.Combine(Cartella, "datimetrici.xml")
+        File.WriteAllText(xml, FornituraDatiMetrici)
+        Call New Tares.TarsuImport().ImportaFile(xml)
+
+        Dim s As New Tares.Stradario
+        s.DatiMetriciGeneraStradario()
+        ' The street code is built from the unit key "1-0" of the supply: 1, 1, 0, 0.
+        Dim strade As DataTable = s.DatiMetriciCercaStradario("", "ROMA", False, False, "", False, "", "", "", "", False)
+        Assert.Equal("1100", strade.Rows.Cast(Of DataRow).Single()("IDStrada").ToString)
+        Assert.Equal("VIA", strade.Rows(0)("Specifica").ToString)
+    End Sub
+
     ''' <summary>A record of the L290 layout: 290 characters with the fields at their offsets.</summary>
     Private Shared Function RecordL290(ParamArray campi() As Object) As String
         Dim riga As New Text.StringBuilder(New String(" "c, 290))
