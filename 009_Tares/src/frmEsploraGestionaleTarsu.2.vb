@@ -162,9 +162,12 @@ Partial Class frmEsploraGestionaleTarsu
                                   ",IntestatariDenominazione " & _
                                   ",fIDFMDImmobile,DocfaIndicizzazione.IntestatariCF AS CF"
 
-        ' Only the selected owner's fiscal code and VAT number are passed; the empty strings leave
-        ' the other filters unset. A DBNull cell becomes an empty string through ToString.
-        Dim dat As DataTable = d.Ricerca(sqlSelect, "", grdRIIntestatari.SelectedRows(0).Cells("CodiceFiscale").Value.ToString(), grdRIIntestatari.SelectedRows(0).Cells("PartitaIVA").Value.ToString, "", "", "", "", "")
+        ' Only the selected owner's fiscal code (or, when it has none, its VAT number: both stand in
+        ' IntestatariCF) is passed; the empty strings leave the other filters unset. A DBNull cell
+        ' becomes an empty string through ToString.
+        Dim cfPiva As String = grdRIIntestatari.SelectedRows(0).Cells("CodiceFiscale").Value.ToString()
+        If cfPiva.Trim = "" Then cfPiva = grdRIIntestatari.SelectedRows(0).Cells("PartitaIVA").Value.ToString
+        Dim dat As DataTable = d.Ricerca(sqlSelect, "", cfPiva, "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", "", 0, 0)
         Fn.GrigliaRiempi(grdRIDocfa, dat)
         ' The count is read from the grid after filling, so it matches the rows actually shown.
         tabRIDocfa.Text = "DOCFA - " & grdRIDocfa.Rows.Count.ToString & " elementi visualizzati"

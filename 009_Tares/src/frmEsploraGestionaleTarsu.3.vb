@@ -69,7 +69,7 @@ Partial Public Class frmEsploraGestionaleTarsu
 
         ' Searches with the property's sezione, foglio, numero and subalterno; the other filter
         ' arguments are passed empty.
-        Fn.GrigliaRiempi(grdRDDocfa, Docfa.Ricerca(FieldsPerLeggere, "", "", "", grdRDDenunceImmobili.SelectedRows(0).Cells("SezioneCatastale").Value.ToString, grdRDDenunceImmobili.SelectedRows(0).Cells("FoglioCatastale").Value.ToString, grdRDDenunceImmobili.SelectedRows(0).Cells("NumeroMappaleCatastale").Value.ToString, "", grdRDDenunceImmobili.SelectedRows(0).Cells("SubalternoCatastale").Value.ToString))
+        Fn.GrigliaRiempi(grdRDDocfa, Docfa.Ricerca(FieldsPerLeggere, "", "", "", "", "", "", "", grdRDDenunceImmobili.SelectedRows(0).Cells("SezioneCatastale").Value.ToString, grdRDDenunceImmobili.SelectedRows(0).Cells("FoglioCatastale").Value.ToString, grdRDDenunceImmobili.SelectedRows(0).Cells("NumeroMappaleCatastale").Value.ToString, "", grdRDDenunceImmobili.SelectedRows(0).Cells("SubalternoCatastale").Value.ToString, "", "", "", "", "", "", "", "", "", "", "", 0, 0))
 
         ' The tab caption carries the row count so the number of records is visible without
         ' opening the tab.

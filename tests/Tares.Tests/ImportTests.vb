@@ -60,6 +60,7 @@ Public Class ImportTests
         Assert.Equal(1, frm.grdRIDatiMetrici.Rows.Count)
         Assert.Equal("DATI METRICI - 1 elementi visualizzati", frm.tabRIDatiMetrici.Text)
         Assert.Equal("CATASTO - 0 elementi visualizzati", frm.tabRICatasto.Text)
+        Assert.Equal("DOCFA - 0 elementi visualizzati", frm.tabRIDocfa.Text)
         frm.Dispose()
     End Sub
 
