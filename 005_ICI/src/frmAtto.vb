@@ -87,7 +87,7 @@ Public Class frmAtto
         grdListaImmobile.Columns("Categoria").Width = 60
         ' Column lookup by name ignores case, so this is the same column renamed to "Sezione"
         ' above.
-        grdListaImmobile.Columns("SezioneCensuaria").Width = 60
+        grdListaImmobile.Columns("sezioneCensuaria").Width = 60
         grdListaImmobile.Columns("Foglio").Width = 60
         grdListaImmobile.Columns("Numero").Width = 60
         grdListaImmobile.Columns("Subalterno").Width = 60

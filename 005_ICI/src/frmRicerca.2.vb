@@ -139,7 +139,7 @@ Partial Public Class frmRicerca
         grdIntestatarioFabbricati.Columns("IdCatastaleImmobile").Visible = False
         grdIntestatarioFabbricati.Columns("CodiceEsito").Visible = False
         grdIntestatarioFabbricati.Columns("Fabbricato_Id").Visible = False
-        grdIntestatarioFabbricati.Columns("immobili_Id").Visible = False
+        grdIntestatarioFabbricati.Columns("immobili_id").Visible = False
         grdIntestatarioFabbricati.Columns("Categoria").Width = 55
         grdIntestatarioFabbricati.Columns("sezioneUrbana").HeaderText = "Sezione"
         grdIntestatarioFabbricati.Columns("sezioneUrbana").Width = 50
@@ -162,7 +162,7 @@ Partial Public Class frmRicerca
         grdIntestatarioTerreni.Columns("IdCatastaleImmobile").Visible = False
         grdIntestatarioTerreni.Columns("CodiceEsito").Visible = False
         grdIntestatarioTerreni.Columns("terreno_Id").Visible = False
-        grdIntestatarioTerreni.Columns("immobili_Id").Visible = False
+        grdIntestatarioTerreni.Columns("immobili_id").Visible = False
         grdIntestatarioTerreni.Columns("sezioneCensuaria").HeaderText = "Sezione"
         grdIntestatarioTerreni.Columns("tipologiaImmobile").HeaderText = "Tipologia"
         grdIntestatarioTerreni.Columns("subalterno").HeaderText = "Subalterno"

@@ -262,7 +262,7 @@ Partial Public Class frmRicerca
         grdNoteImmobili.Columns("subalterno").HeaderText = "Subalterno"
         grdNoteImmobili.Columns("Immobile").Width = 75
         grdNoteImmobili.Columns("Categoria").Width = 60
-        grdNoteImmobili.Columns("SezioneCensuaria").Width = 60
+        grdNoteImmobili.Columns("sezioneCensuaria").Width = 60
         grdNoteImmobili.Columns("Foglio").Width = 60
         grdNoteImmobili.Columns("Numero").Width = 60
         grdNoteImmobili.Columns("Subalterno").Width = 60

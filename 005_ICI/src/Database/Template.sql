@@ -194,7 +194,7 @@ CREATE TABLE `Cessione` (
 );
 CREATE TABLE `Classamento` (
   `IDImport` INTEGER,
-  `Qualita` VARCHAR(255),
+  `qualita` VARCHAR(255),
   `Classe` VARCHAR(255),
   `Ettari` VARCHAR(255),
   `Are` VARCHAR(255),
@@ -210,7 +210,7 @@ CREATE TABLE `Classamento` (
   `mq` VARCHAR(255),
   `Superficie` VARCHAR(255),
   `RenditaEuro` VARCHAR(255),
-  `Terreno_Id` INTEGER,
+  `terreno_Id` INTEGER,
   `Fabbricato_Id` INTEGER
 );
 CREATE TABLE `Contatori` (
@@ -242,15 +242,17 @@ CREATE TABLE `DatiRichiesta` (
 );
 CREATE TABLE `datiTitolarita` (
   `IDImport` INTEGER,
-  `Soggetto_Id` INTEGER,
+  `soggetto_id` INTEGER,
   `datiTitolarita_Id` INTEGER
 );
 CREATE TABLE `Fabbricato` (
   `IDImport` INTEGER,
-  `immobili_Id` INTEGER,
+  `immobili_id` INTEGER,
   `ref_immobile` VARCHAR(255),
+  `tipologiaImmobile` VARCHAR(255),
   `CodiceEsito` VARCHAR(255),
   `flagGraffato` VARCHAR(255),
+  `IdCatastaleImmobile` VARCHAR(255),
   `Fabbricato_Id` INTEGER
 );
 CREATE TABLE `identificativi` (
@@ -260,7 +262,7 @@ CREATE TABLE `identificativi` (
 );
 CREATE TABLE `Identificativo` (
   `IDImport` INTEGER,
-  `Terreno_Id` INTEGER,
+  `terreno_Id` INTEGER,
   `sezioneCensuaria` VARCHAR(255),
   `Foglio` VARCHAR(255),
   `Numero` VARCHAR(255),
@@ -284,7 +286,7 @@ CREATE TABLE `IdentificativoProvvisorio` (
 CREATE TABLE `immobili` (
   `IDImport` INTEGER,
   `variazione_Id` INTEGER,
-  `immobili_Id` INTEGER
+  `immobili_id` INTEGER
 );
 CREATE TABLE `Nota` (
   `IDImport` INTEGER,
@@ -292,7 +294,7 @@ CREATE TABLE `Nota` (
   `TipoNota` VARCHAR(255),
   `NumeroNota` VARCHAR(255),
   `ProgressivoNota` VARCHAR(255),
-  `Anno` VARCHAR(255),
+  `Anno` DATETIME,
   `DataValiditaAtto` VARCHAR(255),
   `DataPresentazioneAtto` VARCHAR(255),
   `DataRegistrazioneInAtti` VARCHAR(255),
@@ -304,7 +306,7 @@ CREATE TABLE `notaRettificata` (
 );
 CREATE TABLE `PersonaFisica` (
   `IDImport` INTEGER,
-  `Soggetto_Id` INTEGER,
+  `soggetto_id` INTEGER,
   `CodiceFiscale` VARCHAR(255),
   `Cognome` VARCHAR(255),
   `Nome` VARCHAR(255),
@@ -314,7 +316,7 @@ CREATE TABLE `PersonaFisica` (
 );
 CREATE TABLE `PersonaGiuridica` (
   `IDImport` INTEGER,
-  `Soggetto_Id` INTEGER,
+  `soggetto_id` INTEGER,
   `CodiceFiscale` VARCHAR(255),
   `Denominazione` VARCHAR(255),
   `Sede` VARCHAR(255)
@@ -327,7 +329,7 @@ CREATE TABLE `PreRegistrazione` (
 );
 CREATE TABLE `Recapito` (
   `IDImport` INTEGER,
-  `Soggetto_Id` INTEGER,
+  `soggetto_id` INTEGER,
   `TipoIndirizzo` VARCHAR(255),
   `Indirizzo` VARCHAR(255),
   `CAP` VARCHAR(255),
@@ -349,15 +351,17 @@ CREATE TABLE `Soggetti` (
 CREATE TABLE `Soggetto` (
   `IDImport` INTEGER,
   `Soggetti_Id` INTEGER,
-  `Soggetto_Id` INTEGER
+  `soggetto_id` INTEGER
 );
 CREATE TABLE `Terreno` (
   `IDImport` INTEGER,
-  `immobili_Id` INTEGER,
+  `immobili_id` INTEGER,
   `ref_immobile` VARCHAR(255),
-  `TipologiaImmobile` VARCHAR(255),
+  `tipologiaImmobile` VARCHAR(255),
   `CodiceEsito` VARCHAR(255),
-  `Terreno_Id` INTEGER
+  `partita` VARCHAR(255),
+  `IdCatastaleImmobile` VARCHAR(255),
+  `terreno_Id` INTEGER
 );
 CREATE TABLE `Titolarita` (
   `IDImport` INTEGER,
