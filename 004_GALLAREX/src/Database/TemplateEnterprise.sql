@@ -441,7 +441,8 @@ CREATE TABLE `ICI_IdentificativoDefinitivo` (
   `Numero` VARCHAR(255),
   `denominatore` VARCHAR(255),
   `Subalterno` VARCHAR(255),
-  `edificialita` VARCHAR(255)
+  `edificialita` VARCHAR(255),
+  `sezioneCensuaria` VARCHAR(255)
 );
 
 CREATE TABLE `ICI_identificativoProvvisorio` (
@@ -1711,6 +1712,7 @@ CREATE TABLE `ENT_PermessiCostruireTipoImport` (
 
 -- ENT_PermessiCostruireUT
 CREATE TABLE `ENT_PermessiCostruireUT` (
+  `IDPermessoUT` INTEGER,
   `PR_COD_PRAT` VARCHAR(255),
   `PR_PRAT_NUM1` VARCHAR(255),
   `PR_PRAT_NUM2` VARCHAR(255),
@@ -1742,6 +1744,7 @@ CREATE TABLE `ENT_PermessiCostruireUT` (
 
 -- ENT_PermessiCostruire_ASL
 CREATE TABLE `ENT_PermessiCostruire_ASL` (
+  `IDPermessoAsl` INTEGER,
   `DATA_ARRIVO` DATETIME,
   `PROTOCOLLO_ASL` VARCHAR(255),
   `COMUNE_LAVORO` VARCHAR(255),

@@ -1,0 +1,76 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The Enterprise edition behind the licence check: the flag a valid Enterprise licence gives, the
+''' Enterprise database made from the templates, then what the program runs on it.
+''' </summary>
+Public Class EnterpriseTests
+    Implements IDisposable
+
+    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly Origine As String = Path.Combine(Path.GetDirectoryName(GetType(EnterpriseTests).Assembly.Location), "Database")
+
+    Public Sub New()
+        Directory.CreateDirectory(Path.Combine(Cartella, "Database"))
+        For Each f In {"Template.sql", "TemplateEnterprise.sql"}
+            File.Copy(Path.Combine(Origine, f), Path.Combine(Cartella, "Database", f))
+        Next
+        Dim enterprise = Path.Combine(Cartella, "Database", "Enterprise.db")
+        File.WriteAllText(Path.Combine(Cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile>" &
+                          "<SQLServerDatabase>" & enterprise & "</SQLServerDatabase></Configurazione>")
+        LicenseManager.Percorsi.CartellaProgramma = Cartella
+        LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
+        LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = True
+        ' With the Enterprise flag the start-up check also makes the Enterprise database from the two templates.
+        Assert.True(LicenseManager.ProductConfiguration.Check())
+        Assert.True(File.Exists(enterprise))
+        Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+    End Sub
+
+    <Fact>
+    Public Sub LoginApreLaFinestraPrincipaleSulDatabaseEnterprise()
+        Dim login As New GALLAREX.frmLogin
+        login.Show()
+        login.txtUsername.Text = "admin"
+        login.txtPassword.Text = "admin"
+        ' Closes, from a timer, the windows a step opens (message boxes, the start screen).
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If TypeOf f IsNot GALLAREX.frmLogin AndAlso TypeOf f IsNot GALLAREX.frmMain Then
+                                       f.Close()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+        login.btnAccedi.PerformClick()
+        Application.DoEvents()
+        t.Stop()
+
+        ' frmMain_Load ran the version updates and the Enterprise ones on the Enterprise database (a failed update
+        ' closes the program before the versions are written).
+        Dim principale = Application.OpenForms.OfType(Of GALLAREX.frmMain).Single()
+        Assert.True(principale.mnuGallarexPlus.Available)
+        ' (Read through a connection of its own: the start-up credential copy re-points the shared one.)
+        Dim enterprise As New Orm.Data.OrmDb
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.Enterprise, enterprise)
+        Dim dt As DataTable = Nothing
+        enterprise.ExecQry("SELECT Versione, VersioneEnterprise FROM DatabaseInfo", dt)
+        Assert.Equal(178, CInt(dt.Rows(0)("Versione")))
+        Assert.Equal(178, CInt(dt.Rows(0)("VersioneEnterprise")))
+        ' A column the first Enterprise step adds to a table only the Enterprise template makes.
+        enterprise.ExecQry("SELECT IDImmobile FROM ENT_ICIOggetti", dt)
+        principale.disconnessione = True
+        principale.Dispose()
+        login.Dispose()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = False
+        LicenseManager.Percorsi.CartellaProgramma = Nothing
+    End Sub
+
+End Class
