@@ -45,10 +45,10 @@ Partial Public Class frmAttivita
 
     ''' <summary>
     ''' The fields from here on are Private, so other forms cannot reach them the way they reach the
-    ''' controls above. Each one holds its type's default until code in this class assigns it, and
+    ''' controls above. Except mgrAttivita, each one holds its type's default until code in this class assigns it, and
     ''' eventoSelezioneGrd starts as False.
     ''' </summary>
-    Private mgrAttivita As Attivita
+    Private mgrAttivita As New Attivita
     Private tipoOperazione As OperazioneRichiestaForm
     Private statoForm As StatoForm
     Private eventoSelezioneGrd As Boolean

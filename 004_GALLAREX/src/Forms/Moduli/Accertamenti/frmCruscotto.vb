@@ -433,7 +433,7 @@ Public Class frmCruscotto
     ''' </summary>
     Sub RiempiComboResponsabile()
         'Riempiamo la combo responsabili
-        ComboRiempi(cmbResponsabile, New GALLAREX.Model.Moduli.Accertamenti.Accertamento().Cerca("DISTINCT DenominazioneResponsabile", "DenominazioneResponsabile", "", "", "", "", "", "", "", "", ""), "DenominazioneResponsabile", "DenominazioneResponsabile", False, True)
+        ComboRiempi(cmbResponsabile, New GALLAREX.Model.Moduli.Accertamenti.Accertamento(DB).Cerca("DISTINCT DenominazioneResponsabile", "DenominazioneResponsabile", "", "", "", "", "", "", "", "", ""), "DenominazioneResponsabile", "DenominazioneResponsabile", False, True)
     End Sub
 
     ''' <summary>
