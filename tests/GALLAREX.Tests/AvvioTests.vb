@@ -77,6 +77,25 @@ Public Class AvvioTests
     End Sub
 
     <Fact>
+    Public Sub LogoutMostraDiNuovoIlLogin()
+        ' The program's login window is the default instance (its main form), which logout shows again.
+        Dim login = GALLAREX.My.MyProject.Forms.frmLogin
+        login.Show()
+        login.txtUsername.Text = "admin"
+        login.txtPassword.Text = "admin"
+        Dim t = ChiudiMessaggi(New List(Of String))
+        login.btnAccedi.PerformClick()
+        Dim principale = Application.OpenForms.OfType(Of GALLAREX.frmMain).Single()
+        principale.mnuFileLogout.PerformClick()
+        Application.DoEvents()
+        t.Stop()
+        Assert.True(login.Visible)
+        Assert.Empty(Application.OpenForms.OfType(Of GALLAREX.frmMain))
+        Assert.Equal("", login.txtPassword.Text)
+        login.Dispose()
+    End Sub
+
+    <Fact>
     Public Sub PasswordErrataRifiutata()
         Dim chiusi As New List(Of String)
         Dim login = Accedi("admin", "sbagliata", chiusi)
