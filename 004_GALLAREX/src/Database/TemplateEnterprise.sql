@@ -988,7 +988,9 @@ CREATE TABLE `TRS_DatiMetrici` (
   `IDImport` INTEGER,
   `Uiu_Id` VARCHAR(255),
   `Ambiente` VARCHAR(1),
-  `SuperficieA` DOUBLE
+  `SuperficieA` DOUBLE,
+  `Altezza` DOUBLE,
+  `AltezzaMax` DOUBLE
 );
 
 CREATE TABLE `TRS_DatiOut` (
@@ -1396,7 +1398,7 @@ CREATE TABLE `ENT_ANA_COD_RELAZ_PAR` (
 
 -- ENT_AgevolazioniDiritto
 CREATE TABLE `ENT_AgevolazioniDiritto` (
-  `IDAgevolazioniDiritto` INTEGER
+  `DescrizioneAgevolazioneDiritto` VARCHAR(255)
 );
 
 -- ENT_AgevolazioniEsiti
@@ -1430,6 +1432,14 @@ CREATE TABLE `ENT_AgevolazioniMotivazioniImportoAnno` (
 
 -- ENT_AgevolazioniParametriControlloRequisiti
 CREATE TABLE `ENT_AgevolazioniParametriControlloRequisiti` (
+  `AnnoVerificaNucleoFamiliare` INTEGER,
+  `AnnoVerificaDichiarazioniRedditi` INTEGER,
+  `fIDImportCatastoFabbricati` INTEGER,
+  `TipoAnagrafeResidenti` VARCHAR(255),
+  `flIncrociaNucleoPerDataISEE` VARCHAR(255),
+  `flIncrociaRedditiPerAnnoIsee` VARCHAR(255),
+  `flIncrociaFabbricatiPerAnnoCatasto` VARCHAR(255),
+  `AnniVerificaMorosita` VARCHAR(255),
   `AnnoRiferimento` INTEGER
 );
 
@@ -1484,6 +1494,10 @@ CREATE TABLE `ENT_AgevolazioniRichieste` (
   `RecapitoTelefonico` VARCHAR(255),
   `COMP_1_CODICE_FISCALE` VARCHAR(255),
   `Con.Ass` VARCHAR(255),
+  `CSDetrazionePatrimonioMobiliare` DOUBLE,
+  `flNotificata` VARCHAR(255),
+  `NotaEsito` VARCHAR(255),
+  `flDomandaPersonalizzata` VARCHAR(255),
   `EsitoCalcolatoAutomatico` VARCHAR(255),
   `CSRedditi` VARCHAR(255),
   `CSRendimentoPatrimonioMobiliare` VARCHAR(255),
@@ -1507,6 +1521,8 @@ CREATE TABLE `ENT_AgevolazioniRichiesteImport` (
 
 -- ENT_AgevolazioniScaleEquivalenza
 CREATE TABLE `ENT_AgevolazioniScaleEquivalenza` (
+  `Da` INTEGER,
+  `A` INTEGER,
   `Scala` VARCHAR(255),
   `AnnoRiferimento` INTEGER
 );
@@ -1677,12 +1693,14 @@ CREATE TABLE `ENT_ICIVersamenti` (
 
 -- ENT_ICI_AgevolazioniTipi
 CREATE TABLE `ENT_ICI_AgevolazioniTipi` (
+  `Anno` INTEGER,
+  `CodiceAgevolazione` VARCHAR(255),
   `Tipo` VARCHAR(255)
 );
 
 -- ENT_ICI_Aliquote
 CREATE TABLE `ENT_ICI_Aliquote` (
-  `IDAliquote` INTEGER
+  `Anno` INTEGER
 );
 
 -- ENT_PermessiCostruireImport
@@ -1739,6 +1757,7 @@ CREATE TABLE `ENT_PermessiCostruireUT` (
   `M1_COD_PART` VARCHAR(255),
   `M1_COD_BARRA` VARCHAR(255),
   `M1_COD_SUB` VARCHAR(255),
+  `CF_PIVA` VARCHAR(255),
   `fIDImport` INTEGER
 );
 
@@ -2737,6 +2756,15 @@ CREATE TABLE `ENT_TARSU_MorosiImport` (
 -- ENT_TerreniInformazioniAggiuntive
 CREATE TABLE `ENT_TerreniInformazioniAggiuntive` (
   `IDTerreniInformazioniAggiuntive` INTEGER
+);
+
+-- GDT_comuni
+CREATE TABLE `GDT_comuni` (
+  `codice_catastale` VARCHAR(4),
+  `comune` VARCHAR(255),
+  `provincia` VARCHAR(2),
+  `cap` VARCHAR(5),
+  `codice_istat` VARCHAR(10)
 );
 
 -- GDT_contributoalloggiativodomande
@@ -7669,6 +7697,13 @@ CREATE TABLE `RDA_RV_DettagliContabiliIVAQuadri` (
 
 -- STRD_ENT_ICI_Stradario
 CREATE TABLE `STRD_ENT_ICI_Stradario` (
+  `BON_Specifica` VARCHAR(255),
+  `BON_Denominazione` VARCHAR(255),
+  `BON_Civico` VARCHAR(255),
+  `BON_Barra` VARCHAR(255),
+  `BON_Scala` VARCHAR(255),
+  `BON_Piano` VARCHAR(255),
+  `BON_Interno` VARCHAR(255),
   `IDStradaICI` INTEGER,
   `Indirizzo` VARCHAR(255),
   `Civico` VARCHAR(255)
