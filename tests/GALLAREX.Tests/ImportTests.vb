@@ -98,4 +98,46 @@ Public Class ImportTests
         frm.Dispose()
     End Sub
 
+    ''' <summary>What an Enterprise licence gives: the flag, and the Enterprise database (here a file) made from its template.</summary>
+    Private Sub AttivaEnterprise()
+        Dim programma = LicenseManager.Percorsi.CartellaProgramma
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(ImportTests).Assembly.Location), "Database", "TemplateEnterprise.sql"), Path.Combine(programma, "Database", "TemplateEnterprise.sql"))
+        File.WriteAllText(Path.Combine(programma, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile>" &
+                          "<SQLServerDatabase>" & Path.Combine(programma, "Database", "Enterprise.db") & "</SQLServerDatabase></Configurazione>")
+        LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = True
+        Assert.True(LicenseManager.ProductConfiguration.Check())
+    End Sub
+
+    <Fact>
+    Public Sub PartiteIVAStatoFallimentare_FileExcelImportatoNellaBancaEnterprise()
+        AttivaEnterprise()
+        Try
+            Dim file = Path.Combine(Cartella, "fallimenti.xls")
+            ScriviXls(file, {New String() {"C-FISCALE", "DENOMINAZIONE", "STATO-IMPRESA"},
+                             New String() {"01234567890", "ROSSI SRL", "FALLITA"},
+                             New String() {"", "", ""},
+                             New String() {"09876543210", "BIANCHI SNC", "IN LIQUIDAZIONE"}})
+
+            Dim frm As New GALLAREX.frmEnterprisePartiteIVAStatoFallimentareImport
+            frm.Show()
+            frm.AggiungiFiles({file})
+            Dim chiusi As New List(Of String)
+            frm.AvviaImport(New List(Of String) From {file})
+            Attendi(frm, Function() frm.btnChiudi.Enabled AndAlso chiusi.Count > 0, chiusi)
+            Dim esito = frm.lstFileImport.Items(0).SubItems(2).Text
+            frm.Dispose()
+
+            Assert.True(esito = "Import completato con successo", esito)
+            Assert.Contains("Enterprise.db", GALLAREX.Dichiarazioni.DB.DatabaseName)
+            Dim dt As DataTable = Nothing
+            GALLAREX.Dichiarazioni.DB.ExecQry("SELECT d.DENOMINAZIONE, d.[STATO-IMPRESA], i.NomeFile FROM GDT_partite_iva_statofallimentare_dati d INNER JOIN GDT_partite_iva_statofallimentare_import i ON d.fIDImport=i.IDImport ORDER BY d.DENOMINAZIONE", dt)
+            Assert.Equal(2, dt.Rows.Count)
+            Assert.Equal("BIANCHI SNC", dt.Rows(0)(0).ToString())
+            Assert.Equal("FALLITA", dt.Rows(1)(1).ToString())
+            Assert.Equal("fallimenti.xls", dt.Rows(1)(2).ToString())
+        Finally
+            LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = False
+        End Try
+    End Sub
+
 End Class
