@@ -13,7 +13,7 @@ CREATE TABLE `GDT_utenzeelettrichetipi` (`IDTipo` VARCHAR(10), `Descrizione` VAR
 
 CREATE TABLE `GDT_utenzeelettrichetipisoggetti` (`IDTipoSoggetto` VARCHAR(10), `Descrizione` VARCHAR(255));
 
-CREATE TABLE `GDT_utenzegas` (`IDUtenzaGas` INTEGER, `fIDImport` INTEGER, `AnnoRiferimento` INTEGER, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `NumeroMesiFatturazione` VARCHAR(255));
+CREATE TABLE `GDT_utenzegas` (`IDUtenzaGas` INTEGER, `fIDImport` INTEGER, `AnnoRiferimento` INTEGER, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `NumeroMesiFatturazione` VARCHAR(255), `CodiceMerceologico` VARCHAR(255));
 
 CREATE TABLE `GDT_utenzegasimport` (`IDImport` INTEGER, `IdentificativoFornitura` VARCHAR(255), `ProgressivoFornitura` INTEGER, `DataFornitura` DATETIME, `TotaleRecord` INTEGER);
 
