@@ -413,7 +413,9 @@ CREATE TABLE `ICI_Fabbricato` (
   `ref_immobile` VARCHAR(255),
   `CodiceEsito` VARCHAR(255),
   `flagGraffato` VARCHAR(255),
-  `Fabbricato_Id` INTEGER
+  `Fabbricato_Id` INTEGER,
+  `tipologiaImmobile` VARCHAR(255),
+  `IdCatastaleImmobile` VARCHAR(255)
 );
 
 CREATE TABLE `ICI_identificativi` (
@@ -536,7 +538,9 @@ CREATE TABLE `ICI_Terreno` (
   `ref_immobile` VARCHAR(255),
   `TipologiaImmobile` VARCHAR(255),
   `CodiceEsito` VARCHAR(255),
-  `Terreno_Id` INTEGER
+  `Terreno_Id` INTEGER,
+  `partita` VARCHAR(255),
+  `IdCatastaleImmobile` VARCHAR(255)
 );
 
 CREATE TABLE `ICI_TipCategorieFabbricati` (
