@@ -109,6 +109,52 @@ Public Class ImportTests
         Assert.Equal("VIA", strade.Rows(0)("Specifica").ToString)
     End Sub
 
+    ''' <summary>A one-sheet .xlsx with the given rows of text cells (the first row holds the headers).</summary>
+    Private Shared Sub ScriviXlsx(file_ As String, righe As String()())
+        Const main As String = "http://schemas.openxmlformats.org/spreadsheetml/2006/main"
+        Const rels As String = "http://schemas.openxmlformats.org/package/2006/relationships"
+        Const officeRels As String = "http://schemas.openxmlformats.org/officeDocument/2006/relationships"
+        Dim celle = String.Concat(righe.Select(Function(r, i) "<row r=""" & (i + 1).ToString & """>" &
+                        String.Concat(r.Select(Function(v, j) "<c r=""" & ChrW(65 + j) & (i + 1).ToString & """ t=""inlineStr""><is><t>" & Security.SecurityElement.Escape(v) & "</t></is></c>")) & "</row>"))
+        Dim parti As New Dictionary(Of String, String) From {
+            {"[Content_Types].xml", "<Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/>" &
+                "<Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>"},
+            {"_rels/.rels", "<Relationships xmlns=""" & rels & """><Relationship Id=""rId1"" Type=""" & officeRels & "/officeDocument"" Target=""xl/workbook.xml""/></Relationships>"},
+            {"xl/workbook.xml", "<workbook xmlns=""" & main & """ xmlns:r=""" & officeRels & """><sheets><sheet name=""Foglio1"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>"},
+            {"xl/_rels/workbook.xml.rels", "<Relationships xmlns=""" & rels & """><Relationship Id=""rId1"" Type=""" & officeRels & "/worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>"},
+            {"xl/worksheets/sheet1.xml", "<worksheet xmlns=""" & main & """><sheetData>" & celle & "</sheetData></worksheet>"}}
+        Using fs = File.Create(file_), zip As New Compression.ZipArchive(fs, Compression.ZipArchiveMode.Create)
+            For Each parte In parti
+                Using w As New StreamWriter(zip.CreateEntry(parte.Key).Open(), New Text.UTF8Encoding(False))
+                    w.Write("<?xml version=""1.0"" encoding=""UTF-8"" standalone=""yes""?>" & parte.Value)
+                End Using
+            Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FoglioExcelUnicoImportatoConLeRigheErrateNelLog()
+        Dim foglio = Path.Combine(Cartella, "gestionale.xlsx"), log = Path.Combine(Cartella, "gestionale_errori.log")
+        Dim intestazione = {"CodiceAnagrafica", "Cognome", "Nome", "CodFiscale", "ResidenzaLuogo", "ResidenzaProv", "DataInizioPratica", "NumeroPratica", "Mq", "UbicazioneIndirizzo", "Foglio", "Numero", "Subalterno", "RiduzioneCodice", "RiduzioneDescrizione"}
+        ScriviXlsx(foglio, New String()() {intestazione,
+                            New String() {"1001", "ROSSI", "MARIO", "RSSMRA60C15H501X", "ROMA", "RM", "01/02/2012", "15", "85", "VIA ROMA 12", "10", "200", "3", "R1", "USO STAGIONALE"},
+                            New String() {"1001", "ROSSI", "MARIO", "RSSMRA60C15H501X", "ROMA", "RM", "01/03/2013", "16", "40", "VIA ROMA 14", "10", "201", "1", "", ""},
+                            New String() {"1002", "BIANCHI", "ANNA", "BNCNNA70A41F205Y", "MILANO", "MI", "non è una data", "17", "70", "VIA MILANO 3", "11", "300", "1", "", ""}})
+        Call New Tares.TARSUGestionaleImport2().EseguiImport(foglio, log)
+
+        ' One taxpayer per CodiceAnagrafica; one declaration and one property per good row.
+        Dim riepilogo = Tares.TARSUGestionale.OttieniRiepilogoDati()
+        Assert.Equal({2, 2, 2}, {CInt(riepilogo.Rows(0)("NContribuenti")), CInt(riepilogo.Rows(0)("NDenunce")), CInt(riepilogo.Rows(0)("NOggetti"))})
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DB.ExecQry("SELECT ComuneIstat FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente=1001", dt)
+        Assert.Equal("58091", dt.Rows(0)(0).ToString)
+        Tares.Dichiarazioni.DB.ExecQry("SELECT AnnoDenuncia FROM ENT_TARSUDenunce ORDER BY NumeroDenuncia", dt)
+        Assert.Equal({"2012", "2013"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString()))
+        Tares.Dichiarazioni.DB.ExecQry("SELECT TipoEsenzioneRiduzione, DescrizioneEsenzioneRiduzione FROM ENT_TARSUTipiEsenzione", dt)
+        Assert.Equal({"R1", "USO STAGIONALE"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
+        Assert.StartsWith("Errore riga 3:", File.ReadAllLines(log).Single())
+    End Sub
+
     ''' <summary>A record of the L290 layout: 290 characters with the fields at their offsets.</summary>
     Private Shared Function RecordL290(ParamArray campi() As Object) As String
         Dim riga As New Text.StringBuilder(New String(" "c, 290))
