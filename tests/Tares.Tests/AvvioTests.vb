@@ -73,7 +73,8 @@ Public Class AvvioTests
             {p.ConfigurazioneIniziale, GetType(LicenseManager.frmConfigurazione)},
             {p.ToolStripMenuItemConfigurazioneConnession, GetType(LicenseManager.frmConfigureConnection)},
             {p.ToolStripMenuItem5, GetType(LicenseManager.frmConfigureLink)},
-            {p.mnuFileBackupDatabase, GetType(Backup.frmBackup)}}
+            {p.mnuFileBackupDatabase, GetType(Backup.frmBackup)},
+            {p.mnuInsertNewSerial, GetType(LicenseManager.frmMailSeriale)}}
         Dim mancanti As New List(Of String)
         For Each voce In voci
             aperte.Clear()
