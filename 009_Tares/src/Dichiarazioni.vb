@@ -57,13 +57,13 @@ Public Class Dichiarazioni
         DBCatasto.SelctedSQLDialect = OrmDb.SqlDialect.SQLCompact
         DBCatasto.DatabaseName = ProductConnection.GetProductConnection(ProductInfo.ProductType.Catasto)
         DBCatasto.Password = ProductSettings.Current.GetProductInfo(ProductInfo.ProductType.Catasto).DatabasePassword
+        ' LeggiCatasto's and Docfa's own readers and screens (DocfaEsplora, Catasto, imports) work on
+        ' their program's database: here that is the connected product's one.
         Global.LeggiCatasto.Dichiarazioni.DB = DBCatasto
 
         DBDocfa.SelctedSQLDialect = OrmDb.SqlDialect.SQLCompact
         DBDocfa.DatabaseName = ProductConnection.GetProductConnection(ProductInfo.ProductType.Docfa)
         DBDocfa.Password = ProductSettings.Current.GetProductInfo(ProductInfo.ProductType.Docfa).DatabasePassword
-        ' Docfa's and LeggiCatasto's own readers and screens (DocfaEsplora, Catasto, imports) work on
-        ' their program's database: here that is the connected product's one.
         Global.Docfa.Dichiarazioni.DB = DBDocfa
 
         DBGallarex.SelctedSQLDialect = OrmDb.SqlDialect.SQLCompact
