@@ -140,4 +140,37 @@ Public Class ImportTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TarsuPiuTipologie_TreFileImportatiDallaSchermata()
+        AttivaEnterprise()
+        Try
+            Dim denunce = Path.Combine(Cartella, "denunce.txt")
+            Dim oggetti = Path.Combine(Cartella, "oggetti.txt")
+            Dim contribuenti = Path.Combine(Cartella, "contribuenti.txt")
+            Dim log = Path.Combine(Cartella, "import.log")
+            File.WriteAllLines(denunce, {"2015;10;1;01/02/2015;;;;1;;;;;2;R1;RIDUZIONE"})
+            File.WriteAllLines(oggetti, {"2015;10;01/02/2015;1;1;VIA ROMA;5;;;;12;345;6;A02;;;;;80"})
+            File.WriteAllLines(contribuenti, {"1;ROSSI;MARIO;;M;RSSMRA80A01H501U;;01/01/1980;;VIA ROMA;5;;;21013;VA"})
+
+            Dim frm As New GALLAREX.frmEnterpriseTarsuImporta
+            frm.Show()
+            Dim chiusi As New List(Of String)
+            frm.AvviaImport(log, denunce, oggetti, contribuenti)
+            Attendi(frm, Function() frm.btnChiudi.Enabled AndAlso chiusi.Count > 0, chiusi)
+            Dim errori = frm.lblErrori.Text
+            frm.Dispose()
+
+            Assert.Equal({"Import terminato"}, chiusi)
+            Assert.Equal("Errori: 0", errori)
+            Assert.Empty(File.ReadAllLines(log))
+            Dim dt As DataTable = Nothing
+            GALLAREX.Dichiarazioni.DB.ExecQry("SELECT d.NumeroDenuncia, o.DescrizioneVia, c.Cognome FROM (ENT_TARSUDenunce d INNER JOIN ENT_TARSUOggetti o ON d.NumeroDenuncia=o.NumeroDichiarazione) INNER JOIN ENT_TARSUAnagraficheContribuenti c ON d.CodiceContribuenteTARSU=c.CodiceContribuente", dt)
+            Assert.Equal(1, dt.Rows.Count)
+            Assert.Equal("VIA ROMA", dt.Rows(0)("DescrizioneVia").ToString())
+            Assert.Equal("ROSSI", dt.Rows(0)("Cognome").ToString())
+        Finally
+            LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = False
+        End Try
+    End Sub
+
 End Class
