@@ -65,6 +65,7 @@ CREATE TABLE `Soggetti` (
 CREATE TABLE `Pf` (
   `IDImport` INTEGER,
   `Pf_Id` VARCHAR(255),
+  `IdSog` VARCHAR(255),
   `Soggetti_Id` VARCHAR(255),
   `CF` VARCHAR(16),
   `Cognome` VARCHAR(255),
@@ -77,6 +78,7 @@ CREATE TABLE `Pf` (
 CREATE TABLE `Pnf` (
   `IDImport` INTEGER,
   `Pnf_Id` VARCHAR(255),
+  `IdSog` VARCHAR(255),
   `Soggetti_Id` VARCHAR(255),
   `CF` VARCHAR(16),
   `Denominazione` VARCHAR(255),
