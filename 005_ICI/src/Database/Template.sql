@@ -310,8 +310,8 @@ CREATE TABLE `PersonaFisica` (
   `CodiceFiscale` VARCHAR(255),
   `Cognome` VARCHAR(255),
   `Nome` VARCHAR(255),
-  `Sesso` VARCHAR(255),
-  `DataNascita` VARCHAR(255),
+  `sesso` VARCHAR(255),
+  `datanascita` VARCHAR(255),
   `LuogoNascita` VARCHAR(255)
 );
 CREATE TABLE `PersonaGiuridica` (
