@@ -74,6 +74,37 @@ Public Class AvvioTests
         login.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub CambioPasswordValeAlLoginSuccessivo()
+        Dim login = Accedi("admin")
+        Dim principale = Application.OpenForms.OfType(Of ICI.frmMain).Single()
+        Dim frm As New ICI.frmModificaPassword
+        frm.Show()
+        frm.txtPasswordAttuale.Text = "admin"
+        frm.txtNuovaPassword.Text = "nuova"
+        frm.txtConfermaPassword.Text = "nuova"
+        Dim t = ChiudiMessaggi()
+        frm.btnConferma.PerformClick()
+        t.Stop()
+        Assert.Equal(DialogResult.OK, frm.DialogResult)
+        principale.Dispose()
+        login.Dispose()
+        Assert.False(ICI.Sicurezza.ControllaUsername("admin", "admin"))
+        Assert.True(ICI.Sicurezza.ControllaUsername("admin", "nuova"))
+    End Sub
+
+    <Fact>
+    Public Sub TerreniEsportatiInCsvConIntestazione()
+        Dim terreni As New DataTable
+        terreni.Columns.Add("Foglio")
+        terreni.Columns.Add("Qualita")
+        terreni.Rows.Add("12", "SEMINATIVO ""A""; IRRIGUO")
+        Dim frm As New ICI.frmExportCSVTerreni With {.DatiExport = terreni}
+        Dim file_ = Path.Combine(Cartella, "terreni.csv")
+        frm.EsportaTerreni(file_)
+        Assert.Equal({"""Foglio"";""Qualita""", """12"";""SEMINATIVO """"A""""; IRRIGUO"""}, File.ReadAllLines(file_))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         LicenseManager.Percorsi.CartellaProgramma = Nothing
     End Sub
