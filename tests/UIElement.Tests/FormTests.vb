@@ -72,6 +72,8 @@ Public Class FormTests
 
     <Fact>
     Public Sub ImportaIFileImportabiliEMostraEsitoEProgresso()
+        ' As in a program, the import's continuations come back to the window's thread.
+        SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
         Dim imp As New ImportFinto
         Using frm As New frmImport(imp)
             frm.Show()

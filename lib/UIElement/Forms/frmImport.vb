@@ -120,7 +120,8 @@ Namespace UIElement.Forms
         Private Sub MostraMessaggio(msg As String, fileName As String)
             Dim testo = IO.Path.GetFileName(fileName) & ": " & msg
             If InvokeRequired Then
-                BeginInvoke(New Action(Sub() lblMessaggio.Text = testo))
+                ' a message that arrives after the end doesn't cover the result
+                BeginInvoke(New Action(Sub() If _inCorso Then lblMessaggio.Text = testo))
             Else
                 lblMessaggio.Text = testo
             End If
