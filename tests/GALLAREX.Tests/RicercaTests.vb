@@ -1,0 +1,94 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The search and export screens of the banks, behind the licence check (the start-up of AvvioTests),
+''' on rows written here.
+''' </summary>
+Public Class RicercaTests
+    Implements IDisposable
+
+    Private ReadOnly Avvio As New AvvioTests()
+    Private ReadOnly FileCsv As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName() & ".csv")
+
+    Public Sub New()
+        ' What frmMain_Load runs: the release steps create the banks' tables (bonificibancari, ...).
+        GALLAREX.AggiornamentiVersione.Applica()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Avvio.Dispose()
+        If File.Exists(FileCsv) Then File.Delete(FileCsv)
+    End Sub
+
+    Private Shared Sub Esegui(sql As String)
+        Assert.Equal(1, GALLAREX.Dichiarazioni.DB.ExecQry(sql))
+    End Sub
+
+    <Fact>
+    Public Sub BonificiBancari_RicercaDalCodiceFiscalePassatoEDettaglio()
+        Esegui("INSERT INTO comuni VALUES ('A001','ABANO TERME','PD','35031','028001')")
+        Esegui("INSERT INTO bonificibancari (IDBonificoBancario,fIDImport,AnnoRiferimento,CodiceCatastaleBenificiario,CodiceFiscaleBeneficiario,CodiceFiscaleOrdinante,CodiceFiscaleAmministratore,Valuta,ImportoBonifico,NumeroBonifico,DataBonifico) " &
+               "VALUES (1,1,2013,'A001','RSSMRA80A01H501U','VRDLGU70B02F205X','','E',123456,'BON1','2013-05-02')")
+        Esegui("INSERT INTO bonificibancari (IDBonificoBancario,fIDImport,AnnoRiferimento,CodiceFiscaleBeneficiario,CodiceFiscaleOrdinante,Valuta,ImportoBonifico) VALUES (2,1,2013,'BNCGNN60C03L219Y','VRDLGU70B02F205X','E',500)")
+
+        ' As the cross search opens it: the code in the payer filter, the search runs on opening.
+        Dim frm As New GALLAREX.frmBonificiBancariRicerca
+        frm.txtFiltroCodiceFiscaleOrdinante.Text = "VRDLGU70B02F205X"
+        frm.Show()
+        Application.DoEvents()
+        Assert.Equal(2, frm.grdBonifici.Rows.Count)
+
+        ' Beneficiary filter and amount range (stored in hundredths): only the first transfer.
+        frm.txtFiltroCodiceFiscaleBeneficiario.Text = "RSSMRA"
+        frm.txtFiltroImportoDa.Text = "1000"
+        frm.btnRicerca.PerformClick()
+        Assert.Equal(1, frm.grdBonifici.Rows.Count)
+        frm.TabControl1.SelectedIndex = 1
+        Assert.Equal("ABANO TERME", frm.txtDettaglioComune.Text)
+        Assert.Equal("VRDLGU70B02F205X", frm.txtDettaglioCodiceFiscaleOrdinante.Text)
+        Assert.Equal(1234.56, CDbl(frm.txtDettaglioImporto.Text.Replace(",", ".")), 2)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Successioni_EsportazioneUnaRigaPerErede()
+        Esegui("INSERT INTO successionidefunti (IDDefunto,Anno,CFDefunto,CognomeDefunto,NomeDefunto) VALUES (5,'2014','RSSMRA30A01H501U','ROSSI','MARIO')")
+        Esegui("INSERT INTO successionieredi (IDErede,fIDDefunto,CFErede,Denominazione) VALUES (1,5,'RSSLGI60A01H501U','ROSSI LUIGI')")
+        Esegui("INSERT INTO successionieredi (IDErede,fIDDefunto,CFErede,Denominazione) VALUES (2,5,'RSSANN62A41H501U','ROSSI ANNA')")
+
+        ' The search passes the deceased found, in the columns of Successioni.RicercaIDDefunto.
+        Dim defunti As DataTable = Nothing
+        GALLAREX.Dichiarazioni.DB.ExecQry("SELECT IDDefunto AS iddefunto, Anno, CognomeDefunto, NomeDefunto FROM successionidefunti", defunti)
+        Dim frm As New GALLAREX.frmSuccessioniEsportCSV With {.DatiExport = defunti}
+        Assert.Equal(2, frm.EsportaDati(FileCsv))
+        Dim righe = File.ReadAllLines(FileCsv)
+        Assert.Contains("""CFDefunto""", righe(0))
+        Assert.Contains("""Erede CFErede""", righe(0))
+        Assert.Contains("""RSSLGI60A01H501U""", righe(1) & righe(2))
+        Assert.All(righe.Skip(1), Sub(r) Assert.Contains("""RSSMRA30A01H501U""", r))
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub EsportCSV_SenzaDatiNonScriveIlFile()
+        ' The cross search passes its grid's source, Nothing before any search.
+        Dim chiusi As New List(Of String)
+        Dim frm As New GALLAREX.frmRicercaIncrociataEsportCSV With {.DatiExport = Nothing}
+        frm.Show()
+        frm.txtNomeFile.Text = FileCsv
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f IsNot frm Then chiusi.Add(f.Text) : f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        frm.btnEsporta.PerformClick()
+        t.Stop()
+        Assert.Equal({"Attenzione"}, chiusi)
+        Assert.False(File.Exists(FileCsv))
+        frm.Dispose()
+    End Sub
+
+End Class
