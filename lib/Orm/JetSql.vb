@@ -172,6 +172,11 @@ Namespace Orm.Data
             For Each t In list
                 If t.Kind = K.Group Then t.Items = Xform(t.Items, my)
             Next
+            ' T-SQL owner before a table name: dbo.T, [dbo].[T]
+            For x = list.Count - 3 To 0 Step -1
+                If (list(x).Kind = K.Word OrElse list(x).Kind = K.QId) AndAlso list(x).Text.Equals("dbo", StringComparison.OrdinalIgnoreCase) AndAlso
+                    list(x + 1).IsOp(".") AndAlso (list(x + 2).Kind = K.Word OrElse list(x + 2).Kind = K.QId) Then list.RemoveRange(x, 2)
+            Next
             Dim s = Sig(list)
             ' MariaDB takes no LIMIT in an IN subquery, but does in a derived table inside it.
             For x = 1 To s.Count - 1
@@ -226,6 +231,12 @@ Namespace Orm.Data
             End If
             Concatenations(list, "&", my)
             Concatenations(list, "+", my)
+            ' INSERT INTO t [(cols)] (SELECT ...): SQLite takes the SELECT without its parentheses.
+            If Not my AndAlso s.Count >= 4 AndAlso s.Count <= 5 AndAlso s(0).IsWord("INSERT") AndAlso s.Last().Kind = K.Group AndAlso
+                Sig(s.Last().Items).Count > 0 AndAlso Sig(s.Last().Items)(0).IsWord("SELECT") Then
+                Dim at = list.IndexOf(s.Last())
+                If at >= 0 Then list.InsertRange(at + 1, s.Last().Items) : list.RemoveAt(at)
+            End If
             Return list
         End Function
 

@@ -236,6 +236,33 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub TSqlDboOwnerBeforeATableNameIsDropped()
+        DB.ExecQry("CREATE TABLE ENT_TARSUOggetti (IDOggetto int)")
+        DB.ExecQry("CREATE TABLE ENT_TARSUAnagraficheContribuenti (IDContribuente int)")
+        DB.ExecQry("CREATE TABLE ENT_TARSUDenunce (IDDenuncia int)")
+        DB.ExecQry("INSERT INTO ENT_TARSUDenunce VALUES (1)")
+        ' 004 TARSUGestionaleImportPiuTipologie.OttieniRiepilogoFlussi (SQL Server).
+        Dim dt = Query("  SELECT 'Oggetti' AS Tabella,COUNT(*) AS Numero FROM dbo.ENT_TARSUOggetti UNION " &
+                       " SELECT 'Contribuenti' AS Tabella,COUNT(*) AS Numero FROM dbo.ENT_TARSUAnagraficheContribuenti   UNION " &
+                       " SELECT 'Denunce' AS Tabella,COUNT(*) AS Numero FROM dbo.ENT_TARSUDenunce   ORDER BY 1 ")
+        Assert.Equal({"Contribuenti", "Denunce", "Oggetti"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Tabella").ToString()).ToArray())
+        Assert.Equal(1, Convert.ToInt32(dt.Rows(1)("Numero")))
+    End Sub
+
+    <Fact>
+    Public Sub InsertFromAParenthesisedSelectRuns()
+        DB.ExecQry("CREATE TABLE ENT_TARSUDenunce (TipoEsenzioneRiduzione varchar(10), DescrizioneEsenzioneRiduzione varchar(50))")
+        DB.ExecQry("CREATE TABLE ENT_TARSUTipiEsenzione (TipoEsenzioneRiduzione varchar(10), DescrizioneEsenzioneRiduzione varchar(50))")
+        For Each v In {"'R1','Rid. A'", "'R1','Rid. B'", "'',''", "NULL,'x'"}
+            DB.ExecQry("INSERT INTO ENT_TARSUDenunce VALUES (" & v & ")")
+        Next
+        ' 004 TARSUGestionaleImportFileUnicoExcel: SQL Server's INSERT INTO t (cols) (SELECT ...).
+        DB.ExecQry("  INSERT INTO ENT_TARSUTipiEsenzione (TipoEsenzioneRiduzione,DescrizioneEsenzioneRiduzione) " &
+                   "                                     (SELECT TipoEsenzioneRiduzione,MAX(DescrizioneEsenzioneRiduzione) FROM ENT_TARSUDenunce GROUP BY TipoEsenzioneRiduzione  HAVING TipoEsenzioneRiduzione<>'' AND TipoEsenzioneRiduzione IS NOT NULL) ")
+        Assert.Equal("Rid. B", Query("SELECT DescrizioneEsenzioneRiduzione FROM ENT_TARSUTipiEsenzione").Rows.Cast(Of DataRow).Single()(0))
+    End Sub
+
+    <Fact>
     Public Sub AProbeOnAMissingTableThrows()
         ' 001 AggiornamentiVersione creates the table in the Catch of this probe.
         Assert.ThrowsAny(Of Exception)(Sub() DB.ExecQry("SELECT COUNT(*) FROM DocfaIndicizzazione "))
