@@ -1,159 +1,24 @@
 ''' <summary>
 ''' Import of the TARSU rolls in the modified L290 fixed-width layout through
 ''' TARSUGestionaleImportImportL290Modificato, which replaces the TARSU management tables.
-''' Each file is checked by the model when it is queued (ControllaFile); only the files the check
-''' passes are imported, one after another on a background worker, the row showing the model's
-''' progress and the outcome.
 ''' </summary>
 Public Class frmEnterpriseTarsuImporta3
+    Inherits frmImportElenco
 
-    Private importInCorso As Boolean = False
-    Private numImportati, numNonRiusciti As Integer
+    Private ReadOnly impFlus As New TARSUGestionaleImportImportL290Modificato
 
-    Private WithEvents impFlus As New TARSUGestionaleImportImportL290Modificato
-
-    Private Sub frmEnterpriseTarsuImporta3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        ' The check of already imported files and the import itself use the shared DB.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
+    Public Sub New()
+        Text = "Importa dati gestionale TARSU - Tracciato L290 modificato"
+        ofdFlussi.Filter = "File di testo (*.txt)|*.txt|Tutti i file (*.*)|*.*"
+        DomandaConferma = "I dati del gestionale TARSU già presenti saranno sostituiti. Avviare l'import dei dati?"
+        AddHandler impFlus.MessaggioImport, AddressOf MostraMessaggio
     End Sub
 
-    Private Sub btnAggiungi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAggiungi.Click
-        If ofdFlussi.ShowDialog() = DialogResult.OK Then
-            AggiungiFiles(ofdFlussi.FileNames)
-        End If
-    End Sub
+    Protected Overrides Function ControllaFile(ByRef IDImport As String, ByVal pathFile As String) As StatoFile
+        Return impFlus.ControllaFile(IDImport, pathFile)
+    End Function
 
-    ''' <summary>
-    ''' Queues the files not yet in the list; the row key is the full path, the Tag the outcome of
-    ''' the model's check.
-    ''' </summary>
-    Friend Sub AggiungiFiles(ByVal files As IEnumerable(Of String))
-        For Each s As String In files
-            If lstFileImport.Items.ContainsKey(s) Then Continue For
-            Dim IDImport As String = String.Empty
-            Dim stato As TARSUGestionaleImportImportL290Modificato.StatoControllo = impFlus.ControllaFile(IDImport, s)
-            Dim lvItem As ListViewItem = lstFileImport.Items.Add(s, IO.Path.GetFileName(s), -1)
-            lvItem.SubItems.Add(IO.Path.GetDirectoryName(s))
-            lvItem.SubItems.Add("")
-            lvItem.UseItemStyleForSubItems = False
-            lvItem.SubItems(0).Font = New Font(lvItem.Font, FontStyle.Bold)
-            lvItem.SubItems(1).Font = New Font(lvItem.Font, FontStyle.Bold)
-            lvItem.SubItems(2).Font = New Font(lvItem.Font, FontStyle.Bold)
-            lvItem.Tag = stato
-            Select Case stato
-                Case TARSUGestionaleImportImportL290Modificato.StatoControllo.Ok
-                    ImpostaStato(lvItem, "Non importato", Color.Blue)
-                Case TARSUGestionaleImportImportL290Modificato.StatoControllo.Importato
-                    ImpostaStato(lvItem, "File già importato" & If(IDImport <> "", " (flusso " & IDImport & ")", "") & ", impossibile importare", Color.Orange)
-                Case Else
-                    ImpostaStato(lvItem, "File non importabile", Color.Red)
-            End Select
-        Next
-    End Sub
-
-    Private Sub ImpostaStato(ByVal lvItem As ListViewItem, ByVal testo As String, ByVal colore As Color)
-        lvItem.SubItems(2).Text = testo
-        lvItem.SubItems(2).ForeColor = colore
-    End Sub
-
-    Private Sub btnRimuovi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRimuovi.Click
-        If lstFileImport.SelectedItems.Count <> 0 Then
-            If MessageBox.Show("Rimuovere gli elementi selezionati?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                For Each i As ListViewItem In lstFileImport.SelectedItems
-                    lstFileImport.Items.Remove(i)
-                Next
-            End If
-        End If
-    End Sub
-
-    Private Sub btnAvviaImport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAvviaImport.Click
-        Dim daImportare As New List(Of String)
-        For Each i As ListViewItem In lstFileImport.Items
-            If CType(i.Tag, TARSUGestionaleImportImportL290Modificato.StatoControllo) = TARSUGestionaleImportImportL290Modificato.StatoControllo.Ok Then daImportare.Add(i.Name)
-        Next
-        If daImportare.Count = 0 Then
-            MessageBox.Show("Aggiungere alla lista almeno un file importabile", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
-            Exit Sub
-        End If
-        If MessageBox.Show("I dati del gestionale TARSU già presenti saranno sostituiti. Avviare l'import dei dati?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-            AvviaImport(daImportare)
-        End If
-    End Sub
-
-    ''' <summary>
-    ''' Locks the screen (it refuses to close while the worker runs) and hands the files to the
-    ''' worker.
-    ''' </summary>
-    Friend Sub AvviaImport(ByVal files As List(Of String))
-        importInCorso = True
-        numImportati = 0
-        numNonRiusciti = 0
-        btnAvviaImport.Enabled = False
-        btnAggiungi.Enabled = False
-        btnRimuovi.Enabled = False
-        btnChiudi.Enabled = False
-        ProgressBar1.Style = ProgressBarStyle.Marquee
-        bwkImport.RunWorkerAsync(New Object() {files})
-    End Sub
-
-    Private Sub bwkImport_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bwkImport.DoWork
-        Dim args As Object() = CType(e.Argument, Object())
-        For Each pathFile As String In CType(args(0), List(Of String))
-            Try
-                AggiornaImportato(pathFile, "Import in corso...", Color.DimGray, Nothing)
-                impFlus.EseguiImport(pathFile)
-                numImportati += 1
-                AggiornaImportato(pathFile, "Import completato con successo", Color.Green, TARSUGestionaleImportImportL290Modificato.StatoControllo.Importato)
-            Catch ex As Exception
-                numNonRiusciti += 1
-                AggiornaImportato(pathFile, "Import non riuscito: " & ex.Message, Color.Red, TARSUGestionaleImportImportL290Modificato.StatoControllo.FileNonImportabile)
-            End Try
-        Next
-    End Sub
-
-    Private Sub impFlus_MessaggioImport(ByVal messaggio As String, ByVal pathFile As String) Handles impFlus.MessaggioImport
-        AggiornaImportato(pathFile, messaggio, Color.DimGray, Nothing)
-    End Sub
-
-    ''' <summary>
-    ''' Called from the worker: the row is updated on the UI thread. A new state (when given)
-    ''' keeps a file already run from being imported again.
-    ''' </summary>
-    Private Sub AggiornaImportato(ByVal pathFile As String, ByVal testo As String, ByVal colore As Color, ByVal nuovoStato As Object)
-        If Me.InvokeRequired Then
-            Me.Invoke(New Action(Of String, String, Color, Object)(AddressOf AggiornaImportato), pathFile, testo, colore, nuovoStato)
-            Exit Sub
-        End If
-        Dim lvItem As ListViewItem = lstFileImport.Items(pathFile)
-        If lvItem Is Nothing Then Exit Sub
-        ImpostaStato(lvItem, testo, colore)
-        If nuovoStato IsNot Nothing Then lvItem.Tag = nuovoStato
-    End Sub
-
-    Private Sub bwkImport_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bwkImport.RunWorkerCompleted
-        ProgressBar1.Style = ProgressBarStyle.Blocks
-        btnAvviaImport.Enabled = True
-        btnAggiungi.Enabled = True
-        btnRimuovi.Enabled = True
-        btnChiudi.Enabled = True
-        importInCorso = False
-        If e.Error IsNot Nothing Then
-            MessageBox.Show("Import interrotto: " & e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
-        Else
-            MessageBox.Show("Procedura di import terminata." & vbCrLf & "File importati: " & numImportati & vbCrLf & "File non importati: " & numNonRiusciti, "Import terminato", MessageBoxButtons.OK, If(numNonRiusciti = 0, MessageBoxIcon.Information, MessageBoxIcon.Warning))
-        End If
-    End Sub
-
-    Private Sub btnChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChiudi.Click
-        Me.Close()
-    End Sub
-
-    ''' <summary>
-    ''' Closing is refused while an import is running, including closing from the title bar.
-    ''' </summary>
-    Private Sub frmImport_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        If importInCorso = True Then
-            e.Cancel = True
-        End If
+    Protected Overrides Sub EseguiImport(ByVal pathFile As String)
+        impFlus.EseguiImport(pathFile)
     End Sub
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class frmEnterprisePermessiCostruireUTImport
+Partial Class frmImportElenco
     Inherits GALLAREX.GallarexForm
 
     'Form overrides dispose to clean up the component list.
@@ -129,7 +129,7 @@ Partial Class frmEnterprisePermessiCostruireUTImport
         Me.ofdFlussi.Filter = "File Excel (*.xls;*.xlsx)|*.xls;*.xlsx"
         Me.ofdFlussi.Multiselect = True
         '
-        'frmEnterprisePermessiCostruireUTImport
+        'frmImportElenco
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
@@ -144,10 +144,10 @@ Partial Class frmEnterprisePermessiCostruireUTImport
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
         Me.Icon = My.Resources.Resources.gallarexIcona
         Me.MaximizeBox = False
-        Me.Name = "frmEnterprisePermessiCostruireUTImport"
+        Me.Name = "frmImportElenco"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Import dati permessi a costruire (ufficio tecnico)"
+        Me.Text = "Import dati"
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
