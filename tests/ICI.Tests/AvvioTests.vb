@@ -74,6 +74,33 @@ Public Class AvvioTests
         login.Dispose()
     End Sub
 
+    Private Shared Function Pulsanti(c As Control) As IEnumerable(Of Button)
+        Return c.Controls.OfType(Of Button).Concat(c.Controls.Cast(Of Control).SelectMany(Function(x) Pulsanti(x)))
+    End Function
+
+    <Fact>
+    Public Sub LogoutConfermatoRiportaAlLogin()
+        Dim login = Accedi("admin")
+        Dim principale = Application.OpenForms.OfType(Of ICI.frmMain).Single()
+        ' The confirmation is answered Yes (closed after a few seconds if no Yes button is found, so the test fails instead of hanging).
+        Dim giri = 0
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               giri += 1
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If TypeOf f Is ICI.frmLogin OrElse TypeOf f Is ICI.frmMain Then Continue For
+                                   Dim si = Pulsanti(f).FirstOrDefault(Function(b) b.DialogResult = DialogResult.Yes OrElse b.Text.Replace("&", "") = "Yes" OrElse b.Text.Replace("&", "") = "Sì")
+                                   If si IsNot Nothing Then si.PerformClick() Else If giri > 20 Then f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        principale.btnEsci.PerformClick()
+        t.Stop()
+        Assert.True(principale.IsDisposed OrElse Not principale.Visible)
+        Assert.True(login.Visible)
+        login.Dispose()
+    End Sub
+
     <Fact>
     Public Sub CambioPasswordValeAlLoginSuccessivo()
         Dim login = Accedi("admin")
