@@ -30,9 +30,9 @@ Namespace Model.Enterprise.BancheDati
                     parti.Add(p)
                 End If
             Next
-            ' Returning NULL gives "IN (NULL)", which matches no row, instead of an empty "IN ()"
-            ' that the SQL would reject.
-            If parti.Count = 0 Then Return "NULL"
+            ' Returning -1 (no street has it) gives "IN (-1)", which matches no row, and "NOT IN (-1)",
+            ' which excludes none, instead of an empty "IN ()" that the SQL would reject.
+            If parti.Count = 0 Then Return "-1"
             Return String.Join(",", parti)
         End Function
 
