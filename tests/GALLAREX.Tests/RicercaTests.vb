@@ -91,4 +91,47 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub RiepilogoAttivitaAnnualiUtente_ReportNellaFinestraReport()
+        ' An activity of the administrator in March: its type gets a row of the per-user report.
+        Esegui("INSERT INTO attivitatipi (idtipoattivita,descrizione,mnemonico) VALUES (90,'Verifica ICI','VICI')")
+        Esegui("INSERT INTO attivita (idattivita,fidattivitatipo,fidutente,dataassegnazione,datascadenza,orepreviste,flagattivitamensile) " &
+               "SELECT 900,90,idutente,'" & Date.Now.Year & "-03-02','" & Date.Now.Year & "-03-20',12,0 FROM utenti WHERE username='admin'")
+        ' The offices' culture: the screen writes and reads its dates as dd/MM/yyyy.
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Dim frm As New GALLAREX.frmStatisticheRiepilogoAttivitaAnnuali
+        frm.Show()
+        frm.rdbCrystalReport.Checked = True
+        frm.cmbAnno.Text = Date.Now.Year.ToString
+        frm.cmbMeseInizio.SelectedIndex = 0
+        frm.cmbMeseFine.SelectedIndex = 11
+        frm.cbxSoloLavorate.Checked = True
+        ' The only user, after the empty entry.
+        frm.cmbFiltroUtente.SelectedIndex = 1
+        ' frmReport is modal: a timer reads what it shows and closes it (and any message box).
+        Dim dati As DataTable = Nothing
+        Dim rpt As Object = Nothing
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f Is frm Then Continue For
+                                   If TypeOf f Is GALLAREX.frmReport Then
+                                       rpt = CType(f, GALLAREX.frmReport).Visualizzatore.ReportSource
+                                       dati = CType(rpt, CrystalDecisions.CrystalReports.Engine.ReportDocument).Tables(0)
+                                   End If
+                                   f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        frm.btnSalva.PerformClick()
+        t.Stop()
+        Assert.IsType(Of GALLAREX.rptRiepilogoAttivitaAnnualiUtente)(rpt)
+        Dim riga = dati.Rows.Cast(Of DataRow).Single()
+        Assert.Contains("Verifica ICI", riga("DescrizioneAttivita").ToString)
+        Assert.Equal(12, CDbl(riga("MarOre")))
+        frm.Dispose()
+        Threading.Thread.CurrentThread.CurrentCulture = cultura
+    End Sub
+
 End Class
