@@ -134,4 +134,24 @@ Public Class RicercaTests
         Threading.Thread.CurrentThread.CurrentCulture = cultura
     End Sub
 
+    <Fact>
+    Public Sub Locazioni_EsportazioneUnaRigaPerSoggetto()
+        Esegui("INSERT INTO locazionicontrattitelematicidati (IDDati,Ufficio,Anno,Numero,ImportoCanone) VALUES (3,'T1A',2014,77,480000)")
+        Esegui("INSERT INTO locazionicontrattitelematicisoggetti (IDSoggetto,fIDDati,ProgressivoSoggetto,TipoSoggetto,CodiceFiscale) VALUES (1,3,1,'A','RSSMRA80A01H501U')")
+        Esegui("INSERT INTO locazionicontrattitelematicisoggetti (IDSoggetto,fIDDati,ProgressivoSoggetto,TipoSoggetto,CodiceFiscale) VALUES (2,3,2,'B','VRDLGU70B02F205X')")
+
+        ' The search passes one row per contract: flow kind and IDDati (a telematic contract here).
+        Dim contratti As New DataTable
+        contratti.Columns.Add("DescFlusso") : contratti.Columns.Add("TipoFlusso") : contratti.Columns.Add("IDDati")
+        contratti.Rows.Add("LT", "1", "3")
+        Dim frm As New GALLAREX.frmLocazioniEsportCSV With {.DatiExport = contratti}
+        Assert.Equal(2, frm.EsportaDati(FileCsv))
+        Dim righe = File.ReadAllLines(FileCsv)
+        Assert.StartsWith("""Flusso"";""Ufficio""", righe(0))
+        Assert.Contains("""Soggetto CodiceFiscale""", righe(0))
+        Assert.All(righe.Skip(1), Sub(r) Assert.StartsWith("""LT"";""T1A""", r))
+        Assert.Contains("""VRDLGU70B02F205X""", righe(2))
+        frm.Dispose()
+    End Sub
+
 End Class
