@@ -629,7 +629,8 @@ Riprova:
     End Sub
 
     Private Sub ContributoAlloggiativoVisualizza_Click(sender As System.Object, e As System.EventArgs) Handles ContributoAlloggiativoVisualizza.Click
-
+        Dim frm As New frmEnterpriseContributoAlloggiativoRicerca
+        frm.ShowDialog()
     End Sub
 
     Private Sub ContributoAlloggiativoRiepilogoFlussi_Click(sender As System.Object, e As System.EventArgs) Handles ContributoAlloggiativoRiepilogoFlussi.Click
