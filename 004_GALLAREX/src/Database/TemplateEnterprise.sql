@@ -2622,7 +2622,8 @@ CREATE TABLE `ENT_Riscossione_TipoCodiceEntrata` (
 
 -- ENT_Riscossione_TipoEvento
 CREATE TABLE `ENT_Riscossione_TipoEvento` (
-  `CodiceTipoEvento` VARCHAR(255)
+  `CodiceTipoEvento` VARCHAR(255),
+  `DescrizioneEvento` VARCHAR(255)
 );
 
 -- ENT_TARSUAnagraficheContribuenti
