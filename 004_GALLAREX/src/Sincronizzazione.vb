@@ -386,7 +386,7 @@ Public Class Sincronizzazione
                 End If
 
             Case BancaDati.Ruolo
-                If Not LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.DichiarazioniRedditi) Then
+                If Not LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.Ruolo) Then
                     Return True
 
                 End If

@@ -19,7 +19,11 @@ Public Class EnterpriseTests
         Dim enterprise = Path.Combine(Cartella, "Database", "Enterprise.db")
         File.WriteAllText(Path.Combine(Cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile>" &
                           "<SQLServerDatabase>" & enterprise & "</SQLServerDatabase></Configurazione>")
+        ' The Redditi product's database (its stand-in), registered as the connection reads it.
+        Dim redditi = Path.Combine(Cartella, "Database", "Redditi.db")
+        File.WriteAllText(Path.Combine(Cartella, "Prodotti.ini"), "Redditi.Database=" & redditi)
         LicenseManager.Percorsi.CartellaProgramma = Cartella
+        LicenseManager.ProductSettings.Ricarica()
         LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
         LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = True
         ' With the Enterprise flag the start-up check also makes the Enterprise database from the two templates.
@@ -28,6 +32,27 @@ Public Class EnterpriseTests
         Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
         GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
         GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+    End Sub
+
+    ''' <summary>A product database (Access dialect, a SQLite file here) made from a template of the test's Database folder.</summary>
+    Private Function CreaDaModello(file_ As String, modello As String) As Orm.Data.OrmDb
+        Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = file_}
+        Dim istruzione As New Text.StringBuilder
+        For Each riga In File.ReadAllLines(Path.Combine(Origine, modello))
+            If riga.Trim().StartsWith("--") Then Continue For
+            istruzione.AppendLine(riga)
+            If riga.TrimEnd().EndsWith(";") Then
+                db.ExecQry(istruzione.ToString().Trim().TrimEnd(";"c))
+                istruzione.Clear()
+            End If
+        Next
+        Return db
+    End Function
+
+    ''' <summary>What frmMain_Load runs first: the version updates, then the Enterprise ones.</summary>
+    Private Shared Sub Aggiorna()
+        GALLAREX.AggiornamentiVersione.Applica()
+        GALLAREX.AggiornamentiVersione.ApplicaGallarexPlus()
     End Sub
 
     <Fact>
@@ -68,9 +93,28 @@ Public Class EnterpriseTests
         login.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub SincronizzazioneCopiaLeDichiarazioniRedditi()
+        Aggiorna()
+        Dim redditi = CreaDaModello(Path.Combine(Cartella, "Database", "Redditi.db"), "Redditi.sql")
+        redditi.ExecQry("INSERT INTO Dichiarazioni (IDDichiarazione, fIDFlusso, TipoModello, CodiceFiscaleDichiarante, Cognome, Nome) VALUES (1, 1, '730', 'RSSMRA70A01F205X', 'ROSSI', 'MARIO')")
+        Dim errori As Integer
+        Dim registro = Path.Combine(Cartella, "sincronizzazione.log")
+        Dim sinc As New GALLAREX.Sincronizzazione
+        sinc.AvviaSincronizzazione(True, False, False, False, False, False, False, False, False, False, False, True, False, registro, errori)
+        Assert.Equal("", File.ReadAllText(registro))
+        Assert.Equal(0, errori)
+        Dim enterprise As New Orm.Data.OrmDb
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.Enterprise, enterprise)
+        Dim dt As DataTable = Nothing
+        enterprise.ExecQry("SELECT CodiceFiscaleDichiarante, Cognome FROM RDT_Dichiarazioni", dt)
+        Assert.Equal("RSSMRA70A01F205X", dt.Rows.Cast(Of DataRow).Single()("CodiceFiscaleDichiarante"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = False
         LicenseManager.Percorsi.CartellaProgramma = Nothing
+        LicenseManager.ProductSettings.Ricarica()
     End Sub
 
 End Class
