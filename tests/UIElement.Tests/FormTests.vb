@@ -140,4 +140,25 @@ Public Class FormTests
             Assert.False(frm.Visible)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub FinestreInformazioniMostranoIlProgrammaChiamante()
+        ' As the programs open them, with no arguments: the calling program (here this assembly, with the
+        ' version and product of its project and the RisorseGlobali below) is what they show.
+        Using info As New frmInfo, versione As New frmInfoVersione
+            Assert.Equal("Leggi Prova", info.lblProdotto.Text)
+            Assert.Equal("v. 2.1 Build 15", info.lblVersione.Text)
+            Assert.Equal("MISANOR" & vbCrLf & "Tel. 0123456789" & vbCrLf & "E-mail: segreteria@misanor.example", info.lblContatti.Text)
+            Assert.Equal("Leggi Prova v. 2.1 Build 15", versione.lblVersione.Text)
+            Assert.Equal("NOVITA:" & vbCrLf & "-Rilascio versione", versione.txtNovita.Text)
+        End Using
+    End Sub
+End Class
+
+''' <summary>The constants a program keeps for its information windows.</summary>
+Public Class RisorseGlobali
+    Public Const TELEFONO_ASSISTENZA As String = "0123456789"
+    Public Const NOME_ASSISTENZA As String = "MISANOR"
+    Public Const MAIL_ASSISTENZA As String = "segreteria@misanor.example"
+    Public Const NOTE_VERSIONE As String = "NOVITA:" & vbLf & "-Rilascio versione"
 End Class

@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
 Namespace UIElement.Forms
     ''' <summary>
     ''' "Informazioni" window: the program's name and version ("v. 2.1 Build 14") and the
@@ -11,22 +14,31 @@ Namespace UIElement.Forms
         Friend WithEvents lblContatti As Label
         Friend WithEvents btnChiudi As Button
 
+        <MethodImpl(MethodImplOptions.NoInlining)>
         Public Sub New(azienda As String, telefono As String, email As String, major As String, minor As String, build As String)
+            Me.New(Assembly.GetCallingAssembly(), azienda, telefono, email, major, minor, build)
+        End Sub
+
+        ''' <summary>Version and supplier's contacts taken from the calling program.</summary>
+        <MethodImpl(MethodImplOptions.NoInlining)>
+        Public Sub New()
+            Me.New(Assembly.GetCallingAssembly())
+        End Sub
+
+        Private Sub New(programma As Assembly)
+            Me.New(programma, Costante(programma, "NOME_ASSISTENZA"), Costante(programma, "TELEFONO_ASSISTENZA"), Costante(programma, "MAIL_ASSISTENZA"),
+                   CStr(Versione(programma).Major), CStr(Versione(programma).Minor), CStr(Versione(programma).Build))
+        End Sub
+
+        Private Sub New(programma As Assembly, azienda As String, telefono As String, email As String, major As String, minor As String, build As String)
             InitializeComponent()
+            lblProdotto.Text = Prodotto(programma)
             lblVersione.Text = String.Format("v. {0}.{1} Build {2}", major, minor, build)
             lblContatti.Text = azienda & vbCrLf & "Tel. " & telefono & vbCrLf & "E-mail: " & email
         End Sub
 
-        ''' <summary>Version and supplier taken from the running program.</summary>
-        Public Sub New()
-            InitializeComponent()
-            Dim v = Reflection.Assembly.GetEntryAssembly().GetName().Version
-            lblVersione.Text = String.Format("v. {0}.{1} Build {2}", v.Major, v.Minor, v.Build)
-            lblContatti.Text = Application.CompanyName
-        End Sub
-
         Private Sub InitializeComponent()
-            lblProdotto = New Label With {.Location = New Point(12, 12), .Size = New Size(360, 24), .Font = New Font(Font.FontFamily, 12.0!, FontStyle.Bold), .Text = Application.ProductName}
+            lblProdotto = New Label With {.Location = New Point(12, 12), .Size = New Size(360, 24), .Font = New Font(Font.FontFamily, 12.0!, FontStyle.Bold)}
             lblVersione = New Label With {.Location = New Point(12, 40), .Size = New Size(360, 20)}
             lblContatti = New Label With {.Location = New Point(12, 70), .Size = New Size(360, 60)}
             btnChiudi = New Button With {.Location = New Point(272, 140), .Size = New Size(100, 27), .Text = "Chiudi", .DialogResult = DialogResult.Cancel}

@@ -1,3 +1,6 @@
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
 Namespace UIElement.Forms
     ''' <summary>
     ''' "Info sulla versione" window: the version of the program and the list of what changed
@@ -10,17 +13,25 @@ Namespace UIElement.Forms
         Friend WithEvents txtNovita As TextBox
         Friend WithEvents btnChiudi As Button
 
+        <MethodImpl(MethodImplOptions.NoInlining)>
         Public Sub New(major As String, minor As String, build As String, novita As String)
-            InitializeComponent()
-            lblVersione.Text = String.Format("{0} v. {1}.{2} Build {3}", Application.ProductName, major, minor, build)
-            txtNovita.Text = novita.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
+            Me.New(Assembly.GetCallingAssembly(), major, minor, build, novita)
         End Sub
 
-        ''' <summary>Version of the running program.</summary>
+        ''' <summary>Version and version notes (its RisorseGlobali.NOTE_VERSIONE) of the calling program.</summary>
+        <MethodImpl(MethodImplOptions.NoInlining)>
         Public Sub New()
+            Me.New(Assembly.GetCallingAssembly())
+        End Sub
+
+        Private Sub New(programma As Assembly)
+            Me.New(programma, CStr(Versione(programma).Major), CStr(Versione(programma).Minor), CStr(Versione(programma).Build), Costante(programma, "NOTE_VERSIONE"))
+        End Sub
+
+        Private Sub New(programma As Assembly, major As String, minor As String, build As String, novita As String)
             InitializeComponent()
-            Dim v = Reflection.Assembly.GetEntryAssembly().GetName().Version
-            lblVersione.Text = String.Format("{0} v. {1}.{2} Build {3}", Application.ProductName, v.Major, v.Minor, v.Build)
+            lblVersione.Text = String.Format("{0} v. {1}.{2} Build {3}", Prodotto(programma), major, minor, build)
+            txtNovita.Text = novita.Replace(vbCrLf, vbLf).Replace(vbLf, vbCrLf)
         End Sub
 
         Private Sub InitializeComponent()
