@@ -18,10 +18,22 @@ Namespace LicenseManager
         ''' <summary>A command for another program, with its parameters.</summary>
         Public Class Azione
             Public Property Comando As String
-            Public Property Parametri As New List(Of String)
+            Public Property Parametri As New ElencoParametri
             ''' <summary>Credentials of the user of the sending program.</summary>
             Public Property Utente As String
             Public Property Password As String
+        End Class
+
+        ''' <summary>
+        ''' The parameters of a command: read one by one (Parametri(0), Parametri(1)...) or whole, as the
+        ''' value of a one-parameter command (ToString gives the parameters joined by a space).
+        ''' </summary>
+        Public Class ElencoParametri
+            Inherits List(Of String)
+
+            Public Overrides Function ToString() As String
+                Return String.Join(" ", Me)
+            End Function
         End Class
 
         ''' <summary>The program configured for a product ("" when none is).</summary>

@@ -38,6 +38,24 @@ Public Class CollegamentiTests
     End Sub
 
     <Fact>
+    Public Sub ParametroUnicoLettoIntero()
+        ' GALLAREX hands Parametri whole to the worker of a cross search, which reads par.ToString as the tax code.
+        Dim ricevente = Path.Combine(Cartella, "GALLAREX.exe")
+        File.WriteAllText(ricevente, "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x """ & ricevente & """").WaitForExit()
+        ProductSettings.Current.Imposta(ProductInfo.ProductType.GALLAREX, ProductSettings.PROGRAMMA, ricevente)
+        Dim az As New ProductLink.Azione With {.Comando = "RicercaIncrociata_CF"}
+        az.Parametri.Add("RSSMRA70A01F205X")
+        ProductLink.SendAction(ProductInfo.ProductType.GALLAREX, az, "utente", "segreta")
+
+        Dim letta As ProductLink.Azione = Nothing
+        ProductLink.GetAction(letta)
+        Dim par As Object = letta.Parametri
+        Assert.Equal("RSSMRA70A01F205X", par.ToString)
+        Assert.Equal("RSSMRA70A01F205X", letta.Parametri(0))
+    End Sub
+
+    <Fact>
     Public Sub SendActionSenzaCollegamentoFallisce()
         Dim ex = Assert.ThrowsAny(Of Exception)(Sub() ProductLink.SendAction(ProductInfo.ProductType.Tarsu, New ProductLink.Azione With {.Comando = "Apri"}, "u", "p"))
         Assert.Contains("Configurazione collegamento prodotti", ex.Message)
