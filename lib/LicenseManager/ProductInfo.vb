@@ -68,6 +68,43 @@ Namespace LicenseManager
         Public Property Name As String
         Public Property DatabasePassword As String
 
+        ''' <summary>
+        ''' The product a name denotes. The programs name one product (its program, its database, its data
+        ''' bank) under several names, as their uses show; those names share one connection and one link,
+        ''' kept under the name returned here.
+        ''' </summary>
+        Friend Shared Function Prodotto(tipo As ProductType) As ProductType
+            Select Case tipo
+                ' GE.DA.T: its database, and the receiver of the cross search and assessment commands.
+                Case ProductType.Gallarex30, ProductType.GallarexAccertamento2, ProductType.AccertamentoTributi, ProductType.Ged2W,
+                     ProductType.Sogei, ProductType.Gestionale, ProductType.LeggiAnagrafica, ProductType.ArchivioTARSUTARES
+                    Return ProductType.GALLAREX
+                Case ProductType.PROD_TRIBUTI_ICI, ProductType.VariazioniIci
+                    Return ProductType.ICI
+                ' DOCFA: its database (declarations, metric data) and the program that shows them.
+                Case ProductType.LeggiDocfa, ProductType.DocfaVisure, ProductType.Docfa30, ProductType.PROD_BANCADAT_DOCFA_IMMOBILI,
+                     ProductType.SISTER_DOCFA, ProductType.SincronizzazioneDocfa, ProductType.LEGGI_CATASTO_DOCFA, ProductType.DATA_ENTRY,
+                     ProductType.DatiMetrici, ProductType.ArchivioPRA
+                    Return ProductType.Docfa
+                Case ProductType.PROD_BANCADAT_RUOLO
+                    Return ProductType.Ruolo
+                Case ProductType.Catasto, ProductType.PROD_CATASTO, ProductType.SIT
+                    Return ProductType.LeggiCatasto
+                Case ProductType.Enc, ProductType.GallarexEnc, ProductType.PROD_BANCADAT_ENC
+                    Return ProductType.LeggiENC
+                ' Leggi Tarsu: the TARSU/TARES metric data (Uiu...) and the program that shows them.
+                Case ProductType.LeggiTarsu, ProductType.AccertamentoTarsu_Base, ProductType.Prodotto5, ProductType.TARES_TARSU,
+                     ProductType.Tarsu30, ProductType.PROD_BANCADAT_TARSU, ProductType.DatiMetriciTarsu, ProductType.TIA, ProductType.IMU,
+                     ProductType.UrbanPlus, ProductType.Tares, ProductType.LeggiTares, ProductType.LEGGI_DATI_TARES,
+                     ProductType.LeggiDatiTares, ProductType.DWH_TARES
+                    Return ProductType.Tarsu
+                Case ProductType.DichiarazioniRedditi, ProductType.RedditiPF, ProductType.RI730, ProductType.PROD_BANCADAT_REDDITI
+                    Return ProductType.Redditi
+                Case Else
+                    Return tipo
+            End Select
+        End Function
+
         ''' <summary>Names shown in the title bars of the programs that have a product id.</summary>
         Friend Shared Function NomeProdotto(tipo As ProductType) As String
             Select Case tipo

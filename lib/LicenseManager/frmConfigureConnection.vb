@@ -38,7 +38,8 @@ Namespace LicenseManager
             For Each k In chiavi
                 dati.Columns.Add(k)
             Next
-            For Each nome In [Enum].GetNames(GetType(ProductInfo.ProductType)).OrderBy(Function(n) n)
+            ' One row per product: the other names of a product are set on its row.
+            For Each nome In [Enum].GetNames(GetType(ProductInfo.ProductType)).Where(Function(n) ProductInfo.Prodotto([Enum].Parse(GetType(ProductInfo.ProductType), n)).ToString() = n).OrderBy(Function(n) n)
                 Dim riga = dati.Rows.Add(nome)
                 For Each k In chiavi
                     riga(k) = impostazioni.Valore(CType([Enum].Parse(GetType(ProductInfo.ProductType), nome), ProductInfo.ProductType), k)

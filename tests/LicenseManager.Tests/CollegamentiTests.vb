@@ -80,4 +80,27 @@ Public Class CollegamentiTests
         Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.Docfa))
     End Sub
 
+    <Fact>
+    Public Sub UnProdottoSottoPiuNomiHaUnaSolaConnessione()
+        ' The TARSU database and the cadastre's, each entered once on its product's row.
+        File.WriteAllText(Path.Combine(Cartella, "tarsu.db"), "")
+        File.WriteAllText(Path.Combine(Cartella, "catasto.db"), "")
+        Dim f As New frmConfigureConnection
+        f.Show()
+        Dim dati = CType(f.grdProdotti.DataSource, DataTable)
+        Assert.Empty(dati.Select("Prodotto = 'LeggiTarsu' OR Prodotto = 'SIT'"))
+        dati.Select("Prodotto = 'Tarsu'").Single()("Database") = "tarsu.db"
+        dati.Select("Prodotto = 'LeggiCatasto'").Single()("Database") = "catasto.db"
+        f.AcceptButton.PerformClick()
+        ProductSettings.Ricarica()
+
+        ' LeggiRuolo's TARSU features, and the cadastre and metric data of Tares' explorer.
+        For Each nome In {ProductInfo.ProductType.LeggiTarsu, ProductInfo.ProductType.AccertamentoTarsu_Base, ProductInfo.ProductType.Prodotto5,
+                          ProductInfo.ProductType.Tares, ProductInfo.ProductType.SIT, ProductInfo.ProductType.Catasto}
+            Assert.True(ProductConnection.ProductConnectionIsValid(nome), nome.ToString())
+        Next
+        Assert.Equal(Path.Combine(Cartella, "tarsu.db"), ProductConnection.GetProductConnection(ProductInfo.ProductType.Prodotto5))
+        Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.Redditi))
+    End Sub
+
 End Class
