@@ -25,14 +25,15 @@ Namespace LicenseManager
         End Class
 
         ''' <summary>
-        ''' The parameters of a command: read one by one (Parametri(0), Parametri(1)...) or whole, as the
-        ''' value of a one-parameter command (ToString gives the parameters joined by a space).
+        ''' The parameters of a command, read one by one (Parametri(0), Parametri(1)...) or whole: ToString
+        ''' gives the value of a one-parameter command, or the parameters separated by commas (a cadastral
+        ''' identifier "sezione,foglio,numero,denominatore,subalterno").
         ''' </summary>
         Public Class ElencoParametri
             Inherits List(Of String)
 
             Public Overrides Function ToString() As String
-                Return String.Join(" ", Me)
+                Return String.Join(",", Me)
             End Function
         End Class
 

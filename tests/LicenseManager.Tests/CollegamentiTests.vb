@@ -38,21 +38,23 @@ Public Class CollegamentiTests
     End Sub
 
     <Fact>
-    Public Sub ParametroUnicoLettoIntero()
-        ' GALLAREX hands Parametri whole to the worker of a cross search, which reads par.ToString as the tax code.
+    Public Sub ParametriLettiUnoAUnoOInteri()
+        ' GALLAREX hands Parametri whole to the worker of a cross search, which reads par.ToString: the tax code,
+        ' or the cadastral identifier it splits at the commas.
         Dim ricevente = Path.Combine(Cartella, "GALLAREX.exe")
         File.WriteAllText(ricevente, "#!/bin/sh" & vbLf)
         Process.Start("chmod", "+x """ & ricevente & """").WaitForExit()
         ProductSettings.Current.Imposta(ProductInfo.ProductType.GALLAREX, ProductSettings.PROGRAMMA, ricevente)
-        Dim az As New ProductLink.Azione With {.Comando = "RicercaIncrociata_CF"}
-        az.Parametri.Add("RSSMRA70A01F205X")
-        ProductLink.SendAction(ProductInfo.ProductType.GALLAREX, az, "utente", "segreta")
-
         Dim letta As ProductLink.Azione = Nothing
-        ProductLink.GetAction(letta)
-        Dim par As Object = letta.Parametri
-        Assert.Equal("RSSMRA70A01F205X", par.ToString)
-        Assert.Equal("RSSMRA70A01F205X", letta.Parametri(0))
+        For Each parametri In {({"RSSMRA70A01F205X"}), ({"A", "10", "200", "", "3"})}
+            Dim az As New ProductLink.Azione With {.Comando = "RicercaIncrociata"}
+            az.Parametri.AddRange(parametri)
+            ProductLink.SendAction(ProductInfo.ProductType.GALLAREX, az, "utente", "segreta")
+            ProductLink.GetAction(letta)
+            Dim par As Object = letta.Parametri
+            Assert.Equal(String.Join(",", parametri), par.ToString)
+            Assert.Equal(parametri(0), letta.Parametri(0))
+        Next
     End Sub
 
     <Fact>
