@@ -92,7 +92,7 @@ Namespace LicenseManager
                     Return ProductType.LeggiCatasto
                 Case ProductType.Enc, ProductType.GallarexEnc, ProductType.PROD_BANCADAT_ENC
                     Return ProductType.LeggiENC
-                ' Leggi Tarsu: the TARSU/TARES metric data (Uiu...) and the program that shows them.
+                ' Leggi Tarsu: the TARSU/TARES metric data (Uiu...), read under all these names, and its program.
                 Case ProductType.LeggiTarsu, ProductType.AccertamentoTarsu_Base, ProductType.Prodotto5, ProductType.TARES_TARSU,
                      ProductType.Tarsu30, ProductType.PROD_BANCADAT_TARSU, ProductType.DatiMetriciTarsu, ProductType.TIA, ProductType.IMU,
                      ProductType.UrbanPlus, ProductType.Tares, ProductType.LeggiTares, ProductType.LEGGI_DATI_TARES,
@@ -102,6 +102,19 @@ Namespace LicenseManager
                     Return ProductType.Redditi
                 Case Else
                     Return tipo
+            End Select
+        End Function
+
+        ''' <summary>
+        ''' The program a name opens: its product's, but for Leggi Tares, a program of its own that reads the
+        ''' Leggi Tarsu database (GALLAREX opens the two from two buttons).
+        ''' </summary>
+        Friend Shared Function Programma(tipo As ProductType) As ProductType
+            Select Case tipo
+                Case ProductType.Tares, ProductType.LeggiTares, ProductType.LEGGI_DATI_TARES, ProductType.LeggiDatiTares, ProductType.DWH_TARES
+                    Return ProductType.Tares
+                Case Else
+                    Return Prodotto(tipo)
             End Select
         End Function
 

@@ -49,7 +49,7 @@ Namespace LicenseManager
         End Sub
 
         Private Shared Function ChiaveFile(tipo As ProductInfo.ProductType, chiave As String) As String
-            Return [Enum].GetName(GetType(ProductInfo.ProductType), ProductInfo.Prodotto(tipo)) & "." & chiave
+            Return [Enum].GetName(GetType(ProductInfo.ProductType), If(chiave = PROGRAMMA, ProductInfo.Programma(tipo), ProductInfo.Prodotto(tipo))) & "." & chiave
         End Function
 
         Private Shared Function Carica() As ProductSettings

@@ -39,7 +39,9 @@ Namespace LicenseManager
                 dati.Columns.Add(k)
             Next
             ' One row per product: the other names of a product are set on its row.
-            For Each nome In [Enum].GetNames(GetType(ProductInfo.ProductType)).Where(Function(n) ProductInfo.Prodotto([Enum].Parse(GetType(ProductInfo.ProductType), n)).ToString() = n).OrderBy(Function(n) n)
+            Dim prodotto As Func(Of ProductInfo.ProductType, ProductInfo.ProductType) = AddressOf ProductInfo.Prodotto
+            If chiavi.Contains(ProductSettings.PROGRAMMA) Then prodotto = AddressOf ProductInfo.Programma
+            For Each nome In [Enum].GetNames(GetType(ProductInfo.ProductType)).Where(Function(n) prodotto([Enum].Parse(GetType(ProductInfo.ProductType), n)).ToString() = n).OrderBy(Function(n) n)
                 Dim riga = dati.Rows.Add(nome)
                 For Each k In chiavi
                     riga(k) = impostazioni.Valore(CType([Enum].Parse(GetType(ProductInfo.ProductType), nome), ProductInfo.ProductType), k)

@@ -105,4 +105,19 @@ Public Class CollegamentiTests
         Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.Redditi))
     End Sub
 
+    <Fact>
+    Public Sub LeggiTaresELeggiTarsuSonoDueProgrammi()
+        ' GALLAREX opens Leggi Dati Tares and Leggi Tarsu from two buttons; Leggi Tares reads the Tarsu database.
+        Dim f As New frmConfigureLink
+        f.Show()
+        Dim dati = CType(f.grdProdotti.DataSource, DataTable)
+        dati.Select("Prodotto = 'Tares'").Single()("Programma") = "Tares.exe"
+        dati.Select("Prodotto = 'Tarsu'").Single()("Programma") = "Tarsu.exe"
+        f.AcceptButton.PerformClick()
+        ProductSettings.Ricarica()
+
+        Assert.Equal(Path.Combine(Cartella, "Tares.exe"), ProductLink.GetProductLink(ProductInfo.ProductType.TARES))
+        Assert.Equal(Path.Combine(Cartella, "Tarsu.exe"), ProductLink.GetProductLink(ProductInfo.ProductType.LeggiTarsu))
+    End Sub
+
 End Class
