@@ -85,12 +85,10 @@ Public Class frmAtto
         grdListaImmobile.Columns("subalterno").HeaderText = "Subalterno"
         grdListaImmobile.Columns("Immobile").Width = 75
         grdListaImmobile.Columns("Categoria").Width = 60
-        ' Column lookup by name ignores case, so this is the same column renamed to "Sezione"
-        ' above.
         grdListaImmobile.Columns("sezioneCensuaria").Width = 60
         grdListaImmobile.Columns("Foglio").Width = 60
         grdListaImmobile.Columns("Numero").Width = 60
-        grdListaImmobile.Columns("Subalterno").Width = 60
+        grdListaImmobile.Columns("subalterno").Width = 60
         grdListaImmobile.Columns("Esito").Width = 120
         grdListaImmobile.Columns("Descrizione").Width = 230
         grdListaImmobile.Columns("Lotto").Width = 40

@@ -187,6 +187,9 @@ Partial Public Class frmDichiarazioneICI
                                 chkFiltroSoggettiAttivi.Checked, _
                                 cmbFiltroScartato.SelectedIndex, _
                                 CStr(Fn.ComboOttieniValore(cmbFiltroReport31Casistica)))
+        ' The check columns of the previous search go, so the new binding makes DichValidata and
+        ' DichScartata again and the check columns below are added once.
+        grdIntestatario.Columns.Clear()
         Fn.GrigliaRiempi(grdIntestatario, dt)
 
         'Trasformo le colonne Validato Scarta da contenuto testuale a visualizzazione
@@ -365,7 +368,7 @@ Partial Public Class frmDichiarazioneICI
 
         'Istanzio la dichiarazione sulla base che sia una Dichiarazione utente oppure la dichiarazione originale
         If rigaDichiarazione.Cells("IDDichiarazioneUtente").Value.ToString <> "" Then
-            dich.CaricaDichiarazioneUtente(grdIntestatario.SelectedRows(0).Cells("IDDichiarazioneUtente").Value.ToString)
+            dich.CaricaDichiarazioneUtente(rigaDichiarazione.Cells("IDDichiarazioneUtente").Value.ToString)
             Me.StatoVisualizzazioneDichiarazioneCorrente = StatoVisualizzazioneDichiarazione.ModificaDichiarazioneUtente
         Else
             dich.CaricaDichiarazione(rigaDichiarazione.Cells("TipoPersona").Value.ToString, _

@@ -184,10 +184,11 @@ Public Class frmMain
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
 
         ' Disconnetti is set only by the logout button. Every other close path, including Esci and
-        ' a failed update, ends the whole application.
+        ' a failed update, ends the whole application (a close that Application.Exit itself asks
+        ' for is already ending it).
         If (Disconnetti) Then
             RisorseGlobali.frmLogIn.Visible = True
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
 

@@ -253,8 +253,6 @@ Partial Public Class frmRicerca
 
     Public Sub SettaGrigliaNotaImmobili()
 
-        ' Column lookup by name ignores case. So "sezioneCensuaria" and "SezioneCensuaria", and
-        ' "subalterno" and "Subalterno", refer to the same columns.
         grdNoteImmobili.Columns("IDImport").Visible = False
         grdNoteImmobili.Columns("ref_immobile").Visible = False
         grdNoteImmobili.Columns("CodiceEsito").Visible = False
@@ -265,7 +263,7 @@ Partial Public Class frmRicerca
         grdNoteImmobili.Columns("sezioneCensuaria").Width = 60
         grdNoteImmobili.Columns("Foglio").Width = 60
         grdNoteImmobili.Columns("Numero").Width = 60
-        grdNoteImmobili.Columns("Subalterno").Width = 60
+        grdNoteImmobili.Columns("subalterno").Width = 60
         grdNoteImmobili.Columns("Esito").Width = 120
         grdNoteImmobili.Columns("Descrizione").Width = 350
 
