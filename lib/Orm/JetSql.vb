@@ -231,6 +231,7 @@ Namespace Orm.Data
             End If
             Concatenations(list, "&", my)
             Concatenations(list, "+", my)
+            If Not my Then NumericComparisons(list)
             ' INSERT INTO t [(cols)] (SELECT ...): SQLite takes the SELECT without its parentheses.
             If Not my AndAlso s.Count >= 4 AndAlso s.Count <= 5 AndAlso s(0).IsWord("INSERT") AndAlso s.Last().Kind = K.Group AndAlso
                 Sig(s.Last().Items).Count > 0 AndAlso Sig(s.Last().Items)(0).IsWord("SELECT") Then
@@ -304,6 +305,24 @@ Namespace Orm.Data
                 list.Insert(first, New Tok(K.Raw, text) With {.IsText = True})
                 i = first + 1
             End While
+        End Sub
+
+        ''' <summary>SQLite takes a number and a text as different values, Jet compares them by value.
+        ''' A literal compared with an expression (a column brings its own type) gets numeric affinity,
+        ''' so the other side is compared as a number where it reads as one: a number literal, or a text
+        ''' literal holding a number where the expression may give a number (not text).</summary>
+        Private Sub NumericComparisons(list As List(Of Tok))
+            Dim s = Sig(list)
+            For x = 1 To s.Count - 2
+                If Not s(x).IsOp("=", "<>", "!=", "<", ">", "<=", ">=") Then Continue For
+                For Each pair In {(s(x - 1), s(x + 1)), (s(x + 1), s(x - 1))}
+                    Dim lit = pair.Item1, other = pair.Item2
+                    If other.Kind <> K.Raw Then Continue For
+                    If lit.Kind = K.Num OrElse (lit.Kind = K.Str AndAlso Not other.IsText AndAlso Regex.IsMatch(lit.Text, "^'\s*[-+]?(\d+\.?\d*|\.\d+)\s*'$")) Then
+                        list(list.IndexOf(lit)) = New Tok(K.Raw, "CAST(" & lit.Text & " AS NUMERIC)")
+                    End If
+                Next
+            Next
         End Sub
 
         Private Function Unquote(a As String) As String

@@ -173,6 +173,18 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub ANumberComparedWithATextComparesByValue()
+        DB.ExecQry("CREATE TABLE Identificativo (Foglio VARCHAR(5), Numero VARCHAR(5), Anno DATETIME, Categoria VARCHAR(5))")
+        DB.ExecQry("INSERT INTO Identificativo VALUES ('0012','A'," & DB.fDate("01/01/2020") & ",'A2')")
+        ' 005 Esplora.SoggettoInizializzatoOttieniNote, 009 Tarsu (search by foglio/numero), 006 ICIGestionaleAnciCNC (A2 becomes A02).
+        Assert.Equal(1, Query("SELECT * FROM Identificativo WHERE 1=1 AND Year(Anno)=" & DB.fStr("2020") &
+                              " AND IIf(IsNumeric(Identificativo.Foglio),CLng(Identificativo.Foglio),Identificativo.Foglio)=" & DB.fStr("12") &
+                              " AND IIf(IsNumeric(Identificativo.Numero),CLng(Identificativo.Numero),Identificativo.Numero)=" & DB.fStr("A")).Rows.Count)
+        DB.ExecQry("UPDATE Identificativo SET Categoria=" & DB.Stuff(DB.Trim("Categoria"), "2", "0", "'0'") & "  WHERE " & DB.Trim(DB.Len("Categoria")) & "=2")
+        Assert.Equal("A02", Query("SELECT Categoria FROM Identificativo").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub FilterListsSpliceAfterIn()
         DB.ExecQry("CREATE TABLE Soggetto (IDImport INTEGER, soggetto_id INTEGER, CodiceFiscale VARCHAR(16))")
         DB.ExecQry("INSERT INTO Soggetto VALUES (1,7,'RSSMRA')")
