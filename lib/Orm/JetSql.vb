@@ -231,7 +231,17 @@ Namespace Orm.Data
             End If
             Concatenations(list, "&", my)
             Concatenations(list, "+", my)
-            If Not my Then NumericComparisons(list)
+            If Not my Then
+                NumericComparisons(list)
+                ' (SELECT ...) UNION (SELECT ...): SQLite takes a parenthesised SELECT as a subquery only.
+                Dim u = Sig(list)
+                For x = 0 To u.Count - 1
+                    Dim g = If(u(x).Kind = K.Group, Sig(u(x).Items), Nothing)
+                    If g Is Nothing OrElse g.Count = 0 OrElse Not g(0).IsWord("SELECT") Then Continue For
+                    If (x > 0 AndAlso u(x - 1).IsWord("UNION")) OrElse (x > 1 AndAlso u(x - 1).IsWord("ALL") AndAlso u(x - 2).IsWord("UNION")) OrElse
+                        (x + 1 < u.Count AndAlso u(x + 1).IsWord("UNION")) Then list(list.IndexOf(u(x))) = New Tok(K.Raw, " SELECT * FROM " & Render({u(x)}, my) & " ")
+                Next
+            End If
             ' INSERT INTO t [(cols)] (SELECT ...): SQLite takes the SELECT without its parentheses.
             If Not my AndAlso s.Count >= 4 AndAlso s.Count <= 5 AndAlso s(0).IsWord("INSERT") AndAlso s.Last().Kind = K.Group AndAlso
                 Sig(s.Last().Items).Count > 0 AndAlso Sig(s.Last().Items)(0).IsWord("SELECT") Then

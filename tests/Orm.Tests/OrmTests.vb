@@ -262,6 +262,18 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub ParenthesisedUnionMembersRun()
+        DB.ExecQry("CREATE TABLE ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA int, ANA_COD_FIS varchar(16), ANA_COD_FIS_CONIUGE varchar(16))")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (2020,'RSSMRA','BNCNNA')")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (2020,'BNCNNA','RSSMRA')")
+        ' 004 Report12.RicercaCoppieDaAnalizzareAccertare ")UNION(" and Locazioni.Ricerca "(...) UNION (...)".
+        Dim dt = Query("   (SELECT DISTINCT  ANA_COD_FIS,ANA_COD_FIS_CONIUGE   FROM ENT_AnagrafeResidenti   WHERE ANA_ANNO_ANAGRAFICA = " & DB.fNum(2020) &
+                       " AND ANA_COD_FIS='RSSMRA' )UNION(   SELECT DISTINCT  ANA_COD_FIS,ANA_COD_FIS_CONIUGE    FROM ENT_AnagrafeResidenti " &
+                       " WHERE ANA_COD_FIS_CONIUGE='RSSMRA') UNION  (SELECT ANA_COD_FIS,ANA_COD_FIS_CONIUGE FROM ENT_AnagrafeResidenti)")
+        Assert.Equal({"BNCNNA", "RSSMRA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("ANA_COD_FIS").ToString()).OrderBy(Function(c) c).ToArray())
+    End Sub
+
+    <Fact>
     Public Sub InsertFromAParenthesisedSelectRuns()
         DB.ExecQry("CREATE TABLE ENT_TARSUDenunce (TipoEsenzioneRiduzione varchar(10), DescrizioneEsenzioneRiduzione varchar(50))")
         DB.ExecQry("CREATE TABLE ENT_TARSUTipiEsenzione (TipoEsenzioneRiduzione varchar(10), DescrizioneEsenzioneRiduzione varchar(50))")
