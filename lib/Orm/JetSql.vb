@@ -149,6 +149,7 @@ Namespace Orm.Data
                 ElseIf s(0).IsWord("SELECT") AndAlso s.FindIndex(Function(t) t.IsWord("INTO")) > 0 Then
                     result.AddRange(SelectInto(stmt, my))
                 Else
+                    If Not my Then DatesIntoText(s)
                     result.Add(Render(Xform(stmt, my), my).Trim())
                 End If
             Next
@@ -157,6 +158,39 @@ Namespace Orm.Data
         End Function
 
 #Region "Queries"
+
+        ''' <summary>Jet stores a date written into a text column as its short date text (with the time
+        ''' when it has one), SQLite as the literal. A date literal given as a whole value of INSERT ...
+        ''' VALUES or UPDATE ... SET becomes that text where the column's declared type is text.</summary>
+        Private Sub DatesIntoText(s As List(Of Tok))
+            Dim table As Tok = Nothing, values As New List(Of (Col As String, Value As List(Of Tok)))
+            If s.Count > 4 AndAlso s(0).IsWord("INSERT") AndAlso s(1).IsWord("INTO") Then
+                table = s(2)
+                Dim at = If(s(3).Kind = K.Group, 4, 3)
+                If at + 1 >= s.Count OrElse Not s(at).IsWord("VALUES") OrElse s(at + 1).Kind <> K.Group Then Return
+                Dim cols = If(at = 4, SplitAt(s(3).Items, ",").Select(Function(c) Sig(c).LastOrDefault()?.Text).ToList(), Nothing)
+                Dim vals = SplitAt(s(at + 1).Items, ",")
+                For v = 0 To vals.Count - 1
+                    values.Add((If(cols Is Nothing, "#" & v, If(v < cols.Count, cols(v), Nothing)), Sig(vals(v))))
+                Next
+            ElseIf s.Count > 5 AndAlso s(0).IsWord("UPDATE") AndAlso s(2).IsWord("SET") Then
+                table = s(1)
+                Dim upTo = s.FindIndex(Function(t) t.IsWord("WHERE"))
+                For Each item In SplitAt(s.GetRange(3, If(upTo < 0, s.Count, upTo) - 3), ",")
+                    Dim eq = item.FindIndex(Function(t) t.IsOp("="))
+                    If eq > 0 Then values.Add((item(eq - 1).Text, item.Skip(eq + 1).ToList()))
+                Next
+            End If
+            Dim q = Function(x As String) "'" & x.Replace("'", "''") & "'"
+            For Each cv In values
+                Dim d As Date
+                If cv.Col Is Nothing OrElse cv.Value.Count <> 1 OrElse cv.Value(0).Kind <> K.Str OrElse
+                    Not Date.TryParseExact(cv.Value(0).Text.Trim("'"c), "yyyy-MM-dd HH:mm:ss", Inv, DateTimeStyles.None, d) Then Continue For
+                Dim col = If(cv.Col.StartsWith("#"), "cid=" & cv.Col.Substring(1), "name=" & q(cv.Col) & " COLLATE NOCASE")
+                cv.Value(0).Text = "(CASE WHEN (SELECT type LIKE '%CHAR%' OR type LIKE '%TEXT%' OR type LIKE '%CLOB%' FROM pragma_table_info(" & q(table.Text) & ") WHERE " & col & ") THEN " &
+                    q(d.ToString(If(d.TimeOfDay = TimeSpan.Zero, "d", "G"), CultureInfo.CurrentCulture)) & " ELSE " & cv.Value(0).Text & " END)"
+            Next
+        End Sub
 
         Private ReadOnly StopWords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
             "AND", "OR", "NOT", "LIKE", "IS", "IN", "BETWEEN", "AS", "FROM", "WHERE", "ORDER", "GROUP", "BY", "HAVING",

@@ -357,6 +357,26 @@ Public Class SqliteOrmTests
         Assert.True(IsDBNull(dt.Rows(1)(0)))
     End Sub
 
+    <Fact>
+    Public Sub ADateStoredInATextColumnIsItsShortDateText()
+        ' 005 Dichiarazione.Salva: the birth date goes into VARCHAR columns and reads back as dd/MM/yyyy (Jet on Italian settings).
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            DB.ExecQry("CREATE TABLE `DichiarazioniUtente`( `IDDichiarazioneUtente` INTEGER , `ContribuenteDataNascita` VARCHAR(255) , `Convalidata` DATETIME)")
+            DB.ExecQry(" INSERT INTO DichiarazioniUtente (                        IDDichiarazioneUtente,                        ContribuenteDataNascita, Convalidata )  VALUES (" &
+                       DB.fNum(1) & "," & DB.fDate("15/03/1960") & "," & DB.fDate("15/03/1960") & ")")
+            DB.ExecQry("INSERT INTO DichiarazioniUtente VALUES (2," & DB.fDate(New Date(1960, 3, 15, 8, 30, 0)) & ",NULL)")
+            DB.ExecQry("UPDATE DichiarazioniUtente SET Convalidata=" & DB.fDate("16/03/1960") & ", ContribuenteDataNascita=" & DB.fDate("16/03/1960") & " WHERE IDDichiarazioneUtente=1")
+            Dim dt As DataTable = Nothing
+            DB.ExecQry("SELECT * FROM DichiarazioniUtente ORDER BY IDDichiarazioneUtente", dt)
+            Assert.Equal({"16/03/1960", "15/03/1960 08:30:00"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("ContribuenteDataNascita").ToString()).ToArray())
+            Assert.Equal(New Date(1960, 3, 16), dt.Rows(0).Field(Of Date)("Convalidata"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
     Public Overrides Sub Dispose()
         For Each f In {_file, _file & "-wal", _file & "-shm"}
             File.Delete(f)
