@@ -255,6 +255,8 @@ Public Class frmMain
 
             ' reinizializzo l'azione leggendo i dati
             Thread.Sleep(800)
+            ' A closed window (after a logout) stops reading: the commands go to the window open now.
+            If IsDisposed Then Exit While
             LicenseManager.ProductLink.GetAction(Azione)
             If Not (Azione Is Nothing) Then
                 ' ho trovato un'azione da eseguire 
