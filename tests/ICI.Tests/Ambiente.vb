@@ -100,8 +100,10 @@ Friend Module Ambiente
                                    f.Tag = "risposto"
                                    Messaggi.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)))
                                    Dim pulsanti = CType(f.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f), Button())
-                                   ' In a Yes/No message box the first button is Yes.
-                                   If RispostaSi AndAlso pulsanti.Count(Function(b) b IsNot Nothing) = 2 Then pulsanti(0).PerformClick() Else f.Close()
+                                   ' In a Yes/No message box the first button is Yes. A box shown by a background
+                                   ' export belongs to its thread and is answered there.
+                                   Dim risposta As MethodInvoker = Sub() If RispostaSi AndAlso pulsanti.Count(Function(b) b IsNot Nothing) = 2 Then pulsanti(0).PerformClick() Else f.Close()
+                                   If f.InvokeRequired Then f.BeginInvoke(risposta) Else risposta()
                                Next
                            End Sub
         t.Start()
@@ -118,9 +120,22 @@ Friend Module Ambiente
         Dim aperta = False
         Dim giri = 0
         Dim messaggi = RispondiAiMessaggi()
+        Dim aperto As T = Nothing
         Dim timer As New Timer With {.Interval = 200}
         AddHandler timer.Tick, Sub()
                                    giri += 1
+                                   If aperto IsNot Nothing Then
+                                       ' Closed after the steps; a window that refuses (a job still running) is asked again, then dropped.
+                                       If aperto.IsDisposed OrElse Not aperto.Visible Then
+                                           timer.Stop()
+                                       ElseIf giri > 100 Then
+                                           timer.Stop()
+                                           aperto.Dispose()
+                                       Else
+                                           aperto.Close()
+                                       End If
+                                       Return
+                                   End If
                                    Dim f = Application.OpenForms.OfType(Of T).LastOrDefault()
                                    If f Is Nothing OrElse Not f.Visible Then
                                        ' The window never came: the step ends instead of hanging.
@@ -134,7 +149,9 @@ Friend Module Ambiente
                                    Catch ex As Exception
                                        errore = ex
                                    End Try
-                                   If Not f.IsDisposed Then f.Close()
+                                   aperto = f
+                                   giri = 0
+                                   timer.Start()
                                End Sub
         timer.Start()
         Try
@@ -156,6 +173,14 @@ Friend Module Ambiente
         t.Stop()
     End Sub
 
+    ''' <summary>A click on a check box (it changes and tells its Click), with the message boxes it shows answered.</summary>
+    Friend Sub ClicCasella(casella As CheckBox)
+        Dim t = RispondiAiMessaggi()
+        GetType(CheckBox).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(casella, {EventArgs.Empty})
+        Application.DoEvents()
+        t.Stop()
+    End Sub
+
     ''' <summary>A double click on a grid row, as the user's mouse gives it.</summary>
     Friend Sub DoppioClic(griglia As DataGridView, riga As Integer)
         griglia.ClearSelection()
@@ -166,6 +191,13 @@ Friend Module Ambiente
         t.Stop()
     End Sub
 
+    ''' <summary>A click on an item of a shortcut menu (as the mouse gives it: the menu's ItemClicked).</summary>
+    Friend Sub VoceMenu(menu As ContextMenuStrip, voce As ToolStripItem)
+        Dim t = RispondiAiMessaggi()
+        GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(menu, {New ToolStripItemClickedEventArgs(voce)})
+        t.Stop()
+    End Sub
+
     ''' <summary>Selects a grid row (a click on it).</summary>
     Friend Sub Seleziona(griglia As DataGridView, riga As Integer)
         griglia.ClearSelection()
@@ -173,9 +205,9 @@ Friend Module Ambiente
         griglia.Rows(riga).Selected = True
     End Sub
 
-    ''' <summary>The index of the grid row whose column holds the value.</summary>
+    ''' <summary>The index of the first grid row whose column holds the value.</summary>
     Friend Function Riga(griglia As DataGridView, colonna As String, valore As String) As Integer
-        Return griglia.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells(colonna).Value.ToString = valore).Index
+        Return griglia.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells(colonna).Value.ToString = valore).Index
     End Function
 
     ''' <summary>
