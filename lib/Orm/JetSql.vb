@@ -326,13 +326,15 @@ Namespace Orm.Data
                 Dim first = OperandEnd(list, i - 1, -1, atomsOnly)
                 If first < 0 Then i += 1 : Continue While
                 Dim operands As New List(Of String) From {Render(list.GetRange(first, i - first), my).Trim()}
+                Dim texts As New List(Of Boolean) From {Sig(list.GetRange(first, i - first)).All(Function(t) t.IsText)}
                 Dim hasString = list(first).IsText
                 Dim pos = i, lastEnd = i - 1
                 While pos < list.Count AndAlso list(pos).IsOp(op)
                     Dim e = OperandEnd(list, pos + 1, 1, atomsOnly)
                     If e < 0 Then Exit While
                     operands.Add(Render(list.GetRange(pos + 1, e - pos), my).Trim())
-                    hasString = hasString OrElse Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.IsText)
+                    texts.Add(Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.IsText))
+                    hasString = hasString OrElse texts.Last()
                     lastEnd = e
                     pos = e + 1
                     While pos < list.Count AndAlso list(pos).Kind = K.Ws : pos += 1 : End While
@@ -340,8 +342,10 @@ Namespace Orm.Data
                 If lastEnd < i OrElse (op = "+" AndAlso Not hasString) Then i = Math.Max(pos, i + 1) : Continue While
                 Dim text As String
                 If op = "&" Then
+                    ' SQLite writes a whole DOUBLE as 1.0, Jet as 1.
                     text = If(my, "CONCAT_WS(''," & String.Join(",", operands) & ")",
-                              "(" & String.Join(" || ", operands.Select(Function(o) "IFNULL(" & o & ",'')")) & ")")
+                              "(" & String.Join(" || ", operands.Select(Function(o, n) If(texts(n), "IFNULL(" & o & ",'')",
+                                  "(CASE WHEN typeof(" & o & ")='real' AND " & o & "=CAST(" & o & " AS INTEGER) THEN CAST(" & o & " AS INTEGER) ELSE IFNULL(" & o & ",'') END)"))) & ")")
                 Else
                     text = If(my, "CONCAT(" & String.Join(",", operands) & ")", "(" & String.Join(" || ", operands) & ")")
                 End If

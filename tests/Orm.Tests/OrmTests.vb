@@ -185,6 +185,18 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub AWholeDoubleConcatenatesWithoutDecimals()
+        DB.ExecQry("CREATE TABLE `ENT_ICIOggetti` (`AnnoDichiarazione` DOUBLE, `NumeroDichiarazione` DOUBLE, `CodiceOggetto` DOUBLE)")
+        DB.ExecQry("CREATE TABLE `ENT_ICIDovuto` (`CodiceContribuenteICI` INTEGER, `AnnoImposta` INTEGER, `CodiceOggetto` INTEGER)")
+        DB.ExecQry("INSERT INTO ENT_ICIOggetti VALUES (2019, 3, 10)")
+        DB.ExecQry("INSERT INTO ENT_ICIDovuto VALUES (1, 2020, 10)")
+        ' 004 Report17 (objects with an amount due, latest declaration): keys such as 1-10.
+        Dim dt = Query("SELECT " & DB.Concat("eio.AnnoDichiarazione", "'-'", "eio.NumeroDichiarazione") & " AS k FROM ENT_ICIOggetti eio WHERE " & DB.Concat("1", "'-'", "eio.CodiceOggetto") &
+                       " IN (SELECT " & DB.Concat("CodiceContribuenteICI", "'-'", "CodiceOggetto") & " FROM ENT_ICIDovuto WHERE AnnoImposta=" & DB.fNum(2020) & ")")
+        Assert.Equal("2019-3", dt.Rows.Cast(Of DataRow).Single()(0))
+    End Sub
+
+    <Fact>
     Public Sub FilterListsSpliceAfterIn()
         DB.ExecQry("CREATE TABLE Soggetto (IDImport INTEGER, soggetto_id INTEGER, CodiceFiscale VARCHAR(16))")
         DB.ExecQry("INSERT INTO Soggetto VALUES (1,7,'RSSMRA')")
