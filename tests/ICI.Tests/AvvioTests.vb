@@ -133,10 +133,12 @@ Public Class AvvioTests
         Ambiente.Apri(Of LicenseManager.frmConfigureLink)(Sub() Ambiente.Principale().ToolStripMenuItem3.PerformClick(),
                                                          Sub(frm)
                                                              Dim dati = CType(frm.grdProdotti.DataSource, DataTable)
-                                                             dati.Select("Prodotto='Ged2W'")(0)("Programma") = "/opt/gedat/GALLAREX.exe"
+                                                             dati.Select("Prodotto='GALLAREX'")(0)("Programma") = "/opt/gedat/GALLAREX.exe"
                                                              Ambiente.Pulsanti(frm).Single(Function(b) b.Text = "OK").PerformClick()
                                                          End Sub)
-        Assert.Contains("Ged2W.Programma=/opt/gedat/GALLAREX.exe", File.ReadAllLines(Path.Combine(Cartella, "Prodotti.ini")))
+        ' Saved in Prodotti.ini: the program the explorer sends GE.DA.T's commands to.
+        LicenseManager.ProductSettings.Ricarica()
+        Assert.Equal("/opt/gedat/GALLAREX.exe", LicenseManager.ProductLink.GetProductLink(LicenseManager.ProductInfo.ProductType.Ged2W))
     End Sub
 
     <Fact>
