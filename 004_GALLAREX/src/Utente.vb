@@ -395,7 +395,8 @@ Public Class Utente
     End Function
 
     Public Shared Sub SincronizzaCredenzialiProdotti()
-        Dim connCore As Orm.Data.OrmDb = Nothing
+        ' A connection of its own: Nothing would re-point the shared DB at the product database.
+        Dim connCore As New Orm.Data.OrmDb
         Dim connIci As Orm.Data.OrmDb = Nothing
         Dim connTarsu As Orm.Data.OrmDb = Nothing
         Dim connRedditiPF As Orm.Data.OrmDb = Nothing
@@ -511,6 +512,10 @@ Public Class Utente
                                 DBEnc.fStr(ut("password").ToString) & ")")
             Next
         End If
+
+        ' The product connections and the connection kind are shared: back to those of the program.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, connCore)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
     End Sub
 
 End Class

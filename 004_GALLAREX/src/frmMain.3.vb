@@ -195,13 +195,14 @@ Riprova:
     End Sub
 
     ''' <summary>
-    ''' Clearing Url drops the page, so showing the feed again needs a new FeedControllaConnessione;
+    ''' Clearing the page (about:blank, what a Url of Nothing loads; Mono's browser refuses Nothing)
+    ''' drops it, so showing the feed again needs a new FeedControllaConnessione;
     ''' lnkMostraNews_LinkClicked does both steps.
     ''' </summary>
     Public Sub FeedNascondi()
         EseguiThreadForm(Me, Sub()
                                  Me.pnlFeed.Visible = False
-                                 Me.webNav.Url = Nothing
+                                 Me.webNav.Navigate("about:blank")
                                  Me.pnlStatoNonConnesso.Visible = False
                                  Me.lnkChiudiNews.Visible = False
                                  Me.lnkMostraNews.Visible = True

@@ -22,7 +22,6 @@ Partial Public Class frmRicercaIncrociata
         Me.Label2 = New System.Windows.Forms.Label()
         Me.txtRCFFiltroAnno = New System.Windows.Forms.MaskedTextBox()
         Me.chkRCFIncludiMembriNucleoFamiliare = New System.Windows.Forms.CheckBox()
-        Me.Label3 = New System.Windows.Forms.Label()
         Me.txtRCFFiltroAnnoAnagrafe = New System.Windows.Forms.MaskedTextBox()
         Me.chkRCFSoloUltimoRisultato = New System.Windows.Forms.CheckBox()
         Me.btnCerca = New System.Windows.Forms.Button()
@@ -268,17 +267,12 @@ Partial Public Class frmRicercaIncrociata
         Me.txtRCFFiltroAnno.Mask = "0000"
         Me.chkRCFIncludiMembriNucleoFamiliare.Name = "chkRCFIncludiMembriNucleoFamiliare"
         Me.chkRCFIncludiMembriNucleoFamiliare.Location = New System.Drawing.Point(395, 10)
-        Me.chkRCFIncludiMembriNucleoFamiliare.Text = "Includi membri nucleo familiare"
+        Me.chkRCFIncludiMembriNucleoFamiliare.Text = "Includi membri nucleo familiare - anno anagrafe"
         Me.chkRCFIncludiMembriNucleoFamiliare.AutoSize = True
-        Me.Label3.Name = "Label3"
-        Me.Label3.Location = New System.Drawing.Point(600, 12)
-        Me.Label3.Text = "Anno anagrafe"
-        Me.Label3.AutoSize = True
         Me.txtRCFFiltroAnnoAnagrafe.Name = "txtRCFFiltroAnnoAnagrafe"
         Me.txtRCFFiltroAnnoAnagrafe.Location = New System.Drawing.Point(685, 9)
         Me.txtRCFFiltroAnnoAnagrafe.Size = New System.Drawing.Size(45, 20)
         Me.txtRCFFiltroAnnoAnagrafe.Mask = "0000"
-        Me.txtRCFFiltroAnnoAnagrafe.Enabled = False
         Me.chkRCFSoloUltimoRisultato.Name = "chkRCFSoloUltimoRisultato"
         Me.chkRCFSoloUltimoRisultato.Location = New System.Drawing.Point(745, 10)
         Me.chkRCFSoloUltimoRisultato.Text = "Solo ultimo risultato"
@@ -855,7 +849,6 @@ Partial Public Class frmRicercaIncrociata
         Me.txtRDIFiltroAnnoAnagrafe.Location = New System.Drawing.Point(440, 72)
         Me.txtRDIFiltroAnnoAnagrafe.Size = New System.Drawing.Size(45, 20)
         Me.txtRDIFiltroAnnoAnagrafe.Mask = "0000"
-        Me.txtRDIFiltroAnnoAnagrafe.Enabled = False
         Me.chkRDIIncludiMembriNucleoFamiliare.Name = "chkRDIIncludiMembriNucleoFamiliare"
         Me.chkRDIIncludiMembriNucleoFamiliare.Location = New System.Drawing.Point(500, 74)
         Me.chkRDIIncludiMembriNucleoFamiliare.Text = "Includi membri nucleo familiare"
@@ -900,7 +893,6 @@ Partial Public Class frmRicercaIncrociata
         Me.tabpRicercaCodiceFiscale.Controls.Add(Me.Label2)
         Me.tabpRicercaCodiceFiscale.Controls.Add(Me.txtRCFFiltroAnno)
         Me.tabpRicercaCodiceFiscale.Controls.Add(Me.chkRCFIncludiMembriNucleoFamiliare)
-        Me.tabpRicercaCodiceFiscale.Controls.Add(Me.Label3)
         Me.tabpRicercaCodiceFiscale.Controls.Add(Me.txtRCFFiltroAnnoAnagrafe)
         Me.tabpRicercaCodiceFiscale.Controls.Add(Me.chkRCFSoloUltimoRisultato)
         Me.tabpRicercaCodiceFiscale.Controls.Add(Me.btnCerca)

@@ -32,7 +32,7 @@ Public Class frmImportDati
         Dim motivazione As New GALLAREX.Model.Moduli.Accertamenti.Motivazione(DB, Nothing, Nothing)
         Fn.ComboRiempi(Me.cmbMotivazione, motivazione.Cerca("IDMotivazione,DescrizioneMotivazione", "DescrizioneMotivazione", "", "", ""), "DescrizioneMotivazione", "IDMotivazione", False, True)
 
-        Dim accertamento As New GALLAREX.Model.Moduli.Accertamenti.Accertamento
+        Dim accertamento As New GALLAREX.Model.Moduli.Accertamenti.Accertamento(DB)
         ' Value and text are both the name; the combo is editable, so a typed name outside the
         ' list is also accepted.
         Fn.ComboRiempi(Me.cmbResponsabile, accertamento.Cerca("DISTINCT DenominazioneResponsabile", "DenominazioneResponsabile", "", "", "", "", "", "", "", "", ""), "DenominazioneResponsabile", "DenominazioneResponsabile", False, True)
