@@ -113,7 +113,7 @@ Partial Class frmEnterpriseContributoAlloggiativoRiepilogoFussi
         Me.Name = "frmPartiteIVARiepilogoFlussi"
         Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
-        Me.Text = "Riepilogo flussi partite IVA"
+        Me.Text = "Riepilogo flussi contributo alloggiativo"
         CType(Me.grdRiepilogoFlussi, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
         Me.PerformLayout()

@@ -1729,7 +1729,8 @@ CREATE TABLE `ENT_PermessiCostruireImport` (
 
 -- ENT_PermessiCostruireTipoImport
 CREATE TABLE `ENT_PermessiCostruireTipoImport` (
-  `TipoFile` VARCHAR(255)
+  `TipoFile` VARCHAR(255),
+  `Descrizione` VARCHAR(255)
 );
 
 -- ENT_PermessiCostruireUT
@@ -7745,3 +7746,7 @@ CREATE TABLE `STRD_StradarioDatiMetrici` (
   `Sugg_Occorrenze` VARCHAR(255),
   `CodStradaEnte` VARCHAR(255)
 );
+
+-- the two kinds of building permit files (PermessiCostruire.TipoFile), named in the summary of the imported files
+INSERT INTO ENT_PermessiCostruireTipoImport (TipoFile, Descrizione) VALUES ('1', 'ASL');
+INSERT INTO ENT_PermessiCostruireTipoImport (TipoFile, Descrizione) VALUES ('2', 'Ufficio tecnico');
