@@ -24,7 +24,7 @@ Public Class ImportTests
     End Sub
 
     ''' <summary>An Excel 2.x worksheet (.xls) holding the given rows as text cells (row 0 = headers).</summary>
-    Private Shared Sub ScriviXls(file As String, righe As String()())
+    Friend Shared Sub ScriviXls(file As String, righe As String()())
         Dim cp1252 As Encoding = Encoding.GetEncoding(1252)
         Using out As New BinaryWriter(System.IO.File.Create(file))
             Dim record = Sub(id As UShort, data As Byte())

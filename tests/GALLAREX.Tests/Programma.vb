@@ -18,7 +18,7 @@ Public Class Programma
 
     ''' <summary>Title and text of the message boxes answered so far.</summary>
     Public ReadOnly Messaggi As New List(Of String)
-    ''' <summary>The file names given, in order, to the file dialogs that open.</summary>
+    ''' <summary>The file (or folder) names given, in order, to the file and folder dialogs that open.</summary>
     Public ReadOnly FileDaScegliere As New Queue(Of String)
     ''' <summary>The button pressed on a message box (the first one when it has no such button).</summary>
     Public Risposta As String = "Yes"
@@ -110,6 +110,12 @@ Public Class Programma
                 Dim pulsanti = f.Controls.OfType(Of Button)().ToList()
                 Dim p = If(pulsanti.FirstOrDefault(Function(b) b.Text.Replace("&", "") = Risposta), pulsanti.First())
                 f.BeginInvoke(Sub() p.PerformClick())
+            ElseIf f.GetType().FullName.EndsWith("CommonDialog+DialogForm") AndAlso Tutti(f).Any(Function(c) c.GetType().Name = "FolderBrowserTreeView") Then
+                ' A folder dialog: the next name is the folder chosen.
+                Dim dialogo = CType(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), FolderBrowserDialog)
+                dialogo.SelectedPath = If(FileDaScegliere.Count > 0, FileDaScegliere.Dequeue(), "")
+                Dim ok = f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK")
+                f.BeginInvoke(Sub() ok.PerformClick())
             ElseIf f.GetType().FullName.EndsWith("CommonDialog+DialogForm") Then
                 ' A file dialog: the next file name is typed and the dialog confirmed.
                 Dim controlli = Tutti(f)
@@ -135,6 +141,11 @@ Public Class Programma
             End If
         Next
     End Sub
+
+    ''' <summary>A control of a window by its name (also those its base form declares in another assembly).</summary>
+    Public Shared Function Controllo(Of T As Control)(f As Control, nome As String) As T
+        Return Tutti(f).OfType(Of T)().First(Function(c) c.Name = nome)
+    End Function
 
     Private Shared Function Tutti(c As Control) As List(Of Control)
         Dim l As New List(Of Control)

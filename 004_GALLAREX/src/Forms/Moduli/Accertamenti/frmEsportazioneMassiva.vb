@@ -40,8 +40,7 @@ Public Class frmEsportazioneMassiva
         Dim nomeFile As String = "err_{0}.log"
         ' Each run writes a new log, named by its start time to the second.
         Dim nomeCompletoFile As String = String.Format(nomeFile, Date.Now.ToString("yyyyMMddHHmmss"))
-        ' Percorso is joined without a separator, so it must end with one.
-        Dim fileLog As StreamWriter = New StreamWriter(Percorso & nomeCompletoFile)
+        Dim fileLog As StreamWriter = New StreamWriter(Path.Combine(Percorso, nomeCompletoFile))
         Dim codiceFiscaleCorrente As String = String.Empty
         Dim versioneCorrente = 0
 
