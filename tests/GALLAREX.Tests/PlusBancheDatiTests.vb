@@ -1,0 +1,118 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' Funzionalità Plus > Banche dati of the Enterprise edition, from the main window (one start for the class):
+''' the imports on small files of their layouts written here, then the screens that show what they imported.
+''' </summary>
+Public Class PlusBancheDatiTests
+    Implements IClassFixture(Of ProgrammaEnterprise), IDisposable
+
+    Private ReadOnly P As ProgrammaEnterprise
+    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New(programma As ProgrammaEnterprise)
+        P = programma
+        P.Messaggi.Clear()
+        Directory.CreateDirectory(Cartella)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Directory.Delete(Cartella, True)
+    End Sub
+
+    ''' <summary>A workbook (.xlsx) with one sheet per element of fogli, each holding its rows (row 0 = headers).</summary>
+    Private Function Xlsx(nome As String, ParamArray fogli As String()()()) As String
+        Dim file = Path.Combine(Cartella, nome)
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            For f = 0 To fogli.Length - 1
+                Dim ws = wb.Worksheets.Add("Foglio" & (f + 1))
+                For r = 0 To fogli(f).Length - 1
+                    For c = 0 To fogli(f)(r).Length - 1
+                        ws.Cell(r + 1, c + 1).SetValue(fogli(f)(r)(c))
+                    Next
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Return file
+    End Function
+
+    ''' <summary>
+    ''' Opens a list import from its menu item: first the start with an empty list (refused), then the file
+    ''' added through the file dialog and imported. Returns the outcome shown for the file.
+    ''' </summary>
+    Private Function Importa(Of T As GALLAREX.frmImportElenco)(voce As ToolStripItem, file As String, Optional log As String = Nothing) As String
+        Dim esito As String = Nothing
+        P.FileDaScegliere.Enqueue(file)
+        If log IsNot Nothing Then P.FileDaScegliere.Enqueue(log)
+        P.Apri(Of T)(voce,
+            Sub(f)
+                f.btnAvviaImport.PerformClick()
+                f.btnAggiungi.PerformClick()
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() f.btnChiudi.Enabled AndAlso P.Messaggi.Count >= 3)
+                esito = f.lstFileImport.Items(0).SubItems(2).Text
+            End Sub)
+        Assert.Equal("Attenzione: Aggiungere alla lista almeno un file importabile", P.Messaggi(0))
+        Return esito
+    End Function
+
+    ''' <summary>100, 103: building permits of the ASL imported, then listed among the imported files with their kind.</summary>
+    <Fact>
+    Public Sub PermessiCostruireASL_ImportERiepilogo()
+        Dim file = Xlsx("asl.xlsx", {New String() {"DATA_ARRIVO", "PROTOCOLLO_ASL", "COMMITTENTE", "INDIRIZZO", "NUMERO_OPERAI"},
+                                     New String() {"03/15/2016", "ASL-1", "ROSSI MARIO", "VIA ROMA 1", "4"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterprisePermessiCostruireASLImport)(P.Principale.btnPermessiCostruireImportASL, file))
+        Dim permesso = Programma.Leggi("SELECT COMMITTENTE, NUMERO_OPERAI FROM ENT_PermessiCostruire_ASL").Single()
+        Assert.Equal("ROSSI MARIO", permesso(0))
+        Dim tipo As String = Nothing
+        P.Apri(Of GALLAREX.frmEnterprisePermessiCostruireRiepilogoFussi)(P.Principale.btnPermessiCostruireRiepilogoFlussi,
+            Sub(f) tipo = f.grdRiepilogoFlussi.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("NomeFile").Value.ToString() = "asl.xlsx").Cells("Descrizione").Value.ToString())
+        Assert.Equal("ASL", tipo)
+    End Sub
+
+    ''' <summary>101, 102: building permits of the technical office imported, then found by the owner's name.</summary>
+    <Fact>
+    Public Sub PermessiCostruireUT_ImportERicerca()
+        Dim file = Xlsx("ut.xlsx", {New String() {"PR_COD_PRAT", "PR_PRAT_DESC", "NOMINATIVO", "M1_MAST_CODFIS", "DES_VIA", "M1_COD_FG", "M1_COD_PART"},
+                                    New String() {"P-77", "AMPLIAMENTO", "VERDI LUIGI", "VRDLGU70B02F205X", "VIA MILANO", "12", "345"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterprisePermessiCostruireUTImport)(P.Principale.btnPermessiCostruireImportaUfficioTecnico, file))
+        Dim righe As Integer = -1
+        P.Apri(Of GALLAREX.frmEnterprisePermessiCostruireRicerca)(P.Principale.btnPermessiCostruireVisualizza,
+            Sub(f)
+                f.txtFiltroDenominazione.Text = "VERDI"
+                f.btnRicerca.PerformClick()
+                righe = f.grdPermessiCostruire.Rows.Count
+            End Sub)
+        Assert.Equal(1, righe)
+    End Sub
+
+    ''' <summary>98, 99: the arrears of the TARSU imported, then listed among the imported files.</summary>
+    <Fact>
+    Public Sub Morosi_ImportERiepilogo()
+        Dim file = Xlsx("morosi.xlsx", {New String() {"Anno", "C.Fiscale", "Cognome", "Nome", "Da Pagare", "Pagato", "Differenza"},
+                                        New String() {"2015", "RSSMRA80A01H501U", "ROSSI", "MARIO", "300", "100", "200"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmMorosiImport)(P.Principale.btnMorosiImportaDati, file))
+        Assert.Equal("ROSSI", Programma.Leggi("SELECT Cognome FROM ENT_TARSU_MorosiDettagli").Single()(0))
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmMorosiRiepilogoFussi)(P.Principale.btnMorosiRiepilogoFlussi, Sub(f) flussi = f.grdRiepilogoFlussi.Rows.Count)
+        Assert.Equal(1, flussi)
+    End Sub
+
+    ''' <summary>86, 88: the housing allowance's requests and payments imported (two sheets), then listed under their own title.</summary>
+    <Fact>
+    Public Sub ContributoAlloggiativo_ImportERiepilogo()
+        Dim file = Xlsx("contributo.xlsx",
+                        {New String() {"Progressivo", "CognomeNome", "Indirizzo", "CanoneAnnuo", "FASCIA"},
+                         New String() {"1", "ROSSI MARIO", "VIA ROMA 1", "4800,50", "A"}},
+                        {New String() {"Progressivo", "CognomeNome"},
+                         New String() {"1", "ROSSI MARIO"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseContributoAlloggiativoImportaDati)(P.Principale.ContributoAlloggiativoImport, file))
+        Assert.Equal("ROSSI MARIO", Programma.Leggi("SELECT CognomeNome FROM GDT_contributoalloggiativodomande").Single()(0))
+        Dim titolo As String = Nothing
+        P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRiepilogoFussi)(P.Principale.ContributoAlloggiativoRiepilogoFlussi, Sub(f) titolo = f.Text & " " & f.lblNumeroFlussiImportati.Text)
+        Assert.Equal("Riepilogo flussi contributo alloggiativo 1", titolo)
+    End Sub
+
+End Class
