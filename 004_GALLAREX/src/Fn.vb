@@ -114,9 +114,13 @@ Public Class Fn
         Return str
     End Function
 
-    ''' <summary>An amount with two decimals, no thousands separator (it reads back with cnDouble).</summary>
-    Public Shared Function FormattaImporti(ByVal valore As Double) As String
-        Return valore.ToString("0.00")
+    ''' <summary>
+    ''' An amount with two decimals, no thousands separator (it reads back with cnDouble); text that is not a
+    ''' number (an empty stored value) is given back as it is.
+    ''' </summary>
+    Public Shared Function FormattaImporti(ByVal valore As Object) As String
+        If Not IsNumeric(valore) Then Return CStr(valore)
+        Return CDbl(valore).ToString("0.00")
     End Function
 
     ''' <summary>
