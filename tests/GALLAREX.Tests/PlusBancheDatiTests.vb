@@ -100,7 +100,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
-    ''' <summary>86, 88: the housing allowance's requests and payments imported (two sheets), then listed under their own title.</summary>
+    ''' <summary>86, 88, 87: the housing allowance's requests and payments imported (two sheets), listed under their own title, then found.</summary>
     <Fact>
     Public Sub ContributoAlloggiativo_ImportERiepilogo()
         Dim file = Xlsx("contributo.xlsx",
@@ -113,6 +113,25 @@ Public Class PlusBancheDatiTests
         Dim titolo As String = Nothing
         P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRiepilogoFussi)(P.Principale.ContributoAlloggiativoRiepilogoFlussi, Sub(f) titolo = f.Text & " " & f.lblNumeroFlussiImportati.Text)
         Assert.Equal("Riepilogo flussi contributo alloggiativo 1", titolo)
+        ' 87: the request found by name.
+        Dim domande As Integer = -1
+        P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRicerca)(P.Principale.ContributoAlloggiativoVisualizza,
+            Sub(f)
+                f.txtFiltroCognomeNome.Text = "ROSSI"
+                f.btnRicerca.PerformClick()
+                domande = f.grdDomande.Rows.Count
+            End Sub)
+        Assert.Equal(1, domande)
+    End Sub
+
+    ''' <summary>110: the TARSU management data of the single Excel layout: a contributor with one declaration.</summary>
+    <Fact>
+    Public Sub TarsuTracciatoUnicoExcel_Import()
+        Dim file = Xlsx("tarsu.xlsx", {New String() {"CodiceAnagrafica", "Cognome", "Nome", "CodFiscale", "NumeroPratica", "DataInizioPratica", "Mq", "UbicazioneIndirizzo", "UbicazioneCivico", "Foglio", "Numero", "Subalterno", "Categoria"},
+                                       New String() {"7", "BIANCHI", "ANNA", "BNCNNA62A41H501U", "55", "01/02/2015", "90", "VIA VERDI", "3", "12", "345", "6", "A02"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseTarsuImporta2)(P.Principale.btnGestionaleTarsuImportaDatiTracciato2, file, Path.Combine(Cartella, "tarsu.log")))
+        Assert.Equal("BIANCHI", Programma.Leggi("SELECT Cognome FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente='7'").Single()(0))
+        Assert.Single(Programma.Leggi("SELECT NumeroDichiarazione FROM ENT_TARSUOggetti WHERE DescrizioneVia='VIA VERDI'"))
     End Sub
 
 End Class

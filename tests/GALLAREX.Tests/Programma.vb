@@ -30,6 +30,7 @@ Public Class Programma
         Public Tipo As Type
         Public Azione As Action(Of Form)
         Public Avviata, Finita As Boolean
+        Public Inizio As Date = Date.Now
         Public Errore As Exception
     End Class
 
@@ -125,7 +126,11 @@ Public Class Programma
                 f.BeginInvoke(Sub() conferma.PerformClick())
             Else
                 Dim a = Attese.FirstOrDefault(Function(x) Not x.Avviata AndAlso x.Tipo.IsInstanceOfType(f))
-                If a Is Nothing Then Continue For
+                If a Is Nothing Then
+                    ' A window other than the one awaited, still open after a while: closed, so the test fails instead of hanging.
+                    If f.Modal AndAlso Attese.Any(Function(x) Not x.Avviata AndAlso (Date.Now - x.Inizio).TotalSeconds > 20) Then f.Close()
+                    Continue For
+                End If
                 a.Avviata = True
                 ' Run from the window's message loop, not from the timer, which does not tick again
                 ' before its handler returns (the action may open further windows).
