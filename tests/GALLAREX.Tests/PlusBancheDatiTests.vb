@@ -134,4 +134,24 @@ Public Class PlusBancheDatiTests
         Assert.Single(Programma.Leggi("SELECT NumeroDichiarazione FROM ENT_TARSUOggetti WHERE DescrizioneVia='VIA VERDI'"))
     End Sub
 
+    ''' <summary>85: the ISEE registry of the LAC layout imported for a year (refused first without the year).</summary>
+    <Fact>
+    Public Sub AnagrafeIseeLac_Import()
+        Dim file = Xlsx("lac.xlsx", {New String() {"Codfiscale", "Codicefam", "Cognome", "Nome", "Datanas", "Sesso", "Relpar", "Denominazione", "Civico", "Cap", "Ncomp"},
+                                     New String() {"RSSMRA80A01H501U", "900", "ROSSI", "MARIO", "01/01/1980", "1", "1", "VIA ROMA", "1", "21013", "1"}})
+        P.Apri(Of GALLAREX.frmEnterpriseAnagrafeISEEImportaFileLAC)(P.Principale.btnAnagrafeIseeImportTracciatoTesto,
+            Sub(f)
+                f.txtPathAnagrafeISEE.Text = file
+                f.txtFileLog.Text = Path.Combine(Cartella, "lac.log")
+                f.btnAvviaImport.PerformClick()
+                f.txtAnnoImportazione.Text = "2016"
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() P.Messaggi.Count = 3 AndAlso Not f.bckImport.IsBusy)
+            End Sub)
+        Assert.Equal({"Attenzione: Inserire un anno per cui costruire la fotografia dell'anagrafe LAC", "Attenzione: Avviare l'import dei file?", "Attenzione: Importazione completata con successo"}, P.Messaggi)
+        Dim persona = Programma.Leggi("SELECT ANA_COGNOME, ANA_SESSO FROM ENT_AnagrafeISEE WHERE ANA_ANNO_ANAGRAFICA=2016 AND ANA_COD_FIS='RSSMRA80A01H501U'").Single()
+        Assert.Equal("ROSSI", persona(0))
+        Assert.Equal("M", persona(1))
+    End Sub
+
 End Class
