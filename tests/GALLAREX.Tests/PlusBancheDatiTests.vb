@@ -154,4 +154,16 @@ Public Class PlusBancheDatiTests
         Assert.Equal("M", persona(1))
     End Sub
 
+    ''' <summary>92, 93: benefit requests imported from a worksheet, then listed among the imported files.</summary>
+    <Fact>
+    Public Sub DomandeAgevolazione_ImportERiepilogo()
+        Dim file = Xlsx("domande.xlsx", {New String() {"AnnoRiferimento", "NumeroDomanda", "CodiceFiscale", "Cognome", "Nome", "Redditi"},
+                                         New String() {"2016", "D-1", "VRDGPP50A01H501Z", "VERDI", "GIUSEPPE", "12000"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseAgevolazioniImport)(P.Principale.btnDomandeAgevolazioneImporta, file, Path.Combine(Cartella, "domande.log")))
+        Assert.Equal("VERDI", Programma.Leggi("SELECT Cognome FROM ENT_AgevolazioniRichieste WHERE CodiceFiscale='VRDGPP50A01H501Z'").Single()(0))
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterpriseAgevolazioniRiepilogoFussi)(P.Principale.btnDomandeAgevolazioneRiepilogoFlussi, Sub(f) flussi = f.grdRiepilogoFlussi.Rows.Count)
+        Assert.Equal(1, flussi)
+    End Sub
+
 End Class
