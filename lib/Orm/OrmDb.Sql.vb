@@ -9,9 +9,11 @@ Namespace Orm.Data
 
         Private Shared ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-        ''' <summary>Quoted string literal with embedded quotes doubled; "" stays '', Nothing is NULL.</summary>
+        ''' <summary>Quoted string literal with embedded quotes doubled; "" and Nothing (an empty String in VB)
+        ''' are '', as the callers read them back (= ''); DBNull is NULL.</summary>
         Public Function fStr(value As Object) As String
-            If value Is Nothing OrElse IsDBNull(value) Then Return "NULL"
+            If value Is Nothing Then Return "''"
+            If IsDBNull(value) Then Return "NULL"
             Return "'" & Convert.ToString(value, Inv).Replace("'", "''") & "'"
         End Function
 

@@ -64,7 +64,7 @@ Public MustInherit Class OrmContract
         DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
                    DB.fNum(1) & "," & DB.fStr("D'Angelo") & "," & DB.fStr("") & "," & DB.fDbl("1234,56") & "," & DB.fDate("15/04/2023") & "," & DB.fBool(True) & ")")
         DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
-                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(Nothing) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
+                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(DBNull.Value) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
         Dim dt = Query("SELECT * FROM DocfaPratiche WHERE Protocollo='d''angelo'")
         Assert.Equal(1, dt.Rows.Count) ' text compares without case, as in Jet
         DB.ExecQry("SELECT * FROM DocfaPratiche ORDER BY IDPratica", dt)
@@ -271,6 +271,16 @@ Public MustInherit Class OrmContract
                        " SELECT 'Denunce' AS Tabella,COUNT(*) AS Numero FROM dbo.ENT_TARSUDenunce   ORDER BY 1 ")
         Assert.Equal({"Contribuenti", "Denunce", "Oggetti"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Tabella").ToString()).ToArray())
         Assert.Equal(1, Convert.ToInt32(dt.Rows(1)("Numero")))
+    End Sub
+
+    <Fact>
+    Public Sub ATextOfNothingIsStoredEmpty()
+        DB.ExecQry("CREATE TABLE GDT_utenzeacquabonifica (FIDUtenzaAcqua bigint, codfiscBonificato varchar(15), codfiscpivaErrato varchar(1), codfiscNonPresenteAnagrafe varchar(1), bonificaRimandata varchar(1))")
+        ' 004 UtenzeAcquaBonifica: the analysis inserts the account with no corrected code (Nothing); the search lists the uncorrected ones.
+        Dim codfiscBonificato As String = Nothing
+        DB.ExecQry("INSERT INTO GDT_utenzeacquabonifica (FIDUtenzaAcqua, codfiscpivaErrato, codfiscNonPresenteAnagrafe, codfiscBonificato, bonificaRimandata) VALUES(" &
+                   DB.fNum("7") & "," & DB.fBool(True) & "," & DB.fBool(False) & "," & DB.fStr(codfiscBonificato) & "," & DB.fBool(False) & ")")
+        Assert.Equal(1, Query("SELECT FIDUtenzaAcqua FROM GDT_utenzeacquabonifica WHERE 1=1 AND (codfiscpivaErrato = 1 OR codfiscNonPresenteAnagrafe = 1) AND bonificaRimandata = 0 AND codfiscBonificato = ''").Rows.Count)
     End Sub
 
     <Fact>
