@@ -159,6 +159,34 @@ Namespace Orm.Data
 
 #Region "Queries"
 
+        ''' <summary>The type Jet gives, whatever the rows, to the columns of the last SELECT whose expression
+        ''' is a number (Long or Double), a text literal or COUNT; Nothing for the others. SQLite tells no
+        ''' type of an expression column of an empty result.</summary>
+        Friend Function SelectTypes(sql As String) As List(Of Type)
+            Dim s = Sig(SplitAt(Tokenize(sql), ";").Last(Function(x) Sig(x).Count > 0))
+            While s.Count > 0 AndAlso s(0).Kind = K.Group : s = Sig(s(0).Items) : End While
+            Dim result As New List(Of Type)
+            If s.Count = 0 OrElse Not s(0).IsWord("SELECT") Then Return result
+            Dim at = If(s.Count > 1 AndAlso s(1).IsWord("DISTINCT"), 2, 1)
+            If s.Count > at + 1 AndAlso s(at).IsWord("TOP") Then at += 2
+            Dim upTo = s.FindIndex(Function(t) t.IsWord("FROM"))
+            For Each item In SplitAt(s.GetRange(at, If(upTo < 0, s.Count, upTo) - at), ",")
+                Dim asAt = item.FindIndex(Function(t) t.IsWord("AS"))
+                If asAt > 0 Then
+                    item = item.Take(asAt).ToList()
+                ElseIf item.Count > 1 AndAlso (item.Last().Kind = K.Word OrElse item.Last().Kind = K.QId) AndAlso Not item(item.Count - 2).IsOp(".") Then
+                    item.RemoveAt(item.Count - 1)
+                End If
+                If item.Count = 2 AndAlso item(0).IsOp("-") Then item.RemoveAt(0)
+                Dim ty As Type = Nothing
+                If item.Count = 1 AndAlso item(0).Kind = K.Num Then ty = If(item(0).Text.IndexOfAny({"."c, "e"c, "E"c}) >= 0, GetType(Double), GetType(Long))
+                If item.Count = 1 AndAlso item(0).Kind = K.Str Then ty = GetType(String)
+                If item.Count = 2 AndAlso item(0).IsWord("COUNT") AndAlso item(1).Kind = K.Group Then ty = GetType(Long)
+                result.Add(ty)
+            Next
+            Return result
+        End Function
+
         ''' <summary>Jet stores a date written into a text column as its short date text (with the time
         ''' when it has one), SQLite as the literal. A date literal given as a whole value of INSERT ...
         ''' VALUES or UPDATE ... SET becomes that text where the column's declared type is text.</summary>

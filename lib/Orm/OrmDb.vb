@@ -162,7 +162,7 @@ Namespace Orm.Data
                         If fill AndAlso i = stmts.Count - 1 Then
                             Dim t As New DataTable
                             Using rdr = cmd.ExecuteReader()
-                                FillTable(t, rdr)
+                                FillTable(t, rdr, sql)
                             End Using
                             dt = t
                             n = t.Rows.Count
@@ -197,9 +197,11 @@ Namespace Orm.Data
         ''' <summary>Fills a DataTable from a reader, without key constraints (joins repeat keys). A column
         ''' whose rows hold different types (an SQLite expression such as IIF(x, 12, 'A')) becomes
         ''' Double when they are all numbers, else String, as a Jet expression column.</summary>
-        Private Shared Sub FillTable(t As DataTable, rdr As DbDataReader)
+        Private Shared Sub FillTable(t As DataTable, rdr As DbDataReader, sql As String)
             Dim n = rdr.FieldCount
             Dim types = Enumerable.Range(0, n).Select(Function(i) rdr.GetFieldType(i)).ToArray()
+            Dim declared = Enumerable.Range(0, n).Select(Function(i) rdr.GetDataTypeName(i)).ToArray()
+            Dim hints As List(Of Type) = Nothing
             Dim rows As New List(Of Object())
             While rdr.Read()
                 Dim v(n - 1) As Object
@@ -219,6 +221,11 @@ Namespace Orm.Data
                 Dim ty = If(types(i), GetType(Object))
                 If seen.Count = 1 Then ty = seen(0)
                 If seen.Count > 1 Then ty = If(seen.All(Function(x) x Is GetType(Long) OrElse x Is GetType(Integer) OrElse x Is GetType(Double)), GetType(Double), GetType(String))
+                If seen.Count = 0 AndAlso String.IsNullOrEmpty(declared(i)) Then
+                    ' An expression column with no value: the type of its expression, as from the rows.
+                    If hints Is Nothing Then hints = JetSql.SelectTypes(sql)
+                    If i < hints.Count AndAlso hints(i) IsNot Nothing Then ty = hints(i)
+                End If
                 If ty Is GetType(Object) Then ty = GetType(String)
                 ' SQLite names a column of a flattened join subquery "IDImport:1"; Jet names it IDImport.
                 Dim baseName = Text.RegularExpressions.Regex.Replace(rdr.GetName(i), ":\d+$", "")

@@ -399,6 +399,23 @@ Public Class SqliteOrmTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub TheCountColumnsOfEveryBankHaveOneType()
+        DB.ExecQry("CREATE TABLE Pnf (CF VARCHAR(16))")
+        DB.ExecQry("CREATE TABLE CAT_SoggettiPF (CodiceFiscale VARCHAR(16))")
+        DB.ExecQry("INSERT INTO Pnf VALUES ('RSSMRA')")
+        ' 004 RicercaIncrociataRiepilogo merges the counts of the banks (Tarsu, Catasto): one bank found something, one nothing.
+        Dim dt As New DataTable
+        For Each q In {" SELECT Pnf.CF AS CFPIVA,  COUNT(*) AS NumeroTarsu,0 AS NumeroCatasto  FROM Pnf WHERE 1=1  GROUP BY Pnf.CF",
+                       "  SELECT CAT_SoggettiPF.CodiceFiscale AS CFPIVA,   0 AS NumeroTarsu,COUNT(*)  AS NumeroCatasto   FROM CAT_SoggettiPF WHERE 1=1  GROUP BY CAT_SoggettiPF.CodiceFiscale"}
+            Dim banca As DataTable = Nothing
+            DB.ExecQry(q, banca)
+            dt.Merge(banca)
+        Next
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(GetType(Long), dt.Columns("NumeroCatasto").DataType)
+    End Sub
+
     Public Overrides Sub Dispose()
         For Each f In {_file, _file & "-wal", _file & "-shm"}
             File.Delete(f)
