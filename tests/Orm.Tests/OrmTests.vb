@@ -257,6 +257,8 @@ Public MustInherit Class OrmContract
         Assert.Equal("S", dt.Rows(0)("Rimandato"))
         Assert.Equal("RSS", dt.Rows(0)("Cf"))
         Assert.Equal("", Query("SELECT ISNULL(ANA_NOME,'') FROM ENT_AnagrafeResidenti WHERE ANA_NUM_FAM=8").Rows(0)(0))
+        ' 004 Profili.OttieniLog: the user filter over qualified columns joined by + ' ' +.
+        Assert.Equal(1, Query("SELECT * FROM ENT_AnagrafeResidenti WHERE 1=1  AND ENT_AnagrafeResidenti.ANA_COGNOME + ' ' + ENT_AnagrafeResidenti.ANA_NOME LIKE " & DB.fStr("%rossi mario%")).Rows.Count)
     End Sub
 
     <Fact>
