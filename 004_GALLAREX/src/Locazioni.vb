@@ -1179,7 +1179,7 @@ Public Class Locazioni
     End With
 
     'VETTORE DEL RECORD DI TIPO B (nuovo)
-    ReDim VettDettB(16)
+    ReDim VettDettB(18)
     VettDettB(0) = New InfoFieldV1
     With VettDettB(0)
       .Nome = "Ufficio"
@@ -1208,15 +1208,15 @@ Public Class Locazioni
       .InizioCampo = 10
       .Lunghezza = 6
     End With
-    VettDettB(3) = New InfoFieldV1
-    With VettDettB(3)
+    VettDettB(17) = New InfoFieldV1
+    With VettDettB(17)
       .Nome = "Sottonumero"
       .TipoDato = InfoFieldV1.Tipo.Numerico
       .InizioCampo = 16
       .Lunghezza = 3
     End With
-    VettDettB(3) = New InfoFieldV1
-    With VettDettB(3)
+    VettDettB(18) = New InfoFieldV1
+    With VettDettB(18)
       .Nome = "ProgressivoNegozio"
       .TipoDato = InfoFieldV1.Tipo.Numerico
       .InizioCampo = 19
