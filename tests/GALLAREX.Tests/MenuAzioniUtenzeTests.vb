@@ -219,7 +219,7 @@ Friend Module Tracciati
                 avvia.PerformClick()
                 Programma.Controllo(Of Button)(f, "btnAggiungi").PerformClick()
                 avvia.PerformClick()
-                Programma.Attendi(Function() Programma.Controllo(Of Button)(f, "btnChiudi").Enabled AndAlso p.Messaggi.Any(Function(m) m.EndsWith("Procedura di import terminata")))
+                Programma.Attendi(Function() Programma.Controllo(Of Button)(f, "btnChiudi").Enabled AndAlso p.Messaggi.Any(Function(m) m.Contains("Procedura di import terminata")))
                 esito = Programma.Controllo(Of ListView)(f, "lstFileImport").Items(0).SubItems(2).Text
             End Sub)
         Return esito
