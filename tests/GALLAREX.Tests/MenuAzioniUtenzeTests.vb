@@ -188,10 +188,10 @@ Public Class MenuAzioniUtenzeTests
 End Class
 
 ''' <summary>Small input files of the fixed-width layouts, and the list imports of the Azioni menu.</summary>
-Friend Module Tracciati
+Friend NotInheritable Class Tracciati
 
     ''' <summary>A fixed-width record of the given length: each text at its (0-based) position, spaces elsewhere.</summary>
-    Friend Function Record(lunghezza As Integer, ParamArray campi As Object()) As String
+    Friend Shared Function Record(lunghezza As Integer, ParamArray campi As Object()) As String
         Dim r As New Text.StringBuilder(New String(" "c, lunghezza))
         For i = 0 To campi.Length - 1 Step 2
             Dim testo = CStr(campi(i + 1))
@@ -200,7 +200,7 @@ Friend Module Tracciati
         Return r.ToString()
     End Function
 
-    Friend Function Scrivi(nome As String, ParamArray righe As String()) As String
+    Friend Shared Function Scrivi(nome As String, ParamArray righe As String()) As String
         File.WriteAllLines(nome, righe)
         Return nome
     End Function
@@ -210,7 +210,7 @@ Friend Module Tracciati
     ''' added through the file dialog and imported. Returns the outcome
     ''' shown for the file.
     ''' </summary>
-    Friend Function ImportaElenco(Of T As Form)(p As Programma, voce As ToolStripItem, file As String) As String
+    Friend Shared Function ImportaElenco(Of T As Form)(p As Programma, voce As ToolStripItem, file As String) As String
         Dim esito As String = Nothing
         p.FileDaScegliere.Enqueue(file)
         p.Apri(Of T)(voce,
@@ -225,4 +225,4 @@ Friend Module Tracciati
         Return esito
     End Function
 
-End Module
+End Class
