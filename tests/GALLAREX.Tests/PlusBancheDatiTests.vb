@@ -166,4 +166,34 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
+    ''' <summary>A fixed-width record of 500 characters: each pair is a start (from 0) and the text written there.</summary>
+    Private Shared Function Record(ParamArray campi As Object()) As String
+        Dim riga = New String(" "c, 500).ToCharArray()
+        For c = 0 To campi.Length - 1 Step 2
+            CStr(campi(c + 1)).CopyTo(0, riga, CInt(campi(c)), CStr(campi(c + 1)).Length)
+        Next
+        Return New String(riga)
+    End Function
+
+    ''' <summary>105, 106, 107: a flow of the collection status (head, one notice, tail) imported, the notice found by tax code, the flow listed.</summary>
+    <Fact>
+    Public Sub StatoRiscossione_ImportRicercaERiepilogo()
+        Dim file = Path.Combine(Cartella, "riscossione.txt")
+        IO.File.WriteAllLines(file, {Record(0, "FR00000001001", 13, "00001", 18, "20160101", 26, "FLUSSO-1", 46, "S", 67, "20160101", 75, "001"),
+                                  Record(0, "FR10000002001", 13, "00001", 18, "2016000001", 28, "E", 35, "2016", 127, "AVV-1", 150, "0001", 155, "RSSMRA80A01H501U", 171, "C", 172, "20160301", 180, "000000000012345"),
+                                  Record(0, "FR90000003001", 13, "00001", 18, "20160101", 26, "FLUSSO-1", 46, "S", 67, "20160101", 75, "0000001")})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseRiscossioneImportStatoRiscossione)(P.Principale.btnRiscossioneImportaDati, file))
+        Dim avvisi As Integer = -1
+        P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRicerca)(P.Principale.btnRiscossioneVisualizza,
+            Sub(f)
+                f.txtFiltroCodiceFiscale.Text = "RSSMRA80A01H501U"
+                f.btnRicerca.PerformClick()
+                avvisi = f.grdAvvisi.Rows.Count
+            End Sub)
+        Assert.Equal(1, avvisi)
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRiepilogoFlussiStatoRiscossione)(P.Principale.btnRiscossioneRiepilogoFlussi, Sub(f) flussi = Programma.Controllo(Of DataGridView)(f, "grdRiepilogoFlussi").Rows.Count)
+        Assert.Equal(1, flussi)
+    End Sub
+
 End Class
