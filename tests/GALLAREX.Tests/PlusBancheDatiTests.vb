@@ -166,9 +166,9 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
-    ''' <summary>A fixed-width record of 500 characters: each pair is a start (from 0) and the text written there.</summary>
+    ''' <summary>A fixed-width record of 800 characters: each pair is a start (from 0) and the text written there.</summary>
     Private Shared Function Record(ParamArray campi As Object()) As String
-        Dim riga = New String(" "c, 500).ToCharArray()
+        Dim riga = New String(" "c, 800).ToCharArray()
         For c = 0 To campi.Length - 1 Step 2
             CStr(campi(c + 1)).CopyTo(0, riga, CInt(campi(c)), CStr(campi(c + 1)).Length)
         Next
@@ -193,6 +193,19 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, avvisi)
         Dim flussi As Integer = 0
         P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRiepilogoFlussiStatoRiscossione)(P.Principale.btnRiscossioneRiepilogoFlussi, Sub(f) flussi = Programma.Controllo(Of DataGridView)(f, "grdRiepilogoFlussi").Rows.Count)
+        Assert.Equal(1, flussi)
+    End Sub
+
+    ''' <summary>104, 108: a flow of the rolls of the L750 layout (head, one roll start, tail) imported, then listed.</summary>
+    <Fact>
+    Public Sub RuoliL750_ImportERiepilogo()
+        Dim file = Path.Combine(Cartella, "ruoli750.txt")
+        IO.File.WriteAllLines(file, {Record(0, "R3A00001001RUO00001001201600001", 31, "2016010120160115EUR001", 730, "FORNITURA-1"),
+                                     Record(0, "R7A000000200001001", 18, "2016000001", 28, "E", 35, "2016"),
+                                     Record(0, "R3Z00001001RUO00001001201600001", 31, "2016010120160115EUR", 50, "0000001", 120, "0000003")})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseRiscossioneImportFile750)(P.Principale.btnRiscossioneRuoli750, file))
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRiepilogoFlussiRuoliL750)(P.Principale.RiepilogoFlussiRuoliL750ToolStripMenuItem, Sub(f) flussi = f.grdRiepilogoFlussi.Rows.Count)
         Assert.Equal(1, flussi)
     End Sub
 
