@@ -209,4 +209,16 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
+    ''' <summary>112, 113: the bankruptcy state of VAT numbers imported from the menu, then the flow listed.</summary>
+    <Fact>
+    Public Sub PartiteIVAStatoFallimentare_ImportERiepilogo()
+        Dim file = Xlsx("fallimenti.xlsx", {New String() {"C-FISCALE", "DENOMINAZIONE", "STATO-IMPRESA"},
+                                            New String() {"01234567890", "ROSSI SRL", "FALLITA"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterprisePartiteIVAStatoFallimentareImport)(P.Principale.btnPartiteIVAStatoFallimentareImportaDati, file))
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterprisePartiteIVAStatoFallimentareRiepilogoFlussi)(P.Principale.btnPartiteIVAStatoFallimentareRiepilogoFlussi, Sub(f) flussi = CInt(f.lblNumeroFlussiImportati.Text))
+        Assert.Equal(CInt(Programma.Leggi("SELECT COUNT(*) FROM GDT_partite_iva_statofallimentare_import").Single()(0)), flussi)
+        Assert.True(flussi >= 1)
+    End Sub
+
 End Class
