@@ -166,4 +166,59 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
+    ''' <summary>A fixed-width record of 800 characters: each pair is a start (from 0) and the text written there.</summary>
+    Private Shared Function Record(ParamArray campi As Object()) As String
+        Dim riga = New String(" "c, 800).ToCharArray()
+        For c = 0 To campi.Length - 1 Step 2
+            CStr(campi(c + 1)).CopyTo(0, riga, CInt(campi(c)), CStr(campi(c + 1)).Length)
+        Next
+        Return New String(riga)
+    End Function
+
+    ''' <summary>105, 106, 107: a flow of the collection status (head, one notice, tail) imported, the notice found by tax code, the flow listed.</summary>
+    <Fact>
+    Public Sub StatoRiscossione_ImportRicercaERiepilogo()
+        Dim file = Path.Combine(Cartella, "riscossione.txt")
+        IO.File.WriteAllLines(file, {Record(0, "FR00000001001", 13, "00001", 18, "20160101", 26, "FLUSSO-1", 46, "S", 67, "20160101", 75, "001"),
+                                  Record(0, "FR10000002001", 13, "00001", 18, "2016000001", 28, "E", 35, "2016", 127, "AVV-1", 150, "0001", 155, "RSSMRA80A01H501U", 171, "C", 172, "20160301", 180, "000000000012345"),
+                                  Record(0, "FR90000003001", 13, "00001", 18, "20160101", 26, "FLUSSO-1", 46, "S", 67, "20160101", 75, "0000001")})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseRiscossioneImportStatoRiscossione)(P.Principale.btnRiscossioneImportaDati, file))
+        Dim avvisi As Integer = -1
+        P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRicerca)(P.Principale.btnRiscossioneVisualizza,
+            Sub(f)
+                f.txtFiltroCodiceFiscale.Text = "RSSMRA80A01H501U"
+                f.btnRicerca.PerformClick()
+                avvisi = f.grdAvvisi.Rows.Count
+            End Sub)
+        Assert.Equal(1, avvisi)
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRiepilogoFlussiStatoRiscossione)(P.Principale.btnRiscossioneRiepilogoFlussi, Sub(f) flussi = Programma.Controllo(Of DataGridView)(f, "grdRiepilogoFlussi").Rows.Count)
+        Assert.Equal(1, flussi)
+    End Sub
+
+    ''' <summary>104, 108: a flow of the rolls of the L750 layout (head, one roll start, tail) imported, then listed.</summary>
+    <Fact>
+    Public Sub RuoliL750_ImportERiepilogo()
+        Dim file = Path.Combine(Cartella, "ruoli750.txt")
+        IO.File.WriteAllLines(file, {Record(0, "R3A00001001RUO00001001201600001", 31, "2016010120160115EUR001", 730, "FORNITURA-1"),
+                                     Record(0, "R7A000000200001001", 18, "2016000001", 28, "E", 35, "2016"),
+                                     Record(0, "R3Z00001001RUO00001001201600001", 31, "2016010120160115EUR", 50, "0000001", 120, "0000003")})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseRiscossioneImportFile750)(P.Principale.btnRiscossioneRuoli750, file))
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterpriseRiscossioneRiepilogoFlussiRuoliL750)(P.Principale.RiepilogoFlussiRuoliL750ToolStripMenuItem, Sub(f) flussi = f.grdRiepilogoFlussi.Rows.Count)
+        Assert.Equal(1, flussi)
+    End Sub
+
+    ''' <summary>112, 113: the bankruptcy state of VAT numbers imported from the menu, then the flow listed.</summary>
+    <Fact>
+    Public Sub PartiteIVAStatoFallimentare_ImportERiepilogo()
+        Dim file = Xlsx("fallimenti.xlsx", {New String() {"C-FISCALE", "DENOMINAZIONE", "STATO-IMPRESA"},
+                                            New String() {"01234567890", "ROSSI SRL", "FALLITA"}})
+        Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterprisePartiteIVAStatoFallimentareImport)(P.Principale.btnPartiteIVAStatoFallimentareImportaDati, file))
+        Dim flussi As Integer = 0
+        P.Apri(Of GALLAREX.frmEnterprisePartiteIVAStatoFallimentareRiepilogoFlussi)(P.Principale.btnPartiteIVAStatoFallimentareRiepilogoFlussi, Sub(f) flussi = CInt(f.lblNumeroFlussiImportati.Text))
+        Assert.Equal(CInt(Programma.Leggi("SELECT COUNT(*) FROM GDT_partite_iva_statofallimentare_import").Single()(0)), flussi)
+        Assert.True(flussi >= 1)
+    End Sub
+
 End Class
