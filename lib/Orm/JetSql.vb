@@ -258,6 +258,22 @@ Namespace Orm.Data
             Next
             ' DELETE * FROM t
             If s.Count > 2 AndAlso s(0).IsWord("DELETE") AndAlso s(1).IsOp("*") Then list.Remove(s(1))
+            ' ORDER BY c after SELECT t.c: SQL Server takes the column of the select list, SQLite finds c
+            ' ambiguous where another table of the join has it too.
+            Dim ob = s.FindIndex(Function(t) t.IsWord("ORDER")), fr = s.FindIndex(Function(t) t.IsWord("FROM"))
+            If Not my AndAlso s.Count > 3 AndAlso s(0).IsWord("SELECT") AndAlso fr > 0 AndAlso ob > fr AndAlso ob + 1 < s.Count AndAlso s(ob + 1).IsWord("BY") AndAlso
+                Not s.Any(Function(t) t.IsWord("UNION")) Then
+                Dim cols = SplitAt(s.GetRange(1, fr - 1), ",")
+                For Each item In SplitAt(s.Skip(ob + 2).ToList(), ",")
+                    If item.Count = 0 OrElse item(0).Kind <> K.Word OrElse (item.Count > 1 AndAlso (item(1).IsOp(".") OrElse item(1).Kind = K.Group)) Then Continue For
+                    Dim n = item(0).Text
+                    Dim named = cols.Where(Function(c) c.Count >= 3 AndAlso c.Last().Text.Equals(n, StringComparison.OrdinalIgnoreCase) AndAlso
+                                               (c(c.Count - 2).IsOp(".") OrElse c(c.Count - 2).IsWord("AS"))).ToList()
+                    If named.Count = 1 AndAlso named(0)(named(0).Count - 2).IsOp(".") Then
+                        list(list.IndexOf(item(0))) = New Tok(K.Raw, Render(named(0).Skip(named(0).Count - 3), my))
+                    End If
+                Next
+            End If
             ' SELECT [DISTINCT] TOP n ... becomes ... LIMIT n
             If s.Count > 3 AndAlso s(0).IsWord("SELECT") Then
                 Dim at = If(s(1).IsWord("DISTINCT"), 2, 1)

@@ -298,6 +298,21 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub OrderByTakesTheColumnOfTheSelectList()
+        DB.ExecQry("CREATE TABLE `ENT_ICIAnagraficheContribuenti` (`AnnoDichiarazione` DOUBLE, `NumeroDichiarazione` DOUBLE, `CodiceFiscale` VARCHAR(255))")
+        DB.ExecQry("CREATE TABLE `ENT_ICIOggetti` (`AnnoDichiarazione` DOUBLE, `NumeroDichiarazione` DOUBLE)")
+        For Each anno In {2007, 2008}
+            DB.ExecQry("INSERT INTO ENT_ICIAnagraficheContribuenti VALUES (" & anno & ",5,'RSSMRA')")
+            DB.ExecQry("INSERT INTO ENT_ICIOggetti VALUES (" & anno & ",5)")
+        Next
+        ' 004 Report12.OttieniICIDichiarazioni (SQL Server): ORDER BY names columns both joined tables have.
+        Dim dt = Query("  SELECT DISTINCT ENT_ICIAnagraficheContribuenti.AnnoDichiarazione,ENT_ICIAnagraficheContribuenti.NumeroDichiarazione  FROM ENT_ICIAnagraficheContribuenti " &
+                       " INNER JOIN ENT_ICIOggetti ON ENT_ICIAnagraficheContribuenti.AnnoDichiarazione = ENT_ICIOggetti.AnnoDichiarazione AND ENT_ICIAnagraficheContribuenti.NumeroDichiarazione = ENT_ICIOggetti.NumeroDichiarazione" &
+                       " WHERE ENT_ICIAnagraficheContribuenti.CodiceFiscale='RSSMRA' ORDER BY AnnoDichiarazione DESC,NumeroDichiarazione DESC")
+        Assert.Equal(2008, Convert.ToInt32(dt.Rows(0)(0)))
+    End Sub
+
+    <Fact>
     Public Sub InsertFromAParenthesisedSelectRuns()
         DB.ExecQry("CREATE TABLE ENT_TARSUDenunce (TipoEsenzioneRiduzione varchar(10), DescrizioneEsenzioneRiduzione varchar(50))")
         DB.ExecQry("CREATE TABLE ENT_TARSUTipiEsenzione (TipoEsenzioneRiduzione varchar(10), DescrizioneEsenzioneRiduzione varchar(50))")
