@@ -200,6 +200,7 @@ Friend NotInheritable Class Tracciati
         Return r.ToString()
     End Function
 
+    ''' <summary>Writes the records as the lines of the file; returns its name.</summary>
     Friend Shared Function Scrivi(nome As String, ParamArray righe As String()) As String
         File.WriteAllLines(nome, righe)
         Return nome
@@ -207,8 +208,7 @@ Friend NotInheritable Class Tracciati
 
     ''' <summary>
     ''' A list import opened from its menu item: started first with an empty list (refused), then the file
-    ''' added through the file dialog and imported. Returns the outcome
-    ''' shown for the file.
+    ''' added through the file dialog and imported. Returns the outcome shown for the file.
     ''' </summary>
     Friend Shared Function ImportaElenco(Of T As Form)(p As Programma, voce As ToolStripItem, file As String) As String
         Dim esito As String = Nothing
