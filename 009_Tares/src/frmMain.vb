@@ -159,12 +159,12 @@ Public Class frmMain
 
     ''' <summary>
     ''' Only a logout brings the login form back. Any other close ends the whole application, not
-    ''' just this form.
+    ''' just this form (a close that Application.Exit itself asks for is already ending it).
     ''' </summary>
     Private Sub frmMain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Disconnetti = True Then
             RisorseGlobali.frmLogIn.Visible = True
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
     End Sub
