@@ -231,6 +231,17 @@ Namespace Orm.Data
             End If
             Concatenations(list, "&", my)
             Concatenations(list, "+", my)
+            If Not my Then
+                NumericComparisons(list)
+                ' (SELECT ...) UNION (SELECT ...): SQLite takes a parenthesised SELECT as a subquery only.
+                Dim u = Sig(list)
+                For x = 0 To u.Count - 1
+                    Dim g = If(u(x).Kind = K.Group, Sig(u(x).Items), Nothing)
+                    If g Is Nothing OrElse g.Count = 0 OrElse Not g(0).IsWord("SELECT") Then Continue For
+                    If (x > 0 AndAlso u(x - 1).IsWord("UNION")) OrElse (x > 1 AndAlso u(x - 1).IsWord("ALL") AndAlso u(x - 2).IsWord("UNION")) OrElse
+                        (x + 1 < u.Count AndAlso u(x + 1).IsWord("UNION")) Then list(list.IndexOf(u(x))) = New Tok(K.Raw, " SELECT * FROM " & Render({u(x)}, my) & " ")
+                Next
+            End If
             ' INSERT INTO t [(cols)] (SELECT ...): SQLite takes the SELECT without its parentheses.
             If Not my AndAlso s.Count >= 4 AndAlso s.Count <= 5 AndAlso s(0).IsWord("INSERT") AndAlso s.Last().Kind = K.Group AndAlso
                 Sig(s.Last().Items).Count > 0 AndAlso Sig(s.Last().Items)(0).IsWord("SELECT") Then
@@ -304,6 +315,24 @@ Namespace Orm.Data
                 list.Insert(first, New Tok(K.Raw, text) With {.IsText = True})
                 i = first + 1
             End While
+        End Sub
+
+        ''' <summary>SQLite takes a number and a text as different values, Jet compares them by value.
+        ''' A literal compared with an expression (a column brings its own type) gets numeric affinity,
+        ''' so the other side is compared as a number where it reads as one: a number literal, or a text
+        ''' literal holding a number where the expression may give a number (not text).</summary>
+        Private Sub NumericComparisons(list As List(Of Tok))
+            Dim s = Sig(list)
+            For x = 1 To s.Count - 2
+                If Not s(x).IsOp("=", "<>", "!=", "<", ">", "<=", ">=") Then Continue For
+                For Each pair In {(s(x - 1), s(x + 1)), (s(x + 1), s(x - 1))}
+                    Dim lit = pair.Item1, other = pair.Item2
+                    If other.Kind <> K.Raw Then Continue For
+                    If lit.Kind = K.Num OrElse (lit.Kind = K.Str AndAlso Not other.IsText AndAlso Regex.IsMatch(lit.Text, "^'\s*[-+]?(\d+\.?\d*|\.\d+)\s*'$")) Then
+                        list(list.IndexOf(lit)) = New Tok(K.Raw, "CAST(" & lit.Text & " AS NUMERIC)")
+                    End If
+                Next
+            Next
         End Sub
 
         Private Function Unquote(a As String) As String
