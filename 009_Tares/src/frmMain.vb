@@ -235,12 +235,12 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Polls every 800 ms for the whole life of the process. The loop has no exit and never checks
-    ''' CancellationPending.
+    ''' Polls every 800 ms while this window lives (after a logout the next window polls). It never
+    ''' checks CancellationPending.
     ''' </summary>
     Private Sub bckComandi_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bckComandi.DoWork
         Dim comando As New LicenseManager.ProductLink.Azione
-        While True
+        While Not IsDisposed
             Threading.Thread.Sleep(800)
             LicenseManager.ProductLink.GetAction(comando)
             If Not comando Is Nothing Then

@@ -13,27 +13,9 @@ Public Class ImportTests
         Tares.AggiornamentiVersione.Applica()
     End Sub
 
-    ''' <summary>A supply of metric data: one unit with its identifier, address, surfaces and owner.</summary>
-    Private Const FornituraDatiMetrici As String =
-        "<Fornitura><DatiRichiesta><DataIniziale>20130101</DataIniziale><N_File>1</N_File><N_File_Tot>1</N_File_Tot></DatiRichiesta>" &
-        "<DatiOut><Comune>H501</Comune><Uiu><Categoria>A02</Categoria><Superficie>85</Superficie>" &
-        "<Identificativo><Foglio>10</Foglio><Numero>200</Numero><Denominatore>0</Denominatore><Sub>3</Sub></Identificativo>" &
-        "<Indirizzo><Toponimo>VIA</Toponimo><Denom>ROMA</Denom><Civico>12</Civico></Indirizzo>" &
-        "<DatiMetrici><Ambiente>A</Ambiente><SuperficieA>80</SuperficieA></DatiMetrici>" &
-        "<Soggetti><Pf><CF>RSSMRA60C15H501X</CF><Cognome>ROSSI</Cognome><Nome>MARIO</Nome><Sesso>1</Sesso><DataNascita>15031960</DataNascita><Comune>H501</Comune></Pf></Soggetti>" &
-        "</Uiu></DatiOut></Fornitura>"
-
     <Fact>
     Public Sub TreFileTestoImportatiSiTrovanoNellaRicercaIntestatari()
-        Dim denunce = Path.Combine(Cartella, "denunce.txt"), oggetti = Path.Combine(Cartella, "oggetti.txt"), contribuenti = Path.Combine(Cartella, "contribuenti.txt")
-        File.WriteAllText(denunce, "2012;15;1001;01/02/2012;;;;7;8550;;A01;ABITAZIONE;3;;" & vbCrLf)
-        File.WriteAllText(oggetti, "2012;15;01/02/2012;1001;7;VIA ROMA;12;;;;10;200;3;A02;2;;;500,00;85" & vbCrLf)
-        File.WriteAllText(contribuenti, "1001;ROSSI;MARIO;;M;RSSMRA60C15H501X;;15/03/1960;58091;VIA ROMA;00012;;58091;00100;RM" & vbCrLf &
-                                        "1002;BIANCHI;ANNA;;F;BNCNNA70A41F205Y;;01/01/1970;15146;VIA MILANO;3;;15146;20100;MI" & vbCrLf)
-        Dim import As New Tares.TARSUGestionale
-        import.ImportaDati(Path.Combine(Cartella, "errori.log"), denunce, oggetti, contribuenti)
-        Assert.Equal(0, import.ImportNumeroErrori)
-
+        Ambiente.ImportaDatiDiProva(Cartella)
         Dim riepilogo = Tares.TARSUGestionale.OttieniRiepilogoDati()
         Assert.Equal({2, 1, 1}, {CInt(riepilogo.Rows(0)("NContribuenti")), CInt(riepilogo.Rows(0)("NDenunce")), CInt(riepilogo.Rows(0)("NOggetti"))})
         Dim dt As DataTable = Nothing
@@ -41,11 +23,7 @@ Public Class ImportTests
         Tares.Dichiarazioni.DB.ExecQry("SELECT SuperficieDichiarata FROM ENT_TARSUDenunce", dt)
         Assert.Equal(85.5, CDbl(dt.Rows(0)(0)))
 
-        ' The same taxpayer in the metric data of Leggi Tarsu.
-        Dim xml = Path.Combine(Cartella, "datimetrici.xml")
-        File.WriteAllText(xml, FornituraDatiMetrici)
-        Call New Tares.TarsuImport().ImportaFile(xml)
-
+        ' The taxpayer, with the same unit in the metric data of Leggi Tarsu.
         Dim frm As New Tares.frmEsploraGestionaleTarsu
         frm.Show()
         frm.txtRIFiltroCodFiscale.Text = "RSSMRA60C15H501X"
