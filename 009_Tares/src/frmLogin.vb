@@ -17,6 +17,9 @@ Public Class frmLogin
             Me.Visible = False
             Dim frm As New frmMain
             frm.Show()
+        Catch ex As ObjectDisposedException When ex.ObjectName = GetType(frmMain).FullName
+            ' The main window ended the program while opening (Application.Exit after failed version
+            ' updates): nothing is left to show, and a message here would hold the program open.
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

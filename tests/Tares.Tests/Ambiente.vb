@@ -151,6 +151,11 @@ Friend Module Ambiente
         Assert.True(fatto(), "tempo scaduto")
     End Sub
 
+    ''' <summary>The main window open (Mono may leave a closed one in OpenForms).</summary>
+    Friend Function FinestraPrincipale() As Tares.frmMain
+        Return Application.OpenForms.OfType(Of Tares.frmMain).Single(Function(f) Not f.IsDisposed)
+    End Function
+
     Friend Function Accedi(password As String, aperte As List(Of Form)) As Tares.frmLogin
         Dim login As New Tares.frmLogin
         login.Show()

@@ -19,7 +19,7 @@ Public Class AvvioTests
         Assert.True(File.Exists(Path.Combine(Cartella, "Database", "Tares.db")))
         Dim login = Ambiente.Accedi("admin", aperte)
 
-        Dim principale = Application.OpenForms.OfType(Of Tares.frmMain).Single()
+        Dim principale = Ambiente.FinestraPrincipale()
         Assert.False(login.Visible)
         Assert.Same(login, Tares.RisorseGlobali.frmLogIn)
         Dim dt As DataTable = Nothing
@@ -38,7 +38,7 @@ Public Class AvvioTests
         Dim aperte As New List(Of Form)
         Dim login = Ambiente.Accedi("sbagliata", aperte)
         Assert.True(login.Visible)
-        Assert.Empty(Application.OpenForms.OfType(Of Tares.frmMain))
+        Assert.Empty(Application.OpenForms.OfType(Of Tares.frmMain).Where(Function(f) Not f.IsDisposed))
         Assert.Single(aperte)
         login.Dispose()
     End Sub
@@ -47,7 +47,7 @@ Public Class AvvioTests
     Public Sub OgniSchermataDellaFinestraPrincipaleSiApreConISuoiControlli()
         Dim aperte As New List(Of Form)
         Dim login = Ambiente.Accedi("admin", aperte)
-        Dim p = Application.OpenForms.OfType(Of Tares.frmMain).Single()
+        Dim p = Ambiente.FinestraPrincipale()
         ' Synchronisation screens open after a Yes to "data not synchronised": the Leggi Tarsu count differs.
         Tares.Dichiarazioni.DB.ExecQry("UPDATE Sincronizzazione SET TarsuNumeroRecord=1")
         Dim voci As New Dictionary(Of ToolStripItem, Type) From {
@@ -92,6 +92,35 @@ Public Class AvvioTests
         p.Dispose()
         login.Dispose()
         Assert.Empty(mancanti)
+    End Sub
+
+    ''' <summary>
+    ''' Leggi Tarsu named but its database never made from the template: the version updates of the main
+    ''' window fail, the user is told and the program ends (once: Application.Exit does not close it again).
+    ''' </summary>
+    <Fact>
+    Public Sub SenzaIlDatabaseLeggiTarsuGliAggiornamentiChiudonoIlProgramma()
+        For Each f In Directory.GetFiles(Path.Combine(Cartella, "Database"), "LeggiTarsu.db*")
+            File.Delete(f)
+        Next
+        Dim aperte As New List(Of Form)
+        Dim login = Ambiente.Accedi("admin", aperte)
+        Application.DoEvents()
+        Assert.Contains(aperte.Select(AddressOf Ambiente.Testo), Function(m) m.StartsWith("La procedura di applicazione degli aggiornamenti non è riuscita") AndAlso m.Contains("no such table: Indirizzo"))
+        ' (Mono leaves the closed main window in OpenForms.)
+        Assert.True(login.IsDisposed)
+        Assert.All(Application.OpenForms.Cast(Of Form), Sub(f) Assert.True(f.IsDisposed))
+    End Sub
+
+    ''' <summary>The files left in Temp by a previous session (grid prints) are deleted when the main window opens.</summary>
+    <Fact>
+    Public Sub AllAvvioEliminaIFileTemporanei()
+        Directory.CreateDirectory("Temp")
+        File.WriteAllText(Path.Combine("Temp", "outGriglia"), "<html></html>")
+        Dim login = Ambiente.Accedi("admin", New List(Of Form))
+        Assert.False(Directory.Exists("Temp"))
+        Ambiente.FinestraPrincipale().Dispose()
+        login.Dispose()
     End Sub
 
     Private Shared Function ContaControlli(c As Control) As Integer

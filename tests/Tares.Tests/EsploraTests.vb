@@ -16,7 +16,7 @@ Public Class EsploraTests
     Public Sub New()
         Ambiente.Prepara(Cartella)
         Login = Ambiente.Accedi("admin", New List(Of Form))
-        Principale = Application.OpenForms.OfType(Of Tares.frmMain).Single()
+        Principale = Ambiente.FinestraPrincipale()
         Ambiente.ImportaDatiDiProva(Cartella)
     End Sub
 

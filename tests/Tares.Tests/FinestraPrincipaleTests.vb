@@ -15,7 +15,7 @@ Public Class FinestraPrincipaleTests
     Public Sub New()
         Ambiente.Prepara(Cartella)
         Login = Ambiente.Accedi("admin", New List(Of Form))
-        Principale = Application.OpenForms.OfType(Of Tares.frmMain).Single()
+        Principale = Ambiente.FinestraPrincipale()
     End Sub
 
     <Fact>
@@ -90,12 +90,12 @@ Public Class FinestraPrincipaleTests
         Login.txtPassword.Text = "admin"
         Login.btnAccedi.PerformClick()
         t.Stop()
-        Principale = Application.OpenForms.OfType(Of Tares.frmMain).Single()
+        Principale = Ambiente.FinestraPrincipale()
         Principale.EsciToolStripMenuItem.PerformClick()
         ' Application.Exit leaves a quit message in the queue: it is taken here, as the program's loop takes it.
         Application.DoEvents()
-        Assert.Empty(Application.OpenForms)
         Assert.True(Principale.IsDisposed)
+        Assert.True(Login.IsDisposed)
     End Sub
 
     <Fact>
