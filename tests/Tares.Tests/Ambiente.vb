@@ -9,9 +9,8 @@ Imports Xunit
 Friend Module Ambiente
 
     ''' <summary>The connected products and the template of their database (in Modelli/).</summary>
-    Private ReadOnly ProdottiCollegati As String()() = {New String() {"Tarsu", "LeggiTarsu"}, New String() {"DatiMetriciTarsu", "LeggiTarsu"},
-                                                        New String() {"Catasto", "LeggiCatasto"}, New String() {"Docfa", "Docfa"},
-                                                        New String() {"Gallarex", "GALLAREX"}}
+    Private ReadOnly ProdottiCollegati As String()() = {New String() {"Tarsu", "LeggiTarsu"}, New String() {"LeggiCatasto", "LeggiCatasto"},
+                                                        New String() {"Docfa", "Docfa"}, New String() {"GALLAREX", "GALLAREX"}}
 
     ''' <summary>The folder of the tests and of the templates they use.</summary>
     Friend ReadOnly CartellaTest As String = Path.GetDirectoryName(GetType(Ambiente).Assembly.Location)

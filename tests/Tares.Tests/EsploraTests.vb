@@ -40,6 +40,8 @@ Public Class EsploraTests
                 f.txtRDFiltroSubalterno.Text = "3"
                 f.btnRDCerca.PerformClick()
                 Assert.Equal(1, f.grdRDDenunceImmobili.Rows.Count)
+                ' The products connected: the tabs say so until the double click brings their data.
+                Assert.Equal({"DATI METRICI", "CATASTO", "DOCFA"}, {f.tabRDDatiMetrici.Text, f.tabRDCatasto.Text, f.tabRDDocfa.Text})
 
                 DoppioClic(f.grdRDDenunceImmobili)
                 Assert.Equal("RSSMRA60C15H501X", f.grdRDIntestatari.Rows(0).Cells("CodiceFiscale").Value.ToString)
