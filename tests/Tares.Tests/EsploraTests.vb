@@ -52,6 +52,88 @@ Public Class EsploraTests
         Assert.Empty(messaggi)
     End Sub
 
+    ''' <summary>The property tab with the unit 10/200/3 found.</summary>
+    Private Shared Sub CercaImmobile(f As Tares.frmEsploraGestionaleTarsu)
+        f.tabcGestionaleTarsu.SelectedTab = f.tabImmobile
+        f.txtRDFiltroFoglio.Text = "10"
+        f.txtRDFiltroNumero.Text = "200"
+        f.txtRDFiltroSubalterno.Text = "3"
+        f.btnRDCerca.PerformClick()
+    End Sub
+
+    ''' <summary>The print window gets the grid and its heading and writes them as an HTML page.</summary>
+    <Fact>
+    Public Sub StampaDellaGrigliaDegliImmobili()
+        Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                CercaImmobile(f)
+                Ambiente.Usa(Of LeggiCatasto.frmStampaGriglia)(AddressOf f.btnStampaGrigliaImmobile.PerformClick,
+                                                               Sub(s)
+                                                                   Assert.Same(f.grdRDDenunceImmobili, s.Griglia)
+                                                                   Assert.Equal("Denunce/Immobili", s.Intestazione)
+                                                               End Sub)
+            End Sub)
+        ' The page goes to Temp beside the running program (here the test runner's folder, left as it was).
+        Dim temp = Path.Combine(Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location), "Temp")
+        Dim pagina = File.ReadAllText(Path.Combine(temp, "outGriglia"))
+        Directory.Delete(temp, True)
+        Assert.Contains("<h1 align='center'>Denunce/Immobili</h1>", pagina)
+        Assert.Contains("VIA ROMA", pagina)
+    End Sub
+
+    ''' <summary>A program standing in for another product: a script that ends at once.</summary>
+    Private Function ProgrammaCollegato(nome As String) As String
+        Dim programma = Path.Combine(Cartella, nome, nome & ".exe")
+        Directory.CreateDirectory(Path.GetDirectoryName(programma))
+        File.WriteAllText(programma, "#!/bin/sh" & vbLf & "exit 0" & vbLf)
+        Process.Start("chmod", "+x """ & programma & """").WaitForExit()
+        Return programma
+    End Function
+
+    ''' <summary>
+    ''' The metric data of the found property opened in Leggi Tarsu: without its link the user is told
+    ''' where to set it; with it, the command with the identifier goes into Leggi Tarsu's Comandi.dat.
+    ''' </summary>
+    <Fact>
+    Public Sub ImmobileApertoInLeggiTarsu()
+        Dim programma = ProgrammaCollegato("LeggiTarsu")
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                CercaImmobile(f)
+                DoppioClic(f.grdRDDenunceImmobili)
+                f.btnRDApriLeggiTarsu.PerformClick()
+                ' As File > Configurazione collegamento prodotti sets it.
+                LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.LeggiTarsu, "Programma", programma)
+                f.btnRDApriLeggiTarsu.PerformClick()
+            End Sub)
+        Assert.StartsWith("Connessione con il prodotto Leggi Tarsu non disponibile:", messaggi.Single())
+        Assert.Equal({"Comando=EsploraDati_IMM", "Utente=admin", "Password=admin", "Parametro=", "Parametro=10", "Parametro=200", "Parametro=3"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat")))
+    End Sub
+
+    ''' <summary>The context menu of a taxpayer (right click on the row) sends its tax code to GE.DA.T.'s cross search.</summary>
+    <Fact>
+    Public Sub CodiceFiscaleInviatoAllaRicercaIncrociata()
+        Dim programma = ProgrammaCollegato("GALLAREX")
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.GALLAREX, "Programma", programma)
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                f.txtRIFiltroCodFiscale.Text = "RSSMRA60C15H501X"
+                f.btnRICerca.PerformClick()
+                Dim cella = f.grdRIIntestatari.GetCellDisplayRectangle(1, 0, False)
+                Cursor.Position = f.grdRIIntestatari.PointToScreen(New Point(cella.X + 5, cella.Y + 5))
+                f.ctxMenuSoggetti.Show(Cursor.Position)
+                ' A click of the mouse on the item: the menu raises ItemClicked (Mono's PerformClick does not).
+                GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.ctxMenuSoggetti, {New ToolStripItemClickedEventArgs(f.tsitmSoggettiApriRicercaIncrociataBraredexCF)})
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal({"Comando=RicercaIncrociata_CF", "Utente=admin", "Password=admin", "Parametro=RSSMRA60C15H501X"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat")))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Principale.Dispose()
         Login.Dispose()
