@@ -47,9 +47,11 @@ Friend Module Ambiente
         Call New Tares.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
         Tares.Dichiarazioni.InizializzaConnessioneDatabase()
         Tares.Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
-        ' The Docfa database as Leggi Docfa leaves it after its first start (its version updates add
-        ' the indexing and synchronisation tables).
-        If Not soloProgramma Then Docfa.AggiornamentiVersione.Applica()
+        ' The Docfa and Catasto databases as Leggi Docfa and Leggi Catasto leave them after their first
+        ' start (their version updates add the indexing, synchronisation and floor-plan tables).
+        If soloProgramma Then Return
+        Docfa.AggiornamentiVersione.Applica()
+        LeggiCatasto.AggiornamentiVersione.Applica()
     End Sub
 
     ''' <summary>An SQLite database from a template: statements end with ";" at the end of a line, "--" lines are comments.</summary>
@@ -99,8 +101,9 @@ Friend Module Ambiente
     ''' What the user does with a menu item or a button: clicks it and, in the window of type T it
     ''' opens, does what the test asks (uso), then closes that window. The other windows opened
     ''' meanwhile (messages, questions: answered Yes with rispondiSi) are closed; their texts are returned.
+    ''' Without uso the window is left to close by itself (a job that ends with its window).
     ''' </summary>
-    Friend Function Usa(Of T As Form)(clic As Action, uso As Action(Of T), Optional rispondiSi As Boolean = False) As List(Of String)
+    Friend Function Usa(Of T As Form)(clic As Action, Optional uso As Action(Of T) = Nothing, Optional rispondiSi As Boolean = False) As List(Of String)
         Dim aperte As New List(Of Form)
         Dim errore As Exception = Nothing
         Dim usata = False
@@ -110,14 +113,15 @@ Friend Module Ambiente
         AddHandler attesa.Tick, Sub()
                                     Dim f = Application.OpenForms.OfType(Of T).FirstOrDefault(Function(x) x.Visible)
                                     If f Is Nothing Then Return
-                                    attesa.Stop()
                                     usata = True
+                                    If uso Is Nothing Then Return
+                                    attesa.Stop()
                                     Try
                                         uso(f)
                                     Catch ex As Exception
                                         errore = ex
                                     End Try
-                                    f.Close()
+                                    If Not f.IsDisposed Then f.Close()
                                 End Sub
         attesa.Start()
         clic()
@@ -139,6 +143,30 @@ Friend Module Ambiente
     Friend Function Controlli(c As Control) As IEnumerable(Of Control)
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controlli(x)))
     End Function
+
+    ''' <summary>
+    ''' What the user does in the file dialog the click opens: types the file name (several in quotes,
+    ''' separated by a space) and confirms.
+    ''' </summary>
+    Friend Sub ScegliFile(clic As Action, nomi As String)
+        Dim dialogo = GetType(CommonDialog).GetNestedType("DialogForm", Reflection.BindingFlags.NonPublic)
+        Dim scelto = False
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               Dim f = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(x) x.GetType() Is dialogo AndAlso x.Visible)
+                               If f Is Nothing Then Return
+                               t.Stop()
+                               scelto = True
+                               Controlli(f).OfType(Of ComboBox).First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = nomi
+                               CType(f.AcceptButton, Button).PerformClick()
+                           End Sub
+        Tenute.Add(dialogo)
+        t.Start()
+        clic()
+        t.Stop()
+        Tenute.Remove(dialogo)
+        Assert.True(scelto, "nessuna finestra di scelta dei file")
+    End Sub
 
     ''' <summary>Lets the window handle its events until fatto holds (a background job ended), at most 20 seconds.</summary>
     Friend Sub Attendi(fatto As Func(Of Boolean))

@@ -1,0 +1,146 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' The data banks from the main window's menus, on the management data of one taxpayer and the metric
+''' data of the same unit: the imports of the other supplies (metric data, DOCFA, Catasto) through their
+''' windows, the flow summary, the synchronisations, the clean-up reports, the street register.
+''' </summary>
+Public Class BancheDatiTests
+    Implements IDisposable
+
+    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+    Private ReadOnly Login As Tares.frmLogin
+    Private ReadOnly Principale As Tares.frmMain
+
+    Public Sub New()
+        Ambiente.Prepara(Cartella)
+        Login = Ambiente.Accedi("admin", New List(Of Form))
+        Principale = Ambiente.FinestraPrincipale()
+        Ambiente.ImportaDatiDiProva(Cartella)
+    End Sub
+
+    ''' <summary>A DOCFA record of the given type: 350 characters, the common header, blanks elsewhere but the given fields.</summary>
+    Private Shared Function Record(tipo As Char, ParamArray campi As Object()) As String
+        Dim riga = ("00010011001" & "00000" & tipo).PadRight(350).ToCharArray()
+        For i = 0 To campi.Length - 1 Step 2
+            CStr(campi(i + 1)).ToCharArray().CopyTo(riga, CInt(campi(i)))
+        Next
+        Return New String(riga)
+    End Function
+
+    Private Shared Sub Zip(file_ As String, ParamArray voci As String())
+        Using zs As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(file_))
+            For i = 0 To voci.Length - 1 Step 2
+                zs.PutNextEntry(New ICSharpCode.SharpZipLib.Zip.ZipEntry(voci(i)))
+                Dim b = Text.Encoding.ASCII.GetBytes(voci(i + 1))
+                zs.Write(b, 0, b.Length)
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>A DOCFA supply of one declaration in its three archives; returns their names as the file dialog takes them.</summary>
+    Private Function FornituraDocfa() As String
+        Dim fornitura = Path.Combine(Cartella, "Docfa")
+        Directory.CreateDirectory(fornitura)
+        Dim righe As New List(Of String) From {Record("1"c, 17, "01022015", 25, "VAR", 28, "00001234"), Record("3"c, 24, "V", 162, "A02"), Record("9"c).Substring(0, 317)}
+        righe.AddRange("245678ABCHILMNOPQR".Select(Function(c) Record(c)))
+        Zip(Path.Combine(fornitura, "A123P000001_1.zip"), "A123P000001_DOC.LIS", New String(" "c, 24) & "01/2015        A123", "12345678.DAT", String.Join(vbCrLf, righe))
+        Zip(Path.Combine(fornitura, "A123P000001_2.zip"), "A123P000001_DC.LIS", "A123|15032015|1", "A123P000001_DC.DAT", "A123||1|12345678|15032015|1|A02|3|5|80|500||||||1|||||12|345||6|||VIA|ROMA|1|||")
+        Zip(Path.Combine(fornitura, "A123P000001_3.zip"), "A123P000001_DM_PL.LIS", "A123|x|1|1|1|1|1", "A123P000001_DM.DAT", "A123||1|12345678|15032015|1|50|Cucina|270|300", "A123P000001_SC.DAT", "A123||1|12345678|15032015|PLAN001|1|A4|200")
+        Return String.Join(" ", Directory.GetFiles(fornitura).OrderBy(Function(f) f).Select(Function(f) """" & f & """"))
+    End Function
+
+    ''' <summary>A SISTER supply of the cadastre: the unit 10/200/3 of ROSSI MARIO, category A02, 95 square metres.</summary>
+    Private Function FornituraCatasto() As String
+        Dim fornitura = Path.Combine(Cartella, "Catasto")
+        Directory.CreateDirectory(fornitura)
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.PRM"), {"Comune richiesto: H501", "Data richiesta: 15/01/2015", "Data elaborazione: 16/01/2015",
+                           "Tipologia di estrazione: Fabbricati e terreni", "Date registrazione: fino al 15/01/2015", "Numero record: 5", "Data selezione: 15/01/2015"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.FAB"), {"H501||1001|F|1|1|1|A02|3|5,5|95|1000000|516,46|||A|3||2||||01011990|15011990|||||||||||1234||||",
+                           "H501||1001|F|1|2||10|200|0|3|", "H501||1001|F|1|3|236|ROMA|12||"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TER"), {"H501||2001|T|1|1|7|88||||1|2|0|45|10||||12000|8000|6,20|4,13|01011980|10011980|||||||||||55|||"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.SOG"), {"H501||5001|P|ROSSI|MARIO|M|15031960|H501|RSSMRA60C15H501X|"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TIT"), {"H501||5001|P|1001|F|1||1|1|||01011990|||||15011990|||||||||||1"})
+        Return Path.Combine(fornitura, "H501_T1.PRM")
+    End Function
+
+    ''' <summary>A button of another product's window, by its text.</summary>
+    Private Shared Function Bottone(f As Form, testo As String) As Button
+        Return Ambiente.Controlli(f).OfType(Of Button).Single(Function(b) b.Text = testo)
+    End Function
+
+    ''' <summary>A file of metric data chosen in the import window becomes a supply of its own.</summary>
+    <Fact>
+    Public Sub ImportDatiMetriciDalMenu()
+        Dim xml = Path.Combine(Cartella, "altra.xml")
+        File.WriteAllText(xml, Ambiente.FornituraDatiMetrici)
+        Dim esito = ""
+        Dim messaggi = Ambiente.Usa(Of Tares.frmImportDatiMetriciTarsu)(
+            AddressOf Principale.btnMenuImportDatiMetrici.PerformClick,
+            Sub(f)
+                f.btnAvvia.PerformClick()
+                Ambiente.ScegliFile(AddressOf f.btnSfogliaFile.PerformClick, """" & xml & """")
+                f.btnAvvia.PerformClick()
+                Ambiente.Attendi(Function() f.btnAvvia.Enabled)
+                esito = f.lblMessaggio.Text
+            End Sub)
+        Assert.Equal({"Selezionare i file da importare"}, messaggi)
+        Assert.Equal("Importazione completata: flussi 2", esito)
+    End Sub
+
+    ''' <summary>A DOCFA supply imported from its window, then synchronised into the index the searches read.</summary>
+    <Fact>
+    Public Sub ImportESincronizzazioneDocfa()
+        Dim archivi = FornituraDocfa()
+        Dim stati As New List(Of String)
+        Ambiente.Usa(Of Docfa.frmImport)(
+            AddressOf Principale.btnMenuImportDocfa.PerformClick,
+            Sub(f)
+                Dim elenco = Ambiente.Controlli(f).OfType(Of ListView).Single()
+                Ambiente.ScegliFile(AddressOf Bottone(f, "AGGIUNGI DOCFA").PerformClick, archivi)
+                stati.Add(elenco.Items(0).SubItems(2).Text)
+                Bottone(f, "AVVIA IMPORT").PerformClick()
+                Ambiente.Attendi(Function() Bottone(f, "CHIUDI").Enabled)
+                stati.Add(elenco.Items(0).SubItems(2).Text)
+            End Sub, rispondiSi:=True)
+        Assert.Equal({"Non importato", "Import completato con successo"}, stati)
+        Assert.False(Docfa.DocfaEsplora.DatiSincronizzati)
+
+        ' Sincronizza Dati > Sincronizzazione DOCFA: not synchronised, Yes starts it; the window closes by itself.
+        Ambiente.Usa(Of Docfa.frmSincronizza)(AddressOf Principale.btnSincronizzaDOCFA.PerformClick, rispondiSi:=True)
+        Assert.True(Docfa.DocfaEsplora.DatiSincronizzati)
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DBDocfa.ExecQry("SELECT ProtocolloDOCFA, Categoria FROM DocfaIndicizzazione", dt)
+        Assert.Equal("12345678|A02", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+    End Sub
+
+    ''' <summary>A SISTER supply of the cadastre imported from its window: its unit is found by the Catasto searches.</summary>
+    <Fact>
+    Public Sub ImportCatastoDalMenu()
+        Dim prm = FornituraCatasto()
+        Dim stati As New List(Of String)
+        Ambiente.Usa(Of LeggiCatasto.frmCatastoImport)(
+            AddressOf Principale.btnMenuImportCatasto.PerformClick,
+            Sub(f)
+                Dim elenco = Ambiente.Controlli(f).OfType(Of ListView).Single()
+                Ambiente.ScegliFile(AddressOf Bottone(f, "AGGIUNGI FILES").PerformClick, """" & prm & """")
+                stati.Add(elenco.Items(0).SubItems(2).Text)
+                Bottone(f, "AVVIA IMPORT").PerformClick()
+                Ambiente.Attendi(Function() Bottone(f, "AVVIA IMPORT").Enabled)
+                stati.Add(elenco.Items(0).SubItems(2).Text)
+            End Sub)
+        Assert.Equal({"Non importato", "Importato"}, stati)
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DBCatasto.ExecQry("SELECT Foglio, Numero, Subalterno FROM CAT_FabbricatiIdentificativi", dt)
+        Assert.Equal("10|200|3", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Principale.Dispose()
+        Login.Dispose()
+        LicenseManager.Percorsi.CartellaProgramma = Nothing
+        LicenseManager.ProductSettings.Ricarica()
+    End Sub
+
+End Class
