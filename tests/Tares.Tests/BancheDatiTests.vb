@@ -136,6 +136,91 @@ Public Class BancheDatiTests
         Assert.Equal("10|200|3", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
     End Sub
 
+    ''' <summary>The flow summary counts the management data and lists the metric-data supply; both are deleted from it.</summary>
+    <Fact>
+    Public Sub RiepilogoFlussiEdEliminazione()
+        Dim conteggi As New List(Of String)
+        Dim conta = Sub(f As Tares.frmRiepilogoFlussi) conteggi.Add(String.Join("/", f.lblNumContribuenti.Text, f.lblNumDenunce.Text, f.lblNumOggetti.Text, f.lblDatiMetriciNumeroFlussiImportati.Text))
+        Dim messaggi = Ambiente.Usa(Of Tares.frmRiepilogoFlussi)(
+            AddressOf Principale.btnRiepilogoFlussi.PerformClick,
+            Sub(f)
+                conta(f)
+                f.grdIDatiMetriciFlusso.Rows(0).Selected = True
+                f.btnDatiMetriciEliminaFlusso.PerformClick()
+                f.btnGestionaleEliminaFlusso.PerformClick()
+                conta(f)
+            End Sub, rispondiSi:=True)
+        Assert.Equal({"2/1/1/1", "0/0/0/0"}, conteggi)
+        Assert.Equal({"Eliminare il flusso/i selezionati?", "Eliminare i dati del gestionale TARSU importati?"}, messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' The data banks are synchronised once the DOCFA data are: the taxpayer and the property found in
+    ''' the metric data are marked as crossed.
+    ''' </summary>
+    <Fact>
+    Public Sub SincronizzazioneBancheDati()
+        Dim aperte As New List(Of Form)
+        Dim t = Ambiente.ChiudiFinestre(aperte)
+        Principale.btnSincronizzaBancheDati.PerformClick()
+        t.Stop()
+        Assert.Equal("Effettuare prima la sincronizzazione dei dati DOCFA", Ambiente.Testo(aperte.Single()))
+
+        Ambiente.Usa(Of Docfa.frmSincronizza)(AddressOf Principale.btnSincronizzaDOCFA.PerformClick, rispondiSi:=True)
+        Dim messaggi = Ambiente.Usa(Of Tares.frmSincronizzaDati)(AddressOf Principale.btnSincronizzaBancheDati.PerformClick, rispondiSi:=True)
+        Assert.Equal({"La sincronizzazione per i dati non risulta aggiornata." & vbNewLine & "Avviare la sincronizzazione ora?", "Sincronizzazione avvenuta con successo"}, messaggi)
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DB.ExecQry("SELECT CodiceFiscale, IncrociaDatiMetrici FROM ENT_TARSUAnagraficheContribuenti ORDER BY CodiceFiscale", dt)
+        Assert.Equal({"BNCNNA70A41F205Y:", "RSSMRA60C15H501X:S"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString() & ":" & r(1).ToString()))
+        Tares.Dichiarazioni.DB.ExecQry("SELECT IncrociaDatiMetrici FROM ENT_TARSUOggetti", dt)
+        Assert.Equal("S", dt.Rows.Cast(Of DataRow).Single()(0).ToString())
+        Assert.True(Tares.TARSUGestionale.DatiSincronizzati)
+    End Sub
+
+    ''' <summary>
+    ''' Elaborazione 1 of the clean-up reports, with the cadastre supply: the output file is chosen with
+    ''' "Salva come..." (without it the user is told), the declarations are compared with the metric data.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportDiBonificaElaborazione1()
+        Dim catasto As New LeggiCatasto.Catasto
+        catasto.EseguiImport(Path.GetDirectoryName(FornituraCatasto()), "H501")
+        Dim report = Path.Combine(Cartella, "bonifica.csv")
+        Dim messaggi = Ambiente.Usa(Of Tares.frmReportBonificaBancaDatiDenunceTarsu)(
+            AddressOf Principale.btnEsportaCSV.PerformClick,
+            Sub(f)
+                f.btnAvviaElaborazione1.PerformClick()
+                Ambiente.ScegliFile(AddressOf f.btnSalvaNome.PerformClick, report)
+                f.btnAvviaElaborazione1.PerformClick()
+                Ambiente.Attendi(Function() f.btnAvviaElaborazione1.Visible)
+            End Sub)
+        Assert.Equal("Selezionare il percorso ed il nome del file", messaggi(0))
+        Assert.StartsWith("Elaborazione conclusa con successo:", messaggi(1))
+        ' Declared 85.5 square metres, above 80% of the 85 of the metric data: one file holds the property and its taxpayer, the others nothing.
+        Dim righe = File.ReadAllLines(Path.Combine(Cartella, "bonifica_E1_Rep2_DenunceSupDatiMetrici.csv"))
+        Assert.Contains(righe, Function(r) r.StartsWith("""1"";D;DTIMMSOG;""RSSMRA60C15H501X"";"""";"""";"""";""10"";""200"";""3"";""85,5"";""85"";""68,00"";""18"""))
+        Assert.Contains(righe, Function(r) r.StartsWith("""1"";D;DTSOGG;""1001"";"""";""RSSMRA60C15H501X"";""ROSSI"";""MARIO"""))
+        For Each vuoto In {"Rep1_DatiMetriciSup0", "Rep3_DenunceInfDatiMetrici", "Rep4_DenunceUgualeDatiMetrici", "Rep5_NonTrovatoDatiMetrici"}
+            Assert.Equal("", File.ReadAllText(Path.Combine(Cartella, "bonifica_E1_" & vuoto & ".csv")).Trim())
+        Next
+    End Sub
+
+    ''' <summary>The street register generated from the addresses of the metric data, then searched.</summary>
+    <Fact>
+    Public Sub StradarioInizializzatoECercato()
+        Dim strade = 0
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEnterpriseStradarioBonifica)(
+            AddressOf Principale.btnStradario.PerformClick,
+            Sub(f)
+                Ambiente.Usa(Of Tares.frmEnterpriseStradarioDatiMetriciInizializza)(AddressOf f.tlsmnDatiMetriciInizializzaStradario.PerformClick,
+                                                                                   Sub(i) i.btnDatiMetriciAvviaGenerazione.PerformClick(), rispondiSi:=True)
+                f.txtDatiMetriciFiltroDenominazione.Text = "ROMA"
+                f.btnDatiMetriciMappaSomiglianzeRicerca.PerformClick()
+                strade = f.grdDatiMetriciStradario.Rows.Count
+            End Sub)
+        Assert.Equal(1, strade)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Principale.Dispose()
         Login.Dispose()

@@ -159,7 +159,12 @@ Public Class FinestraPrincipaleTests
         Dim comandi = Path.Combine(Cartella, "Comandi.dat")
         File.WriteAllLines(comandi, {"Comando=Apri", "Utente=admin", "Password=admin"})
         Ambiente.Attendi(Function() Not File.Exists(comandi))
-        Application.DoEvents()
+        ' The command runs on a thread of its own, which brings the window forward through it.
+        Dim fine = Date.Now.AddSeconds(1)
+        While Date.Now < fine
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        End While
         Assert.False(Principale.IsDisposed)
     End Sub
 

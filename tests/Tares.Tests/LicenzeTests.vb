@@ -2,8 +2,8 @@ Imports System.IO
 Imports Xunit
 
 ''' <summary>
-''' An installation with two municipality licences, each with its database, and a subscription that
-''' expires in ten days: the Licenza menu and the subscription notice.
+''' An installation with two municipality licences, each with its database: the Licenza menu, and the
+''' notice of a subscription that expires in ten days.
 ''' </summary>
 Public Class LicenzeTests
     Implements IDisposable
@@ -18,7 +18,6 @@ Public Class LicenzeTests
                           "<LicenzaComune NomeComune=""Roma"" NomeDataBase=""Database/Roma.db"" SqlServerDataBase="""" />" &
                           "<LicenzaComune NomeComune=""Milano"" NomeDataBase=""Database/Milano.db"" SqlServerDataBase="""" /></Configurazione>")
         Ambiente.Prepara(Cartella)
-        LicenseManager.License.ImpostaLicenzaPerTest("TARES-TEST", "Comune di Prova", Date.Today.AddDays(10))
     End Sub
 
     ''' <summary>The start leaves the last licence in use; choosing the other one moves the program onto its database, updated.</summary>
@@ -44,6 +43,7 @@ Public Class LicenzeTests
     ''' <summary>The subscription notice comes up by itself after the login and offers the backup.</summary>
     <Fact>
     Public Sub AbbonamentoInScadenzaAvvisaEOffreIlBackup()
+        LicenseManager.License.ImpostaLicenzaPerTest("TARES-TEST", "Comune di Prova", Date.Today.AddDays(10))
         Dim messaggio = ""
         Ambiente.Usa(Of LicenseManager.frmSubscription)(Sub() Login = Ambiente.Accedi("admin", New List(Of Form)),
                                                         Sub(f)
