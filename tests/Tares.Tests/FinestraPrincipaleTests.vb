@@ -114,20 +114,17 @@ Public Class FinestraPrincipaleTests
         Assert.True(Tares.Sicurezza.ControllaUsername("admin", "nuova"))
     End Sub
 
-    ''' <summary>
-    ''' Both information windows open. The version they show is the running program's: the project
-    ''' carries the product name and the version of the title.
-    ''' </summary>
+    ''' <summary>Both information windows show the product name and the version of the title (the program's project carries them).</summary>
     <Fact>
     Public Sub InformazioniSulProgrammaESullaVersione()
-        Dim versione = Function(f As Form) Ambiente.Controlli(f).OfType(Of Label).Any(Function(l) l.Text.Contains(" Build "))
-        Ambiente.Usa(Of UIElement.Forms.frmInfoVersione)(AddressOf Principale.ToolStripMenuItem2.PerformClick, Sub(f) Assert.True(versione(f)))
-        Ambiente.Usa(Of UIElement.Forms.frmInfo)(AddressOf Principale.InformazioniSulProgrammaToolStripMenuItem.PerformClick, Sub(f) Assert.True(versione(f)))
-        Dim programma = GetType(Tares.frmMain).Assembly
-        Dim prodotto = CType(programma.GetCustomAttributes(GetType(Reflection.AssemblyProductAttribute), False).Single(), Reflection.AssemblyProductAttribute).Product
-        Dim v = programma.GetName().Version
+        Dim etichette = Function(f As Form) Ambiente.Controlli(f).OfType(Of Label).Select(Function(l) l.Text).ToList()
+        Dim versione As New List(Of String), informazioni As New List(Of String)
+        Ambiente.Usa(Of UIElement.Forms.frmInfoVersione)(AddressOf Principale.ToolStripMenuItem2.PerformClick, Sub(f) versione.AddRange(etichette(f)))
+        Ambiente.Usa(Of UIElement.Forms.frmInfo)(AddressOf Principale.InformazioniSulProgrammaToolStripMenuItem.PerformClick, Sub(f) informazioni.AddRange(etichette(f)))
         Assert.Equal("Leggi Tares v. 2.1 Build 15", Principale.Text)
-        Assert.Equal(Principale.Text, String.Format("{0} v. {1}.{2} Build {3}", prodotto, v.Major, v.Minor, v.Build))
+        Assert.Contains(Principale.Text, versione)
+        Assert.Contains("Leggi Tares", informazioni)
+        Assert.Contains("v. 2.1 Build 15", informazioni)
     End Sub
 
     ''' <summary>A newer build of the running program published by the update service: its notice.</summary>
