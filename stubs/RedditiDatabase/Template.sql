@@ -24,7 +24,8 @@ CREATE TABLE `Dichiarazioni` (
   `Nome` VARCHAR(100),
   `Denominazione` VARCHAR(255),
   `DataNascita` DATETIME,
-  `IndirizzoAttuale` VARCHAR(255)
+  `IndirizzoAttuale` VARCHAR(255),
+  `CodiceFiscaleSostituto` VARCHAR(16)
 );
 -- Quadri: the boxes of the models
 CREATE TABLE `Quadri` (

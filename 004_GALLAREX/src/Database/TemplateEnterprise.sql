@@ -84,8 +84,8 @@ CREATE TABLE `GDT_successionitipodaticatastali` (`IDTipoDatiCatastali` VARCHAR(1
 -- as the release step creates partite_iva_import
 CREATE TABLE `GDT_partite_iva_import`( `IDImport` INTEGER , `NomeFile` VARCHAR(255) , `DataImport` DATE );
 
--- as the release step creates partite_iva_dati, with IND_PEC that a later step adds to it
-CREATE TABLE `GDT_partite_iva_dati`( `IDDato` INTEGER , `fIDImport` INTEGER , `PRG` INTEGER , `PRV` VARCHAR(2) , `N-REG-IMP` VARCHAR(255), `N-REA` VARCHAR(255) , `UL-SEDE` VARCHAR(255), `N-ALBO-AA` VARCHAR(255) , `SEZ-REG-IMP` VARCHAR(255), `NG` VARCHAR(255) , `DT-ISCR-RI` DATE, `DT-ISCR-RD` DATE , `DT-ISCR-AA` DATE, `DT-APER-UL` DATE , `DT-CESSAZ` DATE, `DT-INI-AT` DATE , `DT-CES-AT` DATE, `DT-FALLIM` DATE, `DT-LIQUID` DATE, `DENOMINAZIONE` VARCHAR(255), `INDIRIZZO` VARCHAR(255) , `STRAD` VARCHAR(255), `CAP` VARCHAR(5) , `COMUNE` VARCHAR(255), `FRAZIONE` VARCHAR(255) , `ALTRE-INDICAZIONI` VARCHAR(255), `AA-ADD` INTEGER , `IND` INTEGER, `DIP` VARCHAR(255) , `C-FISCALE` VARCHAR(16), `PARTITA-IVA` VARCHAR(11), `TELEFONO` VARCHAR(255), `CAPITALE` INTEGER, `ATTIVITA'` MEMO, `CODICI-ATTIVITA` VARCHAR(255), `VALUTA-CAPITALE` VARCHAR(255), `INFORMAZIONE-AGGIORNATA` VARCHAR(1), `STATO-IMPRESA` VARCHAR(50) , `IND_PEC` VARCHAR(255) );
+-- as the release step creates partite_iva_dati, with IND_PEC that a later step adds to it and ALTRE_INFORMAZIONI that reports 9 and 16 read
+CREATE TABLE `GDT_partite_iva_dati`( `IDDato` INTEGER , `fIDImport` INTEGER , `PRG` INTEGER , `PRV` VARCHAR(2) , `N-REG-IMP` VARCHAR(255), `N-REA` VARCHAR(255) , `UL-SEDE` VARCHAR(255), `N-ALBO-AA` VARCHAR(255) , `SEZ-REG-IMP` VARCHAR(255), `NG` VARCHAR(255) , `DT-ISCR-RI` DATE, `DT-ISCR-RD` DATE , `DT-ISCR-AA` DATE, `DT-APER-UL` DATE , `DT-CESSAZ` DATE, `DT-INI-AT` DATE , `DT-CES-AT` DATE, `DT-FALLIM` DATE, `DT-LIQUID` DATE, `DENOMINAZIONE` VARCHAR(255), `INDIRIZZO` VARCHAR(255) , `STRAD` VARCHAR(255), `CAP` VARCHAR(5) , `COMUNE` VARCHAR(255), `FRAZIONE` VARCHAR(255) , `ALTRE-INDICAZIONI` VARCHAR(255), `AA-ADD` INTEGER , `IND` INTEGER, `DIP` VARCHAR(255) , `C-FISCALE` VARCHAR(16), `PARTITA-IVA` VARCHAR(11), `TELEFONO` VARCHAR(255), `CAPITALE` INTEGER, `ATTIVITA'` MEMO, `CODICI-ATTIVITA` VARCHAR(255), `VALUTA-CAPITALE` VARCHAR(255), `INFORMAZIONE-AGGIORNATA` VARCHAR(1), `STATO-IMPRESA` VARCHAR(50) , `IND_PEC` VARCHAR(255) , `ALTRE_INFORMAZIONI` VARCHAR(255) );
 
 -- as the release step creates bonificibancariimport
 CREATE TABLE `GDT_bonificibancariimport`( `IDImport` INTEGER , `IdentificativoFornitura` VARCHAR(255) , `ProgressivoFornitura` INTEGER , `DataFornitura` DATE , `TotaleRecord` INTEGER );
@@ -687,7 +687,8 @@ CREATE TABLE `RDT_Dichiarazioni` (
   `Nome` VARCHAR(100),
   `Denominazione` VARCHAR(255),
   `DataNascita` DATETIME,
-  `IndirizzoAttuale` VARCHAR(255)
+  `IndirizzoAttuale` VARCHAR(255),
+  `CodiceFiscaleSostituto` VARCHAR(16)
 );
 
 CREATE TABLE `RDT_DichiarazioniQuadri` (
@@ -2760,7 +2761,11 @@ CREATE TABLE `ENT_TARSU_MorosiImport` (
 
 -- ENT_TerreniInformazioniAggiuntive
 CREATE TABLE `ENT_TerreniInformazioniAggiuntive` (
-  `IDTerreniInformazioniAggiuntive` INTEGER
+  `IDTerreniInformazioniAggiuntive` INTEGER,
+  `SEZIONE` VARCHAR(255),
+  `FOGLIO` VARCHAR(255),
+  `NUMERO` VARCHAR(255),
+  `DESCRIZION` VARCHAR(255)
 );
 
 -- GDT_comuni
@@ -6641,7 +6646,7 @@ CREATE TABLE `RDA_RR_DettagliContabiliRedditi` (
 
 -- RDA_RR_DettagliContabiliRedditiQuadri (INSERT ... SELECT fills it by position: exactly these columns)
 CREATE TABLE `RDA_RR_DettagliContabiliRedditiQuadri` (
-  `IDDettagliContabiliRedditi` INTEGER,
+  `fIDDettagliContabiliRedditi` INTEGER,
   `fIDImport` INTEGER,
   `Quadro` VARCHAR(255),
   `Riga` VARCHAR(255),
@@ -7744,4 +7749,21 @@ CREATE TABLE `STRD_StradarioDatiMetrici` (
   `Sugg_Num` VARCHAR(255),
   `Sugg_Occorrenze` VARCHAR(255),
   `CodStradaEnte` VARCHAR(255)
+);
+
+-- Report31Dichiarazioni: the declarations report 31 writes through DBIci (the Enterprise database here), as 005_ICI creates it in its own
+CREATE TABLE `Report31Dichiarazioni` (
+  `IDDichiarazione` INTEGER,
+  `CodiceFiscale` VARCHAR(255),
+  `Cognome` VARCHAR(255),
+  `Nome` VARCHAR(255),
+  `DataNascita` VARCHAR(255),
+  `Comune` VARCHAR(255),
+  `AnnoDichiarazione` VARCHAR(4),
+  `fIDTipoDichiarazione` INTEGER,
+  `Sezione` VARCHAR(255),
+  `Foglio` VARCHAR(255),
+  `Numero` VARCHAR(255),
+  `Subalterno` VARCHAR(255),
+  `FlagImmobile` VARCHAR(255)
 );
