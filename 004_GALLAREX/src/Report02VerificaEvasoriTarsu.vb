@@ -1830,3 +1830,21 @@ ByVal annoInput As String, ByVal casAccVer As Integer, ByVal ricercaImmobiliPerP
 
 
 End Class
+
+''' <summary>
+''' AsDataView of a LINQ query over a DataTable (reports 2 and 33: From x In tabella Where ... then
+''' .AsDataView.ToTable), which Mono's System.Data.DataSetExtensions does not give (it throws
+''' PlatformNotSupportedException): a view of the selected rows in a copy of the source table, so
+''' an empty selection keeps the columns.
+''' </summary>
+Public Module EstensioniRigheDataTable
+    <System.Runtime.CompilerServices.Extension()>
+    Public Function AsDataView(Of T As DataRow)(ByVal righe As EnumerableRowCollection(Of T)) As DataView
+        Dim origine As DataTable = GetType(EnumerableRowCollection).GetProperty("Table", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(righe)
+        Dim tabella As DataTable = origine.Clone()
+        For Each riga As T In righe
+            tabella.ImportRow(riga)
+        Next
+        Return tabella.DefaultView
+    End Function
+End Module

@@ -29,7 +29,7 @@ CREATE TABLE `GDT_utenzeacquatipi` (`IDTipo` VARCHAR(10), `Descrizione` VARCHAR(
 
 CREATE TABLE `GDT_utenzeacquatipisoggetti` (`IDTipoSoggetto` VARCHAR(10), `Descrizione` VARCHAR(255));
 
-CREATE TABLE `GDT_locazioniattimanualidati` (`IDDati` INTEGER, `fIDImport` INTEGER, `Ufficio` VARCHAR(255), `Anno` INTEGER, `Serie` VARCHAR(255), `Numero` INTEGER, `Sottonumero` DOUBLE, `ProgressivoNegozio` INTEGER, `DataRegistrazione` DATETIME, `DataStipula` DATETIME, `CodiceNegozio` VARCHAR(255), `ImportoCanone` DOUBLE, `Valuta` VARCHAR(255));
+CREATE TABLE `GDT_locazioniattimanualidati` (`IDDati` INTEGER, `fIDImport` INTEGER, `Ufficio` VARCHAR(255), `Anno` INTEGER, `Serie` VARCHAR(255), `Numero` INTEGER, `Sottonumero` DOUBLE, `ProgressivoNegozio` INTEGER, `DataRegistrazione` DATETIME, `DataStipula` DATETIME, `CodiceNegozio` VARCHAR(255), `ImportoCanone` DOUBLE, `Valuta` VARCHAR(255), `DataInizio` DATETIME, `DataFine` DATETIME);
 
 CREATE TABLE `GDT_locazioniattimanualinegozi` (`CodiceNegozio` VARCHAR(5), `DescrizioneNegozio` VARCHAR(100));
 
