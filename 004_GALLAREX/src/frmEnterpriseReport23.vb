@@ -95,7 +95,7 @@ Public Class frmEnterpriseReport23
         ' Exceptions become a {False, message} result instead of reaching e.Error, so
         ' RunWorkerCompleted only needs e.Result.
         Try
-            myElab.AvviaVerificaEvasione(e.Argument(0), e.Argument(1), e.Argument(2), e.Argument(3), e.Argument(3))
+            myElab.AvviaVerificaEvasione(e.Argument(0), e.Argument(1), e.Argument(2), e.Argument(3), e.Argument(4))
             e.Result = New Object() {True, ""}
         Catch ex As Exception
             e.Result = New Object() {False, ex.Message}

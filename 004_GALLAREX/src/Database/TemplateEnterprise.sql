@@ -1700,12 +1700,22 @@ CREATE TABLE `ENT_ICIVersamenti` (
 CREATE TABLE `ENT_ICI_AgevolazioniTipi` (
   `Anno` INTEGER,
   `CodiceAgevolazione` VARCHAR(255),
-  `Tipo` VARCHAR(255)
+  `Tipo` VARCHAR(255),
+  `Aliquota` DOUBLE,
+  `Detrazione` DOUBLE,
+  `RiduzionePercentuale` DOUBLE
 );
 
 -- ENT_ICI_Aliquote
 CREATE TABLE `ENT_ICI_Aliquote` (
-  `Anno` INTEGER
+  `Anno` INTEGER,
+  `AbitazionePrincipale` DOUBLE,
+  `Pertinenze` DOUBLE,
+  `Fabbricati` DOUBLE,
+  `CategoriaD` DOUBLE,
+  `DetrazioneAbitazionePrincipale` DOUBLE,
+  `AreeFabbricabili` DOUBLE,
+  `Terreni` DOUBLE
 );
 
 -- ENT_PermessiCostruireImport
