@@ -132,7 +132,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
         If Fn.isLong(filtroPartiRiga, False) Then
             indexPartiRiga = Fn.cnInt(filtroPartiRiga) - 1
             NumeroAccertamenti = Fn.cnInt(indexPartiRiga)
-            Me.ProgressoCorrente = Fn.cnInt(filtroPartiRiga)
+            Me.ProgressoCorrente = indexPartiRiga
             ' A start outside the rows throws before the loop, so nothing has been written to
             ' either file yet.
             If indexPartiRiga < 0 Or indexPartiRiga > (tblSoggCatasto.Rows.Count - 1) Then

@@ -5,7 +5,8 @@
 -- use, in the state the Enterprise release steps (ApplicaGallarexPlus) start from.
 
 -- ===== GDT_: copies of GALLAREX's own banks, filled by Sincronizzazione: the columns of Template.sql (the release steps add the later ones to both) =====
-CREATE TABLE `GDT_utenzeelettriche` (`IDUtenzaElettrica` INTEGER, `fIDUtenzaElettricaImport` INTEGER, `AnnoRiferimento` INTEGER, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `CodiceMerceologico` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `KWhFatturati` DOUBLE, `NumeroMesiFatturazione` INTEGER, `TipoTracciato` VARCHAR(255));
+-- (AnnoRiferimento a BIGINT here: report 2 reads it as a Long)
+CREATE TABLE `GDT_utenzeelettriche` (`IDUtenzaElettrica` INTEGER, `fIDUtenzaElettricaImport` INTEGER, `AnnoRiferimento` BIGINT, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `CodiceMerceologico` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `KWhFatturati` DOUBLE, `NumeroMesiFatturazione` INTEGER, `TipoTracciato` VARCHAR(255));
 
 CREATE TABLE `GDT_utenzeelettricheimport` (`IDUtenzaElettricaImport` INTEGER, `IdentificativoFornitura` VARCHAR(255), `ProgressivoFornitura` INTEGER, `DataFornitura` DATETIME, `TotaleRecord` INTEGER);
 
@@ -2394,7 +2395,7 @@ CREATE TABLE `ENT_Riscossione_R7D_DatiCartella` (
   `Descrizione3` VARCHAR(75)
 );
 
--- ENT_Riscossione_R7E_Articolo
+-- ENT_Riscossione_R7E_Articolo (amounts in cents, BIGINT: report 30 reads them as Long)
 CREATE TABLE `ENT_Riscossione_R7E_Articolo` (
   `IDArticolo` INTEGER,
   `fIDImportRiscossione` INTEGER,
@@ -2414,11 +2415,11 @@ CREATE TABLE `ENT_Riscossione_R7E_Articolo` (
   `NumeroRate` INTEGER,
   `CadenzaRata` VARCHAR(3),
   `CompetenzaResidui` VARCHAR(1),
-  `ImportoArticoloRuolo` DOUBLE,
+  `ImportoArticoloRuolo` BIGINT,
   `ImportoAggioAnticipare` DOUBLE,
   `ImportoAggio` DOUBLE,
   `ImportoArrotondamento` DOUBLE,
-  `ImportoCarico` DOUBLE,
+  `ImportoCarico` BIGINT,
   `TettoSommeAggiuntive` DOUBLE,
   `CodiceEnteBeneficiario` INTEGER,
   `TipoUfficioBeneficiario` VARCHAR(1),
