@@ -7761,20 +7761,3 @@ CREATE TABLE `STRD_StradarioDatiMetrici` (
   `Sugg_Occorrenze` VARCHAR(255),
   `CodStradaEnte` VARCHAR(255)
 );
-
--- Report31Dichiarazioni: the declarations report 31 writes through DBIci (the Enterprise database here), as 005_ICI creates it in its own
-CREATE TABLE `Report31Dichiarazioni` (
-  `IDDichiarazione` INTEGER,
-  `CodiceFiscale` VARCHAR(255),
-  `Cognome` VARCHAR(255),
-  `Nome` VARCHAR(255),
-  `DataNascita` VARCHAR(255),
-  `Comune` VARCHAR(255),
-  `AnnoDichiarazione` VARCHAR(4),
-  `fIDTipoDichiarazione` INTEGER,
-  `Sezione` VARCHAR(255),
-  `Foglio` VARCHAR(255),
-  `Numero` VARCHAR(255),
-  `Subalterno` VARCHAR(255),
-  `FlagImmobile` VARCHAR(255)
-);
