@@ -750,6 +750,35 @@ Public Class ReportTests
         Dim dt As DataTable = Nothing
         Db.ExecQry("SELECT FIDUtenzaAcqua, codfiscpivaErrato, codfiscNonPresenteAnagrafe FROM GDT_utenzeacquabonifica ORDER BY FIDUtenzaAcqua", dt)
         Assert.Equal({"1-1-0", "2-0-1"}, dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("-", r.ItemArray)))
+
+        ' Bonifica opens the correction window, whose search lists both accounts to correct.
+        Dim utenze As New List(Of String)
+        Dim aperta = False, cercato = False
+        Dim scadenza = Date.Now.AddSeconds(60)
+        Dim timer As New Timer With {.Interval = 100}
+        AddHandler timer.Tick,
+            Sub()
+                Dim correzione = Application.OpenForms.OfType(Of GALLAREX.frmEnterpriseBonificaCodiciFiscaliAcquaDaAnagrafe).FirstOrDefault()
+                Dim cruscotto = Application.OpenForms.OfType(Of GALLAREX.frmEnterpriseCruscottoBonificaUtenzeAcqua).FirstOrDefault()
+                If correzione IsNot Nothing AndAlso correzione.Visible AndAlso Not cercato Then
+                    cercato = True
+                    correzione.btnCerca.PerformClick()
+                    utenze.AddRange(correzione.grdUtenze.Rows.Cast(Of DataGridViewRow).Select(Function(r) Convert.ToString(r.Cells("Denominazione").Value)))
+                    correzione.Close()
+                ElseIf cruscotto IsNot Nothing AndAlso cruscotto.Visible AndAlso correzione Is Nothing Then
+                    If Not aperta Then
+                        aperta = True
+                        cruscotto.BeginInvoke(New Action(AddressOf cruscotto.btnBonificaCodFiscDaAna.PerformClick))
+                    ElseIf cercato OrElse Date.Now > scadenza Then
+                        cruscotto.Close()
+                    End If
+                End If
+            End Sub
+        timer.Start()
+        Menu.mnuGallarexPlusBonificaUtenzeAcqua.PerformClick()
+        timer.Stop()
+        timer.Dispose()
+        Assert.Equal({"BIANCHI ANNA", "ROSSI MARIO"}, utenze.OrderBy(Function(u) u))
     End Sub
 
 End Class
