@@ -268,7 +268,7 @@ Partial Class frmEsploraDati
         Me.grdPlanimetrie.Name = "grdPlanimetrie"
         Me.grdPlanimetrie.ReadOnly = True
         Me.grdPlanimetrie.RowHeadersVisible = False
-        Me.grdPlanimetrie.RowTemplate.Height = 16
+        Me.grdPlanimetrie.RowTemplate.Height = 20
         Me.grdPlanimetrie.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdPlanimetrie.Size = New System.Drawing.Size(968, 87)
         Me.grdPlanimetrie.TabIndex = 19
@@ -352,7 +352,7 @@ Partial Class frmEsploraDati
         Me.grdDichiarazioni.Name = "grdDichiarazioni"
         Me.grdDichiarazioni.ReadOnly = True
         Me.grdDichiarazioni.RowHeadersVisible = False
-        Me.grdDichiarazioni.RowTemplate.Height = 17
+        Me.grdDichiarazioni.RowTemplate.Height = 20
         Me.grdDichiarazioni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdDichiarazioni.Size = New System.Drawing.Size(979, 279)
         Me.grdDichiarazioni.TabIndex = 18

@@ -29,6 +29,9 @@ Partial Class frmMain
         Me.mnuLogout = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuEsci = New System.Windows.Forms.ToolStripMenuItem()
         Me.tlsiLicenza = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuAiuto = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuInformazioni = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuManualeOperativo = New System.Windows.Forms.ToolStripMenuItem()
         Me.tlsMenu = New System.Windows.Forms.ToolStrip()
         Me.btnImportFlussi = New System.Windows.Forms.ToolStripButton()
         Me.btnRiepilogoFlussi = New System.Windows.Forms.ToolStripButton()
@@ -48,7 +51,7 @@ Partial Class frmMain
         '
         'MenuStrip1
         '
-        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.tlsiLicenza})
+        Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FileToolStripMenuItem, Me.tlsiLicenza, Me.mnuAiuto})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
         Me.MenuStrip1.Size = New System.Drawing.Size(784, 24)
@@ -104,6 +107,22 @@ Partial Class frmMain
         '
         Me.tlsiLicenza.Name = "tlsiLicenza"
         Me.tlsiLicenza.Text = "Licenza"
+        '
+        'mnuAiuto
+        '
+        Me.mnuAiuto.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuInformazioni, Me.mnuManualeOperativo})
+        Me.mnuAiuto.Name = "mnuAiuto"
+        Me.mnuAiuto.Text = "?"
+        '
+        'mnuInformazioni
+        '
+        Me.mnuInformazioni.Name = "mnuInformazioni"
+        Me.mnuInformazioni.Text = "Informazioni sul programma"
+        '
+        'mnuManualeOperativo
+        '
+        Me.mnuManualeOperativo.Name = "mnuManualeOperativo"
+        Me.mnuManualeOperativo.Text = "Manuale operativo"
         '
         'tlsMenu
         '
@@ -213,6 +232,9 @@ Partial Class frmMain
     Friend WithEvents mnuLogout As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuEsci As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tlsiLicenza As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuAiuto As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuInformazioni As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuManualeOperativo As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tlsMenu As System.Windows.Forms.ToolStrip
     Friend WithEvents btnImportFlussi As System.Windows.Forms.ToolStripButton
     Friend WithEvents btnRiepilogoFlussi As System.Windows.Forms.ToolStripButton

@@ -143,14 +143,33 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Only a logout brings the login form back; any other close ends the program.
+    ''' Only a logout brings the login form back; any other close ends the program (a close that
+    ''' Application.Exit itself asks for is already ending it).
     ''' </summary>
     Private Sub frmMain_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Disconnetti Then
             RisorseGlobali.frmLogIn.Visible = True
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
             Application.Exit()
         End If
+    End Sub
+
+#End Region
+
+#Region "Menu ?"
+
+    Private Sub mnuInformazioni_Click(sender As Object, e As EventArgs) Handles mnuInformazioni.Click
+        Dim frm As New UIElement.Forms.frmInfo(RisorseGlobali.NOME_ASSISTENZA, RisorseGlobali.TELEFONO_ASSISTENZA, RisorseGlobali.MAIL_ASSISTENZA, RisorseGlobali.RELEASE, RisorseGlobali.VERSIONE, RisorseGlobali.BUILD)
+        frm.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>The manual is opened with the desktop's handler of PDF documents.</summary>
+    Private Sub mnuManualeOperativo_Click(sender As Object, e As EventArgs) Handles mnuManualeOperativo.Click
+        Try
+            Process.Start(IO.Path.Combine(SharedUtils.Utils.F.ExePath(), RisorseGlobali.MANUALE_OPERATIVO))
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 
 #End Region

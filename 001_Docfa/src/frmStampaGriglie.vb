@@ -23,7 +23,15 @@ Public Class frmStampaGriglie
         End If
     End Sub
 
+    ''' <summary>
+    ''' Where the browser cannot print (Mono's has no print dialog) the user is told which file
+    ''' holds the page, to print it from elsewhere.
+    ''' </summary>
     Private Sub btnStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa.Click
-        webBrowser.ShowPrintDialog()
+        Try
+            webBrowser.ShowPrintDialog()
+        Catch ex As NotImplementedException
+            MessageBox.Show("Stampa non disponibile su questo sistema: la pagina è nel file " & NomeFile, "Stampa", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 End Class

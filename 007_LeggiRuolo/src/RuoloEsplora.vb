@@ -1288,6 +1288,48 @@ Public Class RuoloEsplora
     End Sub
 
     ''' <summary>
+    ''' Writes the crossing worked out by the explorer (IncrocioTarsu "SI" on the taxpayers whose
+    ''' code is a Tarsu subject): a crossed taxpayer gets INCROCIOCODFISC "S", the number of its
+    ''' Tarsu buildings, their categories and their addresses; the others are cleared. The current
+    ''' Tarsu counts are then stored, so RuoloTarsuSincronizzati holds until the Tarsu data change.
+    ''' </summary>
+    Public Shared Sub SalvaIncrocioTarsu(ByVal tblL290 As DataTable, ByVal tblPostel As DataTable)
+        Dim oTarsu As New Tarsu
+        Using conn As Common.DbConnection = DB.GetNewConnection, trans = conn.BeginTransaction
+            For Each t In {(tblL290, "UPDATE Intestatario", "IDIntestatario", "CFIntestatarioRuolo"), (tblPostel, "UPDATE PosteDati", "IDRigaPoste", "CODFISC")}
+                For Each dr As DataRow In t.Item1.Rows
+                    Dim valori As Object() = {DBNull.Value, 0, DBNull.Value, DBNull.Value, dr(t.Item3)}
+                    If dr("IncrocioTarsu").ToString = "SI" Then
+                        Dim fabbricati = oTarsu.SoggettiFabbricatiRicerca(dr(t.Item4).ToString.Trim).Rows.Cast(Of DataRow)()
+                        valori(0) = "S"
+                        valori(1) = fabbricati.Count
+                        valori(2) = Left(String.Join(", ", fabbricati.Select(Function(f) f("Categoria").ToString.Trim).Where(Function(c) c <> "").Distinct()), 100)
+                        valori(3) = Left(String.Join("; ", fabbricati.Select(Function(f) f("IndirizzoFabbricato").ToString.Trim).Where(Function(c) c <> "").Distinct()), 255)
+                    End If
+                    EseguiConParametri(t.Item2 & " SET INCROCIOCODFISC=@p0,NumeroImmobiliIncrociati=@p1,INCROCIO_CAT_DATI_METRICI=@p2,INCROCIOINDIRIZZO=@p3 WHERE " & t.Item3 & "=@p4", conn, trans, valori)
+                Next
+            Next
+            EseguiConParametri("UPDATE Sincronizzazione SET NumeroRecordSoggettiTarsu=@p0,NumeroRecordFabbricatiTarsu=@p1", conn, trans,
+                               {oTarsu.SoggettiOttieniCodiceFiscalePIVA.Rows.Count, oTarsu.FabbricatiConteggio})
+            trans.Commit()
+        End Using
+    End Sub
+
+    Private Shared Sub EseguiConParametri(ByVal sql As String, ByVal conn As Common.DbConnection, ByVal trans As Common.DbTransaction, ByVal valori As Object())
+        Using cmd = conn.CreateCommand()
+            cmd.CommandText = sql
+            cmd.Transaction = trans
+            For i = 0 To valori.Length - 1
+                Dim p = cmd.CreateParameter()
+                p.ParameterName = "@p" & i
+                p.Value = valori(i)
+                cmd.Parameters.Add(p)
+            Next
+            cmd.ExecuteNonQuery()
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' Returns True only when both stored counters equal the current Tarsu counts. For example,
     ''' stored counts of 120 subjects and 340 buildings against Tarsu counts of 120 and 341 give
     ''' False.

@@ -139,6 +139,12 @@ Public Class frmEsplora
 
         Try
 
+            ' The crossing columns the search reads and filters on are worked out again first, when
+            ' the TARSU data are not the ones last crossed with the roll.
+            If LicenseManager.ProductConnection.ProductConnectionIsValid(LicenseManager.ProductInfo.ProductType.LeggiTarsu) AndAlso Not RuoloEsplora.RuoloTarsuSincronizzati() Then
+                Me.SincronizzaTarsu()
+            End If
+
             Dim obj As New RuoloEsplora
             ' Any type other than "L" or "P" leaves tblRicercaIntestatari as it was, and the
             ' completed handler still reads it.
@@ -213,6 +219,26 @@ Public Class frmEsplora
         Return (ComboOttieniValore(Me.cmbFiltroRuolo)).ToString.Substring(0, 1)
 
     End Function
+
+    ''' <summary>
+    ''' Crossing of the whole roll, L290 and Postel taxpayers, with the Leggi Tarsu subjects. It runs
+    ''' on the search worker with the search's progress bar and cancel. A cancelled crossing writes
+    ''' nothing, so the data stay not synchronised; a finished one is written with the TARSU counts
+    ''' and the label turns to synchronised.
+    ''' </summary>
+    Public Sub SincronizzaTarsu()
+
+        Dim tblL290 As DataTable = Nothing
+        Dim tblPostel As DataTable = Nothing
+        DB.ExecQry("SELECT IDIntestatario,CFIntestatarioRuolo,'' AS IncrocioTarsu FROM Intestatario", tblL290)
+        DB.ExecQry("SELECT IDRigaPoste,CODFISC,'' AS IncrocioTarsu FROM PosteDati", tblPostel)
+        Me.SettaIncrocioTarsuL290(tblL290)
+        Me.SettaIncrocioTarsuPostel(tblPostel)
+        If Me.ricercaAnnullata Then Exit Sub
+        RuoloEsplora.SalvaIncrocioTarsu(tblL290, tblPostel)
+        Me.Invoke(Sub() Me.SettaSincronizzazione(True))
+
+    End Sub
 
     Public Sub SettaIncrocioTarsuL290(ByRef tblDatiIntestatari As DataTable)
 

@@ -76,6 +76,8 @@ Public Class frmImport
                 import.EseguiImport(pathFile, fileLog)
                 e.Result = "Importazione completata." & vbCrLf & "Le righe non importate sono elencate nel file " & fileLog
         End Select
+        ' The new taxpayers are not crossed with Leggi Tarsu yet: the next search crosses them again.
+        RuoloEsplora.CancellaSincronizzazione()
     End Sub
 
     Private Sub MostraMessaggio(messaggio As String, pathFile As String)

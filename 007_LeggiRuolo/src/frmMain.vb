@@ -113,10 +113,15 @@ Public Class frmMain
         End If
     End Sub
 
+    ''' <summary>
+    ''' The connections to the other products are rebuilt at once, so the windows opened next read
+    ''' the databases just chosen.
+    ''' </summary>
     Private Sub mnuConfigurazioneConnessione_Click(sender As Object, e As EventArgs) Handles mnuConfigurazioneConnessione.Click
         Dim frm As Form = New LicenseManager.frmConfigureConnection
         frm.Icon = My.Resources.leggiRuoloIcona
         frm.ShowDialog()
+        InizializzaConnessioneDatabaseProdotti()
     End Sub
 
     Private Sub mnuConfigurazioneCollegamento_Click(sender As Object, e As EventArgs) Handles mnuConfigurazioneCollegamento.Click
