@@ -38,6 +38,26 @@ Public Class CollegamentiTests
     End Sub
 
     <Fact>
+    Public Sub ParametriLettiUnoAUnoOInteri()
+        ' GALLAREX hands Parametri whole to the worker of a cross search, which reads par.ToString: the tax code,
+        ' or the cadastral identifier it splits at the commas.
+        Dim ricevente = Path.Combine(Cartella, "GALLAREX.exe")
+        File.WriteAllText(ricevente, "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x """ & ricevente & """").WaitForExit()
+        ProductSettings.Current.Imposta(ProductInfo.ProductType.GALLAREX, ProductSettings.PROGRAMMA, ricevente)
+        Dim letta As ProductLink.Azione = Nothing
+        For Each parametri In {({"RSSMRA70A01F205X"}), ({"A", "10", "200", "", "3"})}
+            Dim az As New ProductLink.Azione With {.Comando = "RicercaIncrociata"}
+            az.Parametri.AddRange(parametri)
+            ProductLink.SendAction(ProductInfo.ProductType.GALLAREX, az, "utente", "segreta")
+            ProductLink.GetAction(letta)
+            Dim par As Object = letta.Parametri
+            Assert.Equal(String.Join(",", parametri), par.ToString)
+            Assert.Equal(parametri(0), letta.Parametri(0))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub SendActionSenzaCollegamentoFallisce()
         Dim ex = Assert.ThrowsAny(Of Exception)(Sub() ProductLink.SendAction(ProductInfo.ProductType.Tarsu, New ProductLink.Azione With {.Comando = "Apri"}, "u", "p"))
         Assert.Contains("Configurazione collegamento prodotti", ex.Message)
@@ -60,6 +80,29 @@ Public Class CollegamentiTests
         Assert.Equal("pw", ProductSettings.Current.GetProductInfo(ProductInfo.ProductType.Tarsu).DatabasePassword)
         Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.ICI))
         Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.Docfa))
+    End Sub
+
+    <Fact>
+    Public Sub UnProdottoSottoPiuNomiHaUnaSolaConnessione()
+        ' The TARSU database and the cadastre's, each entered once on its product's row.
+        File.WriteAllText(Path.Combine(Cartella, "tarsu.db"), "")
+        File.WriteAllText(Path.Combine(Cartella, "catasto.db"), "")
+        Dim f As New frmConfigureConnection
+        f.Show()
+        Dim dati = CType(f.grdProdotti.DataSource, DataTable)
+        Assert.Empty(dati.Select("Prodotto = 'LeggiTarsu' OR Prodotto = 'SIT'"))
+        dati.Select("Prodotto = 'Tarsu'").Single()("Database") = "tarsu.db"
+        dati.Select("Prodotto = 'LeggiCatasto'").Single()("Database") = "catasto.db"
+        f.AcceptButton.PerformClick()
+        ProductSettings.Ricarica()
+
+        ' LeggiRuolo's TARSU features, and the cadastre and metric data of Tares' explorer.
+        For Each nome In {ProductInfo.ProductType.LeggiTarsu, ProductInfo.ProductType.AccertamentoTarsu_Base, ProductInfo.ProductType.Prodotto5,
+                          ProductInfo.ProductType.Tares, ProductInfo.ProductType.SIT, ProductInfo.ProductType.Catasto}
+            Assert.True(ProductConnection.ProductConnectionIsValid(nome), nome.ToString())
+        Next
+        Assert.Equal(Path.Combine(Cartella, "tarsu.db"), ProductConnection.GetProductConnection(ProductInfo.ProductType.Prodotto5))
+        Assert.False(ProductConnection.ProductConnectionIsValid(ProductInfo.ProductType.Redditi))
     End Sub
 
 End Class
