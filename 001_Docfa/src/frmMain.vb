@@ -159,7 +159,8 @@ Public Class frmMain
 #Region "Menu ?"
 
     Private Sub mnuInformazioni_Click(sender As Object, e As EventArgs) Handles mnuInformazioni.Click
-        Dim frm As New UIElement.Forms.frmInfo(RisorseGlobali.NOME_ASSISTENZA, RisorseGlobali.TELEFONO_ASSISTENZA, RisorseGlobali.MAIL_ASSISTENZA, RisorseGlobali.RELEASE, RisorseGlobali.VERSIONE, RisorseGlobali.BUILD)
+        ' The window reads the product, the version and the assistance contacts of this program.
+        Dim frm As New UIElement.Forms.frmInfo()
         frm.ShowDialog(Me)
     End Sub
 
