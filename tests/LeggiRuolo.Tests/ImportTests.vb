@@ -41,7 +41,10 @@ Public Class ImportTests
     <Fact>
     Public Sub ImportL290ScriveIlRuoloERiconosceIlFlussoGiaImportato()
         Dim file_ = Ambiente.RuoloL290(Cartella)
+        LeggiRuolo.Dichiarazioni.DB.ExecQry("UPDATE Sincronizzazione SET NumeroRecordSoggettiTarsu=2,NumeroRecordFabbricatiTarsu=3")
         Assert.Equal("Importazione completata.", Importa(Function(f) f.rdoL290, file_))
+        ' The new taxpayers are not crossed with TARSU yet: the next search crosses the roll again.
+        Assert.Equal({"0|0"}, Righe("SELECT NumeroRecordSoggettiTarsu, NumeroRecordFabbricatiTarsu FROM Sincronizzazione"))
 
         ' Surname, name and birth data are read for a natural person, the company name for a company.
         Assert.Equal({"RSSMRA60C15H501X|ROSSI|MARIO|12|12.5|", "01234567890|||||BIANCHI SRL"},
