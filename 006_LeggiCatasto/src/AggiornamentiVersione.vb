@@ -42,6 +42,8 @@ Public Class AggiornamentiVersione
     ' below the stamped number: a threshold of 47 with a stamp of 47 would run on every start.
     ' Databases already at 45 or 46 run no step and only receive the new number.
     If versione <= 44 Then ApplicaRelease20170808()
+    ' Runs whatever the stored Versione: databases already past 20170726 lack the column too.
+    AggiungiIDImportTASIDovuto()
 
 
     'Aggionamento Numero Versione del database
@@ -313,8 +315,8 @@ Public Class AggiornamentiVersione
 
   ''' <summary>
   ''' Follows ENT_ICIDovuto as created in 20150731, with CodiceContribuenteTASI, and adds the CFPIVA
-  ''' column that 20150803 gives the ICI table. Sixteen characters hold either a CodiceFiscale (16)
-  ''' or a PartitaIVA (11).
+  ''' column that 20150803 gives the ICI table and the fIDImport that 20150804 adds to it (the import
+  ''' writes it). Sixteen characters hold either a CodiceFiscale (16) or a PartitaIVA (11).
   ''' </summary>
   Private Shared Sub ApplicaRelease20170726_5()
 
@@ -333,10 +335,39 @@ Public Class AggiornamentiVersione
       sb.AppendLine("	[Acconto] [float] NULL, ")
       sb.AppendLine("	[Saldo] [float] NULL, ")
       sb.AppendLine("	[EsclusioneAbitazionePrincipale] [varchar](1) NULL, ")
-      sb.AppendLine("	[CFPIVA] [varchar](16) NULL ")
+      sb.AppendLine("	[CFPIVA] [varchar](16) NULL, ")
+      sb.AppendLine("	[fIDImport] [bigint] NULL ")
       sb.AppendLine(") On [PRIMARY]; ")
 
       Dichiarazioni.DB.ExecQry(sb.ToString)
+
+    End Try
+
+  End Sub
+
+  ''' <summary>
+  ''' ENT_TASIDovuto made by 20170726 before the table had fIDImport gets the column. The probes make
+  ''' the step do nothing once the column is there, or when the table itself is missing.
+  ''' </summary>
+  Private Shared Sub AggiungiIDImportTASIDovuto()
+
+    Try
+
+      Dichiarazioni.DB.ExecQry("Select * FROM ENT_TASIDovuto Where 1=0 ")
+
+    Catch ex As Exception
+
+      Exit Sub
+
+    End Try
+
+    Try
+
+      Dichiarazioni.DB.ExecQry("Select fIDImport FROM ENT_TASIDovuto Where 1=0 ")
+
+    Catch ex As Exception
+
+      Dichiarazioni.DB.ExecQry("ALTER TABLE ENT_TASIDovuto ADD fIDImport bigint")
 
     End Try
 

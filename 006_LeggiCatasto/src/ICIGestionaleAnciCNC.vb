@@ -103,6 +103,12 @@ Public Class ICIGestionaleAnciCNC
             ' with no check of their record type. An empty file throws here, and ControllaFile
             ' reports that as FileNonImportabile.
             valoreDaConfrontare = field.OttieniValoreDB(RecordDaVerificare(0), True, 0)
+            ' The import stores the header's two-digit year widened to four ("10" becomes "2010"),
+            ' so the file's year is widened the same way before the comparison.
+            If field.Nome = "AnnoDichiarazione" Then
+                Dim anno As String = RecordDaVerificare(0).Substring(field.InizioCampo, field.Lunghezza).Trim.PadLeft(2, "0")
+                valoreDaConfrontare = DB.fStr(If(Fn.cnInt(anno) > 50, "19", "20") & anno)
+            End If
             ' OttieniValoreDB yields a ready SQL literal. "NULL" must become "IS NULL", because "=
             ' NULL" never matches in SQL and a file with an empty field would never be seen as
             ' already imported.

@@ -54,7 +54,7 @@ Public Class frmGestionaleICIAnciCNCImport
                             itm1.SubItems(2).Font = New Font(itm1.Font, FontStyle.Bold)
 
                         Case ICIGestionaleAnciCNC.StatoControllo.FileNonImportabile
-                            Dim itm1 As ListViewItem = Me.lstFileImport.Items.Add(New ListViewItem(New String() {System.IO.Path.GetFileName(s), System.IO.Path.GetDirectoryName(s), "File non importabile"}))
+                            Dim itm1 As ListViewItem = Me.lstFileImport.Items.Add(New ListViewItem(New String() {System.IO.Path.GetFileName(s), System.IO.Path.GetDirectoryName(s), "File non importabile", "-"}))
                             itm1.UseItemStyleForSubItems = False
                             itm1.SubItems(2).ForeColor = Color.Red
                             itm1.SubItems(0).Font = New Font(itm1.Font, FontStyle.Bold)
@@ -187,7 +187,8 @@ Public Class frmGestionaleICIAnciCNCImport
         For Each info As InformazioniFlusso In infos
             Try
                 ' Rows whose hidden IDImport column holds text are skipped. The already-imported
-                ' rows get the check message there, so they are never imported again.
+                ' rows get the check message there, the non-importable ones "-", so neither is
+                ' imported.
                 If info.IDImport = "" Then
                     AggiornaImportato(info.Path, -1, "")
                     AddHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport

@@ -144,7 +144,8 @@ Public Class frmMain
         If Disconnetti Then
             ' Logout hides this form's role and shows the login form again instead of exiting.
             frmLogIn.Visible = True
-        Else
+        ElseIf e.CloseReason <> CloseReason.ApplicationExitCall Then
+            ' A close that Application.Exit itself asks for is already ending the program.
             Application.Exit()
         End If
     End Sub
@@ -286,14 +287,15 @@ Public Class frmMain
 
 #Region "LinkInput"
     ''' <summary>
-    ''' Polls for commands from linked products every 800 ms, without end, on the background
-    ''' worker's thread. Each command is handed to its own thread so a slow command never stalls the
-    ''' poll.
+    ''' Polls for commands from linked products every 800 ms, on the background worker's thread,
+    ''' until this window is closed (a logout leaves the commands to the next main window). Each
+    ''' command is handed to its own thread so a slow command never stalls the poll.
     ''' </summary>
     Private Sub bckComandi_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bckComandi.DoWork
         Dim parCommand As New LicenseManager.ProductLink.Azione
         Do
             System.Threading.Thread.Sleep(800)
+            If IsDisposed Then Exit Do
             LicenseManager.ProductLink.GetAction(parCommand)
             If Not parCommand Is Nothing Then
                 ' The command is marked read before it is dispatched, and the dispatch below does
@@ -303,10 +305,10 @@ Public Class frmMain
                     Case "EsploraDati_CF"
                         AvviaThread(AddressOf EvadiCatasto_CMD_ESPLORA_DATI_CF, New Object() {parCommand.Parametri(0)})
                     Case "EsploraDati_DEN"
-                        AvviaThread(AddressOf EvadiCatasto_CMD_ESPLORA_DATI_DENOMINAZIONE, New Object() {parCommand.Parametri(0)})
+                        AvviaThread(AddressOf EvadiCatasto_CMD_ESPLORA_DATI_DENOMINAZIONE, New Object() {parCommand.Parametri(0), parCommand.Parametri(1)})
                     Case "EsploraDati_IMM"
-                        ' The IMM command needs at least four parameters; the CF command reads
-                        ' only the first.
+                        ' The IMM command needs at least four parameters, the DEN command two
+                        ' (surname and name); the CF command reads only the first.
                         AvviaThread(AddressOf EvadiCatasto_CATASTO_CMD_ESPLORA_DATI_IDIMMOBB, New Object() {parCommand.Parametri(0), parCommand.Parametri(1), parCommand.Parametri(2), parCommand.Parametri(3)})
                     Case "Apri" 'manda in focus il programma
                         AvviaThread(AddressOf EvadiCatasto_CMD_APRI, Nothing)
