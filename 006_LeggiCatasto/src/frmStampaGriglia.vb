@@ -16,16 +16,30 @@ Public Class frmStampaGriglia
         VisualizzaDocumento()
     End Sub
 
+    ''' <summary>The page written for the grid.</summary>
+    Private mPercorso As String
+
     Public Sub VisualizzaDocumento()
         Dim path As String = Fn.EsportaGrigliaHtml(Griglia, "outGriglia", Intestazione, CInt(cmbDimensioneFont.Text))
         If path <> "" Then
-            webBrowser.Url = New Uri(path)
-            webBrowser.Refresh(WebBrowserRefreshOption.Completely)
+            mPercorso = path
+            Try
+                webBrowser.Url = New Uri(path)
+                webBrowser.Refresh(WebBrowserRefreshOption.Completely)
+            Catch ex As NullReferenceException
+                ' Mono's browser control fails so when its page engine did not load: the page is
+                ' written all the same and the preview stays blank.
+            End Try
         End If
     End Sub
 
     Private Sub btnStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa.Click
-        webBrowser.ShowPrintDialog()
+        Try
+            webBrowser.ShowPrintDialog()
+        Catch ex As NotImplementedException
+            ' Mono's browser control cannot print: the page is printed from the file written.
+            MessageBox.Show("Stampa non disponibile in questo ambiente: la pagina da stampare è salvata in" & vbCrLf & mPercorso, "Stampa griglia", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 
     Private Sub btnAggiornaFont_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAggiornaFont.Click

@@ -1,16 +1,16 @@
 Imports System.IO
-Imports System.Reflection
 Imports Xunit
 
 ''' <summary>
-''' A SISTER supply imported through the program's import, then the events of the Esplora catasto
-''' result grids: historical view, the "SI" floor-plan cell, sorting.
+''' A SISTER supply and a floor plan imported through the program's imports, then the jobs of the
+''' Esplora catasto window opened from the main window's toolbar: searches, historical view, "SI"
+''' cells, prints, floor plans, links to the other products.
 ''' </summary>
 Public Class EsploraCatastoTests
     Implements IDisposable
 
     Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-    Private ReadOnly Form As LeggiCatasto.frmEsploraCatasto
+    Private ReadOnly Login As LeggiCatasto.frmLogin
 
     Public Sub New()
         Ambiente.Prepara(Cartella)
@@ -25,57 +25,193 @@ Public Class EsploraCatastoTests
         File.WriteAllLines(Path.Combine(fornitura, "H501_T1.SOG"), {"H501||5001|P|ROSSI|MARIO|M|01021960|H501|RSSMRA60B01H501U|", "H501||5002|G|ALFA SRL|H501|01234567890"})
         File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TIT"), {"H501||5001|P|1001|F|1||1|2|||01011990|||||15011990|||||||||||1",
                            "H501||5002|G|2001|T|1||1|1|||01011980|||||10011980|||||||||||2"})
-        Dim imp As New LeggiCatasto.Catasto
-        Dim id As String = ""
-        Assert.Equal(LeggiCatasto.Catasto.StatoControllo.Ok, imp.ControllaFile(id, "H501", fornitura))
-        imp.EseguiImport(fornitura, "H501")
-        Assert.Equal(LeggiCatasto.Catasto.StatoControllo.Importato, imp.ControllaFile(id, "H501", fornitura))
-        ' The floor-plan cross-check found a plan for the building.
+        Call New LeggiCatasto.Catasto().EseguiImport(fornitura, "H501")
+        ' An old floor plan of the building: its index line and its image.
+        Dim planimetrie = Path.Combine(Cartella, "Planimetrie")
+        Directory.CreateDirectory(planimetrie)
+        File.WriteAllLines(Path.Combine(planimetrie, "indice.txt"), {"H501|X|12345||12|345||3|PLN0001"})
+        File.WriteAllBytes(Path.Combine(planimetrie, "PLN0001.001"), {1, 2, 3})
+        Call New LeggiCatasto.Planimetrie().EseguiImport(planimetrie, Path.Combine(planimetrie, "indice.txt"))
+        ' The floor-plan cross-check found the plan of the building.
         LeggiCatasto.Dichiarazioni.DB.ExecQry("UPDATE CAT_FabbricatiIdentificativi SET IncrociaPlanimetria='S'")
+        Login = Ambiente.Accedi()
+    End Sub
 
-        Form = New LeggiCatasto.frmEsploraCatasto
-        Form.Show()
-        Form.tabcntEsploraDati.SelectedTab = Form.tabpFabbricato
-        Form.FabbricatoCerca()
-        Form.FabbricatoSettaGriglia()
-        Form.grdRFFabbricati.Rows(0).Selected = True
+    ''' <summary>Opens Esplora catasto from the toolbar (its warning on the synchronisations is closed) and runs azione on it.</summary>
+    Private Sub Esplora(azione As Action(Of LeggiCatasto.frmEsploraCatasto))
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnEsploraDati.PerformClick, Sub(f) azione(CType(f, LeggiCatasto.frmEsploraCatasto)))
+    End Sub
+
+    Private Shared Sub CercaFabbricati(f As LeggiCatasto.frmEsploraCatasto)
+        f.tabcntEsploraDati.SelectedTab = f.tabpFabbricato
+        f.txtRFFiltroFoglio.Text = "12"
+        f.btnRFCerca.PerformClick()
+        f.grdRFFabbricati.Rows(0).Selected = True
+    End Sub
+
+    <Fact>
+    Public Sub IntestatarioConISuoiImmobiliELeTitolarita()
+        Esplora(Sub(f)
+                    f.txtRIFiltroCodFiscalePIVA.Text = "RSSMRA60B01H501U"
+                    f.btnRICerca.PerformClick()
+                    Assert.Equal("ROSSI MARIO", f.grdRIIntestatari.Rows.Cast(Of DataGridViewRow).Single().Cells("Denominazione").Value.ToString)
+                    Ambiente.ClicCella(f.grdRIIntestatari, "Denominazione", 0, True)
+                    Assert.Equal("345", f.grdRIElencoImmobiliFabbricati.Rows.Cast(Of DataGridViewRow).Single().Cells("Numero").Value.ToString)
+                    Assert.Equal(0, f.grdRIElencoImmobiliTerreni.Rows.Count)
+                    f.grdRIElencoImmobiliFabbricati.Rows(0).Selected = True
+                    Ambiente.ClicCella(f.grdRIElencoImmobiliFabbricati, "Numero", 0, True)
+                    Assert.Equal("RSSMRA60B01H501U", f.grdRIElencoTitolarita.Rows.Cast(Of DataGridViewRow).Single().Cells("CodiceFiscale").Value.ToString)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FabbricatoConLeTitolaritaELePlanimetrie()
+        Esplora(Sub(f)
+                    CercaFabbricati(f)
+                    Assert.Equal(1, f.grdRFFabbricati.Rows.Count)
+                    Ambiente.ClicCella(f.grdRFFabbricati, "Foglio", 0, True)
+                    Assert.Equal("RSSMRA60B01H501U", f.grdRFElencoTitolarita.Rows.Cast(Of DataGridViewRow).Single().Cells("CodiceFiscale").Value.ToString)
+                    Assert.Equal("PLN0001", f.grdRFElencoPlanimetrie.Rows.Cast(Of DataGridViewRow).Single().Cells("NomeFile").Value.ToString)
+                End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub TerrenoConLeTitolarita()
+        Esplora(Sub(f)
+                    f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
+                    f.btnRTCerca.PerformClick()
+                    Assert.Equal("88", f.grdRTTerreno.Rows.Cast(Of DataGridViewRow).Single().Cells("Numero").Value.ToString)
+                    f.grdRTTerreno.Rows(0).Selected = True
+                    Ambiente.ClicCella(f.grdRTTerreno, "Numero", 0, True)
+                    Assert.Equal("01234567890", f.grdRTElencoTitolarita.Rows.Cast(Of DataGridViewRow).Single().Cells("CodiceFiscale").Value.ToString)
+                End Sub)
     End Sub
 
     <Fact>
     Public Sub VisualizzazioneStoricaDelFabbricatoSelezionato()
-        Dim aperte As New List(Of Form)
-        Dim t = Ambiente.ChiudiFinestre(aperte, Form)
-        Form.btnRFVisStorica.PerformClick()
-        t.Stop()
-        Dim storica = aperte.OfType(Of LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI).Single()
+        Dim storica As LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI = Nothing
+        Esplora(Sub(f)
+                    CercaFabbricati(f)
+                    storica = Ambiente.Esegui(AddressOf f.btnRFVisStorica.PerformClick).OfType(Of LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI).Single()
+                End Sub)
         Assert.Equal(1, storica.grdCatasto.Rows.Count)
         Assert.Equal("12", storica.grdCatasto.Rows(0).Cells("Foglio").Value.ToString)
     End Sub
 
     <Fact>
-    Public Sub CellaPlanimetriaSIApreLePlanimetrieDelFabbricato()
-        Dim griglia = Form.grdRFFabbricati
-        Assert.IsType(Of DataGridViewButtonCell)(griglia.Rows(0).Cells("IncrociaPlanimetria"))
-        Dim aperte As New List(Of Form)
-        Dim t = Ambiente.ChiudiFinestre(aperte, Form)
-        GetType(DataGridView).GetMethod("OnCellClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(griglia, {New DataGridViewCellEventArgs(griglia.Columns("IncrociaPlanimetria").Index, 0)})
-        t.Stop()
-        Dim planimetrie = aperte.OfType(Of LeggiCatasto.frmPlanimetrie).Single()
-        Assert.Equal("12", planimetrie.lblFoglio.Text)
-        Assert.Equal("345", planimetrie.lblNumero.Text)
-        Assert.Equal("3", planimetrie.lblSubalterno.Text)
+    Public Sub CellaPlanimetriaSIApreLePlanimetrieEResisteAllOrdinamento()
+        Dim planimetrie As LeggiCatasto.frmPlanimetrie = Nothing
+        Esplora(Sub(f)
+                    CercaFabbricati(f)
+                    Dim griglia = f.grdRFFabbricati
+                    griglia.Sort(griglia.Columns("Foglio"), System.ComponentModel.ListSortDirection.Descending)
+                    Assert.IsType(Of DataGridViewButtonCell)(griglia.Rows(0).Cells("IncrociaPlanimetria"))
+                    Assert.Equal("SI", griglia.Rows(0).Cells("IncrociaPlanimetria").Value.ToString)
+                    planimetrie = Ambiente.Esegui(Sub() Ambiente.ClicCella(griglia, "IncrociaPlanimetria", 0)).OfType(Of LeggiCatasto.frmPlanimetrie).Single()
+                End Sub)
+        Assert.Equal({"12", "345", "3"}, {planimetrie.lblFoglio.Text, planimetrie.lblNumero.Text, planimetrie.lblSubalterno.Text})
     End Sub
 
     <Fact>
-    Public Sub OrdinamentoRimetteIPulsantiDegliIncroci()
-        Dim griglia = Form.grdRFFabbricati
-        griglia.Sort(griglia.Columns("Foglio"), System.ComponentModel.ListSortDirection.Descending)
-        Assert.IsType(Of DataGridViewButtonCell)(griglia.Rows(0).Cells("IncrociaPlanimetria"))
-        Assert.Equal("SI", griglia.Rows(0).Cells("IncrociaPlanimetria").Value.ToString)
+    Public Sub StampaGrigliaScriveLaPaginaDelleRighe()
+        Dim stampa As Form = Nothing
+        Esplora(Sub(f)
+                    f.btnRICerca.PerformClick()
+                    ' STAMPA: Mono's browser control cannot print, the window tells where the page is.
+                    stampa = Ambiente.Esegui(AddressOf f.btnStampaGrigliaIntestatari.PerformClick, Sub(s) CType(s, LeggiCatasto.frmStampaGriglia).btnStampa.PerformClick()).First()
+                End Sub)
+        Assert.IsType(Of LeggiCatasto.frmStampaGriglia)(stampa)
+        Dim percorso = Path.Combine(LeggiCatasto.Fn.ExePath(), "Temp", "outGriglia")
+        Assert.EndsWith("outGriglia", Ambiente.Messaggi.Last())
+        Dim pagina = File.ReadAllText(percorso)
+        Assert.Contains("<h1 align='center'>Elenco intestatari</h1>", pagina)
+        Assert.Contains("<td>ROSSI MARIO</td>", pagina)
+        Assert.Contains("<td>ALFA SRL</td>", pagina)
+    End Sub
+
+    <Fact>
+    Public Sub RiepilogoImmobiliETitolaritaDellIntestatario()
+        Dim finestre As List(Of Form) = Nothing
+        Esplora(Sub(f)
+                    f.txtRIFiltroCodFiscalePIVA.Text = "RSSMRA60B01H501U"
+                    f.btnRICerca.PerformClick()
+                    f.grdRIIntestatari.Rows(0).Selected = True
+                    finestre = Ambiente.Esegui(AddressOf f.btnRIRiepilogoImmobiliTitolarita.PerformClick)
+                End Sub)
+        Assert.IsType(Of LeggiCatasto.frmStampaHtml)(finestre.Single())
+        Dim pagina = File.ReadAllText(Path.Combine(LeggiCatasto.Fn.ExePath(), "Temp", "riepintestatario.html"), Text.Encoding.GetEncoding("iso-8859-1"))
+        Assert.Contains("RSSMRA60B01H501U", pagina)
+        Assert.Contains("345", pagina)
+    End Sub
+
+    <Fact>
+    Public Sub RiepilogoTitolaritaDelTerrenoSelezionato()
+        Dim finestre As List(Of Form) = Nothing
+        Esplora(Sub(f)
+                    f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
+                    f.btnRTCerca.PerformClick()
+                    f.grdRTTerreno.Rows(0).Selected = True
+                    ' Yes: the selected parcel only.
+                    finestre = Ambiente.Esegui(AddressOf f.btnRTRiepilogoTitolarita.PerformClick)
+                End Sub)
+        Assert.IsType(Of LeggiCatasto.frmStampaHtml)(finestre.Last())
+        Dim pagina = File.ReadAllText(Path.Combine(LeggiCatasto.Fn.ExePath(), "Temp", "riepterreno.html"), Text.Encoding.GetEncoding("iso-8859-1"))
+        Assert.Contains("ALFA SRL", pagina)
+        Assert.Contains("88", pagina)
+    End Sub
+
+    <Fact>
+    Public Sub VisuraCatastaleDelFabbricatoInPdf()
+        Dim inizio = Date.Now.AddSeconds(-1)
+        Dim errore As Exception = Nothing
+        Esplora(Sub(f)
+                    CercaFabbricati(f)
+                    ' The button is hidden in the window as shipped: its click is raised as it would be.
+                    ' The PDF is opened with the desktop's handler, which this machine lacks.
+                    errore = Record.Exception(Sub() GetType(Button).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.btnRFRiepilogoTitolarita, {EventArgs.Empty}))
+                End Sub)
+        Assert.True(errore Is Nothing OrElse TypeOf errore.InnerException Is ComponentModel.Win32Exception, If(errore Is Nothing, "", errore.ToString))
+        Dim visura = Directory.GetFiles(Path.GetTempPath(), "VisuraCatastale_1_1001_*.pdf").Single(Function(p) File.GetLastWriteTime(p) >= inizio)
+        Assert.StartsWith("%PDF", File.ReadAllText(visura).Substring(0, 4))
+    End Sub
+
+    <Fact>
+    Public Sub PlanimetriaDelFabbricatoEsportata()
+        Dim esportata = Path.Combine(Cartella, "esportata.tiff")
+        Esplora(Sub(f)
+                    CercaFabbricati(f)
+                    Ambiente.ClicCella(f.grdRFFabbricati, "Foglio", 0, True)
+                    f.grdRFElencoPlanimetrie.Rows(0).Selected = True
+                    Ambiente.Esegui(AddressOf f.btnFabbricatiPlanimetrieEsporta.PerformClick, files:={esportata})
+                End Sub)
+        Assert.Equal({1, 2, 3}, File.ReadAllBytes(esportata).Select(Function(b) CInt(b)))
+    End Sub
+
+    <Fact>
+    Public Sub IntestatarioInviatoAlCruscottoDiAccertamento()
+        ' The receiving product is found through its configured link (a do-nothing program here).
+        Dim programma = Path.Combine(Cartella, "Accertamento", "Accertamento.sh")
+        Directory.CreateDirectory(Path.GetDirectoryName(programma))
+        File.WriteAllText(programma, "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x """ & programma & """").WaitForExit()
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.AccertamentoTributi, LicenseManager.ProductSettings.PROGRAMMA, programma)
+        Esplora(Sub(f)
+                    f.txtRIFiltroCodFiscalePIVA.Text = "RSSMRA60B01H501U"
+                    f.btnRICerca.PerformClick()
+                    ' The menu opens on the row under the pointer.
+                    Dim cella = f.grdRIIntestatari.GetCellDisplayRectangle(1, 0, False)
+                    Cursor.Position = f.grdRIIntestatari.PointToScreen(New Point(cella.X + 5, cella.Y + 5))
+                    f.ctxMenuSoggettiCatasto.Show(f.grdRIIntestatari, f.grdRIIntestatari.PointToClient(Cursor.Position))
+                    Ambiente.ClicVoce(f.ctxMenuSoggettiCatasto, f.btnSoggettiGALLAREXCruscottoAccertamenti)
+                End Sub)
+        Dim comando = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat"))
+        Assert.Equal("Comando=Accertamento", comando(0))
+        Assert.Equal({"8", "RSSMRA60B01H501U", "", "ROSSI MARIO"}, comando.Skip(3).Take(4).Select(Function(r) r.Substring("Parametro=".Length)))
     End Sub
 
     <Fact>
     Public Sub FabbricatiDelProprietarioPerCodiceFiscale()
+        ' The search Tares' explorer makes in the cadastre.
         Dim dt = LeggiCatasto.Catasto.FabbricatoRicerca("RSSMRA60B01H501U", "", "", "", "", "")
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("345", dt.Rows(0)("Numero").ToString)
@@ -84,7 +220,7 @@ Public Class EsploraCatastoTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Form.Dispose()
+        Ambiente.Chiudi()
         LicenseManager.Percorsi.CartellaProgramma = Nothing
     End Sub
 
