@@ -22,6 +22,49 @@ Friend Module Ambiente
         LeggiCatasto.Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
     End Sub
 
+    ''' <summary>
+    ''' A small SISTER supply H501_T1 in a folder Fornitura of the given one: its parameters, one building
+    ''' (A02, sheet 12 number 345 sub 3, VIA ROMA 12) owned by ROSSI MARIO, one parcel (sheet 7 number 88)
+    ''' owned by ALFA SRL. Returns the folder.
+    ''' </summary>
+    Friend Function ScriviFornitura(cartella As String) As String
+        Dim fornitura = Path.Combine(cartella, "Fornitura")
+        Directory.CreateDirectory(fornitura)
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.PRM"), {"Comune richiesto: H501", "Data richiesta: 15/01/2015", "Data elaborazione: 16/01/2015",
+                           "Tipologia di estrazione: Fabbricati e terreni", "Date registrazione: fino al 15/01/2015", "Numero record: 6", "Data selezione: 15/01/2015"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.FAB"), {"H501||1001|F|1|1|1|A02|3|5,5|95|1000000|516,46|||A|3||2||||01011990|15011990|||||||||||1234||||",
+                           "H501||1001|F|1|2||12|345||3|", "H501||1001|F|1|3|236|ROMA|12||"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TER"), {"H501||2001|T|1|1|7|88||||1|2|0|45|10||||12000|8000|6,20|4,13|01011980|10011980|||||||||||55|||"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.SOG"), {"H501||5001|P|ROSSI|MARIO|M|01021960|H501|RSSMRA60B01H501U|", "H501||5002|G|ALFA SRL|H501|01234567890"})
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TIT"), {"H501||5001|P|1001|F|1||1|2|||01011990|||||15011990|||||||||||1",
+                           "H501||5002|G|2001|T|1||1|1|||01011980|||||10011980|||||||||||2"})
+        Return fornitura
+    End Function
+
+    ''' <summary>An SQLite database of another product from its template in Modelli: statements end with ";" at the end of a line, "--" lines are comments.</summary>
+    Friend Sub CreaDatabase(modello As String, file_ As String)
+        Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Sqlite, .DatabaseName = file_}
+        Dim istruzione As New Text.StringBuilder
+        For Each riga In File.ReadAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Modelli", modello & ".sql"))
+            If riga.Trim().StartsWith("--") Then Continue For
+            istruzione.AppendLine(riga)
+            If riga.TrimEnd().EndsWith(";") Then
+                db.ExecQry(istruzione.ToString().Trim().TrimEnd(";"c))
+                istruzione.Clear()
+            End If
+        Next
+    End Sub
+
+    ''' <summary>A program the links of another product point to (a do-nothing script in a folder of its own): its Comandi.dat receives the commands.</summary>
+    Friend Function Collega(prodotto As LicenseManager.ProductInfo.ProductType, cartella As String) As String
+        Dim programma = Path.Combine(cartella, prodotto.ToString(), prodotto.ToString() & ".sh")
+        Directory.CreateDirectory(Path.GetDirectoryName(programma))
+        File.WriteAllText(programma, "#!/bin/sh" & vbLf)
+        Process.Start("chmod", "+x """ & programma & """").WaitForExit()
+        LicenseManager.ProductSettings.Current.Imposta(prodotto, LicenseManager.ProductSettings.PROGRAMMA, programma)
+        Return Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat")
+    End Function
+
     ''' <summary>What the program showed at its start in the test domain.</summary>
     Friend MessaggiAllAvvio As List(Of String)
 
@@ -37,6 +80,9 @@ Friend Module Ambiente
 
     ''' <summary>Texts of the message boxes met by the last Esegui (and those run inside it), in order.</summary>
     Friend ReadOnly Messaggi As New List(Of String)
+
+    ''' <summary>The windows the Esegui calls of the test met: Chiudi disposes them (no finalizer of theirs runs later).</summary>
+    Private ReadOnly Incontrate As New List(Of Form)
 
     ''' <summary>The running Esegui calls; only the innermost one handles the windows that open.</summary>
     Private ReadOnly InCorso As New Stack(Of Timer)
@@ -62,6 +108,7 @@ Friend Module Ambiente
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
                                    If TypeOf f Is LeggiCatasto.frmLogin OrElse TypeOf f Is LeggiCatasto.frmMain OrElse aperte.Contains(f) OrElse giaAperte.Contains(f) OrElse Not f.Visible Then Continue For
                                    aperte.Add(f)
+                                   Incontrate.Add(f)
                                    Dim bottoni = f.Controls.OfType(Of Button)().ToList()
                                    Dim testo = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                                    If testo IsNot Nothing Then
@@ -141,11 +188,12 @@ Friend Module Ambiente
         GetType(ToolStrip).GetMethod("OnItemClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(menu, {New ToolStripItemClickedEventArgs(voce)})
     End Sub
 
-    ''' <summary>Closes every window the test left open (the command poll of a main window stops with it).</summary>
+    ''' <summary>Closes every window the test left open (the command poll of a main window stops with it) and disposes those it met.</summary>
     Friend Sub Chiudi()
-        For Each f In Application.OpenForms.Cast(Of Form).ToList()
+        For Each f In Application.OpenForms.Cast(Of Form).Concat(Incontrate).ToList()
             f.Dispose()
         Next
+        Incontrate.Clear()
     End Sub
 
 End Module

@@ -15,16 +15,7 @@ Public Class EsploraCatastoTests
     Public Sub New()
         Ambiente.Prepara(Cartella)
         LeggiCatasto.AggiornamentiVersione.Applica()
-        Dim fornitura = Path.Combine(Cartella, "Fornitura")
-        Directory.CreateDirectory(fornitura)
-        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.PRM"), {"Comune richiesto: H501", "Data richiesta: 15/01/2015", "Data elaborazione: 16/01/2015",
-                           "Tipologia di estrazione: Fabbricati e terreni", "Date registrazione: fino al 15/01/2015", "Numero record: 6", "Data selezione: 15/01/2015"})
-        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.FAB"), {"H501||1001|F|1|1|1|A02|3|5,5|95|1000000|516,46|||A|3||2||||01011990|15011990|||||||||||1234||||",
-                           "H501||1001|F|1|2||12|345||3|", "H501||1001|F|1|3|236|ROMA|12||"})
-        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TER"), {"H501||2001|T|1|1|7|88||||1|2|0|45|10||||12000|8000|6,20|4,13|01011980|10011980|||||||||||55|||"})
-        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.SOG"), {"H501||5001|P|ROSSI|MARIO|M|01021960|H501|RSSMRA60B01H501U|", "H501||5002|G|ALFA SRL|H501|01234567890"})
-        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TIT"), {"H501||5001|P|1001|F|1||1|2|||01011990|||||15011990|||||||||||1",
-                           "H501||5002|G|2001|T|1||1|1|||01011980|||||10011980|||||||||||2"})
+        Dim fornitura = Ambiente.ScriviFornitura(Cartella)
         Call New LeggiCatasto.Catasto().EseguiImport(fornitura, "H501")
         ' An old floor plan of the building: its index line and its image.
         Dim planimetrie = Path.Combine(Cartella, "Planimetrie")
@@ -190,11 +181,7 @@ Public Class EsploraCatastoTests
     <Fact>
     Public Sub IntestatarioInviatoAlCruscottoDiAccertamento()
         ' The receiving product is found through its configured link (a do-nothing program here).
-        Dim programma = Path.Combine(Cartella, "Accertamento", "Accertamento.sh")
-        Directory.CreateDirectory(Path.GetDirectoryName(programma))
-        File.WriteAllText(programma, "#!/bin/sh" & vbLf)
-        Process.Start("chmod", "+x """ & programma & """").WaitForExit()
-        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.AccertamentoTributi, LicenseManager.ProductSettings.PROGRAMMA, programma)
+        Dim comandi = Ambiente.Collega(LicenseManager.ProductInfo.ProductType.AccertamentoTributi, Cartella)
         Esplora(Sub(f)
                     f.txtRIFiltroCodFiscalePIVA.Text = "RSSMRA60B01H501U"
                     f.btnRICerca.PerformClick()
@@ -204,7 +191,7 @@ Public Class EsploraCatastoTests
                     f.ctxMenuSoggettiCatasto.Show(f.grdRIIntestatari, f.grdRIIntestatari.PointToClient(Cursor.Position))
                     Ambiente.ClicVoce(f.ctxMenuSoggettiCatasto, f.btnSoggettiGALLAREXCruscottoAccertamenti)
                 End Sub)
-        Dim comando = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat"))
+        Dim comando = File.ReadAllLines(comandi)
         Assert.Equal("Comando=Accertamento", comando(0))
         Assert.Equal({"8", "RSSMRA60B01H501U", "", "ROSSI MARIO"}, comando.Skip(3).Take(4).Select(Function(r) r.Substring("Parametro=".Length)))
     End Sub

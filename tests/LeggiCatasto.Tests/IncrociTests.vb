@@ -1,0 +1,149 @@
+Imports System.IO
+Imports Xunit
+
+''' <summary>
+''' A SISTER supply, the ICI management data of the same building and its old floor plan, then the
+''' synchronisations of the Sincronizza menu and the jobs of the Incrocia Catasto-Gest.ICI window.
+''' </summary>
+Public Class IncrociTests
+    Implements IDisposable
+
+    Private ReadOnly Cartella As String = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+
+    Public Sub New()
+        Ambiente.Prepara(Cartella)
+        LeggiCatasto.AggiornamentiVersione.Applica()
+        Call New LeggiCatasto.Catasto().EseguiImport(Ambiente.ScriviFornitura(Cartella), "H501")
+        ' The same building in the ICI management data: rendita 516.46, owned by the same taxpayer.
+        Dim file_ = Function(nome As String, riga As String)
+                        File.WriteAllText(Path.Combine(Cartella, nome), riga & vbCrLf)
+                        Return Path.Combine(Cartella, nome)
+                    End Function
+        Call New LeggiCatasto.ICIGestionaleImportPiuTipologie().ImportaDati(Path.Combine(Cartella, "errori.log"),
+            file_("dichiarazioni.txt", "2014;1;10/05/2014;123;123"),
+            file_("oggetti.txt", "2014;1;100;F;U;VIA ROMA;12;;1234;;12;345;3;A02;3;;;;55;0;51646;0;51646;0;10000;12;0;0;S;S;N;N;S"),
+            file_("agevolazioni.txt", "100;AG1;123;AGEVOLAZIONE PROVA;01/01/2014;31/12/2014;"),
+            file_("contribuenti.txt", "2014;1;123;ROSSI;MARIO;;T;M;RSSMRA60B01H501U;;01/02/1960;58091;VIA ROMA;12;;58091;00100;RM"))
+        Call New LeggiCatasto.Planimetrie().EseguiImport(Cartella, file_("indice.txt", "H501|X|12345||12|345||3|PLN0001"))
+        ' The (empty) database of Leggi DOCFA, which the exports read.
+        Ambiente.CreaDatabase("Docfa", Path.Combine(Cartella, "Database", "Docfa.db"))
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.Docfa30, LicenseManager.ProductSettings.DATABASE, "Database/Docfa.db")
+        LeggiCatasto.Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
+        Ambiente.Accedi()
+    End Sub
+
+    ''' <summary>The cross-check table as the second synchronisation builds it (what the window's worker runs).</summary>
+    Private Shared Sub Sincronizza()
+        Dim s As New LeggiCatasto.Sincronizzazione With {.IDImportFlussoFabbricatiIncrociare = "1", .AnnoAnagrafeResidentiIncrociare = "2014", .IncrociaICI = True, .IncrociaPlanimetrie = True,
+                                                      .SettaProgresso = Sub(corrente As Integer, massimo As Integer, descrizione As String)
+                                                                        End Sub}
+        s.SincronizzaIncrociCatastoGestionale()
+    End Sub
+
+    ''' <summary>Opens Incrocia Catasto-Gest.ICI from the toolbar (its warning closed), searches and runs azione on it.</summary>
+    Private Shared Sub Incroci(azione As Action(Of LeggiCatasto.frmEsploraIncrocio))
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnEsploraIncrocio.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmEsploraIncrocio)
+                            frm.btnCerca.PerformClick()
+                            frm.grdIncroci.Rows(0).Selected = True
+                            azione(frm)
+                        End Sub)
+    End Sub
+
+    Private Shared Function Valore(sql As String) As String
+        Dim dt As DataTable = Nothing
+        LeggiCatasto.Dichiarazioni.DB.ExecQry(sql, dt)
+        Return dt.Rows(0)(0).ToString()
+    End Function
+
+    <Fact>
+    Public Sub SincronizzazioneConLePlanimetrie()
+        Dim sincronizzate As Boolean
+        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
+                            frm.chkPlanimetrie.Checked = True
+                            frm.btnAvviaSincronizzazione.PerformClick()
+                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Sincronizzazione")))
+                            sincronizzate = frm.lblPlanimetrieSincronizzate.Visible
+                        End Sub)
+        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+        Assert.True(sincronizzate)
+        Assert.Equal("S", Valore("SELECT IncrociaPlanimetria FROM CAT_FabbricatiIdentificativi WHERE Numero='345'"))
+    End Sub
+
+    <Fact>
+    Public Sub SincronizzazioneCatastoGestionaleCreaGliIncroci()
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnSincronizzaCatastoGestionaleICI.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaIncrociCatastoGestionale)
+                            Ambiente.Esegui(AddressOf frm.btnAvviaSincronizzazione.PerformClick,
+                                            Sub(s)
+                                                Dim sel = CType(s, LeggiCatasto.frmSelezionaDatiIncrocio)
+                                                ' The registry year is required: first left out.
+                                                sel.btnOK.PerformClick()
+                                                sel.txtAnnoAnagrafeResidenti.Text = "2014"
+                                                sel.chkGestICI.Checked = True
+                                                sel.chkIncrocioPlanimetrie.Checked = True
+                                                sel.btnOK.PerformClick()
+                                            End Sub)
+                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Sincronizzazione")))
+                        End Sub)
+        Assert.Equal({"Non esiste una sincronizzazione oppure gli incroci tra il Catasto ed i dati del Gestionale non risultano aggiornati." & vbCrLf & "Avviare la sincronizzazione ora?",
+                      "Impostare un anno di anagrafe residenti da incrociare valido", "Sincronizzazione avvenuta con successo"}, Ambiente.Messaggi)
+        Assert.Equal("1", Valore("SELECT COUNT(*) FROM Incrocio WHERE Foglio='12' AND Numero='345'"))
+        Assert.Equal("S", Valore("SELECT CatastoGestionaleICISincronizzati FROM Sincronizzazione"))
+    End Sub
+
+    <Fact>
+    Public Sub IncrocioCercatoConIDettagliDiCatastoEGestionale()
+        Sincronizza()
+        Dim righe As Integer, catasto As String = Nothing, gestionale As String = Nothing
+        Incroci(Sub(f)
+                    righe = f.grdIncroci.Rows.Count
+                    Ambiente.ClicCella(f.grdIncroci, "Foglio", 0, True)
+                    catasto = f.grdDatiCatasto.Rows(0).Cells("CodiceFiscale").Value.ToString
+                    gestionale = f.grdDatiGestionaleICI.Rows(0).Cells("CodiceFiscale").Value.ToString
+                End Sub)
+        Assert.Equal(1, righe)
+        Assert.Equal("RSSMRA60B01H501U", catasto)
+        Assert.Equal("RSSMRA60B01H501U", gestionale)
+    End Sub
+
+    <Fact>
+    Public Sub VisualizzazioneStoricaDellIncrocio()
+        Sincronizza()
+        Dim storica As LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI = Nothing
+        Incroci(Sub(f) storica = Ambiente.Esegui(AddressOf f.btnVisStorica.PerformClick).OfType(Of LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI).Single())
+        Assert.Equal(1, storica.grdCatasto.Rows.Count)
+        Assert.Equal(1, storica.grdICI.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub EsportazioneCSVDegliIncroci()
+        Sincronizza()
+        Dim esportato = Path.Combine(Cartella, "incroci.csv")
+        Incroci(Sub(f)
+                    Ambiente.Esegui(AddressOf f.btnEsportazione1.PerformClick,
+                                    Sub(e)
+                                        Dim frm = CType(e, LeggiCatasto.frmCSVExportIncrociSemplice)
+                                        frm.txtFile.Text = esportato
+                                        frm.btnEsporta.PerformClick()
+                                        Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Esportazione")))
+                                    End Sub)
+                End Sub)
+        Assert.Equal("Esportazione completata", Ambiente.Messaggi.Last())
+        ' Blocks I (cross-check), C (cadastre) and G (management data), each with its title line.
+        Dim righe = File.ReadAllLines(Path.Combine(Cartella, "incroci_1.csv"))
+        Assert.Equal({"I;T", "I;D", "C;T", "C;D", "G;T", "G;D"}, righe.Select(Function(r) String.Join(";", r.Split(";"c).Skip(1).Take(2)).Replace("""", "")))
+        Assert.Contains("RSSMRA60B01H501U", righe(3))
+        Assert.Contains("RSSMRA60B01H501U", righe(5))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ambiente.Chiudi()
+        LicenseManager.Percorsi.CartellaProgramma = Nothing
+    End Sub
+
+End Class
