@@ -149,6 +149,7 @@ Namespace Orm.Data
                 ElseIf s(0).IsWord("SELECT") AndAlso s.FindIndex(Function(t) t.IsWord("INTO")) > 0 Then
                     result.AddRange(SelectInto(stmt, my))
                 Else
+                    If Not my Then DatesIntoText(s)
                     result.Add(Render(Xform(stmt, my), my).Trim())
                 End If
             Next
@@ -157,6 +158,39 @@ Namespace Orm.Data
         End Function
 
 #Region "Queries"
+
+        ''' <summary>Jet stores a date written into a text column as its short date text (with the time
+        ''' when it has one), SQLite as the literal. A date literal given as a whole value of INSERT ...
+        ''' VALUES or UPDATE ... SET becomes that text where the column's declared type is text.</summary>
+        Private Sub DatesIntoText(s As List(Of Tok))
+            Dim table As Tok = Nothing, values As New List(Of (Col As String, Value As List(Of Tok)))
+            If s.Count > 4 AndAlso s(0).IsWord("INSERT") AndAlso s(1).IsWord("INTO") Then
+                table = s(2)
+                Dim at = If(s(3).Kind = K.Group, 4, 3)
+                If at + 1 >= s.Count OrElse Not s(at).IsWord("VALUES") OrElse s(at + 1).Kind <> K.Group Then Return
+                Dim cols = If(at = 4, SplitAt(s(3).Items, ",").Select(Function(c) Sig(c).LastOrDefault()?.Text).ToList(), Nothing)
+                Dim vals = SplitAt(s(at + 1).Items, ",")
+                For v = 0 To vals.Count - 1
+                    values.Add((If(cols Is Nothing, "#" & v, If(v < cols.Count, cols(v), Nothing)), Sig(vals(v))))
+                Next
+            ElseIf s.Count > 5 AndAlso s(0).IsWord("UPDATE") AndAlso s(2).IsWord("SET") Then
+                table = s(1)
+                Dim upTo = s.FindIndex(Function(t) t.IsWord("WHERE"))
+                For Each item In SplitAt(s.GetRange(3, If(upTo < 0, s.Count, upTo) - 3), ",")
+                    Dim eq = item.FindIndex(Function(t) t.IsOp("="))
+                    If eq > 0 Then values.Add((item(eq - 1).Text, item.Skip(eq + 1).ToList()))
+                Next
+            End If
+            Dim q = Function(x As String) "'" & x.Replace("'", "''") & "'"
+            For Each cv In values
+                Dim d As Date
+                If cv.Col Is Nothing OrElse cv.Value.Count <> 1 OrElse cv.Value(0).Kind <> K.Str OrElse
+                    Not Date.TryParseExact(cv.Value(0).Text.Trim("'"c), "yyyy-MM-dd HH:mm:ss", Inv, DateTimeStyles.None, d) Then Continue For
+                Dim col = If(cv.Col.StartsWith("#"), "cid=" & cv.Col.Substring(1), "name=" & q(cv.Col) & " COLLATE NOCASE")
+                cv.Value(0).Text = "(CASE WHEN (SELECT type LIKE '%CHAR%' OR type LIKE '%TEXT%' OR type LIKE '%CLOB%' FROM pragma_table_info(" & q(table.Text) & ") WHERE " & col & ") THEN " &
+                    q(d.ToString(If(d.TimeOfDay = TimeSpan.Zero, "d", "G"), CultureInfo.CurrentCulture)) & " ELSE " & cv.Value(0).Text & " END)"
+            Next
+        End Sub
 
         Private ReadOnly StopWords As New HashSet(Of String)(StringComparer.OrdinalIgnoreCase) From {
             "AND", "OR", "NOT", "LIKE", "IS", "IN", "BETWEEN", "AS", "FROM", "WHERE", "ORDER", "GROUP", "BY", "HAVING",
@@ -231,6 +265,17 @@ Namespace Orm.Data
             End If
             Concatenations(list, "&", my)
             Concatenations(list, "+", my)
+            If Not my Then
+                NumericComparisons(list)
+                ' (SELECT ...) UNION (SELECT ...): SQLite takes a parenthesised SELECT as a subquery only.
+                Dim u = Sig(list)
+                For x = 0 To u.Count - 1
+                    Dim g = If(u(x).Kind = K.Group, Sig(u(x).Items), Nothing)
+                    If g Is Nothing OrElse g.Count = 0 OrElse Not g(0).IsWord("SELECT") Then Continue For
+                    If (x > 0 AndAlso u(x - 1).IsWord("UNION")) OrElse (x > 1 AndAlso u(x - 1).IsWord("ALL") AndAlso u(x - 2).IsWord("UNION")) OrElse
+                        (x + 1 < u.Count AndAlso u(x + 1).IsWord("UNION")) Then list(list.IndexOf(u(x))) = New Tok(K.Raw, " SELECT * FROM " & Render({u(x)}, my) & " ")
+                Next
+            End If
             ' INSERT INTO t [(cols)] (SELECT ...): SQLite takes the SELECT without its parentheses.
             If Not my AndAlso s.Count >= 4 AndAlso s.Count <= 5 AndAlso s(0).IsWord("INSERT") AndAlso s.Last().Kind = K.Group AndAlso
                 Sig(s.Last().Items).Count > 0 AndAlso Sig(s.Last().Items)(0).IsWord("SELECT") Then
@@ -281,13 +326,15 @@ Namespace Orm.Data
                 Dim first = OperandEnd(list, i - 1, -1, atomsOnly)
                 If first < 0 Then i += 1 : Continue While
                 Dim operands As New List(Of String) From {Render(list.GetRange(first, i - first), my).Trim()}
+                Dim texts As New List(Of Boolean) From {Sig(list.GetRange(first, i - first)).All(Function(t) t.IsText)}
                 Dim hasString = list(first).IsText
                 Dim pos = i, lastEnd = i - 1
                 While pos < list.Count AndAlso list(pos).IsOp(op)
                     Dim e = OperandEnd(list, pos + 1, 1, atomsOnly)
                     If e < 0 Then Exit While
                     operands.Add(Render(list.GetRange(pos + 1, e - pos), my).Trim())
-                    hasString = hasString OrElse Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.IsText)
+                    texts.Add(Sig(list.GetRange(pos + 1, e - pos)).All(Function(t) t.IsText))
+                    hasString = hasString OrElse texts.Last()
                     lastEnd = e
                     pos = e + 1
                     While pos < list.Count AndAlso list(pos).Kind = K.Ws : pos += 1 : End While
@@ -295,8 +342,10 @@ Namespace Orm.Data
                 If lastEnd < i OrElse (op = "+" AndAlso Not hasString) Then i = Math.Max(pos, i + 1) : Continue While
                 Dim text As String
                 If op = "&" Then
+                    ' SQLite writes a whole DOUBLE as 1.0, Jet as 1.
                     text = If(my, "CONCAT_WS(''," & String.Join(",", operands) & ")",
-                              "(" & String.Join(" || ", operands.Select(Function(o) "IFNULL(" & o & ",'')")) & ")")
+                              "(" & String.Join(" || ", operands.Select(Function(o, n) If(texts(n), "IFNULL(" & o & ",'')",
+                                  "(CASE WHEN typeof(" & o & ")='real' AND " & o & "=CAST(" & o & " AS INTEGER) THEN CAST(" & o & " AS INTEGER) ELSE IFNULL(" & o & ",'') END)"))) & ")")
                 Else
                     text = If(my, "CONCAT(" & String.Join(",", operands) & ")", "(" & String.Join(" || ", operands) & ")")
                 End If
@@ -304,6 +353,24 @@ Namespace Orm.Data
                 list.Insert(first, New Tok(K.Raw, text) With {.IsText = True})
                 i = first + 1
             End While
+        End Sub
+
+        ''' <summary>SQLite takes a number and a text as different values, Jet compares them by value.
+        ''' A literal compared with an expression (a column brings its own type) gets numeric affinity,
+        ''' so the other side is compared as a number where it reads as one: a number literal, or a text
+        ''' literal holding a number where the expression may give a number (not text).</summary>
+        Private Sub NumericComparisons(list As List(Of Tok))
+            Dim s = Sig(list)
+            For x = 1 To s.Count - 2
+                If Not s(x).IsOp("=", "<>", "!=", "<", ">", "<=", ">=") Then Continue For
+                For Each pair In {(s(x - 1), s(x + 1)), (s(x + 1), s(x - 1))}
+                    Dim lit = pair.Item1, other = pair.Item2
+                    If other.Kind <> K.Raw Then Continue For
+                    If lit.Kind = K.Num OrElse (lit.Kind = K.Str AndAlso Not other.IsText AndAlso Regex.IsMatch(lit.Text, "^'\s*[-+]?(\d+\.?\d*|\.\d+)\s*'$")) Then
+                        list(list.IndexOf(lit)) = New Tok(K.Raw, "CAST(" & lit.Text & " AS NUMERIC)")
+                    End If
+                Next
+            Next
         End Sub
 
         Private Function Unquote(a As String) As String
