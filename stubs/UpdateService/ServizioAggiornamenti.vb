@@ -23,14 +23,14 @@ Namespace UpdateService
 
         ''' <summary>
         ''' The latest published build of the product, or Nothing when nothing is published for
-        ''' it. Throws when the service (the folder) is not configured or cannot be read.
+        ''' it (no Pubblicazioni.xml). Throws when the service (the folder) is not configured or cannot be read.
         ''' </summary>
         Public Function UltimaVersione(prodotto As String) As VersionePubblicata
             Dim cartella = ConfigurationManager.AppSettings(ChiaveCartella)
             If String.IsNullOrWhiteSpace(cartella) Then Throw New InvalidOperationException("Servizio aggiornamenti non configurato (" & ChiaveCartella & ")")
             cartella = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, cartella)
             Dim elenco = Path.Combine(cartella, "Pubblicazioni.xml")
-            If Not File.Exists(elenco) Then Throw New FileNotFoundException("Servizio aggiornamenti non raggiungibile", elenco)
+            If Not File.Exists(elenco) Then Return Nothing
             Dim ultima = XDocument.Load(elenco).Root.Elements("Prodotto").
                 Where(Function(p) String.Equals(CStr(p.Attribute("Nome")), prodotto, StringComparison.OrdinalIgnoreCase)).
                 OrderByDescending(Function(p) CInt(p.Attribute("Build"))).FirstOrDefault()

@@ -167,14 +167,14 @@ Public Class AvvioTests
 
         ' A newer build published in the update folder the program's settings name.
         Dim pubblicazioni = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Aggiornamenti", "Pubblicazioni.xml")
-        Dim spedite = File.ReadAllText(pubblicazioni)
+        Directory.CreateDirectory(Path.GetDirectoryName(pubblicazioni))
         Try
             File.WriteAllText(pubblicazioni, "<Pubblicazioni><Prodotto Nome=""ICI"" Build=""57"" Note=""Nuovi moltiplicatori"" /></Pubblicazioni>")
             Ambiente.Messaggi.Clear()
             Ambiente.Clic(principale.btnControllaAggiornamenti)
             Assert.StartsWith("È disponibile un aggiornamento: Build 57 (installata: Build 56).", Ambiente.Messaggi.Single())
         Finally
-            File.WriteAllText(pubblicazioni, spedite)
+            File.Delete(pubblicazioni)
         End Try
     End Sub
 

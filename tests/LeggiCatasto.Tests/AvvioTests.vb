@@ -177,7 +177,6 @@ Public Class AvvioTests
         ' As shipped, the program's configuration names the folder beside it that the update check reads.
         Dim configurazione = Configuration.ConfigurationManager.OpenExeConfiguration(Path.Combine(LeggiCatasto.Fn.ExePath(), "LeggiCatasto.exe"))
         Assert.Equal("Aggiornamenti", configurazione.AppSettings.Settings("UpdateService.Cartella").Value)
-        Assert.True(File.Exists(Path.Combine(LeggiCatasto.Fn.ExePath(), "Aggiornamenti", "Pubblicazioni.xml")))
     End Sub
 
     <Fact>
