@@ -299,7 +299,7 @@ Public Class ReportTests
         VerificaRiga(esito, "report1_ACCERTARE.csv", """PL011001"";""30000""")
     End Sub
 
-    <Fact(Skip:="Waits on the Orm rule for ORDER BY c after SELECT t.c (SQL Server reads the select list, SQLite finds c ambiguous)")>
+    <Fact>
     Public Sub Report02_NucleoSenzaDenunciaTarsuConImmobileICIDaAccertare()
         Anagrafe(2009)
         DichiarazioneICI()
@@ -370,7 +370,7 @@ Public Class ReportTests
         VerificaRiga(esito, "report8.csv", """GA"";""1"";""7"";""18""", """30000"";""20000""")
     End Sub
 
-    <Fact(Skip:="Waits on the Orm rule for ORDER BY c after SELECT t.c (SQL Server reads the select list, SQLite finds c ambiguous)")>
+    <Fact>
     Public Sub Report09_PartitaIVAConImmobiliICIECatasto()
         PartitaIVA()
         DichiarazioneICI()
@@ -403,7 +403,7 @@ Public Class ReportTests
         VerificaRiga(esito, "report11.csv", """M"";""X5""", """15000"";""0""")
     End Sub
 
-    <Fact(Skip:="Waits on the Orm rule for ORDER BY c after SELECT t.c (SQL Server reads the select list, SQLite finds c ambiguous)")>
+    <Fact>
     Public Sub Report12_ConiugiInNucleiDiversi()
         Inserisci("INSERT INTO ENT_AnagrafeResidenti (IDAnagrafeResidenti,ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_NUM_FAM,ANA_COGNOME,ANA_NOME,ANA_DATA_NAS,ANA_DES_STATO_CIV,ANA_INDIRIZZO,ANA_NUM_CIVICO,ANA_COD_FIS_CONIUGE) " &
                   "VALUES (1,2009,'" & CF & "',100,'ROSSI','MARIO','1960-01-01','CONIUGATO','VIA ROMA','1','BNCNNA62A41H501U')",
@@ -495,7 +495,7 @@ Public Class ReportTests
         VerificaRiga(esito, "report17.csv", """DOVVER""", """300"";""1"";""300"";""10,00"";""12"";""4,00"";""200,00""")
     End Sub
 
-    <Fact(Skip:="Waits on the Orm rule for ORDER BY c after SELECT t.c (SQL Server reads the select list, SQLite finds c ambiguous)")>
+    <Fact>
     Public Sub Report18_FabbricatoCatastoAssenteDalGestionaleICI()
         CatastoFabbricati()
         DovutoICI()
