@@ -1,10 +1,12 @@
+Imports System.Configuration
 Imports System.IO
 Imports LicenseManager
 
 Namespace Backup
     ''' <summary>
     ''' "Backup Database": copies the program's database file (ProductConfiguration.Current) into a
-    ''' folder the user picks, as &lt;product&gt;_&lt;date&gt;_&lt;time&gt; with the database's extension.
+    ''' folder the user picks, as &lt;product&gt;_&lt;date&gt;_&lt;time&gt; with the database's extension, or
+    ''' dumps it there as .sql when it is on the MariaDB server.
     ''' Init must be called with the product type before the form is shown.
     ''' </summary>
     Public Class frmBackup
@@ -70,8 +72,9 @@ Namespace Backup
             Return Path.Combine(Path.GetDirectoryName(FileDatabase()), "Backup")
         End Function
 
-        ''' <summary>Copies the database file into the folder and returns the copy's path.</summary>
+        ''' <summary>Copies the database file (or dumps the MariaDB database) into the folder and returns the copy's path.</summary>
         Friend Shared Function CopiaDatabase(cartella As String, prefisso As String) As String
+            If SuMariaDB() Then Return EsportaMariaDB(cartella, prefisso)
             Dim origine = FileDatabase()
             If Not File.Exists(origine) Then Throw New FileNotFoundException("Database non trovato: " & origine, origine)
             Directory.CreateDirectory(cartella)
@@ -79,6 +82,39 @@ Namespace Backup
             File.Copy(origine, copia, True)
             ' Orm keeps SQLite databases in WAL mode: changes not yet checkpointed are in the -wal file.
             If File.Exists(origine & "-wal") Then File.Copy(origine & "-wal", copia & "-wal", True)
+            Return copia
+        End Function
+
+        ''' <summary>The program's database is on the MariaDB server: dialect MYSQL served by MariaDB (Orm.Engine.MYSQL, MariaDB unless set), as Orm chooses.</summary>
+        Private Shared Function SuMariaDB() As Boolean
+            If Not String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase) Then Return False
+            Dim motore = ConfigurationManager.AppSettings("Orm.Engine.MYSQL")
+            Return String.IsNullOrWhiteSpace(motore) OrElse motore.Trim().Equals("MariaDB", StringComparison.OrdinalIgnoreCase)
+        End Function
+
+        ''' <summary>
+        ''' Dumps the program's MariaDB database into the folder as &lt;prefix&gt;_&lt;date&gt;_&lt;time&gt;.sql with
+        ''' mariadb-dump (the MariaDB client), on the server and with the account Orm connects with
+        ''' (127.0.0.1, Orm.MariaDB.User and Orm.MariaDB.Password), and returns the dump's path.
+        ''' </summary>
+        Private Shared Function EsportaMariaDB(cartella As String, prefisso As String) As String
+            ' The server database's name, as Orm takes it from a name with a folder or an extension.
+            Dim database = Path.GetFileNameWithoutExtension(ProductConfiguration.Current.NomeDatabase.Trim().Replace("\"c, "/"c))
+            Directory.CreateDirectory(cartella)
+            Dim copia = Path.Combine(cartella, prefisso & "_" & Date.Now.ToString("yyyyMMdd_HHmmss") & ".sql")
+            Dim avvio As New ProcessStartInfo("mariadb-dump", String.Format("--host=127.0.0.1 --user=""{0}"" --result-file=""{1}"" ""{2}""",
+                                                                            ConfigurationManager.AppSettings("Orm.MariaDB.User"), copia, database)) With {
+                .UseShellExecute = False, .RedirectStandardError = True, .CreateNoWindow = True}
+            avvio.EnvironmentVariables("MYSQL_PWD") = ConfigurationManager.AppSettings("Orm.MariaDB.Password")
+            Using p = Process.Start(avvio)
+                Dim errori = p.StandardError.ReadToEnd()
+                p.WaitForExit()
+                If p.ExitCode <> 0 Then
+                    ' A dump stopped halfway is no backup.
+                    File.Delete(copia)
+                    Throw New IOException(errori.Trim())
+                End If
+            End Using
             Return copia
         End Function
     End Class

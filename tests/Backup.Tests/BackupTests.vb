@@ -52,6 +52,38 @@ Public Class BackupTests
     End Sub
 
     <Fact>
+    Public Sub BackupSuMariaDBSalvaIlDumpDelDatabase()
+        ' A program whose database is on the MariaDB server (Enc's settings), in a domain of its own.
+        Dim configurazione = Path.Combine(_cartella, "MariaDB.config")
+        File.WriteAllText(configurazione, "<configuration><appSettings><add key=""DialettoDatabase"" value=""MYSQL"" />" &
+                          "<add key=""Orm.MariaDB.User"" value=""tax"" /><add key=""Orm.MariaDB.Password"" value=""tax"" /></appSettings></configuration>")
+        Dim dominio = AppDomain.CreateDomain("MariaDB", Nothing, New AppDomainSetup With {.ApplicationBase = AppDomain.CurrentDomain.BaseDirectory, .ConfigurationFile = configurazione})
+        Try
+            dominio.SetData("cartella", _cartella)
+            dominio.DoCallBack(AddressOf BackupMariaDB)
+        Finally
+            AppDomain.Unload(dominio)
+        End Try
+        Dim dump = Assert.Single(Directory.GetFiles(Path.Combine(_cartella, "Copie")))
+        Assert.StartsWith("LeggiENC_", Path.GetFileName(dump))
+        Assert.EndsWith(".sql", dump)
+        Assert.Matches("INSERT INTO `Prova` VALUES\s*\(42\)", File.ReadAllText(dump))
+    End Sub
+
+    Private Shared Sub BackupMariaDB()
+        Dim cartella = CStr(AppDomain.CurrentDomain.GetData("cartella"))
+        ProductConfiguration.Current.NomeDatabase = "backuptest_" & Path.GetFileName(cartella).Replace(".", "")
+        Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.MYSQL, .DatabaseName = ProductConfiguration.Current.NomeDatabase}
+        Try
+            db.ExecQry("CREATE TABLE Prova (ID INTEGER)")
+            db.ExecQry("INSERT INTO Prova VALUES (42)")
+            Backup.frmBackup.CopiaDatabase(Path.Combine(cartella, "Copie"), "LeggiENC")
+        Finally
+            db.ExecQry("DROP DATABASE `" & db.DatabaseName & "`")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub PacchettoCorsoRiportaIDatabaseDeiProdotti()
         Dim catasto = Path.Combine(_cartella, "Catasto.db")
         File.WriteAllText(catasto, "catasto")

@@ -167,8 +167,8 @@ namespace Enc.Tests
                 { "Backup Database", "Backup.frmBackup" },
                 { "Configurazione sistema", "Enc.Forms.Enc.frmConfiguration" },
                 { "Cambio Password", "Enc.Forms.Enc.frmModificaPassword" },
-                { "Info sulla versione", "UIElement.Forms.frmInfo" },
-                { "Informazioni sul programma", "UIElement.Forms.frmInfoVersione" },
+                { "Info sulla versione", "UIElement.Forms.frmInfoVersione" },
+                { "Informazioni sul programma", "UIElement.Forms.frmInfo" },
             };
             List<ToolStripItem> voci = Voci(principale.tlsMenu.Items).Concat(Voci(principale.menuStrip.Items)).ToList();
             foreach (KeyValuePair<string, string> a in attese)

@@ -28,6 +28,9 @@ Public Class AggiornamentoTests
         Try
             Dim frm As New ProductUpdater.frmProductUpdater()
             frm.Show()
+            ' The product and the suggested folder come from the shipped settings.
+            Assert.Equal("Aggiornamento GE.DA.T", frm.Text)
+            Assert.Equal("(Es. C:\Programmi (x86)\Misanor\GALLAREX)", frm.lblPathSuggestion.Text)
             frm.txtPercorso.Text = dest
             ChiudiMessaggi()
             frm.btnAvviaAggiornamento.PerformClick()

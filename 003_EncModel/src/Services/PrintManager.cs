@@ -89,7 +89,9 @@ namespace EncModel.Services
 
 
             AddModelPage(doc, System.IO.Path.Combine(SharedUtils.Utils.F.ExePath(), @"Print\Layout\5.jpg"));
-            PrintFields(5, f.QuadriCD[0], 0, pdfContent);
+            // A declaration without quadri C/D gets the page empty, as the other quadri.
+            if (f.QuadriCD.Count > 0)
+                PrintFields(5, f.QuadriCD[0], 0, pdfContent);
 
             doc.Close();
             Byte[] b = stringWriter.ToArray();
