@@ -64,7 +64,7 @@ Public MustInherit Class OrmContract
         DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
                    DB.fNum(1) & "," & DB.fStr("D'Angelo") & "," & DB.fStr("") & "," & DB.fDbl("1234,56") & "," & DB.fDate("15/04/2023") & "," & DB.fBool(True) & ")")
         DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
-                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(Nothing) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
+                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(DBNull.Value) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
         Dim dt = Query("SELECT * FROM DocfaPratiche WHERE Protocollo='d''angelo'")
         Assert.Equal(1, dt.Rows.Count) ' text compares without case, as in Jet
         DB.ExecQry("SELECT * FROM DocfaPratiche ORDER BY IDPratica", dt)
@@ -173,6 +173,30 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub ANumberComparedWithATextComparesByValue()
+        DB.ExecQry("CREATE TABLE Identificativo (Foglio VARCHAR(5), Numero VARCHAR(5), Anno DATETIME, Categoria VARCHAR(5))")
+        DB.ExecQry("INSERT INTO Identificativo VALUES ('0012','A'," & DB.fDate("01/01/2020") & ",'A2')")
+        ' 005 Esplora.SoggettoInizializzatoOttieniNote, 009 Tarsu (search by foglio/numero), 006 ICIGestionaleAnciCNC (A2 becomes A02).
+        Assert.Equal(1, Query("SELECT * FROM Identificativo WHERE 1=1 AND Year(Anno)=" & DB.fStr("2020") &
+                              " AND IIf(IsNumeric(Identificativo.Foglio),CLng(Identificativo.Foglio),Identificativo.Foglio)=" & DB.fStr("12") &
+                              " AND IIf(IsNumeric(Identificativo.Numero),CLng(Identificativo.Numero),Identificativo.Numero)=" & DB.fStr("A")).Rows.Count)
+        DB.ExecQry("UPDATE Identificativo SET Categoria=" & DB.Stuff(DB.Trim("Categoria"), "2", "0", "'0'") & "  WHERE " & DB.Trim(DB.Len("Categoria")) & "=2")
+        Assert.Equal("A02", Query("SELECT Categoria FROM Identificativo").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub AWholeDoubleConcatenatesWithoutDecimals()
+        DB.ExecQry("CREATE TABLE `ENT_ICIOggetti` (`AnnoDichiarazione` DOUBLE, `NumeroDichiarazione` DOUBLE, `CodiceOggetto` DOUBLE)")
+        DB.ExecQry("CREATE TABLE `ENT_ICIDovuto` (`CodiceContribuenteICI` INTEGER, `AnnoImposta` INTEGER, `CodiceOggetto` INTEGER)")
+        DB.ExecQry("INSERT INTO ENT_ICIOggetti VALUES (2019, 3, 10)")
+        DB.ExecQry("INSERT INTO ENT_ICIDovuto VALUES (1, 2020, 10)")
+        ' 004 Report17 (objects with an amount due, latest declaration): keys such as 1-10.
+        Dim dt = Query("SELECT " & DB.Concat("eio.AnnoDichiarazione", "'-'", "eio.NumeroDichiarazione") & " AS k FROM ENT_ICIOggetti eio WHERE " & DB.Concat("1", "'-'", "eio.CodiceOggetto") &
+                       " IN (SELECT " & DB.Concat("CodiceContribuenteICI", "'-'", "CodiceOggetto") & " FROM ENT_ICIDovuto WHERE AnnoImposta=" & DB.fNum(2020) & ")")
+        Assert.Equal("2019-3", dt.Rows.Cast(Of DataRow).Single()(0))
+    End Sub
+
+    <Fact>
     Public Sub FilterListsSpliceAfterIn()
         DB.ExecQry("CREATE TABLE Soggetto (IDImport INTEGER, soggetto_id INTEGER, CodiceFiscale VARCHAR(16))")
         DB.ExecQry("INSERT INTO Soggetto VALUES (1,7,'RSSMRA')")
@@ -233,6 +257,8 @@ Public MustInherit Class OrmContract
         Assert.Equal("S", dt.Rows(0)("Rimandato"))
         Assert.Equal("RSS", dt.Rows(0)("Cf"))
         Assert.Equal("", Query("SELECT ISNULL(ANA_NOME,'') FROM ENT_AnagrafeResidenti WHERE ANA_NUM_FAM=8").Rows(0)(0))
+        ' 004 Profili.OttieniLog: the user filter over qualified columns joined by + ' ' +.
+        Assert.Equal(1, Query("SELECT * FROM ENT_AnagrafeResidenti WHERE 1=1  AND ENT_AnagrafeResidenti.ANA_COGNOME + ' ' + ENT_AnagrafeResidenti.ANA_NOME LIKE " & DB.fStr("%rossi mario%")).Rows.Count)
     End Sub
 
     <Fact>
@@ -247,6 +273,28 @@ Public MustInherit Class OrmContract
                        " SELECT 'Denunce' AS Tabella,COUNT(*) AS Numero FROM dbo.ENT_TARSUDenunce   ORDER BY 1 ")
         Assert.Equal({"Contribuenti", "Denunce", "Oggetti"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Tabella").ToString()).ToArray())
         Assert.Equal(1, Convert.ToInt32(dt.Rows(1)("Numero")))
+    End Sub
+
+    <Fact>
+    Public Sub ATextOfNothingIsStoredEmpty()
+        DB.ExecQry("CREATE TABLE GDT_utenzeacquabonifica (FIDUtenzaAcqua bigint, codfiscBonificato varchar(15), codfiscpivaErrato varchar(1), codfiscNonPresenteAnagrafe varchar(1), bonificaRimandata varchar(1))")
+        ' 004 UtenzeAcquaBonifica: the analysis inserts the account with no corrected code (Nothing); the search lists the uncorrected ones.
+        Dim codfiscBonificato As String = Nothing
+        DB.ExecQry("INSERT INTO GDT_utenzeacquabonifica (FIDUtenzaAcqua, codfiscpivaErrato, codfiscNonPresenteAnagrafe, codfiscBonificato, bonificaRimandata) VALUES(" &
+                   DB.fNum("7") & "," & DB.fBool(True) & "," & DB.fBool(False) & "," & DB.fStr(codfiscBonificato) & "," & DB.fBool(False) & ")")
+        Assert.Equal(1, Query("SELECT FIDUtenzaAcqua FROM GDT_utenzeacquabonifica WHERE 1=1 AND (codfiscpivaErrato = 1 OR codfiscNonPresenteAnagrafe = 1) AND bonificaRimandata = 0 AND codfiscBonificato = ''").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub ParenthesisedUnionMembersRun()
+        DB.ExecQry("CREATE TABLE ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA int, ANA_COD_FIS varchar(16), ANA_COD_FIS_CONIUGE varchar(16))")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (2020,'RSSMRA','BNCNNA')")
+        DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (2020,'BNCNNA','RSSMRA')")
+        ' 004 Report12.RicercaCoppieDaAnalizzareAccertare ")UNION(" and Locazioni.Ricerca "(...) UNION (...)".
+        Dim dt = Query("   (SELECT DISTINCT  ANA_COD_FIS,ANA_COD_FIS_CONIUGE   FROM ENT_AnagrafeResidenti   WHERE ANA_ANNO_ANAGRAFICA = " & DB.fNum(2020) &
+                       " AND ANA_COD_FIS='RSSMRA' )UNION(   SELECT DISTINCT  ANA_COD_FIS,ANA_COD_FIS_CONIUGE    FROM ENT_AnagrafeResidenti " &
+                       " WHERE ANA_COD_FIS_CONIUGE='RSSMRA') UNION  (SELECT ANA_COD_FIS,ANA_COD_FIS_CONIUGE FROM ENT_AnagrafeResidenti)")
+        Assert.Equal({"BNCNNA", "RSSMRA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("ANA_COD_FIS").ToString()).OrderBy(Function(c) c).ToArray())
     End Sub
 
     <Fact>
@@ -331,6 +379,43 @@ Public Class SqliteOrmTests
         DB.ExecQry("SELECT DataImport FROM Testata ORDER BY IDTestata", dt)
         Assert.Equal(New Date(2023, 4, 15), dt.Rows(0).Field(Of Date)(0))
         Assert.True(IsDBNull(dt.Rows(1)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub ADateStoredInATextColumnIsItsShortDateText()
+        ' 005 Dichiarazione.Salva: the birth date goes into VARCHAR columns and reads back as dd/MM/yyyy (Jet on Italian settings).
+        Dim culture = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            DB.ExecQry("CREATE TABLE `DichiarazioniUtente`( `IDDichiarazioneUtente` INTEGER , `ContribuenteDataNascita` VARCHAR(255) , `Convalidata` DATETIME)")
+            DB.ExecQry(" INSERT INTO DichiarazioniUtente (                        IDDichiarazioneUtente,                        ContribuenteDataNascita, Convalidata )  VALUES (" &
+                       DB.fNum(1) & "," & DB.fDate("15/03/1960") & "," & DB.fDate("15/03/1960") & ")")
+            DB.ExecQry("INSERT INTO DichiarazioniUtente VALUES (2," & DB.fDate(New Date(1960, 3, 15, 8, 30, 0)) & ",NULL)")
+            DB.ExecQry("UPDATE DichiarazioniUtente SET Convalidata=" & DB.fDate("16/03/1960") & ", ContribuenteDataNascita=" & DB.fDate("16/03/1960") & " WHERE IDDichiarazioneUtente=1")
+            Dim dt As DataTable = Nothing
+            DB.ExecQry("SELECT * FROM DichiarazioniUtente ORDER BY IDDichiarazioneUtente", dt)
+            Assert.Equal({"16/03/1960", "15/03/1960 08:30:00"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("ContribuenteDataNascita").ToString()).ToArray())
+            Assert.Equal(New Date(1960, 3, 16), dt.Rows(0).Field(Of Date)("Convalidata"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheCountColumnsOfEveryBankHaveOneType()
+        DB.ExecQry("CREATE TABLE Pnf (CF VARCHAR(16))")
+        DB.ExecQry("CREATE TABLE CAT_SoggettiPF (CodiceFiscale VARCHAR(16))")
+        DB.ExecQry("INSERT INTO Pnf VALUES ('RSSMRA')")
+        ' 004 RicercaIncrociataRiepilogo merges the counts of the banks (Tarsu, Catasto): one bank found something, one nothing.
+        Dim dt As New DataTable
+        For Each q In {" SELECT Pnf.CF AS CFPIVA,  COUNT(*) AS NumeroTarsu,0 AS NumeroCatasto  FROM Pnf WHERE 1=1  GROUP BY Pnf.CF",
+                       "  SELECT CAT_SoggettiPF.CodiceFiscale AS CFPIVA,   0 AS NumeroTarsu,COUNT(*)  AS NumeroCatasto   FROM CAT_SoggettiPF WHERE 1=1  GROUP BY CAT_SoggettiPF.CodiceFiscale"}
+            Dim banca As DataTable = Nothing
+            DB.ExecQry(q, banca)
+            dt.Merge(banca)
+        Next
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(GetType(Long), dt.Columns("NumeroCatasto").DataType)
     End Sub
 
     Public Overrides Sub Dispose()

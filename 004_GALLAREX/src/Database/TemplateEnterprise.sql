@@ -5,7 +5,8 @@
 -- use, in the state the Enterprise release steps (ApplicaGallarexPlus) start from.
 
 -- ===== GDT_: copies of GALLAREX's own banks, filled by Sincronizzazione: the columns of Template.sql (the release steps add the later ones to both) =====
-CREATE TABLE `GDT_utenzeelettriche` (`IDUtenzaElettrica` INTEGER, `fIDUtenzaElettricaImport` INTEGER, `AnnoRiferimento` INTEGER, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `CodiceMerceologico` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `KWhFatturati` DOUBLE, `NumeroMesiFatturazione` INTEGER, `TipoTracciato` VARCHAR(255));
+-- (AnnoRiferimento a BIGINT here: report 2 reads it as a Long)
+CREATE TABLE `GDT_utenzeelettriche` (`IDUtenzaElettrica` INTEGER, `fIDUtenzaElettricaImport` INTEGER, `AnnoRiferimento` BIGINT, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `CodiceMerceologico` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `KWhFatturati` DOUBLE, `NumeroMesiFatturazione` INTEGER, `TipoTracciato` VARCHAR(255));
 
 CREATE TABLE `GDT_utenzeelettricheimport` (`IDUtenzaElettricaImport` INTEGER, `IdentificativoFornitura` VARCHAR(255), `ProgressivoFornitura` INTEGER, `DataFornitura` DATETIME, `TotaleRecord` INTEGER);
 
@@ -29,7 +30,7 @@ CREATE TABLE `GDT_utenzeacquatipi` (`IDTipo` VARCHAR(10), `Descrizione` VARCHAR(
 
 CREATE TABLE `GDT_utenzeacquatipisoggetti` (`IDTipoSoggetto` VARCHAR(10), `Descrizione` VARCHAR(255));
 
-CREATE TABLE `GDT_locazioniattimanualidati` (`IDDati` INTEGER, `fIDImport` INTEGER, `Ufficio` VARCHAR(255), `Anno` INTEGER, `Serie` VARCHAR(255), `Numero` INTEGER, `Sottonumero` DOUBLE, `ProgressivoNegozio` INTEGER, `DataRegistrazione` DATETIME, `DataStipula` DATETIME, `CodiceNegozio` VARCHAR(255), `ImportoCanone` DOUBLE, `Valuta` VARCHAR(255));
+CREATE TABLE `GDT_locazioniattimanualidati` (`IDDati` INTEGER, `fIDImport` INTEGER, `Ufficio` VARCHAR(255), `Anno` INTEGER, `Serie` VARCHAR(255), `Numero` INTEGER, `Sottonumero` DOUBLE, `ProgressivoNegozio` INTEGER, `DataRegistrazione` DATETIME, `DataStipula` DATETIME, `CodiceNegozio` VARCHAR(255), `ImportoCanone` DOUBLE, `Valuta` VARCHAR(255), `DataInizio` DATETIME, `DataFine` DATETIME);
 
 CREATE TABLE `GDT_locazioniattimanualinegozi` (`CodiceNegozio` VARCHAR(5), `DescrizioneNegozio` VARCHAR(100));
 
@@ -84,8 +85,8 @@ CREATE TABLE `GDT_successionitipodaticatastali` (`IDTipoDatiCatastali` VARCHAR(1
 -- as the release step creates partite_iva_import
 CREATE TABLE `GDT_partite_iva_import`( `IDImport` INTEGER , `NomeFile` VARCHAR(255) , `DataImport` DATE );
 
--- as the release step creates partite_iva_dati, with IND_PEC that a later step adds to it
-CREATE TABLE `GDT_partite_iva_dati`( `IDDato` INTEGER , `fIDImport` INTEGER , `PRG` INTEGER , `PRV` VARCHAR(2) , `N-REG-IMP` VARCHAR(255), `N-REA` VARCHAR(255) , `UL-SEDE` VARCHAR(255), `N-ALBO-AA` VARCHAR(255) , `SEZ-REG-IMP` VARCHAR(255), `NG` VARCHAR(255) , `DT-ISCR-RI` DATE, `DT-ISCR-RD` DATE , `DT-ISCR-AA` DATE, `DT-APER-UL` DATE , `DT-CESSAZ` DATE, `DT-INI-AT` DATE , `DT-CES-AT` DATE, `DT-FALLIM` DATE, `DT-LIQUID` DATE, `DENOMINAZIONE` VARCHAR(255), `INDIRIZZO` VARCHAR(255) , `STRAD` VARCHAR(255), `CAP` VARCHAR(5) , `COMUNE` VARCHAR(255), `FRAZIONE` VARCHAR(255) , `ALTRE-INDICAZIONI` VARCHAR(255), `AA-ADD` INTEGER , `IND` INTEGER, `DIP` VARCHAR(255) , `C-FISCALE` VARCHAR(16), `PARTITA-IVA` VARCHAR(11), `TELEFONO` VARCHAR(255), `CAPITALE` INTEGER, `ATTIVITA'` MEMO, `CODICI-ATTIVITA` VARCHAR(255), `VALUTA-CAPITALE` VARCHAR(255), `INFORMAZIONE-AGGIORNATA` VARCHAR(1), `STATO-IMPRESA` VARCHAR(50) , `IND_PEC` VARCHAR(255) );
+-- as the release step creates partite_iva_dati, with IND_PEC that a later step adds to it and ALTRE_INFORMAZIONI that reports 9 and 16 read
+CREATE TABLE `GDT_partite_iva_dati`( `IDDato` INTEGER , `fIDImport` INTEGER , `PRG` INTEGER , `PRV` VARCHAR(2) , `N-REG-IMP` VARCHAR(255), `N-REA` VARCHAR(255) , `UL-SEDE` VARCHAR(255), `N-ALBO-AA` VARCHAR(255) , `SEZ-REG-IMP` VARCHAR(255), `NG` VARCHAR(255) , `DT-ISCR-RI` DATE, `DT-ISCR-RD` DATE , `DT-ISCR-AA` DATE, `DT-APER-UL` DATE , `DT-CESSAZ` DATE, `DT-INI-AT` DATE , `DT-CES-AT` DATE, `DT-FALLIM` DATE, `DT-LIQUID` DATE, `DENOMINAZIONE` VARCHAR(255), `INDIRIZZO` VARCHAR(255) , `STRAD` VARCHAR(255), `CAP` VARCHAR(5) , `COMUNE` VARCHAR(255), `FRAZIONE` VARCHAR(255) , `ALTRE-INDICAZIONI` VARCHAR(255), `AA-ADD` INTEGER , `IND` INTEGER, `DIP` VARCHAR(255) , `C-FISCALE` VARCHAR(16), `PARTITA-IVA` VARCHAR(11), `TELEFONO` VARCHAR(255), `CAPITALE` INTEGER, `ATTIVITA'` MEMO, `CODICI-ATTIVITA` VARCHAR(255), `VALUTA-CAPITALE` VARCHAR(255), `INFORMAZIONE-AGGIORNATA` VARCHAR(1), `STATO-IMPRESA` VARCHAR(50) , `IND_PEC` VARCHAR(255) , `ALTRE_INFORMAZIONI` VARCHAR(255) );
 
 -- as the release step creates bonificibancariimport
 CREATE TABLE `GDT_bonificibancariimport`( `IDImport` INTEGER , `IdentificativoFornitura` VARCHAR(255) , `ProgressivoFornitura` INTEGER , `DataFornitura` DATE , `TotaleRecord` INTEGER );
@@ -687,7 +688,8 @@ CREATE TABLE `RDT_Dichiarazioni` (
   `Nome` VARCHAR(100),
   `Denominazione` VARCHAR(255),
   `DataNascita` DATETIME,
-  `IndirizzoAttuale` VARCHAR(255)
+  `IndirizzoAttuale` VARCHAR(255),
+  `CodiceFiscaleSostituto` VARCHAR(16)
 );
 
 CREATE TABLE `RDT_DichiarazioniQuadri` (
@@ -1699,12 +1701,22 @@ CREATE TABLE `ENT_ICIVersamenti` (
 CREATE TABLE `ENT_ICI_AgevolazioniTipi` (
   `Anno` INTEGER,
   `CodiceAgevolazione` VARCHAR(255),
-  `Tipo` VARCHAR(255)
+  `Tipo` VARCHAR(255),
+  `Aliquota` DOUBLE,
+  `Detrazione` DOUBLE,
+  `RiduzionePercentuale` DOUBLE
 );
 
 -- ENT_ICI_Aliquote
 CREATE TABLE `ENT_ICI_Aliquote` (
-  `Anno` INTEGER
+  `Anno` INTEGER,
+  `AbitazionePrincipale` DOUBLE,
+  `Pertinenze` DOUBLE,
+  `Fabbricati` DOUBLE,
+  `CategoriaD` DOUBLE,
+  `DetrazioneAbitazionePrincipale` DOUBLE,
+  `AreeFabbricabili` DOUBLE,
+  `Terreni` DOUBLE
 );
 
 -- ENT_PermessiCostruireImport
@@ -1729,7 +1741,8 @@ CREATE TABLE `ENT_PermessiCostruireImport` (
 
 -- ENT_PermessiCostruireTipoImport
 CREATE TABLE `ENT_PermessiCostruireTipoImport` (
-  `TipoFile` VARCHAR(255)
+  `TipoFile` VARCHAR(255),
+  `Descrizione` VARCHAR(255)
 );
 
 -- ENT_PermessiCostruireUT
@@ -2383,7 +2396,7 @@ CREATE TABLE `ENT_Riscossione_R7D_DatiCartella` (
   `Descrizione3` VARCHAR(75)
 );
 
--- ENT_Riscossione_R7E_Articolo
+-- ENT_Riscossione_R7E_Articolo (amounts in cents, BIGINT: report 30 reads them as Long)
 CREATE TABLE `ENT_Riscossione_R7E_Articolo` (
   `IDArticolo` INTEGER,
   `fIDImportRiscossione` INTEGER,
@@ -2403,11 +2416,11 @@ CREATE TABLE `ENT_Riscossione_R7E_Articolo` (
   `NumeroRate` INTEGER,
   `CadenzaRata` VARCHAR(3),
   `CompetenzaResidui` VARCHAR(1),
-  `ImportoArticoloRuolo` DOUBLE,
+  `ImportoArticoloRuolo` BIGINT,
   `ImportoAggioAnticipare` DOUBLE,
   `ImportoAggio` DOUBLE,
   `ImportoArrotondamento` DOUBLE,
-  `ImportoCarico` DOUBLE,
+  `ImportoCarico` BIGINT,
   `TettoSommeAggiuntive` DOUBLE,
   `CodiceEnteBeneficiario` INTEGER,
   `TipoUfficioBeneficiario` VARCHAR(1),
@@ -2760,7 +2773,11 @@ CREATE TABLE `ENT_TARSU_MorosiImport` (
 
 -- ENT_TerreniInformazioniAggiuntive
 CREATE TABLE `ENT_TerreniInformazioniAggiuntive` (
-  `IDTerreniInformazioniAggiuntive` INTEGER
+  `IDTerreniInformazioniAggiuntive` INTEGER,
+  `SEZIONE` VARCHAR(255),
+  `FOGLIO` VARCHAR(255),
+  `NUMERO` VARCHAR(255),
+  `DESCRIZION` VARCHAR(255)
 );
 
 -- GDT_comuni
@@ -6641,7 +6658,7 @@ CREATE TABLE `RDA_RR_DettagliContabiliRedditi` (
 
 -- RDA_RR_DettagliContabiliRedditiQuadri (INSERT ... SELECT fills it by position: exactly these columns)
 CREATE TABLE `RDA_RR_DettagliContabiliRedditiQuadri` (
-  `IDDettagliContabiliRedditi` INTEGER,
+  `fIDDettagliContabiliRedditi` INTEGER,
   `fIDImport` INTEGER,
   `Quadro` VARCHAR(255),
   `Riga` VARCHAR(255),
@@ -7745,3 +7762,7 @@ CREATE TABLE `STRD_StradarioDatiMetrici` (
   `Sugg_Occorrenze` VARCHAR(255),
   `CodStradaEnte` VARCHAR(255)
 );
+
+-- the two kinds of building permit files (PermessiCostruire.TipoFile), named in the summary of the imported files
+INSERT INTO ENT_PermessiCostruireTipoImport (TipoFile, Descrizione) VALUES ('1', 'ASL');
+INSERT INTO ENT_PermessiCostruireTipoImport (TipoFile, Descrizione) VALUES ('2', 'Ufficio tecnico');
