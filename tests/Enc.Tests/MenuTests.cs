@@ -43,7 +43,7 @@ namespace Enc.Tests
             Assert.Equal(new[] { "Il programma è aggiornato all'ultima versione disponibile." }, Ambiente.Messaggi);
 
             string pubblicazioni = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Aggiornamenti", "Pubblicazioni.xml");
-            string spedito = File.ReadAllText(pubblicazioni);
+            Directory.CreateDirectory(Path.GetDirectoryName(pubblicazioni));
             File.WriteAllText(pubblicazioni, "<Pubblicazioni><Prodotto Nome=\"Enc\" Build=\"15\" Note=\"Stampa corretta\" /></Pubblicazioni>");
             try
             {
@@ -52,7 +52,7 @@ namespace Enc.Tests
             }
             finally
             {
-                File.WriteAllText(pubblicazioni, spedito);
+                File.Delete(pubblicazioni);
             }
             Assert.StartsWith("È disponibile un aggiornamento: Build 15 (installata: Build 14).", Ambiente.Messaggi.Single());
         }
