@@ -922,8 +922,8 @@ Public Class Dichiarazione
         Me.DichiaranteInfo.ComuneResidenza = tblGeneric.Rows(0).Item("DenuncianteDomicilioComune").ToString
         Me.DichiaranteInfo.ProvinciaResidenza = tblGeneric.Rows(0).Item("DenuncianteDomicilioProvincia").ToString
 
-        Me.Convalidata = tblGeneric.Rows(0).Item("Convalidata").ToString = "S"
-        Me.Scartata = tblGeneric.Rows(0).Item("Scartata").ToString = "S"
+        Me.Convalidata = DB.Bool(tblGeneric.Rows(0).Item("Convalidata").ToString)
+        Me.Scartata = DB.Bool(tblGeneric.Rows(0).Item("Scartata").ToString)
         Me.AnnoDichiarazione = tblGeneric.Rows(0).Item("AnnoDichiarazione").ToString
         ' The saved tables hold no act date, so the start date is set to 1 January of the
         ' declaration year.
@@ -942,10 +942,10 @@ Public Class Dichiarazione
             contit.ComuneNascita = dr.Item("NascitaComune").ToString
             contit.DataNascita = dr.Item("NascitaData").ToString
             contit.DomicilioFiscale = dr.Item("DomicilioFiscale").ToString
-            contit.FlagAbitazionePrincipale = dr.Item("FlagAbitazionePrincipale").ToString = "S"
-            contit.FlagEscluso = dr.Item("FlagEsclusoEsente").ToString = "S"
-            contit.FlagPosseduto = dr.Item("FlagPosseduto").ToString = "S"
-            contit.FlagRiduzione = dr.Item("FlagRiduzione").ToString = "S"
+            contit.FlagAbitazionePrincipale = DB.Bool(dr.Item("FlagAbitazionePrincipale").ToString)
+            contit.FlagEscluso = DB.Bool(dr.Item("FlagEsclusoEsente").ToString)
+            contit.FlagPosseduto = DB.Bool(dr.Item("FlagPosseduto").ToString)
+            contit.FlagRiduzione = DB.Bool(dr.Item("FlagRiduzione").ToString)
             contit.ImportoDetrazione = dr.Item("DetrazioneAbitazionePrincipale").ToString
             contit.Lotto = dr.Item("Lotto").ToString
             contit.MesiPossesso = dr.Item("PossessoMesi").ToString
@@ -967,17 +967,17 @@ Public Class Dichiarazione
             imm.CategoriaQualitaCodice = dr.Item("Catagoria").ToString
             imm.CategoriaQualita = dr.Item("Catagoria").ToString
             imm.Classe = dr.Item("Classe").ToString
-            imm.FlagAbitazionePrincipale = dr.Item("FlagAbitazionePrincipale").ToString = "S"
-            imm.FlagAcquisto = dr.Item("FlagAcquisto").ToString = "S"
-            imm.FlagCessione = dr.Item("FlagCessione").ToString = "S"
+            imm.FlagAbitazionePrincipale = DB.Bool(dr.Item("FlagAbitazionePrincipale").ToString)
+            imm.FlagAcquisto = DB.Bool(dr.Item("FlagAcquisto").ToString)
+            imm.FlagCessione = DB.Bool(dr.Item("FlagCessione").ToString)
             ' TitolaritaFavore follows FlagAcquisto, since both come from "Favore" when the
             ' declaration is built from the registry.
-            imm.TitolaritaFavore = dr.Item("FlagAcquisto").ToString = "S"
-            imm.FlagEscluso = dr.Item("FlagEsclusoEsente").ToString = "S"
+            imm.TitolaritaFavore = DB.Bool(dr.Item("FlagAcquisto").ToString)
+            imm.FlagEscluso = DB.Bool(dr.Item("FlagEsclusoEsente").ToString)
             imm.FlagImmobile = dr.Item("TipoImmobile").ToString
-            imm.FlagImmobiliareStorico = dr.Item("FlagImmobileStorico").ToString = "S"
-            imm.FlagPosseduto = dr.Item("FlagPosseduto").ToString = "S"
-            imm.FlagRiduzione = dr.Item("FlagRiduzione").ToString = "S"
+            imm.FlagImmobiliareStorico = DB.Bool(dr.Item("FlagImmobileStorico").ToString)
+            imm.FlagPosseduto = DB.Bool(dr.Item("FlagPosseduto").ToString)
+            imm.FlagRiduzione = DB.Bool(dr.Item("FlagRiduzione").ToString)
             imm.Foglio = dr.Item("Foglio").ToString
             imm.ImportoDetrazione = dr.Item("PosessoMesiDetrazioneImporto").ToString
             imm.Indirizzo = dr.Item("Indirizzo").ToString

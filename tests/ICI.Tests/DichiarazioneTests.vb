@@ -109,6 +109,7 @@ Public Class DichiarazioneTests
                                                                              i.txtParticella.Text = "99"
                                                                              i.txtCategoria.Text = "A02"
                                                                              i.txtPossesso.Text = "100"
+                                                                             i.cbxAcquisto.Checked = True
                                                                              i.btnConferma.PerformClick()
                                                                          End Sub)
                           ' A tax code of the wrong length is refused; the right one is saved.
@@ -121,6 +122,8 @@ Public Class DichiarazioneTests
                           Assert.Equal("12/08/1980", frm.txtDataNascita.Text)
                           Assert.True(frm.rdbFemmina.Checked)
                           Assert.Equal("99", frm.grdImmobili.Rows.Cast(Of DataGridViewRow).Single().Cells("Numero").Value.ToString)
+                          ' A purchase stays a purchase (the flag reads back as it was written).
+                          Assert.Equal("Favore", frm.grdImmobili.Rows.Cast(Of DataGridViewRow).Single().Cells("Titolarita").Value.ToString)
                       End Sub)
         Assert.Equal("12/08/1980", Ambiente.Righe("SELECT ContribuenteDataNascita FROM DichiarazioniUtente").Rows(0)(0))
     End Sub
