@@ -58,7 +58,12 @@ Public Class frmStampaGriglia
     End Sub
 
     Private Sub btnStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa.Click
-        webBrowser.ShowPrintDialog()
+        Try
+            webBrowser.ShowPrintDialog()
+        Catch ex As NotImplementedException
+            ' Mono's browser control cannot print: the page is printed from the file written.
+            MessageBox.Show("Stampa non disponibile in questo ambiente: la pagina da stampare è salvata in" & vbCrLf & webBrowser.Url?.LocalPath, "Stampa griglia", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 
     Private Sub btnAggiornaFont_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAggiornaFont.Click

@@ -27,7 +27,12 @@ Public Class frmStampaHtml
     End Sub
 
     Private Sub btnStampa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampa.Click
-        webBrowser.ShowPrintDialog()
+        Try
+            webBrowser.ShowPrintDialog()
+        Catch ex As NotImplementedException
+            ' Mono's browser control cannot print: the page is printed from the file written.
+            MessageBox.Show("Stampa non disponibile in questo ambiente: la pagina da stampare è salvata in" & vbCrLf & NomeFile, "Stampa", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 
     Private Sub btnSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalva.Click
