@@ -64,7 +64,7 @@ Public MustInherit Class OrmContract
         DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
                    DB.fNum(1) & "," & DB.fStr("D'Angelo") & "," & DB.fStr("") & "," & DB.fDbl("1234,56") & "," & DB.fDate("15/04/2023") & "," & DB.fBool(True) & ")")
         DB.ExecQry("INSERT INTO DocfaPratiche(IDPratica,Protocollo,IntestatariCF,Rendita,DataRealizzazione,Annullata) VALUES (" &
-                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(Nothing) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
+                   DB.fNum("2") & "," & DB.fStr("x") & "," & DB.fStr(DBNull.Value) & "," & DB.fNum("") & "," & DB.fDate("") & "," & DB.fBool("N") & ")")
         Dim dt = Query("SELECT * FROM DocfaPratiche WHERE Protocollo='d''angelo'")
         Assert.Equal(1, dt.Rows.Count) ' text compares without case, as in Jet
         DB.ExecQry("SELECT * FROM DocfaPratiche ORDER BY IDPratica", dt)
@@ -257,6 +257,8 @@ Public MustInherit Class OrmContract
         Assert.Equal("S", dt.Rows(0)("Rimandato"))
         Assert.Equal("RSS", dt.Rows(0)("Cf"))
         Assert.Equal("", Query("SELECT ISNULL(ANA_NOME,'') FROM ENT_AnagrafeResidenti WHERE ANA_NUM_FAM=8").Rows(0)(0))
+        ' 004 Profili.OttieniLog: the user filter over qualified columns joined by + ' ' +.
+        Assert.Equal(1, Query("SELECT * FROM ENT_AnagrafeResidenti WHERE 1=1  AND ENT_AnagrafeResidenti.ANA_COGNOME + ' ' + ENT_AnagrafeResidenti.ANA_NOME LIKE " & DB.fStr("%rossi mario%")).Rows.Count)
     End Sub
 
     <Fact>
@@ -274,6 +276,16 @@ Public MustInherit Class OrmContract
     End Sub
 
     <Fact>
+    Public Sub ATextOfNothingIsStoredEmpty()
+        DB.ExecQry("CREATE TABLE GDT_utenzeacquabonifica (FIDUtenzaAcqua bigint, codfiscBonificato varchar(15), codfiscpivaErrato varchar(1), codfiscNonPresenteAnagrafe varchar(1), bonificaRimandata varchar(1))")
+        ' 004 UtenzeAcquaBonifica: the analysis inserts the account with no corrected code (Nothing); the search lists the uncorrected ones.
+        Dim codfiscBonificato As String = Nothing
+        DB.ExecQry("INSERT INTO GDT_utenzeacquabonifica (FIDUtenzaAcqua, codfiscpivaErrato, codfiscNonPresenteAnagrafe, codfiscBonificato, bonificaRimandata) VALUES(" &
+                   DB.fNum("7") & "," & DB.fBool(True) & "," & DB.fBool(False) & "," & DB.fStr(codfiscBonificato) & "," & DB.fBool(False) & ")")
+        Assert.Equal(1, Query("SELECT FIDUtenzaAcqua FROM GDT_utenzeacquabonifica WHERE 1=1 AND (codfiscpivaErrato = 1 OR codfiscNonPresenteAnagrafe = 1) AND bonificaRimandata = 0 AND codfiscBonificato = ''").Rows.Count)
+    End Sub
+
+    <Fact>
     Public Sub ParenthesisedUnionMembersRun()
         DB.ExecQry("CREATE TABLE ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA int, ANA_COD_FIS varchar(16), ANA_COD_FIS_CONIUGE varchar(16))")
         DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES (2020,'RSSMRA','BNCNNA')")
@@ -283,6 +295,21 @@ Public MustInherit Class OrmContract
                        " AND ANA_COD_FIS='RSSMRA' )UNION(   SELECT DISTINCT  ANA_COD_FIS,ANA_COD_FIS_CONIUGE    FROM ENT_AnagrafeResidenti " &
                        " WHERE ANA_COD_FIS_CONIUGE='RSSMRA') UNION  (SELECT ANA_COD_FIS,ANA_COD_FIS_CONIUGE FROM ENT_AnagrafeResidenti)")
         Assert.Equal({"BNCNNA", "RSSMRA"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("ANA_COD_FIS").ToString()).OrderBy(Function(c) c).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub OrderByTakesTheColumnOfTheSelectList()
+        DB.ExecQry("CREATE TABLE `ENT_ICIAnagraficheContribuenti` (`AnnoDichiarazione` DOUBLE, `NumeroDichiarazione` DOUBLE, `CodiceFiscale` VARCHAR(255))")
+        DB.ExecQry("CREATE TABLE `ENT_ICIOggetti` (`AnnoDichiarazione` DOUBLE, `NumeroDichiarazione` DOUBLE)")
+        For Each anno In {2007, 2008}
+            DB.ExecQry("INSERT INTO ENT_ICIAnagraficheContribuenti VALUES (" & anno & ",5,'RSSMRA')")
+            DB.ExecQry("INSERT INTO ENT_ICIOggetti VALUES (" & anno & ",5)")
+        Next
+        ' 004 Report12.OttieniICIDichiarazioni (SQL Server): ORDER BY names columns both joined tables have.
+        Dim dt = Query("  SELECT DISTINCT ENT_ICIAnagraficheContribuenti.AnnoDichiarazione,ENT_ICIAnagraficheContribuenti.NumeroDichiarazione  FROM ENT_ICIAnagraficheContribuenti " &
+                       " INNER JOIN ENT_ICIOggetti ON ENT_ICIAnagraficheContribuenti.AnnoDichiarazione = ENT_ICIOggetti.AnnoDichiarazione AND ENT_ICIAnagraficheContribuenti.NumeroDichiarazione = ENT_ICIOggetti.NumeroDichiarazione" &
+                       " WHERE ENT_ICIAnagraficheContribuenti.CodiceFiscale='RSSMRA' ORDER BY AnnoDichiarazione DESC,NumeroDichiarazione DESC")
+        Assert.Equal(2008, Convert.ToInt32(dt.Rows(0)(0)))
     End Sub
 
     <Fact>
@@ -387,6 +414,23 @@ Public Class SqliteOrmTests
         Finally
             Threading.Thread.CurrentThread.CurrentCulture = culture
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub TheCountColumnsOfEveryBankHaveOneType()
+        DB.ExecQry("CREATE TABLE Pnf (CF VARCHAR(16))")
+        DB.ExecQry("CREATE TABLE CAT_SoggettiPF (CodiceFiscale VARCHAR(16))")
+        DB.ExecQry("INSERT INTO Pnf VALUES ('RSSMRA')")
+        ' 004 RicercaIncrociataRiepilogo merges the counts of the banks (Tarsu, Catasto): one bank found something, one nothing.
+        Dim dt As New DataTable
+        For Each q In {" SELECT Pnf.CF AS CFPIVA,  COUNT(*) AS NumeroTarsu,0 AS NumeroCatasto  FROM Pnf WHERE 1=1  GROUP BY Pnf.CF",
+                       "  SELECT CAT_SoggettiPF.CodiceFiscale AS CFPIVA,   0 AS NumeroTarsu,COUNT(*)  AS NumeroCatasto   FROM CAT_SoggettiPF WHERE 1=1  GROUP BY CAT_SoggettiPF.CodiceFiscale"}
+            Dim banca As DataTable = Nothing
+            DB.ExecQry(q, banca)
+            dt.Merge(banca)
+        Next
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(GetType(Long), dt.Columns("NumeroCatasto").DataType)
     End Sub
 
     Public Overrides Sub Dispose()
