@@ -106,7 +106,7 @@ Partial Class frmDocfaPlanimetrie
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdPlanimetrie.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
         Me.grdPlanimetrie.RowHeadersVisible = False
-        Me.grdPlanimetrie.RowTemplate.Height = 14
+        Me.grdPlanimetrie.RowTemplate.Height = 20
         Me.grdPlanimetrie.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdPlanimetrie.Size = New System.Drawing.Size(521, 206)
         Me.grdPlanimetrie.TabIndex = 31

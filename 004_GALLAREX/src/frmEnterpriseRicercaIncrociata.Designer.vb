@@ -143,7 +143,7 @@ Partial Class frmEnterpriseRicercaIncrociata
         DataGridViewCellStyle15.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdTarsuGestionaleDenunce.RowHeadersDefaultCellStyle = DataGridViewCellStyle15
         Me.grdTarsuGestionaleDenunce.RowHeadersVisible = False
-        Me.grdTarsuGestionaleDenunce.RowTemplate.Height = 15
+        Me.grdTarsuGestionaleDenunce.RowTemplate.Height = 20
         Me.grdTarsuGestionaleDenunce.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTarsuGestionaleDenunce.Size = New System.Drawing.Size(980, 79)
         Me.grdTarsuGestionaleDenunce.TabIndex = 41
@@ -185,7 +185,7 @@ Partial Class frmEnterpriseRicercaIncrociata
         DataGridViewCellStyle18.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdTarsuGestionaleOggetti.RowHeadersDefaultCellStyle = DataGridViewCellStyle18
         Me.grdTarsuGestionaleOggetti.RowHeadersVisible = False
-        Me.grdTarsuGestionaleOggetti.RowTemplate.Height = 15
+        Me.grdTarsuGestionaleOggetti.RowTemplate.Height = 20
         Me.grdTarsuGestionaleOggetti.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTarsuGestionaleOggetti.Size = New System.Drawing.Size(980, 82)
         Me.grdTarsuGestionaleOggetti.TabIndex = 42
@@ -295,7 +295,7 @@ Partial Class frmEnterpriseRicercaIncrociata
         DataGridViewCellStyle21.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdICIGestionaleOggetti.RowHeadersDefaultCellStyle = DataGridViewCellStyle21
         Me.grdICIGestionaleOggetti.RowHeadersVisible = False
-        Me.grdICIGestionaleOggetti.RowTemplate.Height = 15
+        Me.grdICIGestionaleOggetti.RowTemplate.Height = 20
         Me.grdICIGestionaleOggetti.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdICIGestionaleOggetti.Size = New System.Drawing.Size(980, 71)
         Me.grdICIGestionaleOggetti.TabIndex = 58
@@ -355,7 +355,7 @@ Partial Class frmEnterpriseRicercaIncrociata
         DataGridViewCellStyle24.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdICIGestionaleDichiarazioni.RowHeadersDefaultCellStyle = DataGridViewCellStyle24
         Me.grdICIGestionaleDichiarazioni.RowHeadersVisible = False
-        Me.grdICIGestionaleDichiarazioni.RowTemplate.Height = 15
+        Me.grdICIGestionaleDichiarazioni.RowTemplate.Height = 20
         Me.grdICIGestionaleDichiarazioni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdICIGestionaleDichiarazioni.Size = New System.Drawing.Size(980, 76)
         Me.grdICIGestionaleDichiarazioni.TabIndex = 57
@@ -432,7 +432,7 @@ Partial Class frmEnterpriseRicercaIncrociata
         DataGridViewCellStyle3.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdAnagrafeNucleoFamiliare.RowHeadersDefaultCellStyle = DataGridViewCellStyle3
         Me.grdAnagrafeNucleoFamiliare.RowHeadersVisible = False
-        Me.grdAnagrafeNucleoFamiliare.RowTemplate.Height = 15
+        Me.grdAnagrafeNucleoFamiliare.RowTemplate.Height = 20
         Me.grdAnagrafeNucleoFamiliare.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdAnagrafeNucleoFamiliare.Size = New System.Drawing.Size(980, 78)
         Me.grdAnagrafeNucleoFamiliare.TabIndex = 64
@@ -492,7 +492,7 @@ Partial Class frmEnterpriseRicercaIncrociata
         DataGridViewCellStyle26.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.grdAnagrafeDati.RowHeadersDefaultCellStyle = DataGridViewCellStyle26
         Me.grdAnagrafeDati.RowHeadersVisible = False
-        Me.grdAnagrafeDati.RowTemplate.Height = 15
+        Me.grdAnagrafeDati.RowTemplate.Height = 20
         Me.grdAnagrafeDati.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdAnagrafeDati.Size = New System.Drawing.Size(980, 86)
         Me.grdAnagrafeDati.TabIndex = 63

@@ -300,7 +300,7 @@ Partial Class frmAtto
         Me.grdListaSoggetti.Name = "grdListaSoggetti"
         Me.grdListaSoggetti.ReadOnly = True
         Me.grdListaSoggetti.RowHeadersVisible = False
-        Me.grdListaSoggetti.RowTemplate.Height = 16
+        Me.grdListaSoggetti.RowTemplate.Height = 20
         Me.grdListaSoggetti.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdListaSoggetti.Size = New System.Drawing.Size(743, 130)
         Me.grdListaSoggetti.TabIndex = 1
@@ -373,7 +373,7 @@ Partial Class frmAtto
         Me.grdListaImmobile.Name = "grdListaImmobile"
         Me.grdListaImmobile.ReadOnly = True
         Me.grdListaImmobile.RowHeadersVisible = False
-        Me.grdListaImmobile.RowTemplate.Height = 16
+        Me.grdListaImmobile.RowTemplate.Height = 20
         Me.grdListaImmobile.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdListaImmobile.Size = New System.Drawing.Size(743, 120)
         Me.grdListaImmobile.TabIndex = 2

@@ -123,7 +123,7 @@ Partial Class frmDettaglioPersonaGiuridica
         Me.grdRecapiti.Name = "grdRecapiti"
         Me.grdRecapiti.ReadOnly = True
         Me.grdRecapiti.RowHeadersVisible = False
-        Me.grdRecapiti.RowTemplate.Height = 16
+        Me.grdRecapiti.RowTemplate.Height = 20
         Me.grdRecapiti.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdRecapiti.Size = New System.Drawing.Size(552, 116)
         Me.grdRecapiti.TabIndex = 18

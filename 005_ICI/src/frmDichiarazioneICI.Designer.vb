@@ -1139,7 +1139,7 @@ Partial Class frmDichiarazioneICI
         Me.grdContitolare.MultiSelect = False
         Me.grdContitolare.Name = "grdContitolare"
         Me.grdContitolare.RowHeadersVisible = False
-        Me.grdContitolare.RowTemplate.Height = 15
+        Me.grdContitolare.RowTemplate.Height = 20
         Me.grdContitolare.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdContitolare.Size = New System.Drawing.Size(871, 355)
         Me.grdContitolare.TabIndex = 3
@@ -1256,7 +1256,7 @@ Partial Class frmDichiarazioneICI
         Me.grdImmobili.MultiSelect = False
         Me.grdImmobili.Name = "grdImmobili"
         Me.grdImmobili.RowHeadersVisible = False
-        Me.grdImmobili.RowTemplate.Height = 12
+        Me.grdImmobili.RowTemplate.Height = 20
         Me.grdImmobili.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdImmobili.Size = New System.Drawing.Size(874, 358)
         Me.grdImmobili.TabIndex = 2

@@ -544,7 +544,7 @@ Partial Public Class frmRicerca
         Me.grdIntestatario.Name = "grdIntestatario"
         Me.grdIntestatario.ReadOnly = True
         Me.grdIntestatario.RowHeadersVisible = False
-        Me.grdIntestatario.RowTemplate.Height = 16
+        Me.grdIntestatario.RowTemplate.Height = 20
         Me.grdIntestatario.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIntestatario.Size = New System.Drawing.Size(853, 163)
         Me.grdIntestatario.TabIndex = 0
@@ -662,7 +662,7 @@ Partial Public Class frmRicerca
         Me.grdIntestatarioTerreni.Name = "grdIntestatarioTerreni"
         Me.grdIntestatarioTerreni.ReadOnly = True
         Me.grdIntestatarioTerreni.RowHeadersVisible = False
-        Me.grdIntestatarioTerreni.RowTemplate.Height = 16
+        Me.grdIntestatarioTerreni.RowTemplate.Height = 20
         Me.grdIntestatarioTerreni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIntestatarioTerreni.Size = New System.Drawing.Size(423, 98)
         Me.grdIntestatarioTerreni.TabIndex = 26
@@ -680,7 +680,7 @@ Partial Public Class frmRicerca
         Me.grdIntestatarioFabbricati.Name = "grdIntestatarioFabbricati"
         Me.grdIntestatarioFabbricati.ReadOnly = True
         Me.grdIntestatarioFabbricati.RowHeadersVisible = False
-        Me.grdIntestatarioFabbricati.RowTemplate.Height = 16
+        Me.grdIntestatarioFabbricati.RowTemplate.Height = 20
         Me.grdIntestatarioFabbricati.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIntestatarioFabbricati.Size = New System.Drawing.Size(431, 98)
         Me.grdIntestatarioFabbricati.TabIndex = 25
@@ -746,7 +746,7 @@ Partial Public Class frmRicerca
         Me.grdIntestatarioNote.Name = "grdIntestatarioNote"
         Me.grdIntestatarioNote.ReadOnly = True
         Me.grdIntestatarioNote.RowHeadersVisible = False
-        Me.grdIntestatarioNote.RowTemplate.Height = 16
+        Me.grdIntestatarioNote.RowTemplate.Height = 20
         Me.grdIntestatarioNote.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdIntestatarioNote.Size = New System.Drawing.Size(870, 120)
         Me.grdIntestatarioNote.TabIndex = 24
@@ -965,7 +965,7 @@ Partial Public Class frmRicerca
         Me.grdFabbricati.Name = "grdFabbricati"
         Me.grdFabbricati.ReadOnly = True
         Me.grdFabbricati.RowHeadersVisible = False
-        Me.grdFabbricati.RowTemplate.Height = 16
+        Me.grdFabbricati.RowTemplate.Height = 20
         Me.grdFabbricati.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdFabbricati.Size = New System.Drawing.Size(853, 138)
         Me.grdFabbricati.TabIndex = 32
@@ -1157,7 +1157,7 @@ Partial Public Class frmRicerca
         Me.grdFabbricatoIntestatari.Name = "grdFabbricatoIntestatari"
         Me.grdFabbricatoIntestatari.ReadOnly = True
         Me.grdFabbricatoIntestatari.RowHeadersVisible = False
-        Me.grdFabbricatoIntestatari.RowTemplate.Height = 16
+        Me.grdFabbricatoIntestatari.RowTemplate.Height = 20
         Me.grdFabbricatoIntestatari.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdFabbricatoIntestatari.Size = New System.Drawing.Size(862, 107)
         Me.grdFabbricatoIntestatari.TabIndex = 34
@@ -1234,7 +1234,7 @@ Partial Public Class frmRicerca
         Me.grdFabbricatoNote.Name = "grdFabbricatoNote"
         Me.grdFabbricatoNote.ReadOnly = True
         Me.grdFabbricatoNote.RowHeadersVisible = False
-        Me.grdFabbricatoNote.RowTemplate.Height = 16
+        Me.grdFabbricatoNote.RowTemplate.Height = 20
         Me.grdFabbricatoNote.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdFabbricatoNote.Size = New System.Drawing.Size(862, 120)
         Me.grdFabbricatoNote.TabIndex = 33
@@ -1457,7 +1457,7 @@ Partial Public Class frmRicerca
         Me.grdTerreni.Name = "grdTerreni"
         Me.grdTerreni.ReadOnly = True
         Me.grdTerreni.RowHeadersVisible = False
-        Me.grdTerreni.RowTemplate.Height = 16
+        Me.grdTerreni.RowTemplate.Height = 20
         Me.grdTerreni.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTerreni.Size = New System.Drawing.Size(855, 143)
         Me.grdTerreni.TabIndex = 30
@@ -1650,7 +1650,7 @@ Partial Public Class frmRicerca
         Me.grdTerrenoIntestatari.Name = "grdTerrenoIntestatari"
         Me.grdTerrenoIntestatari.ReadOnly = True
         Me.grdTerrenoIntestatari.RowHeadersVisible = False
-        Me.grdTerrenoIntestatari.RowTemplate.Height = 16
+        Me.grdTerrenoIntestatari.RowTemplate.Height = 20
         Me.grdTerrenoIntestatari.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTerrenoIntestatari.Size = New System.Drawing.Size(869, 107)
         Me.grdTerrenoIntestatari.TabIndex = 32
@@ -1727,7 +1727,7 @@ Partial Public Class frmRicerca
         Me.grdTerrenoNote.Name = "grdTerrenoNote"
         Me.grdTerrenoNote.ReadOnly = True
         Me.grdTerrenoNote.RowHeadersVisible = False
-        Me.grdTerrenoNote.RowTemplate.Height = 16
+        Me.grdTerrenoNote.RowTemplate.Height = 20
         Me.grdTerrenoNote.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdTerrenoNote.Size = New System.Drawing.Size(869, 120)
         Me.grdTerrenoNote.TabIndex = 31
@@ -1898,7 +1898,7 @@ Partial Public Class frmRicerca
         Me.grdNotaio.Name = "grdNotaio"
         Me.grdNotaio.ReadOnly = True
         Me.grdNotaio.RowHeadersVisible = False
-        Me.grdNotaio.RowTemplate.Height = 16
+        Me.grdNotaio.RowTemplate.Height = 20
         Me.grdNotaio.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdNotaio.Size = New System.Drawing.Size(854, 176)
         Me.grdNotaio.TabIndex = 31
@@ -2042,7 +2042,7 @@ Partial Public Class frmRicerca
         Me.grdNotaioNote.Name = "grdNotaioNote"
         Me.grdNotaioNote.ReadOnly = True
         Me.grdNotaioNote.RowHeadersVisible = False
-        Me.grdNotaioNote.RowTemplate.Height = 16
+        Me.grdNotaioNote.RowTemplate.Height = 20
         Me.grdNotaioNote.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdNotaioNote.Size = New System.Drawing.Size(871, 268)
         Me.grdNotaioNote.TabIndex = 34
@@ -2132,7 +2132,7 @@ Partial Public Class frmRicerca
         Me.grdNoteImmobili.Name = "grdNoteImmobili"
         Me.grdNoteImmobili.ReadOnly = True
         Me.grdNoteImmobili.RowHeadersVisible = False
-        Me.grdNoteImmobili.RowTemplate.Height = 16
+        Me.grdNoteImmobili.RowTemplate.Height = 20
         Me.grdNoteImmobili.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdNoteImmobili.Size = New System.Drawing.Size(868, 116)
         Me.grdNoteImmobili.TabIndex = 2
@@ -2199,7 +2199,7 @@ Partial Public Class frmRicerca
         Me.grdNoteSoggetti.Name = "grdNoteSoggetti"
         Me.grdNoteSoggetti.ReadOnly = True
         Me.grdNoteSoggetti.RowHeadersVisible = False
-        Me.grdNoteSoggetti.RowTemplate.Height = 16
+        Me.grdNoteSoggetti.RowTemplate.Height = 20
         Me.grdNoteSoggetti.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdNoteSoggetti.Size = New System.Drawing.Size(868, 126)
         Me.grdNoteSoggetti.TabIndex = 1
@@ -2478,7 +2478,7 @@ Partial Public Class frmRicerca
         Me.grdNote.Name = "grdNote"
         Me.grdNote.ReadOnly = True
         Me.grdNote.RowHeadersVisible = False
-        Me.grdNote.RowTemplate.Height = 16
+        Me.grdNote.RowTemplate.Height = 20
         Me.grdNote.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.grdNote.Size = New System.Drawing.Size(864, 140)
         Me.grdNote.TabIndex = 0
