@@ -440,6 +440,9 @@ Public Class Sincronizzazione
             sql = "SELECT COUNT(*) FROM " & tabella
             classeDbUtilizzare.ExecQry(sql, dt)
             Dim countUitpDB2 As Integer = cnInt(dt.Rows(0)(0).ToString)
+            ' The shared connections go back to the program's databases, which the other windows use.
+            InizializzaConnessioneDatabase()
+            InizializzaConnessioneDatabaseProdotti()
 
             If countUitpDB1 <> countUitpDB2 Then
                 Return False

@@ -511,11 +511,11 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
     End Sub
     ''' <summary>
     ''' Widths are in pixels. Only the UPF and 730 detail grids set them; the others keep the grid's
-    ''' automatic sizing.
+    ''' automatic sizing. A detail row has no key of its own here (NormalizzaQuadri copies the
+    ''' records into the detail tables column by column): its parent's key and the import are hidden.
     ''' </summary>
     Public Sub SettaGrigliaUPFValoriContabili()
         Dim dgv As DataGridView = Me.grdUPFDettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliRedditiQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliRedditi").Visible = False
         dgv.Columns("fIDImport").Visible = False
         dgv.Columns("Quadro").Width = 65
@@ -527,19 +527,16 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
     End Sub
     Public Sub SettaGriglia750ValoriContabili()
         Dim dgv As DataGridView = Me.grd750DettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliRedditiQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliRedditi").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
     Public Sub SettaGriglia760ValoriContabili()
         Dim dgv As DataGridView = Me.grd760DettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliRedditiQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliRedditi").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
     Public Sub SettaGriglia730ValoriContabili()
         Dim dgv As DataGridView = Me.grd730DettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliRedditiQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliRedditi").Visible = False
         dgv.Columns("fIDImport").Visible = False
         dgv.Columns("Quadro").Width = 65
@@ -551,32 +548,27 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
     End Sub
     Public Sub SettaGrigliaIVAValoriContabili()
         Dim dgv As DataGridView = Me.grdIVADettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliIVAQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliIVA").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
     Public Sub SettaGriglia760BValoriContabili()
         Dim dgv As DataGridView = Me.grd760BDettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliRedditiQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliRedditi").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
     Public Sub SettaGriglia770SValoriContabili()
         Dim dgv As DataGridView = Me.grd770SDettagliContabiliRedditi
-        ' The 770 detail table has its own key columns, unlike the income detail tables.
-        dgv.Columns("IDDati770Quadri").Visible = False
+        ' The 770 detail table names its parent key after the 770 record, unlike the income detail tables.
         dgv.Columns("fIDDati770").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
     Public Sub SettaGrigliaCNMValoriContabili()
         Dim dgv As DataGridView = Me.grdCNMDettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliRedditiQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliRedditi").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
     Public Sub SettaGrigliaIRAPValoriContabili()
         Dim dgv As DataGridView = Me.grdIRAPDettagliContabiliRedditi
-        dgv.Columns("IDDettagliContabiliIRAPQuadro").Visible = False
         dgv.Columns("fIDDettagliContabiliIRAP").Visible = False
         dgv.Columns("fIDImport").Visible = False
     End Sub
