@@ -1641,7 +1641,8 @@ CREATE TABLE `ENT_ICIDovuto` (
   `Acconto` INTEGER,
   `Saldo` INTEGER,
   `EsclusioneAbitazionePrincipale` VARCHAR(255),
-  `CFPIVA` VARCHAR(255)
+  `CFPIVA` VARCHAR(255),
+  `fIDImport` INTEGER
 );
 
 -- ENT_ICIOggetti
@@ -1696,7 +1697,8 @@ CREATE TABLE `ENT_ICIVersamenti` (
   `ImportoAltri` INTEGER,
   `ImportoDetraz` INTEGER,
   `ImportoVersam` INTEGER,
-  `CFPIVA` VARCHAR(255)
+  `CFPIVA` VARCHAR(255),
+  `fIDImport` INTEGER
 );
 
 -- ENT_ICI_AgevolazioniTipi
