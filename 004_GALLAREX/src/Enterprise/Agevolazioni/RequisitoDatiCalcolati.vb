@@ -8,7 +8,7 @@ Public Class RequisitoDatiCalcolati
     If rdi.CodiceFiscale.Trim = "" Or Not rdi.CodiceFiscale.Trim.Length = 16 And Not rdi.CodiceFiscale.Trim.Length = 11 Then Throw New Exception("Codice fiscale vuoto o non valido")
     Dc.MotivazioneImportiAnno = (New MotivazioneImportoAnnuo).Ricerca(rdi.AnnoRiferimento, rdi.IDMotivazione)
 
-    If rpc.TipoAnagrafeResidenti = RequisitoParametriControllo.ElencoTipoAnagrafeResidenti.AnagrafeISEE Then
+    If rpc.TipoAnagrafeResidenti = RequisitoParametriControllo.ElencoTipoAnagrafeResidenti.AnagrafeResidenti Then
       Dc.AnagrafeNucleoFamiliare = AnagrafeResidentiFilesAnnuali.RicercaNucleoFamiliare( _
                                                   "ANA_COD_FIS,ANA_COGNOME,ANA_NOME," & Dichiarazioni.DB.fDateR("ANA_DATA_NAS") & " FANA_DATA_NAS ,ANA_INDIRIZZO" & _
                                                   ",ANA_NUM_COMP_FAM,ANA_NUM_FAM,ENT_AnagrafeRelazioniParentela.Descrizione AS RelParent" & _
