@@ -424,6 +424,8 @@ Partial Public Class frmEnterpriseAgevolazioni
     Private Sub frmEnterpriseAgevolazioni_Closed(sender As Object, e As System.EventArgs) Handles Me.Closed
         ' The reference held in myRdiDaServire is dropped when the form closes.
         myRdiDaServire = Nothing
+        ' Mono empties the grid while the window is disposed: the detail is not reloaded into controls already disposed.
+        RemoveHandler grdAgevolazioni.SelectionChanged, AddressOf grdAgevolazioni_SelectionChanged
     End Sub
 
 End Class
