@@ -140,6 +140,19 @@ CREATE TABLE `CodiceStradaNazionale` (
   `ProgStrada` VARCHAR(20),
   `DatiNuovi_Id` VARCHAR(255)
 );
+-- Raggruppamenti, RaggruppamentiCategorie, TipAmbienti: lookups the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `Raggruppamenti` (
+  `IDRaggruppamento` INTEGER,
+  `Descrizione` VARCHAR(255)
+);
+CREATE TABLE `RaggruppamentiCategorie` (
+  `fIDRaggruppamento` INTEGER,
+  `Categoria` VARCHAR(3)
+);
+CREATE TABLE `TipAmbienti` (
+  `CodiceAmbiente` VARCHAR(10),
+  `DescrizioneAmbiente` VARCHAR(255)
+);
 -- TipCategorieFabbricati: cadastral categories
 CREATE TABLE `TipCategorieFabbricati` (
   `ID` VARCHAR(3),

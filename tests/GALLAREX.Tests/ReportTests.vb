@@ -199,7 +199,7 @@ Public Class ReportTests
 
     ''' <summary>The 2009 rates, the payment and the amount due of the building of contributor 7.</summary>
     Private Sub DovutoICI()
-        Inserisci("INSERT INTO ENT_ICIDovuto VALUES (7,2009,1,150,150,'','" & CF & "')",
+        Inserisci("INSERT INTO ENT_ICIDovuto (CodiceContribuenteICI,AnnoImposta,CodiceOggetto,Acconto,Saldo,EsclusioneAbitazionePrincipale,CFPIVA) VALUES (7,2009,1,150,150,'','" & CF & "')",
                   "INSERT INTO ENT_ICIVersamenti (CodiceContribuenteICI,AnnoImposta,Acconto,Saldo,DataVersamento,NumFabbr,ImportoVersam,CFPIVA) VALUES (7,2009,150,150,'2009-06-16',1,300,'" & CF & "')",
                   "INSERT INTO ENT_ICI_Aliquote VALUES (2009,4,4,7,7,200,7,75)")
     End Sub

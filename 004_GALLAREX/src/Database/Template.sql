@@ -25,6 +25,13 @@ CREATE TABLE `utenzegastipi` (`IDTipo` VARCHAR(10), `Descrizione` VARCHAR(255));
 CREATE TABLE `utenzegastipisoggetti` (`IDTipoSoggetto` VARCHAR(10), `Descrizione` VARCHAR(255));
 CREATE TABLE `utenzeacquatipi` (`IDTipo` VARCHAR(10), `Descrizione` VARCHAR(255));
 CREATE TABLE `utenzeacquatipisoggetti` (`IDTipoSoggetto` VARCHAR(10), `Descrizione` VARCHAR(255));
+-- kinds of utility of UtenzeElettriche.TipoUtenza, which the electricity and water searches show and filter on
+INSERT INTO `utenzeelettrichetipi` (`IDTipo`, `Descrizione`) VALUES ('0', 'Utenza domestica con residenza anagrafica presso il luogo di fornitura');
+INSERT INTO `utenzeelettrichetipi` (`IDTipo`, `Descrizione`) VALUES ('1', 'Utenza domestica con residenza anagrafica diversa dal luogo di fornitura');
+INSERT INTO `utenzeelettrichetipi` (`IDTipo`, `Descrizione`) VALUES ('2', 'Utenza non domestica');
+INSERT INTO `utenzeacquatipi` (`IDTipo`, `Descrizione`) VALUES ('0', 'Utenza domestica con residenza anagrafica presso il luogo di fornitura');
+INSERT INTO `utenzeacquatipi` (`IDTipo`, `Descrizione`) VALUES ('1', 'Utenza domestica con residenza anagrafica diversa dal luogo di fornitura');
+INSERT INTO `utenzeacquatipi` (`IDTipo`, `Descrizione`) VALUES ('2', 'Utenza non domestica');
 CREATE TABLE `locazionitipoimport` (`IDLocazioniTipoImport` INTEGER, `DescrizioneTipoImport` VARCHAR(255));
 CREATE TABLE `locazionioggetti` (`CodiceOggetto` INTEGER, `DescrizioneOggetto` VARCHAR(255));
 CREATE TABLE `locazionitipicanoni` (`CodiceCanone` VARCHAR(10), `Descrizione` VARCHAR(255));

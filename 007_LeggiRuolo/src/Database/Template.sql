@@ -224,6 +224,36 @@ CREATE TABLE `TipoTributi` (
   `CodiceTributo` VARCHAR(10),
   `DescrizioneTributo` VARCHAR(500)
 );
+-- TipoArticolo: lookup the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `TipoArticolo` (
+  `Codice` VARCHAR(10),
+  `Descrizione` VARCHAR(255)
+);
+-- TipoCompenso: lookup the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `TipoCompenso` (
+  `Codice` VARCHAR(10),
+  `Descrizione` VARCHAR(255)
+);
+-- TipoICIAP: lookup the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `TipoICIAP` (
+  `Codice` VARCHAR(10),
+  `Descrizione` VARCHAR(255)
+);
+-- TipoNaturaGiuridica: lookup the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `TipoNaturaGiuridica` (
+  `Codice` VARCHAR(10),
+  `Descrizione` VARCHAR(255)
+);
+-- TipoOrdinanza: lookup the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `TipoOrdinanza` (
+  `Codice` VARCHAR(10),
+  `Descrizione` VARCHAR(255)
+);
+-- TipoRuoloNC: lookup the Enterprise synchronisation of GE.DA.T. copies
+CREATE TABLE `TipoRuoloNC` (
+  `Codice` VARCHAR(10),
+  `Descrizione` VARCHAR(255)
+);
 -- TipoRuolo: roll types of record N1
 CREATE TABLE `TipoRuolo` (
   `IDTipoRuolo` INTEGER,
