@@ -94,6 +94,34 @@ Public Class MenuAvvioTests
         Assert.Equal("Attenzione: Collegamento con il prodotto Leggi DOCFA non configurato: andare in File->Configurazione collegamento prodotti.", P.Messaggi.Single())
     End Sub
 
+    ''' <summary>
+    ''' 8: a subscription that expires in ten days: at the login the notice comes up with the functions it leaves,
+    ''' and the first opens the cross search limited to them. The notice reads its icon beside the running program
+    ''' (here the test runner), where the test puts the program's icon for its time.
+    ''' </summary>
+    <Fact>
+    Public Sub AbbonamentoInScadenza_AvvisoConLeFunzioniDisponibili()
+        Dim icona = Path.Combine(Application.StartupPath, "rsc", "warning.ico")
+        Directory.CreateDirectory(Path.GetDirectoryName(icona))
+        File.Copy(Path.Combine(Path.GetDirectoryName(GetType(MenuAvvioTests).Assembly.Location), "rsc", "warning.ico"), icona, True)
+        LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Date.Today.AddDays(10))
+        Try
+            Dim messaggio = "", funzioni As New List(Of String), limitata = False
+            P.Apri(Of LicenseManager.frmSubscription)(Sub() P.Riaccedi(),
+                Sub(f)
+                    messaggio = f.lblMessaggio.Text
+                    funzioni.AddRange(f.pnlFunzioni.Controls.Cast(Of Control).Select(Function(b) b.Text))
+                    P.Apri(Of GALLAREX.frmRicercaIncrociata)(Sub() CType(f.pnlFunzioni.Controls(0), Button).PerformClick(), Sub(r) limitata = r.LimitaFunzionalitaSubscription)
+                End Sub)
+            Assert.Equal("L'abbonamento scade il " & Date.Today.AddDays(10).ToShortDateString() & ". Si consiglia di eseguire un backup dei dati e di rinnovarlo.", messaggio)
+            Assert.Equal({"Ricerca incrociata codice fiscale", "Visualizzazione e stampa lettere accertamento"}, funzioni)
+            Assert.True(limitata)
+        Finally
+            LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
+            File.Delete(icona)
+        End Try
+    End Sub
+
     ''' <summary>11: the update check when the update service can't be reached: the user is told, the program goes on.</summary>
     <Fact>
     Public Sub ControllaAggiornamenti_ServizioNonRaggiungibile()
