@@ -74,7 +74,8 @@ Namespace Backup
 
         ''' <summary>Copies the database file (or dumps the MariaDB database) into the folder and returns the copy's path.</summary>
         Friend Shared Function CopiaDatabase(cartella As String, prefisso As String) As String
-            If SuMariaDB() Then Return EsportaMariaDB(cartella, prefisso)
+            Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = ProductConfiguration.Dialetto(), .DatabaseName = ProductConfiguration.Current.NomeDatabase}
+            If db.IsMariaDB Then Return EsportaMariaDB(cartella, prefisso, db.MariaDBName())
             Dim origine = FileDatabase()
             If Not File.Exists(origine) Then Throw New FileNotFoundException("Database non trovato: " & origine, origine)
             Directory.CreateDirectory(cartella)
@@ -85,21 +86,12 @@ Namespace Backup
             Return copia
         End Function
 
-        ''' <summary>The program's database is on the MariaDB server: dialect MYSQL served by MariaDB (Orm.Engine.MYSQL, MariaDB unless set), as Orm chooses.</summary>
-        Private Shared Function SuMariaDB() As Boolean
-            If Not String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase) Then Return False
-            Dim motore = ConfigurationManager.AppSettings("Orm.Engine.MYSQL")
-            Return String.IsNullOrWhiteSpace(motore) OrElse motore.Trim().Equals("MariaDB", StringComparison.OrdinalIgnoreCase)
-        End Function
-
         ''' <summary>
         ''' Dumps the program's MariaDB database into the folder as &lt;prefix&gt;_&lt;date&gt;_&lt;time&gt;.sql with
         ''' mariadb-dump (the MariaDB client), on the server and with the account Orm connects with
         ''' (127.0.0.1, Orm.MariaDB.User and Orm.MariaDB.Password), and returns the dump's path.
         ''' </summary>
-        Private Shared Function EsportaMariaDB(cartella As String, prefisso As String) As String
-            ' The server database's name, as Orm takes it from a name with a folder or an extension.
-            Dim database = Path.GetFileNameWithoutExtension(ProductConfiguration.Current.NomeDatabase.Trim().Replace("\"c, "/"c))
+        Private Shared Function EsportaMariaDB(cartella As String, prefisso As String, database As String) As String
             Directory.CreateDirectory(cartella)
             Dim copia = Path.Combine(cartella, prefisso & "_" & Date.Now.ToString("yyyyMMdd_HHmmss") & ".sql")
             Dim avvio As New ProcessStartInfo("mariadb-dump", String.Format("--host=127.0.0.1 --user=""{0}"" --result-file=""{1}"" ""{2}""",

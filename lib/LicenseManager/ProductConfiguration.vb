@@ -133,10 +133,8 @@ Namespace LicenseManager
                 Return False
             End If
             ' Each municipality licence has a database of its own, created the same way.
-            Dim dialetto = If(String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase),
-                              OrmDb.SqlDialect.MYSQL, OrmDb.SqlDialect.Sqlite)
             If Not {Current.NomeDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.NomeDataBase)) _
-                .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct().All(Function(n) CreaSeManca(n, dialetto, "Template.sql")) Then Return False
+                .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct().All(Function(n) CreaSeManca(n, Dialetto(), "Template.sql")) Then Return False
             ' The Enterprise edition has its SQL Server databases too, where the program ships their template.
             If Not Current.GALLAREXEnterpise OrElse Not File.Exists(Path.Combine(Percorsi.CartellaProgramma, "Database", "TemplateEnterprise.sql")) Then Return True
             Return {Current.SQLServerDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.SqlServerDataBase)) _
@@ -144,16 +142,21 @@ Namespace LicenseManager
                 .All(Function(n) CreaSeManca(n, OrmDb.SqlDialect.SQLServer, "Template.sql", "TemplateEnterprise.sql"))
         End Function
 
+        ''' <summary>The dialect of the program's database: MYSQL where App.config's DialettoDatabase says so, else SQLite.</summary>
+        Public Shared Function Dialetto() As OrmDb.SqlDialect
+            Return If(String.Equals(ConfigurationManager.AppSettings("DialettoDatabase"), "MYSQL", StringComparison.OrdinalIgnoreCase),
+                      OrmDb.SqlDialect.MYSQL, OrmDb.SqlDialect.Sqlite)
+        End Function
+
         ''' <summary>Creates a database from the templates in Database/ when it does not exist yet; tells the user when that fails.</summary>
         Private Shared Function CreaSeManca(nomeDatabase As String, dialetto As OrmDb.SqlDialect, ParamArray modelli As String()) As Boolean
-            ' The engine serving the dialect, chosen as Orm chooses it (Orm.Engine.<dialect>).
-            Dim motore = ConfigurationManager.AppSettings("Orm.Engine." & dialetto.ToString())
-            Dim mariaDB = If(String.IsNullOrWhiteSpace(motore), dialetto = OrmDb.SqlDialect.MYSQL, motore.Trim().Equals("MariaDB", StringComparison.OrdinalIgnoreCase))
+            Dim db As New OrmDb With {.SelctedSQLDialect = dialetto, .DatabaseName = nomeDatabase}
+            Dim mariaDB = db.IsMariaDB
             Dim file_ = FileDatabase(nomeDatabase)
             If Not mariaDB AndAlso File.Exists(file_) Then Return True
             Try
+                db.Password = License.CurrentProductInfo.DatabasePassword
                 Dim istruzioni = modelli.SelectMany(Function(m) IstruzioniModello(Path.Combine(Percorsi.CartellaProgramma, "Database", m))).ToList()
-                Dim db As New OrmDb With {.SelctedSQLDialect = dialetto, .DatabaseName = nomeDatabase, .Password = License.CurrentProductInfo.DatabasePassword}
                 If mariaDB Then
                     ' The server database exists when the first table of the template is there.
                     Dim tabella = Regex.Match(String.Join(vbLf, istruzioni), "CREATE\s+TABLE\s+[\[`""]?(\w+)", RegexOptions.IgnoreCase).Groups(1).Value

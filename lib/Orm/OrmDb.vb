@@ -39,7 +39,8 @@ Namespace Orm.Data
 
 #Region "Engines"
 
-        Friend ReadOnly Property IsMariaDB As Boolean
+        ''' <summary>The dialect is served by MariaDB (Orm.Engine.&lt;Dialect&gt;), else by SQLite.</summary>
+        Public ReadOnly Property IsMariaDB As Boolean
             Get
                 Dim s = ConfigurationManager.AppSettings("Orm.Engine." & SelctedSQLDialect.ToString())
                 If String.IsNullOrWhiteSpace(s) Then Return SelctedSQLDialect = SqlDialect.MYSQL
@@ -59,7 +60,8 @@ Namespace Orm.Data
             Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, name)
         End Function
 
-        Friend Function MariaDBName() As String
+        ''' <summary>The server database's name: DatabaseName, without its folder or extension.</summary>
+        Public Function MariaDBName() As String
             Dim name = If(DatabaseName, "").Trim().Replace("\"c, "/"c)
             If name.IndexOf("/"c) >= 0 OrElse Path.GetExtension(name) <> "" Then name = Path.GetFileNameWithoutExtension(name)
             Return name
