@@ -42,21 +42,7 @@ Public Class Programma
         ' The offices' culture: the screens write and read their dates as dd/MM/yyyy.
         Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("it-IT")
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
-        Dim origine = Path.Combine(Path.GetDirectoryName(GetType(Programma).Assembly.Location), "Database")
-        Directory.CreateDirectory(Path.Combine(Cartella, "Database"))
-        For Each f In {"Template.sql", "TemplateEnterprise.sql"}
-            File.Copy(Path.Combine(origine, f), Path.Combine(Cartella, "Database", f))
-        Next
-        File.WriteAllText(Path.Combine(Cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile>" &
-                          "<SQLServerDatabase>" & Path.Combine(Cartella, "Database", "Enterprise.db") & "</SQLServerDatabase></Configurazione>")
-        LicenseManager.Percorsi.CartellaProgramma = Cartella
-        LicenseManager.ProductSettings.Ricarica()
-        LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
-        LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = enterprise
-        Assert.True(LicenseManager.ProductConfiguration.Check())
-        Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        Installa(Cartella, enterprise)
 
         AddHandler Automa.Tick, AddressOf Automa_Tick
         Automa.Start()
@@ -70,6 +56,29 @@ Public Class Programma
         ' The credential copy of the main window runs in the background: it ends before the tests start.
         Attendi(Function() Not Principale.bckInizializer.IsBusy)
         Messaggi.Clear()
+    End Sub
+
+    ''' <summary>
+    ''' The program's folder as an installation's (the templates, the configuration naming the program's and
+    ''' the Enterprise databases), then what the program runs after the licence check: the configuration
+    ''' check, which creates the databases, the first-login updates and the connections.
+    ''' </summary>
+    Public Shared Sub Installa(cartella As String, enterprise As Boolean)
+        Dim origine = Path.Combine(Path.GetDirectoryName(GetType(Programma).Assembly.Location), "Database")
+        Directory.CreateDirectory(Path.Combine(cartella, "Database"))
+        For Each f In {"Template.sql", "TemplateEnterprise.sql"}
+            File.Copy(Path.Combine(origine, f), Path.Combine(cartella, "Database", f))
+        Next
+        File.WriteAllText(Path.Combine(cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile>" &
+                          "<SQLServerDatabase>" & Path.Combine(cartella, "Database", "Enterprise.db") & "</SQLServerDatabase></Configurazione>")
+        LicenseManager.Percorsi.CartellaProgramma = cartella
+        LicenseManager.ProductSettings.Ricarica()
+        LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
+        LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = enterprise
+        Assert.True(LicenseManager.ProductConfiguration.Check())
+        Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
     End Sub
 
     ''' <summary>

@@ -16,13 +16,6 @@ Public Class AvvioEnterprise
     Private ReadOnly Cultura As Globalization.CultureInfo = Globalization.CultureInfo.CurrentCulture
 
     Public Sub New()
-        Dim origine = Path.Combine(Path.GetDirectoryName(GetType(AvvioEnterprise).Assembly.Location), "Database")
-        Directory.CreateDirectory(Path.Combine(Cartella, "Database"))
-        For Each f In {"Template.sql", "TemplateEnterprise.sql"}
-            File.Copy(Path.Combine(origine, f), Path.Combine(Cartella, "Database", f))
-        Next
-        File.WriteAllText(Path.Combine(Cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile>" &
-                          "<SQLServerDatabase>" & Path.Combine(Cartella, "Database", "Enterprise.db") & "</SQLServerDatabase></Configurazione>")
         ' The ICI program's database holds Report31Dichiarazioni, as its release step creates it.
         Dim ici = Path.Combine(Cartella, "Database", "ICI.db")
         Call New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = ici}.ExecQry(
@@ -34,14 +27,7 @@ Public Class AvvioEnterprise
         Environment.CurrentDirectory = Cartella
         Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("it-IT")
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
-        LicenseManager.Percorsi.CartellaProgramma = Cartella
-        LicenseManager.ProductSettings.Ricarica()
-        LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
-        LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = True
-        Assert.True(LicenseManager.ProductConfiguration.Check())
-        Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        Programma.Installa(Cartella, True)
 
         Login = New GALLAREX.frmLogin
         Login.Show()
