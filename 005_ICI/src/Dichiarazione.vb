@@ -887,7 +887,7 @@ Public Class Dichiarazione
     Public Sub CaricaDichiarazioneUtente(IDDichiarazioneUtente As String)
         ' The ID must exist, because the header is read from Rows(0) without checking for a
         ' row. ContribuenteInfo and DichiaranteInfo are updated in place, so any of their
-        ' fields not set here keep earlier values. Flags read as true only when stored as "S".
+        ' fields not set here keep earlier values. Flags are read with DB.Bool, as DB.fBool writes them.
         Dim qry As String
         Dim tblGeneric As DataTable = Nothing
         Me.Contitolari = New List(Of Contitolare)
