@@ -1295,25 +1295,37 @@ Public Class RuoloEsplora
     ''' </summary>
     Public Shared Sub SalvaIncrocioTarsu(ByVal tblL290 As DataTable, ByVal tblPostel As DataTable)
         Dim oTarsu As New Tarsu
+        Dim sSQL As String
         Using conn As Common.DbConnection = DB.GetNewConnection, trans = conn.BeginTransaction
-            For Each t In {(tblL290, "UPDATE Intestatario", "IDIntestatario", "CFIntestatarioRuolo"), (tblPostel, "UPDATE PosteDati", "IDRigaPoste", "CODFISC")}
-                For Each dr As DataRow In t.Item1.Rows
-                    Dim valori As Object() = {DBNull.Value, 0, DBNull.Value, DBNull.Value, dr(t.Item3)}
-                    If dr("IncrocioTarsu").ToString = "SI" Then
-                        Dim fabbricati = oTarsu.SoggettiFabbricatiRicerca(dr(t.Item4).ToString.Trim).Rows.Cast(Of DataRow)()
-                        valori(0) = "S"
-                        valori(1) = fabbricati.Count
-                        valori(2) = Left(String.Join(", ", fabbricati.Select(Function(f) f("Categoria").ToString.Trim).Where(Function(c) c <> "").Distinct()), 100)
-                        valori(3) = Left(String.Join("; ", fabbricati.Select(Function(f) f("IndirizzoFabbricato").ToString.Trim).Where(Function(c) c <> "").Distinct()), 255)
-                    End If
-                    EseguiConParametri(t.Item2 & " SET INCROCIOCODFISC=@p0,NumeroImmobiliIncrociati=@p1,INCROCIO_CAT_DATI_METRICI=@p2,INCROCIOINDIRIZZO=@p3 WHERE " & t.Item3 & "=@p4", conn, trans, valori)
-                Next
+            sSQL = "UPDATE Intestatario SET INCROCIOCODFISC=@p0,NumeroImmobiliIncrociati=@p1,INCROCIO_CAT_DATI_METRICI=@p2,INCROCIOINDIRIZZO=@p3 WHERE IDIntestatario=@p4"
+            For Each dr As DataRow In tblL290.Rows
+                EseguiConParametri(sSQL, conn, trans, ValoriIncrocioTarsu(oTarsu, dr("IncrocioTarsu").ToString, dr("CFIntestatarioRuolo").ToString, dr("IDIntestatario")))
+            Next
+            sSQL = "UPDATE PosteDati SET INCROCIOCODFISC=@p0,NumeroImmobiliIncrociati=@p1,INCROCIO_CAT_DATI_METRICI=@p2,INCROCIOINDIRIZZO=@p3 WHERE IDRigaPoste=@p4"
+            For Each dr As DataRow In tblPostel.Rows
+                EseguiConParametri(sSQL, conn, trans, ValoriIncrocioTarsu(oTarsu, dr("IncrocioTarsu").ToString, dr("CODFISC").ToString, dr("IDRigaPoste")))
             Next
             EseguiConParametri("UPDATE Sincronizzazione SET NumeroRecordSoggettiTarsu=@p0,NumeroRecordFabbricatiTarsu=@p1", conn, trans,
                                {oTarsu.SoggettiOttieniCodiceFiscalePIVA.Rows.Count, oTarsu.FabbricatiConteggio})
             trans.Commit()
         End Using
     End Sub
+
+    ''' <summary>
+    ''' The values of one taxpayer's crossing columns (@p0-@p3) and its key (@p4); a taxpayer whose
+    ''' IncrocioTarsu is not "SI" gets no flag, no categories, no addresses and 0 buildings.
+    ''' </summary>
+    Private Shared Function ValoriIncrocioTarsu(ByVal oTarsu As Tarsu, ByVal incrocioTarsu As String, ByVal codiceFiscale As String, ByVal id As Object) As Object()
+        Dim valori As Object() = {DBNull.Value, 0, DBNull.Value, DBNull.Value, id}
+        If incrocioTarsu = "SI" Then
+            Dim fabbricati = oTarsu.SoggettiFabbricatiRicerca(codiceFiscale.Trim).Rows.Cast(Of DataRow)()
+            valori(0) = "S"
+            valori(1) = fabbricati.Count
+            valori(2) = Left(String.Join(", ", fabbricati.Select(Function(f) f("Categoria").ToString.Trim).Where(Function(c) c <> "").Distinct()), 100)
+            valori(3) = Left(String.Join("; ", fabbricati.Select(Function(f) f("IndirizzoFabbricato").ToString.Trim).Where(Function(c) c <> "").Distinct()), 255)
+        End If
+        Return valori
+    End Function
 
     Private Shared Sub EseguiConParametri(ByVal sql As String, ByVal conn As Common.DbConnection, ByVal trans As Common.DbTransaction, ByVal valori As Object())
         Using cmd = conn.CreateCommand()
