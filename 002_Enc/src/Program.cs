@@ -20,9 +20,8 @@ namespace Enc
             Application.SetCompatibleTextRenderingDefault(false);
             try
             {
-                if (!License.Validate(RisorseGlobali.ID_PRODOTTO, false))
+                if (!License.Validate(RisorseGlobali.ID_PRODOTTO, false) || !Avvia())
                     throw new Exception("");
-                Avvia();
             }
             catch (Exception ex)
             {
@@ -36,14 +35,16 @@ namespace Enc
         }
 
         /// <summary>
-        /// What the start-up runs once the licence is valid.
+        /// What the start-up runs once the licence is valid, and File > Configurazione iniziale once
+        /// saved. False when the configuration check failed (it has told the user).
         /// </summary>
-        internal static void Avvia()
+        internal static bool Avvia()
         {
             if (!ProductConfiguration.Check())
-                throw new Exception("");
+                return false;
             ApplicaAggiornamentiPrimaLogin();
             Declarations.InizializzaConnessioneDatabase();
+            return true;
         }
 
         private static void ApplicaAggiornamentiPrimaLogin()

@@ -126,13 +126,10 @@ namespace Enc
 
             frmConfigurazione f = new frmConfigurazione(false);
             f.Icon = global::Enc.Properties.Resources.enc;
-            if (f.ShowDialog() == DialogResult.OK)
-            {
-                // The configuration is reloaded before the database connection is rebuilt from it,
-                // and only when the dialog returns OK.
-                ProductConfiguration.Init();
-                EncModel.Common.Declarations.InizializzaConnessioneDatabase();
-            }
+            // Only when the dialog returns OK, the database named there is made, updated and
+            // connected to as at start; a failed check leaves the connection as it was.
+            if (f.ShowDialog() == DialogResult.OK && Program.Avvia())
+                EseguiAggiornamentiVersione();
         }
 
         private void mnuInsertNewSerial_Click(System.Object sender, System.EventArgs e)

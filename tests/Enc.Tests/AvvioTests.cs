@@ -64,6 +64,21 @@ namespace Enc.Tests
             Assert.Equal(new[] { "Username o password errati" }, Ambiente.Messaggi);
         }
 
+        /// <summary>
+        /// A subscription that expires in ten days: at the login the notice comes up, and its backup
+        /// button opens the database backup.
+        /// </summary>
+        [Fact]
+        public void AbbonamentoInScadenzaAvvisoAllAccesso()
+        {
+            LicenseManager.License.ImpostaLicenzaPerTest("ENC-TEST", "Comune di Prova", DateTime.Today.AddDays(10));
+            Ambiente.Accedi("admin");
+            Ambiente.Attendi(() => Application.OpenForms.OfType<LicenseManager.frmSubscription>().Any());
+            LicenseManager.frmSubscription avviso = Application.OpenForms.OfType<LicenseManager.frmSubscription>().Single();
+            Assert.Equal("L'abbonamento scade il " + DateTime.Today.AddDays(10).ToShortDateString() + ". Si consiglia di eseguire un backup dei dati e di rinnovarlo.", avviso.lblMessaggio.Text);
+            Ambiente.Apri<Backup.frmBackup>(avviso.btnBackup.PerformClick, b => { });
+        }
+
         [Fact]
         public void EsciChiudeIlProgramma()
         {

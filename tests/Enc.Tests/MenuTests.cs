@@ -63,6 +63,10 @@ namespace Enc.Tests
             ConsegnaAlDesktop("Suggerimenti");
         }
 
+        /// <summary>
+        /// A new database named there is made as at start (template, version steps) before Esplora
+        /// dati, in the same run, reads it.
+        /// </summary>
         [Fact]
         public void ConfigurazioneInizialeCambiaIlDatabase()
         {
@@ -73,6 +77,16 @@ namespace Enc.Tests
             });
             Assert.EndsWith(database + "_altro", Declarations.DB.DatabaseName);
             Assert.Contains("Database/" + database + "_altro", File.ReadAllText(Path.Combine(cartella, "Configurazione.xml")));
+            int categorie = 0, attivita = 0;
+            Ambiente.Apri<Forms.Enc.frmExploreData>(Ambiente.Voce("Esplora dati").PerformClick, esplora =>
+            {
+                categorie = esplora.cmbCategoria.Items.Count;
+                attivita = esplora.cmbAttivita.Items.Count;
+            });
+            Assert.Empty(Ambiente.Messaggi);
+            // The template's categories and the version steps' activities, each after the empty "no filter" item.
+            Assert.True(categorie > 1);
+            Assert.Equal(12, attivita);
         }
 
         [Fact]
