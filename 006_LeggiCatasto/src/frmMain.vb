@@ -396,6 +396,7 @@ Public Class frmMain
         Dim fConfigureConnection As New LicenseManager.frmConfigureConnection
         fConfigureConnection.Icon = My.Resources.legCatasto
         fConfigureConnection.ShowDialog()
+        InizializzaConnessioneDatabaseProdotti()
     End Sub
 
     Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click

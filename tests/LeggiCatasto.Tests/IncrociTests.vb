@@ -74,6 +74,30 @@ Public Class IncrociTests
     End Sub
 
     <Fact>
+    Public Sub SincronizzazioneConIlDocfaNominatoNellaConfigurazioneConnessione()
+        ' Another Leggi DOCFA database, which declares the building, named in File > Configurazione connessione prodotti.
+        Ambiente.CreaDatabase("Docfa", Path.Combine(Cartella, "Database", "DocfaNuovo.db"))
+        Dim docfa As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Sqlite, .DatabaseName = Path.Combine(Cartella, "Database", "DocfaNuovo.db")}
+        docfa.ExecQry("INSERT INTO UnitaImmobiliari (fIDImport, Foglio, Numero, Subalterno) VALUES (1, '12', '345', '3')")
+        Ambiente.Esegui(AddressOf Ambiente.Principale().ToolStripMenuItemConfigurazioneConnession.PerformClick,
+                        Sub(f)
+                            Dim griglia = f.Controls.OfType(Of DataGridView).Single()
+                            griglia.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("Prodotto").Value.ToString = "Docfa").Cells("Database").Value = "Database/DocfaNuovo.db"
+                            f.AcceptButton.PerformClick()
+                        End Sub)
+        ' In the same run, Sincronizza > Docfa reads that database.
+        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
+                            frm.chkDocfa.Checked = True
+                            frm.btnAvviaSincronizzazione.PerformClick()
+                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Si")))
+                        End Sub)
+        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+        Assert.Equal("S", Valore("SELECT IncrociaDocfa FROM CAT_FabbricatiIdentificativi WHERE Numero='345'"))
+    End Sub
+
+    <Fact>
     Public Sub SincronizzazioneCatastoGestionaleCreaGliIncroci()
         Ambiente.Esegui(AddressOf Ambiente.Principale().btnSincronizzaCatastoGestionaleICI.PerformClick,
                         Sub(f)
