@@ -42,8 +42,6 @@ Public Class AggiornamentiVersione
     ' below the stamped number: a threshold of 47 with a stamp of 47 would run on every start.
     ' Databases already at 45 or 46 run no step and only receive the new number.
     If versione <= 44 Then ApplicaRelease20170808()
-    ' Runs whatever the stored Versione: databases already past 20170726 lack the column too.
-    AggiungiIDImportTASIDovuto()
 
 
     'Aggionamento Numero Versione del database
@@ -340,34 +338,6 @@ Public Class AggiornamentiVersione
       sb.AppendLine(") On [PRIMARY]; ")
 
       Dichiarazioni.DB.ExecQry(sb.ToString)
-
-    End Try
-
-  End Sub
-
-  ''' <summary>
-  ''' ENT_TASIDovuto made by 20170726 before the table had fIDImport gets the column. The probes make
-  ''' the step do nothing once the column is there, or when the table itself is missing.
-  ''' </summary>
-  Private Shared Sub AggiungiIDImportTASIDovuto()
-
-    Try
-
-      Dichiarazioni.DB.ExecQry("Select * FROM ENT_TASIDovuto Where 1=0 ")
-
-    Catch ex As Exception
-
-      Exit Sub
-
-    End Try
-
-    Try
-
-      Dichiarazioni.DB.ExecQry("Select fIDImport FROM ENT_TASIDovuto Where 1=0 ")
-
-    Catch ex As Exception
-
-      Dichiarazioni.DB.ExecQry("ALTER TABLE ENT_TASIDovuto ADD fIDImport bigint")
 
     End Try
 

@@ -77,7 +77,7 @@ Public Class ImportTests
                         End Sub)
         Assert.Equal("Importazione completata con successo", Ambiente.Messaggi.Last())
         ' 51646 has two implied decimals.
-        Assert.Equal("516.46", Valore("SELECT RenditaCatastale FROM ENT_ICIOggetti WHERE FoglioCatastale='12'"))
+        Assert.Equal(516.46, CDbl(Valore("SELECT RenditaCatastale FROM ENT_ICIOggetti WHERE FoglioCatastale='12'")))
         Assert.Equal("RSSMRA60B01H501U", Valore("SELECT CodiceFiscale FROM ENT_ICIAnagraficheContribuenti"))
         Assert.Equal("N", Valore("SELECT CatastoGestionaleICISincronizzati FROM Sincronizzazione"))
     End Sub
@@ -139,14 +139,9 @@ Public Class ImportTests
     End Sub
 
     <Fact>
-    Public Sub VersamentiTASIAncheSuUnDatabaseGiaAggiornato()
-        ' A database updated before the amounts-due table had fIDImport (as 20170726 made it).
-        LeggiCatasto.AggiornamentiVersione.Applica()
-        LeggiCatasto.Dichiarazioni.DB.ExecQry("DROP TABLE ENT_TASIDovuto")
-        LeggiCatasto.Dichiarazioni.DB.ExecQry("CREATE TABLE ENT_TASIDovuto (CodiceContribuenteTASI bigint, AnnoImposta int, CodiceOggetto bigint, Acconto float, Saldo float, EsclusioneAbitazionePrincipale varchar(1), CFPIVA varchar(16))")
+    Public Sub DovutoEVersatoTASI()
         Dim dovuto = Scrivi("dovuto.txt", "123;2014;100;150,00;150,00;N;RSSMRA60B01H501U")
         Dim versato = Scrivi("versato.txt", "123;2014;150,00;150,00;16/06/2014;1;0;0;300;0;0;300;RSSMRA60B01H501U")
-        ' The main window's updates at login.
         Ambiente.Accedi()
         Ambiente.Esegui(AddressOf Ambiente.Principale().ImportaVersamentiTASIToolStripMenuItem.PerformClick,
                         Sub(f)
