@@ -79,28 +79,42 @@ Public Class EsploraCatastoTests
     End Sub
 
     <Fact>
-    Public Sub VisualizzazioneStoricaDelFabbricatoSelezionato()
-        Dim storica As LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI = Nothing
+    Public Sub ImmobiliDiOgniElencoConPlanimetriaEVisualizzazioneStorica()
+        ' The floor-plan cross-check found a plan of the parcel too.
+        LeggiCatasto.Dichiarazioni.DB.ExecQry("UPDATE CAT_TerrenoDati SET IncrociaPlanimetria='S'")
+        Dim visti As New List(Of String)
         Esplora(Sub(f)
+                    ' The list sorted keeps its "SI" button; that cell opens the row's floor plans, the button the row's history.
+                    Dim prova = Sub(griglia As DataGridView, storica As Button)
+                                    griglia.Sort(griglia.Columns("Foglio"), System.ComponentModel.ListSortDirection.Descending)
+                                    griglia.Rows(0).Selected = True
+                                    Dim cella = griglia.Rows(0).Cells("IncrociaPlanimetria")
+                                    Dim p = Ambiente.Esegui(Sub() Ambiente.ClicCella(griglia, "IncrociaPlanimetria", 0)).OfType(Of LeggiCatasto.frmPlanimetrie).Single()
+                                    Dim s = Ambiente.Esegui(AddressOf storica.PerformClick).OfType(Of LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI).Single()
+                                    visti.Add(String.Format("{0} {1} {2}; planimetrie {3}/{4}/{5}; storico {6}/{7}/{8}: {9}", griglia.Name, cella.GetType().Name, cella.Value,
+                                                            p.lblFoglio.Text, p.lblNumero.Text, p.lblSubalterno.Text, s.lblFoglio.Text, s.lblNumero.Text, s.lblSubalterno.Text, s.grdCatasto.Rows.Count))
+                                End Sub
                     CercaFabbricati(f)
-                    storica = Ambiente.Esegui(AddressOf f.btnRFVisStorica.PerformClick).OfType(Of LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI).Single()
+                    prova(f.grdRFFabbricati, f.btnRFVisStorica)
+                    ' The owner's buildings and parcels, shown by a double click on the owner found.
+                    Dim intestatario = Sub(codice As String)
+                                           f.tabcntEsploraDati.SelectedTab = f.tabpIntestatario
+                                           f.txtRIFiltroCodFiscalePIVA.Text = codice
+                                           f.btnRICerca.PerformClick()
+                                           Ambiente.ClicCella(f.grdRIIntestatari, "Denominazione", 0, True)
+                                       End Sub
+                    intestatario("RSSMRA60B01H501U")
+                    prova(f.grdRIElencoImmobiliFabbricati, f.btnRIFVisStorica)
+                    intestatario("01234567890")
+                    prova(f.grdRIElencoImmobiliTerreni, f.btnRITVisStorica)
+                    f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
+                    f.btnRTCerca.PerformClick()
+                    prova(f.grdRTTerreno, f.btnRTVisStorica)
                 End Sub)
-        Assert.Equal(1, storica.grdCatasto.Rows.Count)
-        Assert.Equal("12", storica.grdCatasto.Rows(0).Cells("Foglio").Value.ToString)
-    End Sub
-
-    <Fact>
-    Public Sub CellaPlanimetriaSIApreLePlanimetrieEResisteAllOrdinamento()
-        Dim planimetrie As LeggiCatasto.frmPlanimetrie = Nothing
-        Esplora(Sub(f)
-                    CercaFabbricati(f)
-                    Dim griglia = f.grdRFFabbricati
-                    griglia.Sort(griglia.Columns("Foglio"), System.ComponentModel.ListSortDirection.Descending)
-                    Assert.IsType(Of DataGridViewButtonCell)(griglia.Rows(0).Cells("IncrociaPlanimetria"))
-                    Assert.Equal("SI", griglia.Rows(0).Cells("IncrociaPlanimetria").Value.ToString)
-                    planimetrie = Ambiente.Esegui(Sub() Ambiente.ClicCella(griglia, "IncrociaPlanimetria", 0)).OfType(Of LeggiCatasto.frmPlanimetrie).Single()
-                End Sub)
-        Assert.Equal({"12", "345", "3"}, {planimetrie.lblFoglio.Text, planimetrie.lblNumero.Text, planimetrie.lblSubalterno.Text})
+        Assert.Equal({"grdRFFabbricati DataGridViewButtonCell SI; planimetrie 12/345/3; storico 12/345/3: 1",
+                      "grdRIElencoImmobiliFabbricati DataGridViewButtonCell SI; planimetrie 12/345/3; storico 12/345/3: 1",
+                      "grdRIElencoImmobiliTerreni DataGridViewButtonCell SI; planimetrie 7/88/; storico 7/88/-: 1",
+                      "grdRTTerreno DataGridViewButtonCell SI; planimetrie 7/88/; storico 7/88/-: 1"}, visti)
     End Sub
 
     <Fact>
