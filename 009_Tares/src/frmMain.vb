@@ -212,6 +212,8 @@ Public Class frmMain
         Dim frm As Form = New LicenseManager.frmConfigureConnection
         frm.Icon = My.Resources.TaresIcona
         frm.ShowDialog()
+        ' The windows opened next read the databases just chosen.
+        InizializzaConnessioneDatabaseProdotti()
     End Sub
 
     Private Sub btnEsportaCSV_Click(sender As Object, e As EventArgs) Handles btnEsportaCSV.Click

@@ -144,6 +144,13 @@ Friend Module Ambiente
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controlli(x)))
     End Function
 
+    ''' <summary>Sets one product's value in the grid of the connections or links window and confirms.</summary>
+    Friend Sub ImpostaProdotto(griglia As DataGridView, prodotto As String, colonna As String, valore As String)
+        Dim riga = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow).Single(Function(r) r("Prodotto").ToString() = prodotto)
+        riga(colonna) = valore
+        griglia.FindForm().AcceptButton.PerformClick()
+    End Sub
+
     ''' <summary>
     ''' What the user does in the file dialog the click opens: types the file name (several in quotes,
     ''' separated by a space) and confirms.

@@ -134,6 +134,27 @@ Public Class EsploraTests
                      File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat")))
     End Sub
 
+    ''' <summary>
+    ''' Another Leggi Catasto database, holding the unit 10/200/3, named in File > Configurazione connessione
+    ''' prodotti: Esplora dati, opened next in the same run, finds the unit there.
+    ''' </summary>
+    <Fact>
+    Public Sub LeggiCatastoNominatoNellaConnessioneLettoSenzaRiavvio()
+        File.Copy(Path.Combine(Cartella, "Database", "LeggiCatasto.db"), Path.Combine(Cartella, "Database", "Catasto2015.db"))
+        Dim catasto As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Sqlite, .DatabaseName = Path.Combine(Cartella, "Database", "Catasto2015.db")}
+        catasto.ExecQry("INSERT INTO CAT_FabbricatiIdentificativi (fIDImport, IdentificativoImmobile, Foglio, Numero, Subalterno) VALUES (1, 1001, '10', '200', '3')")
+        Ambiente.Usa(Of LicenseManager.frmConfigureConnection)(AddressOf Principale.ToolStripMenuItemConfigurazioneConnession.PerformClick,
+                                                               Sub(f) Ambiente.ImpostaProdotto(f.grdProdotti, "LeggiCatasto", "Database", "Database/Catasto2015.db"))
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                CercaImmobile(f)
+                DoppioClic(f.grdRDDenunceImmobili)
+                Assert.Equal("CATASTO - 1 elementi visualizzati", f.tabRDCatasto.Text)
+            End Sub)
+        Assert.Empty(messaggi)
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Principale.Dispose()
         Login.Dispose()

@@ -30,19 +30,12 @@ Public Class FinestraPrincipaleTests
         Assert.Equal(Path.Combine(Cartella, "Database", "Tares.db"), Tares.Dichiarazioni.DB.DatabaseName)
     End Sub
 
-    ''' <summary>Sets one product's value in the grid of the connections or links window and confirms.</summary>
-    Private Shared Sub ImpostaProdotto(griglia As DataGridView, prodotto As String, colonna As String, valore As String)
-        Dim riga = CType(griglia.DataSource, DataTable).Rows.Cast(Of DataRow).Single(Function(r) r("Prodotto").ToString() = prodotto)
-        riga(colonna) = valore
-        griglia.FindForm().AcceptButton.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub ConnessioneELinkDiUnProdottoSalvatiInProdottiIni()
         Ambiente.Usa(Of LicenseManager.frmConfigureConnection)(AddressOf Principale.ToolStripMenuItemConfigurazioneConnession.PerformClick,
-                                                               Sub(f) ImpostaProdotto(f.grdProdotti, "Redditi", "Database", "Database/Redditi.db"))
+                                                               Sub(f) Ambiente.ImpostaProdotto(f.grdProdotti, "Redditi", "Database", "Database/Redditi.db"))
         Ambiente.Usa(Of LicenseManager.frmConfigureLink)(AddressOf Principale.ToolStripMenuItem5.PerformClick,
-                                                         Sub(f) ImpostaProdotto(f.grdProdotti, "LeggiCatasto", "Programma", "/opt/LeggiCatasto/LeggiCatasto.exe"))
+                                                         Sub(f) Ambiente.ImpostaProdotto(f.grdProdotti, "LeggiCatasto", "Programma", "/opt/LeggiCatasto/LeggiCatasto.exe"))
         Dim righe = File.ReadAllLines(Path.Combine(Cartella, "Prodotti.ini"))
         Assert.Contains("Redditi.Database=Database/Redditi.db", righe)
         Assert.Contains("LeggiCatasto.Programma=/opt/LeggiCatasto/LeggiCatasto.exe", righe)
