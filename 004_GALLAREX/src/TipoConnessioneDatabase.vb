@@ -69,7 +69,6 @@ Public Enum TipoConnessioneDatabase
     Client = Automatica
     CRM = Automatica
     CONN_TEMP_ACQUA = Automatica
-    CENTRALIZZATA = Automatica
     BonificaTemp = Automatica
     Aziende = Automatica
     Applicativo = Automatica

@@ -31,7 +31,9 @@ Public Class frmBonificiBancariImport
 
 #Region "Form Load"
     Private Sub frmEnterpriseBonificiBancariImport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        ' The transfers go to GALLAREX's own database, which Sincronizza banche dati copies into the
+        ' Enterprise tables that the searches read.
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
         Select Case TipoImportTracciato
             Case BonificiBancari.TipoTracciato.Fino2012
                 impFlus.InizializzaVettoreImport(BonificiBancari.TipoTracciato.Fino2012)
@@ -112,6 +114,11 @@ Public Class frmBonificiBancariImport
         If Me.importInCorso Then
             e.Cancel = True
         End If
+    End Sub
+
+    Private Sub frmEnterpriseBonificiBancariImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Call Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 
     Private Sub btnRimuovi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnRimuovi.Click

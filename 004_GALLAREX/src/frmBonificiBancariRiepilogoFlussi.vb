@@ -44,10 +44,16 @@ Public Class frmBonificiBancariRiepilogoFlussi
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As Object, _
                                                         ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The connection must be set before CaricaRiepilogo reads the data.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.CENTRALIZZATA, Nothing)
+        ' The connection must be set before CaricaRiepilogo reads the data: GALLAREX's own database,
+        ' where the import writes them.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
 
         CaricaRiepilogo()
+    End Sub
+
+    Private Sub frmBonificiBancariRiepilogoFlussi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 
 End Class

@@ -122,6 +122,11 @@ Public Class frmLocazioniImport
         End If
     End Sub
 
+    Private Sub frmLocazioniImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
+    End Sub
+
     Private Sub btnRimuovi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRimuovi.Click
         If lstFileImport.SelectedItems.Count <> 0 Then
             If MessageBox.Show("Rimuovere gli elementi selezionati?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
@@ -285,7 +290,9 @@ Public Class frmLocazioniImport
     End Sub
 
     Private Sub frmLocazioniImport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        ' The leases go to GALLAREX's own database, which Sincronizza banche dati copies into the
+        ' Enterprise tables that the searches read.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
         ' A type without a case here keeps the designer title "Import locazioni".
         Select Case ChiamanteTipoImport
             Case Locazioni.TipoImport.ContrattiTelematici

@@ -57,10 +57,16 @@ Public Class frmLocazioniRiepilogoFlussi
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' Must run before CaricaRiepilogo, which reads the feeds from the database.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLSERVER, Nothing)
+        ' Must run before CaricaRiepilogo, which reads the feeds from GALLAREX's own database, where
+        ' the import writes them.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
         Me.CaricaRiepilogo()
 
+    End Sub
+
+    Private Sub frmLocazioniRiepilogoFlussi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 #End Region
 

@@ -45,7 +45,9 @@ Public Class frmUtenzeElettricheImport
 
     Private Sub frmUtenzeElettricheImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim db As OrmDb = Nothing
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLSERVER, db)
+        ' The supplies go to GALLAREX's own database, which Sincronizza banche dati copies into the
+        ' Enterprise tables that the searches read.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, db)
         Select Case TimpoImportTracciato
             Case UtenzeElettriche.TipoTracciato.Fino2011
                 impFlus.InizializzaVettoreImport()
@@ -116,6 +118,11 @@ Public Class frmUtenzeElettricheImport
         If importInCorso Then
             e.Cancel = True
         End If
+    End Sub
+
+    Private Sub frmUtenzeElettricheImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 
 

@@ -40,7 +40,13 @@ Public Class frmUtenzeElettricheRiepilogoFlussi
     End Sub
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        ' The flows are in GALLAREX's own database, where the import writes them.
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
         CaricaRiepilogo()
+    End Sub
+
+    Private Sub frmUtenzeElettricheRiepilogoFlussi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 End Class

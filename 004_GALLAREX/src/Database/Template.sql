@@ -127,6 +127,14 @@ INSERT INTO locazionicontrattitelematicinegozi(CodiceNegozio,DescrizioneNegozio)
 INSERT INTO locazionicontrattitelematicinegozi(CodiceNegozio,DescrizioneNegozio) VALUES (7218,'Locazione di azienda');
 INSERT INTO locazionicontrattitelematicinegozi(CodiceNegozio,DescrizioneNegozio) VALUES (7219,'Locazione non finanziaria di terreno edificabile');
 INSERT INTO locazionicontrattitelematicinegozi(CodiceNegozio,DescrizioneNegozio) VALUES (7220,'Locazione non finanziaria di terreno non agricolo e non edificabile');
+-- kinds of lease import (release 201303, which in the Enterprise edition runs on the Enterprise database): the leases
+-- flow list shows them and the synchronisation copies them for the leases search
+INSERT INTO locazionitipoimport(IDLocazioniTipoImport,DescrizioneTipoImport) VALUES (1,'Locazioni telematiche');
+INSERT INTO locazionitipoimport(IDLocazioniTipoImport,DescrizioneTipoImport) VALUES (2,'Variazioni alle locazioni telematiche');
+INSERT INTO locazionitipoimport(IDLocazioniTipoImport,DescrizioneTipoImport) VALUES (3,'Locazioni manuali');
+INSERT INTO locazionitipoimport(IDLocazioniTipoImport,DescrizioneTipoImport) VALUES (4,'Atti di locazione manuali registrati nell''anno');
+INSERT INTO locazionitipoimport(IDLocazioniTipoImport,DescrizioneTipoImport) VALUES (5,'Locazioni telematiche con identificativo immobile v2012');
+INSERT INTO locazionitipoimport(IDLocazioniTipoImport,DescrizioneTipoImport) VALUES (6,'Locazioni telematiche con identificativo immobile v2011');
 -- bank transfers and VAT numbers (also made by the release steps; here for the Enterprise synchronisation, which reads them from this database)
 CREATE TABLE `partite_iva_import`( `IDImport` INTEGER , `NomeFile` VARCHAR(255) , `DataImport` DATE );
 CREATE TABLE `partite_iva_dati`( `IDDato` INTEGER , `fIDImport` INTEGER , `PRG` INTEGER , `PRV` VARCHAR(2) , `N-REG-IMP` VARCHAR(255), `N-REA` VARCHAR(255) , `UL-SEDE` VARCHAR(255), `N-ALBO-AA` VARCHAR(255) , `SEZ-REG-IMP` VARCHAR(255), `NG` VARCHAR(255) , `DT-ISCR-RI` DATE, `DT-ISCR-RD` DATE , `DT-ISCR-AA` DATE, `DT-APER-UL` DATE , `DT-CESSAZ` DATE, `DT-INI-AT` DATE , `DT-CES-AT` DATE, `DT-FALLIM` DATE, `DT-LIQUID` DATE, `DENOMINAZIONE` VARCHAR(255), `INDIRIZZO` VARCHAR(255) , `STRAD` VARCHAR(255), `CAP` VARCHAR(5) , `COMUNE` VARCHAR(255), `FRAZIONE` VARCHAR(255) , `ALTRE-INDICAZIONI` VARCHAR(255), `AA-ADD` INTEGER , `IND` INTEGER, `DIP` VARCHAR(255) , `C-FISCALE` VARCHAR(16), `PARTITA-IVA` VARCHAR(11), `TELEFONO` VARCHAR(255), `CAPITALE` INTEGER, `ATTIVITA'` MEMO, `CODICI-ATTIVITA` VARCHAR(255), `VALUTA-CAPITALE` VARCHAR(255), `INFORMAZIONE-AGGIORNATA` VARCHAR(1), `STATO-IMPRESA` VARCHAR(50) );
