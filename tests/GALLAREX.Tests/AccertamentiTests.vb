@@ -84,11 +84,24 @@ Public Class AccertamentiTests
 
     ''' <summary>
     ''' 80: a new case (refused with a wrong tax code), the cases exported to CSV, and the mass PDF of the
-    ''' letters: a case whose reason and year have no letter model is listed in the error log of the chosen folder.
+    ''' letters: a case whose reason and year have no letter model is listed in the error log of the chosen folder;
+    ''' the letter of a case with a model has its placeholders filled with the taxpayer's data, accents and all.
     ''' </summary>
     <Fact>
     Public Sub Cruscotto_NuovoCasoCsvEPdfMassivi()
         Dim csv = Path.Combine(Cartella, "casi.csv")
+        Dim modello = Directory.CreateDirectory(Path.Combine(Cartella, "modello")).FullName
+        File.WriteAllText(Path.Combine(modello, "lettera.htm"), "<html><body>Gentile çNomeç çCognomeç</body></html>")
+        P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmLettere)(P.Principale.ModelliLettereToolStripMenuItem,
+            Sub(f)
+                f.crud.btnNuovo.PerformClick()
+                f.txtDescrizione.Text = "Lettera 2016"
+                f.cmbMotivazione.SelectedIndex = 0
+                f.txtAnnoRiferimento.Text = "2016"
+                f.txtPathModelloLettere.Text = modello
+                f.crud.btnSalva.PerformClick()
+            End Sub)
+        Dim inizio = Date.Now
         P.FileDaScegliere.Enqueue(Cartella)
         P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmCruscotto)(P.Principale.CruscottoToolStripMenuItem,
             Sub(f)
@@ -99,6 +112,13 @@ Public Class AccertamentiTests
                 f.txtCodiceFiscalePartita.Text = "VRDLGU70"
                 f.crud.btnSalva.PerformClick()
                 f.txtCodiceFiscalePartita.Text = "VRDLGU70B02F205X"
+                f.crud.btnSalva.PerformClick()
+                f.crud.btnNuovo.PerformClick()
+                f.txtAnnoRiferimento.Text = "2016"
+                f.cmbMotivazione.SelectedIndex = 0
+                f.txtCognome.Text = "PERRÌ"
+                f.txtNome.Text = "NICOLÒ"
+                f.txtCodiceFiscalePartita.Text = "PRRNCL70B02F205X"
                 f.crud.btnSalva.PerformClick()
                 P.Apri(Of GALLAREX.frmEsportCSV)(Sub() f.btnEsportaCSV.PerformClick(),
                     Sub(e)
@@ -113,6 +133,9 @@ Public Class AccertamentiTests
         Assert.Contains("""VRDLGU70B02F205X"";""VERDI""", File.ReadAllText(csv))
         Dim errori = File.ReadAllText(Directory.GetFiles(Cartella, "err_*.log").Single())
         Assert.Contains("|VERDI|||Impossibile trovare un modello per l'anno e la motivazione corrente", errori)
+        ' The letter's page, before its conversion to PDF (the converter stands beside the program, not beside the test runner).
+        Dim lettera = Directory.GetFiles(GALLAREX.Model.Moduli.Accertamenti.ModelloLettera.PathTemp, "lettera.htm", SearchOption.AllDirectories).Single(Function(x) File.GetLastWriteTime(x) >= inizio)
+        Assert.Contains("Gentile NICOLÒ PERRÌ", File.ReadAllText(lettera))
     End Sub
 
     ''' <summary>81: the tutorial documents the menu lists are shipped in the archive the program unpacks at start.</summary>
