@@ -49,20 +49,35 @@ Partial Class frmBonificiBancariRicerca
         Me.RicercaOrdinanteToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.RicercaAmministratoreToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.grpDettaglio = New System.Windows.Forms.GroupBox()
+        Me.lblDettaglioAnno = New System.Windows.Forms.Label()
         Me.txtDettaglioAnno = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioComune = New System.Windows.Forms.Label()
         Me.txtDettaglioComune = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioProvincia = New System.Windows.Forms.Label()
         Me.txtDettaglioProvincia = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioCodiceFiscaleBeneficiario = New System.Windows.Forms.Label()
         Me.txtDettaglioCodiceFiscaleBeneficiario = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioEsito = New System.Windows.Forms.Label()
         Me.txtDettaglioEsito = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioABI = New System.Windows.Forms.Label()
         Me.txtDettaglioABI = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioCAB = New System.Windows.Forms.Label()
         Me.txtDettaglioCAB = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioNumeroBonifico = New System.Windows.Forms.Label()
         Me.txtDettaglioNumeroBonifico = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioDataBonifico = New System.Windows.Forms.Label()
         Me.txtDettaglioDataBonifico = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioNumeroSoggettiOrdinanti = New System.Windows.Forms.Label()
         Me.txtDettaglioNumeroSoggettiOrdinanti = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioCodiceFiscaleOrdinante = New System.Windows.Forms.Label()
         Me.txtDettaglioCodiceFiscaleOrdinante = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioCodiceFiscaleAmministratore = New System.Windows.Forms.Label()
         Me.txtDettaglioCodiceFiscaleAmministratore = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioValuta = New System.Windows.Forms.Label()
         Me.txtDettaglioValuta = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioImporto = New System.Windows.Forms.Label()
         Me.txtDettaglioImporto = New System.Windows.Forms.TextBox()
+        Me.lblDettaglioNormativa = New System.Windows.Forms.Label()
         Me.txtDettaglioNormativa = New System.Windows.Forms.TextBox()
         Me.btnChiudi2 = New System.Windows.Forms.Button()
         Me.pnlCaricamento = New System.Windows.Forms.Panel()
@@ -364,27 +379,267 @@ Partial Class frmBonificiBancariRicerca
         '
         'grpDettaglio
         '
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioAnno)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioAnno)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioComune)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioComune)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioProvincia)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioProvincia)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioCodiceFiscaleBeneficiario)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioCodiceFiscaleBeneficiario)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioEsito)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioEsito)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioABI)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioABI)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioCAB)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioCAB)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioNumeroBonifico)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioNumeroBonifico)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioDataBonifico)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioDataBonifico)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioNumeroSoggettiOrdinanti)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioNumeroSoggettiOrdinanti)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioCodiceFiscaleOrdinante)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioCodiceFiscaleOrdinante)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioCodiceFiscaleAmministratore)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioCodiceFiscaleAmministratore)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioValuta)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioValuta)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioImporto)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioImporto)
+        Me.grpDettaglio.Controls.Add(Me.lblDettaglioNormativa)
+        Me.grpDettaglio.Controls.Add(Me.txtDettaglioNormativa)
         Me.grpDettaglio.Location = New System.Drawing.Point(7, 6)
         Me.grpDettaglio.Name = "grpDettaglio"
         Me.grpDettaglio.Size = New System.Drawing.Size(958, 270)
         Me.grpDettaglio.TabIndex = 0
         Me.grpDettaglio.TabStop = False
         Me.grpDettaglio.Text = "Dati del bonifico"
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioAnno, "Anno riferimento", 0, 0)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioComune, "Comune beneficiario", 0, 1)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioProvincia, "Provincia", 0, 2)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioCodiceFiscaleBeneficiario, "Cod.Fisc. beneficiario", 0, 3)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioEsito, "Esito validazione", 0, 4)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioABI, "ABI banca", 0, 5)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioCAB, "CAB banca", 0, 6)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioNumeroBonifico, "Numero bonifico", 0, 7)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioDataBonifico, "Data bonifico", 1, 0)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioNumeroSoggettiOrdinanti, "Num. soggetti ordinanti", 1, 1)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioCodiceFiscaleOrdinante, "Cod.Fisc. ordinante", 1, 2)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioCodiceFiscaleAmministratore, "Cod.Fisc. amministratore", 1, 3)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioValuta, "Valuta", 1, 4)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioImporto, "Importo", 1, 5)
-        Me.AggiungiCampoDettaglio(Me.txtDettaglioNormativa, "Normativa riferimento", 1, 6)
+        '
+        'lblDettaglioAnno
+        '
+        Me.lblDettaglioAnno.AutoSize = True
+        Me.lblDettaglioAnno.Location = New System.Drawing.Point(10, 25)
+        Me.lblDettaglioAnno.Name = "lblDettaglioAnno"
+        Me.lblDettaglioAnno.Text = "Anno riferimento"
+        '
+        'txtDettaglioAnno
+        '
+        Me.txtDettaglioAnno.Location = New System.Drawing.Point(160, 22)
+        Me.txtDettaglioAnno.Name = "txtDettaglioAnno"
+        Me.txtDettaglioAnno.ReadOnly = True
+        Me.txtDettaglioAnno.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioAnno.TabIndex = 1
+        '
+        'lblDettaglioComune
+        '
+        Me.lblDettaglioComune.AutoSize = True
+        Me.lblDettaglioComune.Location = New System.Drawing.Point(10, 54)
+        Me.lblDettaglioComune.Name = "lblDettaglioComune"
+        Me.lblDettaglioComune.Text = "Comune beneficiario"
+        '
+        'txtDettaglioComune
+        '
+        Me.txtDettaglioComune.Location = New System.Drawing.Point(160, 51)
+        Me.txtDettaglioComune.Name = "txtDettaglioComune"
+        Me.txtDettaglioComune.ReadOnly = True
+        Me.txtDettaglioComune.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioComune.TabIndex = 3
+        '
+        'lblDettaglioProvincia
+        '
+        Me.lblDettaglioProvincia.AutoSize = True
+        Me.lblDettaglioProvincia.Location = New System.Drawing.Point(10, 83)
+        Me.lblDettaglioProvincia.Name = "lblDettaglioProvincia"
+        Me.lblDettaglioProvincia.Text = "Provincia"
+        '
+        'txtDettaglioProvincia
+        '
+        Me.txtDettaglioProvincia.Location = New System.Drawing.Point(160, 80)
+        Me.txtDettaglioProvincia.Name = "txtDettaglioProvincia"
+        Me.txtDettaglioProvincia.ReadOnly = True
+        Me.txtDettaglioProvincia.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioProvincia.TabIndex = 5
+        '
+        'lblDettaglioCodiceFiscaleBeneficiario
+        '
+        Me.lblDettaglioCodiceFiscaleBeneficiario.AutoSize = True
+        Me.lblDettaglioCodiceFiscaleBeneficiario.Location = New System.Drawing.Point(10, 112)
+        Me.lblDettaglioCodiceFiscaleBeneficiario.Name = "lblDettaglioCodiceFiscaleBeneficiario"
+        Me.lblDettaglioCodiceFiscaleBeneficiario.Text = "Cod.Fisc. beneficiario"
+        '
+        'txtDettaglioCodiceFiscaleBeneficiario
+        '
+        Me.txtDettaglioCodiceFiscaleBeneficiario.Location = New System.Drawing.Point(160, 109)
+        Me.txtDettaglioCodiceFiscaleBeneficiario.Name = "txtDettaglioCodiceFiscaleBeneficiario"
+        Me.txtDettaglioCodiceFiscaleBeneficiario.ReadOnly = True
+        Me.txtDettaglioCodiceFiscaleBeneficiario.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioCodiceFiscaleBeneficiario.TabIndex = 7
+        '
+        'lblDettaglioEsito
+        '
+        Me.lblDettaglioEsito.AutoSize = True
+        Me.lblDettaglioEsito.Location = New System.Drawing.Point(10, 141)
+        Me.lblDettaglioEsito.Name = "lblDettaglioEsito"
+        Me.lblDettaglioEsito.Text = "Esito validazione"
+        '
+        'txtDettaglioEsito
+        '
+        Me.txtDettaglioEsito.Location = New System.Drawing.Point(160, 138)
+        Me.txtDettaglioEsito.Name = "txtDettaglioEsito"
+        Me.txtDettaglioEsito.ReadOnly = True
+        Me.txtDettaglioEsito.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioEsito.TabIndex = 9
+        '
+        'lblDettaglioABI
+        '
+        Me.lblDettaglioABI.AutoSize = True
+        Me.lblDettaglioABI.Location = New System.Drawing.Point(10, 170)
+        Me.lblDettaglioABI.Name = "lblDettaglioABI"
+        Me.lblDettaglioABI.Text = "ABI banca"
+        '
+        'txtDettaglioABI
+        '
+        Me.txtDettaglioABI.Location = New System.Drawing.Point(160, 167)
+        Me.txtDettaglioABI.Name = "txtDettaglioABI"
+        Me.txtDettaglioABI.ReadOnly = True
+        Me.txtDettaglioABI.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioABI.TabIndex = 11
+        '
+        'lblDettaglioCAB
+        '
+        Me.lblDettaglioCAB.AutoSize = True
+        Me.lblDettaglioCAB.Location = New System.Drawing.Point(10, 199)
+        Me.lblDettaglioCAB.Name = "lblDettaglioCAB"
+        Me.lblDettaglioCAB.Text = "CAB banca"
+        '
+        'txtDettaglioCAB
+        '
+        Me.txtDettaglioCAB.Location = New System.Drawing.Point(160, 196)
+        Me.txtDettaglioCAB.Name = "txtDettaglioCAB"
+        Me.txtDettaglioCAB.ReadOnly = True
+        Me.txtDettaglioCAB.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioCAB.TabIndex = 13
+        '
+        'lblDettaglioNumeroBonifico
+        '
+        Me.lblDettaglioNumeroBonifico.AutoSize = True
+        Me.lblDettaglioNumeroBonifico.Location = New System.Drawing.Point(10, 228)
+        Me.lblDettaglioNumeroBonifico.Name = "lblDettaglioNumeroBonifico"
+        Me.lblDettaglioNumeroBonifico.Text = "Numero bonifico"
+        '
+        'txtDettaglioNumeroBonifico
+        '
+        Me.txtDettaglioNumeroBonifico.Location = New System.Drawing.Point(160, 225)
+        Me.txtDettaglioNumeroBonifico.Name = "txtDettaglioNumeroBonifico"
+        Me.txtDettaglioNumeroBonifico.ReadOnly = True
+        Me.txtDettaglioNumeroBonifico.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioNumeroBonifico.TabIndex = 15
+        '
+        'lblDettaglioDataBonifico
+        '
+        Me.lblDettaglioDataBonifico.AutoSize = True
+        Me.lblDettaglioDataBonifico.Location = New System.Drawing.Point(480, 25)
+        Me.lblDettaglioDataBonifico.Name = "lblDettaglioDataBonifico"
+        Me.lblDettaglioDataBonifico.Text = "Data bonifico"
+        '
+        'txtDettaglioDataBonifico
+        '
+        Me.txtDettaglioDataBonifico.Location = New System.Drawing.Point(630, 22)
+        Me.txtDettaglioDataBonifico.Name = "txtDettaglioDataBonifico"
+        Me.txtDettaglioDataBonifico.ReadOnly = True
+        Me.txtDettaglioDataBonifico.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioDataBonifico.TabIndex = 17
+        '
+        'lblDettaglioNumeroSoggettiOrdinanti
+        '
+        Me.lblDettaglioNumeroSoggettiOrdinanti.AutoSize = True
+        Me.lblDettaglioNumeroSoggettiOrdinanti.Location = New System.Drawing.Point(480, 54)
+        Me.lblDettaglioNumeroSoggettiOrdinanti.Name = "lblDettaglioNumeroSoggettiOrdinanti"
+        Me.lblDettaglioNumeroSoggettiOrdinanti.Text = "Num. soggetti ordinanti"
+        '
+        'txtDettaglioNumeroSoggettiOrdinanti
+        '
+        Me.txtDettaglioNumeroSoggettiOrdinanti.Location = New System.Drawing.Point(630, 51)
+        Me.txtDettaglioNumeroSoggettiOrdinanti.Name = "txtDettaglioNumeroSoggettiOrdinanti"
+        Me.txtDettaglioNumeroSoggettiOrdinanti.ReadOnly = True
+        Me.txtDettaglioNumeroSoggettiOrdinanti.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioNumeroSoggettiOrdinanti.TabIndex = 19
+        '
+        'lblDettaglioCodiceFiscaleOrdinante
+        '
+        Me.lblDettaglioCodiceFiscaleOrdinante.AutoSize = True
+        Me.lblDettaglioCodiceFiscaleOrdinante.Location = New System.Drawing.Point(480, 83)
+        Me.lblDettaglioCodiceFiscaleOrdinante.Name = "lblDettaglioCodiceFiscaleOrdinante"
+        Me.lblDettaglioCodiceFiscaleOrdinante.Text = "Cod.Fisc. ordinante"
+        '
+        'txtDettaglioCodiceFiscaleOrdinante
+        '
+        Me.txtDettaglioCodiceFiscaleOrdinante.Location = New System.Drawing.Point(630, 80)
+        Me.txtDettaglioCodiceFiscaleOrdinante.Name = "txtDettaglioCodiceFiscaleOrdinante"
+        Me.txtDettaglioCodiceFiscaleOrdinante.ReadOnly = True
+        Me.txtDettaglioCodiceFiscaleOrdinante.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioCodiceFiscaleOrdinante.TabIndex = 21
+        '
+        'lblDettaglioCodiceFiscaleAmministratore
+        '
+        Me.lblDettaglioCodiceFiscaleAmministratore.AutoSize = True
+        Me.lblDettaglioCodiceFiscaleAmministratore.Location = New System.Drawing.Point(480, 112)
+        Me.lblDettaglioCodiceFiscaleAmministratore.Name = "lblDettaglioCodiceFiscaleAmministratore"
+        Me.lblDettaglioCodiceFiscaleAmministratore.Text = "Cod.Fisc. amministratore"
+        '
+        'txtDettaglioCodiceFiscaleAmministratore
+        '
+        Me.txtDettaglioCodiceFiscaleAmministratore.Location = New System.Drawing.Point(630, 109)
+        Me.txtDettaglioCodiceFiscaleAmministratore.Name = "txtDettaglioCodiceFiscaleAmministratore"
+        Me.txtDettaglioCodiceFiscaleAmministratore.ReadOnly = True
+        Me.txtDettaglioCodiceFiscaleAmministratore.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioCodiceFiscaleAmministratore.TabIndex = 23
+        '
+        'lblDettaglioValuta
+        '
+        Me.lblDettaglioValuta.AutoSize = True
+        Me.lblDettaglioValuta.Location = New System.Drawing.Point(480, 141)
+        Me.lblDettaglioValuta.Name = "lblDettaglioValuta"
+        Me.lblDettaglioValuta.Text = "Valuta"
+        '
+        'txtDettaglioValuta
+        '
+        Me.txtDettaglioValuta.Location = New System.Drawing.Point(630, 138)
+        Me.txtDettaglioValuta.Name = "txtDettaglioValuta"
+        Me.txtDettaglioValuta.ReadOnly = True
+        Me.txtDettaglioValuta.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioValuta.TabIndex = 25
+        '
+        'lblDettaglioImporto
+        '
+        Me.lblDettaglioImporto.AutoSize = True
+        Me.lblDettaglioImporto.Location = New System.Drawing.Point(480, 170)
+        Me.lblDettaglioImporto.Name = "lblDettaglioImporto"
+        Me.lblDettaglioImporto.Text = "Importo"
+        '
+        'txtDettaglioImporto
+        '
+        Me.txtDettaglioImporto.Location = New System.Drawing.Point(630, 167)
+        Me.txtDettaglioImporto.Name = "txtDettaglioImporto"
+        Me.txtDettaglioImporto.ReadOnly = True
+        Me.txtDettaglioImporto.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioImporto.TabIndex = 27
+        '
+        'lblDettaglioNormativa
+        '
+        Me.lblDettaglioNormativa.AutoSize = True
+        Me.lblDettaglioNormativa.Location = New System.Drawing.Point(480, 199)
+        Me.lblDettaglioNormativa.Name = "lblDettaglioNormativa"
+        Me.lblDettaglioNormativa.Text = "Normativa riferimento"
+        '
+        'txtDettaglioNormativa
+        '
+        Me.txtDettaglioNormativa.Location = New System.Drawing.Point(630, 196)
+        Me.txtDettaglioNormativa.Name = "txtDettaglioNormativa"
+        Me.txtDettaglioNormativa.ReadOnly = True
+        Me.txtDettaglioNormativa.Size = New System.Drawing.Size(280, 20)
+        Me.txtDettaglioNormativa.TabIndex = 29
         '
         'btnChiudi2
         '
@@ -442,16 +697,6 @@ Partial Class frmBonificiBancariRicerca
 
     End Sub
 
-    ''' <summary>Places a read-only detail box with its label in column colonna, row riga of the detail group.</summary>
-    Private Sub AggiungiCampoDettaglio(casella As System.Windows.Forms.TextBox, etichetta As String, colonna As Integer, riga As Integer)
-        Dim lbl As New System.Windows.Forms.Label With {.AutoSize = True, .Text = etichetta, .Location = New System.Drawing.Point(10 + colonna * 470, 25 + riga * 29)}
-        casella.Location = New System.Drawing.Point(160 + colonna * 470, 22 + riga * 29)
-        casella.Size = New System.Drawing.Size(280, 20)
-        casella.ReadOnly = True
-        Me.grpDettaglio.Controls.Add(lbl)
-        Me.grpDettaglio.Controls.Add(casella)
-    End Sub
-
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
     Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
@@ -483,20 +728,35 @@ Partial Class frmBonificiBancariRicerca
     Friend WithEvents RicercaOrdinanteToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents RicercaAmministratoreToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents grpDettaglio As System.Windows.Forms.GroupBox
+    Friend WithEvents lblDettaglioAnno As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioAnno As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioComune As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioComune As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioProvincia As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioProvincia As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioCodiceFiscaleBeneficiario As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioCodiceFiscaleBeneficiario As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioEsito As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioEsito As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioABI As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioABI As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioCAB As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioCAB As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioNumeroBonifico As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioNumeroBonifico As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioDataBonifico As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioDataBonifico As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioNumeroSoggettiOrdinanti As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioNumeroSoggettiOrdinanti As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioCodiceFiscaleOrdinante As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioCodiceFiscaleOrdinante As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioCodiceFiscaleAmministratore As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioCodiceFiscaleAmministratore As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioValuta As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioValuta As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioImporto As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioImporto As System.Windows.Forms.TextBox
+    Friend WithEvents lblDettaglioNormativa As System.Windows.Forms.Label
     Friend WithEvents txtDettaglioNormativa As System.Windows.Forms.TextBox
     Friend WithEvents btnChiudi2 As System.Windows.Forms.Button
     Friend WithEvents pnlCaricamento As System.Windows.Forms.Panel
