@@ -47,7 +47,7 @@ Public Class RicercaTests
         frm.TabControl1.SelectedIndex = 1
         Assert.Equal("ABANO TERME", frm.txtDettaglioComune.Text)
         Assert.Equal("VRDLGU70B02F205X", frm.txtDettaglioCodiceFiscaleOrdinante.Text)
-        Assert.Equal(1234.56, CDbl(frm.txtDettaglioImporto.Text.Replace(",", ".")), 2)
+        Assert.Equal(1234.56, CDbl(frm.txtDettaglioImporto.Text), 2)
         frm.Dispose()
     End Sub
 
