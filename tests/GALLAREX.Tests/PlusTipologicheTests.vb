@@ -14,18 +14,47 @@ Public Class PlusTipologicheTests
         P.Messaggi.Clear()
     End Sub
 
-    ''' <summary>115: a reason of benefit, refused without a name, then saved.</summary>
+    ''' <summary>
+    ''' 115: a reason of benefit, refused without a name, then saved under a code of its own (after reasons 9 and 10);
+    ''' its yearly amounts (2017: 20-120, contribution 60) and its requirements of 2016 (the equivalence scale
+    ''' ticked) saved on their tabs, then found again as the tabs reload for the reason.
+    ''' </summary>
     <Fact>
     Public Sub AgevolazioniMotivazioni_NuovaMotivazione()
+        Programma.Esegui("INSERT INTO ENT_AgevolazioniMotivazioni (IDAgevolazioneMotivazione, DescrizioneAgevolazioneMotivazione) VALUES (9, 'Bonus sociale')")
+        Programma.Esegui("INSERT INTO ENT_AgevolazioniMotivazioni (IDAgevolazioneMotivazione, DescrizioneAgevolazioneMotivazione) VALUES (10, 'Bonus affitti')")
+        Dim righe As New List(Of String)
         P.Apri(Of GALLAREX.frmEnterpriseAgevolazioniMotivazioni)(P.Principale.btnEnterpriseAgevolazioniMotivazioni,
             Sub(f)
                 f.btnNuovoMotivazioni.PerformClick()
                 f.btnSalvaMotivazioni.PerformClick()
                 f.txtNomeMotivazione.Text = "Esenzione TARI nuclei ISEE bassi"
                 f.btnSalvaMotivazioni.PerformClick()
+                f.dgvMotivazione.Rows.Cast(Of DataGridViewRow).Single(Function(r) r.Cells("DescrizioneAgevolazioneMotivazione").Value.ToString().StartsWith("Esenzione TARI")).Selected = True
+                f.tabTributiAtti.SelectedTab = f.tabpImportiAnnui
+                f.btnNuovoImportoAnnuo.PerformClick()
+                f.txtAnno.Text = "2017"
+                f.txtImportoMinimo.Text = "20"
+                f.txtImporto.Text = "120"
+                f.txtContributo.Text = "60"
+                f.btnSalvaImportoAnnuo.PerformClick()
+                f.tabTributiAtti.SelectedTab = f.tabpRequisitiControllare
+                f.btnMotivReqAnnNuovo.PerformClick()
+                f.txtMotivazioneRAAnno.Text = "2016"
+                ' The list of requirements clicked (the year box left), the scale ticked.
+                f.grdMotivazioneRADettaglio.Focus()
+                CType(f.grdMotivazioneRADettaglio.DataSource, DataTable).Select("IDRequisitoAbilitato=14").Single()("Selezionato") = "S"
+                f.btnMotivReqAnnSalva.PerformClick()
+                ' Back to the reasons, then each tab opened again for the same reason.
+                f.tabTributiAtti.SelectedTab = f.tabpMotivazioni
+                f.tabTributiAtti.SelectedTab = f.tabpImportiAnnui
+                righe.AddRange(f.dgvMotivazioneIA.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Concat(r.Cells("Anno").Value, " ", r.Cells("ImportoMin").Value, "-", r.Cells("Importo").Value, " ", r.Cells("Contributo").Value)))
+                f.tabTributiAtti.SelectedTab = f.tabpRequisitiControllare
+                righe.AddRange(f.grdMotivazioneRA.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Concat(r.Cells("Anno").Value, ": ", r.Cells("NumeroRequisitiAbilitati").Value)))
             End Sub)
         Assert.Equal({"Attenzione: Inserire il nome della motivazione"}, P.Messaggi)
-        Assert.Single(Programma.Leggi("SELECT IDAgevolazioneMotivazione FROM ENT_AgevolazioniMotivazioni WHERE DescrizioneAgevolazioneMotivazione='Esenzione TARI nuclei ISEE bassi'"))
+        Assert.Equal({"2017 20-120 60", "2016: 1"}, righe)
+        Assert.Equal(0, CInt(Programma.Leggi("SELECT COUNT(*) - COUNT(DISTINCT IDAgevolazioneMotivazione) FROM ENT_AgevolazioniMotivazioni").Single()(0)))
     End Sub
 
     ''' <summary>116: an outcome of the requests, refused without a description, then saved.</summary>

@@ -1425,16 +1425,16 @@ CREATE TABLE `ENT_AgevolazioniMoltiplicatoriRendite` (
 
 -- ENT_AgevolazioniMotivazioni
 CREATE TABLE `ENT_AgevolazioniMotivazioni` (
-  `DescrizioneAgevolazioneMotivazione` VARCHAR(255),
-  `IDAgevolazioneMotivazione` VARCHAR(255)
+  `IDAgevolazioneMotivazione` INTEGER,
+  `DescrizioneAgevolazioneMotivazione` VARCHAR(255)
 );
 
 -- ENT_AgevolazioniMotivazioniImportoAnno
 CREATE TABLE `ENT_AgevolazioniMotivazioniImportoAnno` (
   `IDAgevolazioneMotivazioneImportoAnno` DOUBLE,
-  `anno` INTEGER,
+  `Anno` INTEGER,
   `ImportoMin` DOUBLE,
-  `importo` DOUBLE,
+  `Importo` DOUBLE,
   `fIDAgevolazioneMotivazione` VARCHAR(255)
 );
 
