@@ -1507,12 +1507,12 @@ CREATE TABLE `ENT_AgevolazioniRichieste` (
   `NotaEsito` VARCHAR(255),
   `flDomandaPersonalizzata` VARCHAR(255),
   `EsitoCalcolatoAutomatico` VARCHAR(255),
-  `CSRedditi` VARCHAR(255),
-  `CSRendimentoPatrimonioMobiliare` VARCHAR(255),
-  `CSDetrazioni` VARCHAR(255),
-  `CSPatrimonioImmobiliare` VARCHAR(255),
-  `CSScalaEquiv` VARCHAR(255),
-  `CSPatrimonioMobiliare` VARCHAR(255),
+  `CSRedditi` DOUBLE,
+  `CSRendimentoPatrimonioMobiliare` DOUBLE,
+  `CSDetrazioni` DOUBLE,
+  `CSPatrimonioImmobiliare` DOUBLE,
+  `CSScalaEquiv` DOUBLE,
+  `CSPatrimonioMobiliare` DOUBLE,
   `CSDetrazionePatrimonioImmobiliare` DOUBLE,
   `IDRichiestaAgevolazione` INTEGER,
   `fIDAgevolazioneEsito` INTEGER,
@@ -1531,13 +1531,13 @@ CREATE TABLE `ENT_AgevolazioniRichiesteImport` (
 CREATE TABLE `ENT_AgevolazioniScaleEquivalenza` (
   `Da` INTEGER,
   `A` INTEGER,
-  `Scala` VARCHAR(255),
+  `Scala` DOUBLE,
   `AnnoRiferimento` INTEGER
 );
 
 -- ENT_AnagrafeISEE
 CREATE TABLE `ENT_AnagrafeISEE` (
-  `ANA_COD_RELAZ_PAR` VARCHAR(255),
+  `ANA_COD_RELAZ_PAR` INTEGER,
   `DataPresentazione` DATETIME,
   `ANA_ANNO_ANAGRAFICA` VARCHAR(255),
   `IdIndividuo` INTEGER,
