@@ -88,31 +88,40 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, righe)
     End Sub
 
-    ''' <summary>98, 99: the arrears of the TARSU imported, then listed among the imported files.</summary>
+    ''' <summary>The headers, then the rows, of a summary grid: its cells as the user sees them.</summary>
+    Private Shared Function Riepilogo(griglia As DataGridView) As String()
+        Return {String.Join(" | ", griglia.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))}.Concat(
+            griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" | ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))).ToArray()
+    End Function
+
+    ''' <summary>98, 99: the arrears of the TARSU imported (two rows), then listed among the imported files with the columns of the import.</summary>
     <Fact>
     Public Sub Morosi_ImportERiepilogo()
         Dim file = Xlsx("morosi.xlsx", {New String() {"Anno", "C.Fiscale", "Cognome", "Nome", "Da Pagare", "Pagato", "Differenza"},
-                                        New String() {"2015", "RSSMRA80A01H501U", "ROSSI", "MARIO", "300", "100", "200"}})
+                                        New String() {"2015", "RSSMRA80A01H501U", "ROSSI", "MARIO", "300", "100", "200"},
+                                        New String() {"2015", "VRDGPP50A01H501Z", "VERDI", "GIUSEPPE", "150", "0", "150"}})
         Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmMorosiImport)(P.Principale.btnMorosiImportaDati, file))
-        Assert.Equal("ROSSI", Programma.Leggi("SELECT Cognome FROM ENT_TARSU_MorosiDettagli").Single()(0))
-        Dim flussi As Integer = 0
-        P.Apri(Of GALLAREX.frmMorosiRiepilogoFussi)(P.Principale.btnMorosiRiepilogoFlussi, Sub(f) flussi = f.grdRiepilogoFlussi.Rows.Count)
-        Assert.Equal(1, flussi)
+        Assert.Equal({"ROSSI", "VERDI"}, Programma.Leggi("SELECT Cognome FROM ENT_TARSU_MorosiDettagli ORDER BY Cognome").Select(Function(r) r(0)))
+        Dim flussi As String() = Nothing
+        P.Apri(Of GALLAREX.frmMorosiRiepilogoFussi)(P.Principale.btnMorosiRiepilogoFlussi, Sub(f) flussi = Riepilogo(f.grdRiepilogoFlussi))
+        Assert.Equal({"Codice flusso | Nome file | Importato il | N°Record", "1 | morosi.xlsx | " & Date.Today.ToString("dd/MM/yyyy") & " | 2"}, flussi)
     End Sub
 
-    ''' <summary>86, 88, 87: the housing allowance's requests and payments imported (two sheets), listed under their own title, then found.</summary>
+    ''' <summary>86, 88, 87: the housing allowance's requests (two) and payments imported (two sheets), listed under their own title with the columns of the import, then found.</summary>
     <Fact>
     Public Sub ContributoAlloggiativo_ImportERiepilogo()
         Dim file = Xlsx("contributo.xlsx",
                         {New String() {"Progressivo", "CognomeNome", "Indirizzo", "CanoneAnnuo", "FASCIA"},
-                         New String() {"1", "ROSSI MARIO", "VIA ROMA 1", "4800,50", "A"}},
+                         New String() {"1", "ROSSI MARIO", "VIA ROMA 1", "4800,50", "A"},
+                         New String() {"2", "VERDI ANNA", "VIA PO 2", "3600", "B"}},
                         {New String() {"Progressivo", "CognomeNome"},
                          New String() {"1", "ROSSI MARIO"}})
         Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseContributoAlloggiativoImportaDati)(P.Principale.ContributoAlloggiativoImport, file))
-        Assert.Equal("ROSSI MARIO", Programma.Leggi("SELECT CognomeNome FROM GDT_contributoalloggiativodomande").Single()(0))
-        Dim titolo As String = Nothing
-        P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRiepilogoFussi)(P.Principale.ContributoAlloggiativoRiepilogoFlussi, Sub(f) titolo = f.Text & " " & f.lblNumeroFlussiImportati.Text)
-        Assert.Equal("Riepilogo flussi contributo alloggiativo 1", titolo)
+        Assert.Equal({"ROSSI MARIO", "VERDI ANNA"}, Programma.Leggi("SELECT CognomeNome FROM GDT_contributoalloggiativodomande ORDER BY CognomeNome").Select(Function(r) r(0)))
+        Dim flussi As String() = Nothing
+        P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRiepilogoFussi)(P.Principale.ContributoAlloggiativoRiepilogoFlussi,
+            Sub(f) flussi = {f.Text & " " & f.lblNumeroFlussiImportati.Text}.Concat(Riepilogo(f.grdRiepilogoFlussi)).ToArray())
+        Assert.Equal({"Riepilogo flussi contributo alloggiativo 1", "Codice flusso | Nome file | Importato il", "1 | contributo.xlsx | " & Date.Today.ToString("dd/MM/yyyy")}, flussi)
         ' 87: the request found by name.
         Dim domande As Integer = -1
         P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRicerca)(P.Principale.ContributoAlloggiativoVisualizza,
