@@ -1425,16 +1425,16 @@ CREATE TABLE `ENT_AgevolazioniMoltiplicatoriRendite` (
 
 -- ENT_AgevolazioniMotivazioni
 CREATE TABLE `ENT_AgevolazioniMotivazioni` (
-  `DescrizioneAgevolazioneMotivazione` VARCHAR(255),
-  `IDAgevolazioneMotivazione` VARCHAR(255)
+  `IDAgevolazioneMotivazione` INTEGER,
+  `DescrizioneAgevolazioneMotivazione` VARCHAR(255)
 );
 
 -- ENT_AgevolazioniMotivazioniImportoAnno
 CREATE TABLE `ENT_AgevolazioniMotivazioniImportoAnno` (
   `IDAgevolazioneMotivazioneImportoAnno` DOUBLE,
-  `anno` INTEGER,
+  `Anno` INTEGER,
   `ImportoMin` DOUBLE,
-  `importo` DOUBLE,
+  `Importo` DOUBLE,
   `fIDAgevolazioneMotivazione` VARCHAR(255)
 );
 
@@ -1507,12 +1507,12 @@ CREATE TABLE `ENT_AgevolazioniRichieste` (
   `NotaEsito` VARCHAR(255),
   `flDomandaPersonalizzata` VARCHAR(255),
   `EsitoCalcolatoAutomatico` VARCHAR(255),
-  `CSRedditi` VARCHAR(255),
-  `CSRendimentoPatrimonioMobiliare` VARCHAR(255),
-  `CSDetrazioni` VARCHAR(255),
-  `CSPatrimonioImmobiliare` VARCHAR(255),
-  `CSScalaEquiv` VARCHAR(255),
-  `CSPatrimonioMobiliare` VARCHAR(255),
+  `CSRedditi` DOUBLE,
+  `CSRendimentoPatrimonioMobiliare` DOUBLE,
+  `CSDetrazioni` DOUBLE,
+  `CSPatrimonioImmobiliare` DOUBLE,
+  `CSScalaEquiv` DOUBLE,
+  `CSPatrimonioMobiliare` DOUBLE,
   `CSDetrazionePatrimonioImmobiliare` DOUBLE,
   `IDRichiestaAgevolazione` INTEGER,
   `fIDAgevolazioneEsito` INTEGER,
@@ -1531,13 +1531,13 @@ CREATE TABLE `ENT_AgevolazioniRichiesteImport` (
 CREATE TABLE `ENT_AgevolazioniScaleEquivalenza` (
   `Da` INTEGER,
   `A` INTEGER,
-  `Scala` VARCHAR(255),
+  `Scala` DOUBLE,
   `AnnoRiferimento` INTEGER
 );
 
 -- ENT_AnagrafeISEE
 CREATE TABLE `ENT_AnagrafeISEE` (
-  `ANA_COD_RELAZ_PAR` VARCHAR(255),
+  `ANA_COD_RELAZ_PAR` INTEGER,
   `DataPresentazione` DATETIME,
   `ANA_ANNO_ANAGRAFICA` VARCHAR(255),
   `IdIndividuo` INTEGER,
@@ -2744,31 +2744,6 @@ CREATE TABLE `ENT_TARSU_MorosiDettagli` (
 
 -- ENT_TARSU_MorosiImport
 CREATE TABLE `ENT_TARSU_MorosiImport` (
-  `Anno` INTEGER,
-  `Progr Anagr` INTEGER,
-  `Fascicolo` VARCHAR(255),
-  `C.Fiscale` VARCHAR(255),
-  `Cognome` VARCHAR(255),
-  `Nome` VARCHAR(255),
-  `Dt.Nas` DATETIME,
-  `Sesso` VARCHAR(255),
-  `Luogo Nascita` VARCHAR(255),
-  `Cod.Bel.Nas` VARCHAR(255),
-  `Ind. Res` VARCHAR(255),
-  `Cap Res` VARCHAR(255),
-  `Cod.Bel.Res` VARCHAR(255),
-  `Residenza` VARCHAR(255),
-  `Id.Contr.` INTEGER,
-  `Da Pagare` INTEGER,
-  `Pagato` INTEGER,
-  `Differenza` INTEGER,
-  `Plus Pagato` INTEGER,
-  `Cod. Iscr.` VARCHAR(255),
-  `Pratica` VARCHAR(255),
-  `Nro Prot` INTEGER,
-  `Dt Notifica` DATETIME,
-  `N.Fattura` VARCHAR(255),
-  `IV campo` VARCHAR(255),
   `IDImportMorosi` INTEGER,
   `NomeFile` VARCHAR(255),
   `DataImport` DATETIME,
@@ -2829,34 +2804,6 @@ CREATE TABLE `GDT_contributoalloggiativodomande` (
 
 -- GDT_contributoalloggiativoimport
 CREATE TABLE `GDT_contributoalloggiativoimport` (
-  `Progressivo` INTEGER,
-  `Inserimento` INTEGER,
-  `CognomeNome` VARCHAR(255),
-  `Indirizzo` VARCHAR(255),
-  `TipoLavoratore` VARCHAR(255),
-  `NumeroVani` INTEGER,
-  `SupComplessivaMQ` INTEGER,
-  `Ascensore` VARCHAR(255),
-  `Riscaldamento` VARCHAR(255),
-  `ConcordatoL43198` VARCHAR(255),
-  `Libero` VARCHAR(255),
-  `Numero` INTEGER,
-  `Data` DATETIME,
-  `FigliCarico` INTEGER,
-  `AltriComponenti` INTEGER,
-  `TotaleComponenti` INTEGER,
-  `Ultrassessantacinquenni` VARCHAR(255),
-  `HandiCap` VARCHAR(255),
-  `AltroIndicatore` VARCHAR(255),
-  `RedditoImponibileComplessivo` DOUBLE,
-  `RedditoConvenzionaleAnnuoComplessivo` DOUBLE,
-  `CanoneAnnuo` DOUBLE,
-  `MesiLocazione` INTEGER,
-  `IncidenzaCanoneReddito` DOUBLE,
-  `MaggiorazioneDS25` VARCHAR(255),
-  `ContributoMaxDM7699` DOUBLE,
-  `RiduzioniComunali` DOUBLE,
-  `FASCIA` VARCHAR(255),
   `IDImport` INTEGER,
   `NomeFile` VARCHAR(255),
   `DataImport` DATETIME
@@ -2923,44 +2870,6 @@ CREATE TABLE `GDT_partite_iva_statofallimentare_dati` (
 
 -- GDT_partite_iva_statofallimentare_import
 CREATE TABLE `GDT_partite_iva_statofallimentare_import` (
-  `PRG` INTEGER,
-  `PRV` VARCHAR(255),
-  `N-REG-IMP` VARCHAR(255),
-  `N-REA` VARCHAR(255),
-  `UL-SEDE` VARCHAR(255),
-  `N-ALBO-AA` VARCHAR(255),
-  `SEZ-REG-IMP` VARCHAR(255),
-  `NG` VARCHAR(255),
-  `DT-ISCR-RI` DATETIME,
-  `DT-ISCR-RD` DATETIME,
-  `DT-ISCR-AA` DATETIME,
-  `DT-APER-UL` DATETIME,
-  `DT-CESSAZ` DATETIME,
-  `DT-INI-AT` DATETIME,
-  `DT-CES-AT` DATETIME,
-  `DT-FALLIM` DATETIME,
-  `DT-LIQUID` DATETIME,
-  `DENOMINAZIONE` VARCHAR(255),
-  `INDIRIZZO` VARCHAR(255),
-  `STRAD` VARCHAR(255),
-  `CAP` VARCHAR(255),
-  `COMUNE` VARCHAR(255),
-  `FRAZIONE` VARCHAR(255),
-  `ALTRE-INDICAZIONI` VARCHAR(255),
-  `AA-ADD` INTEGER,
-  `IND` INTEGER,
-  `DIP` VARCHAR(255),
-  `C-FISCALE` VARCHAR(255),
-  `PARTITA-IVA` VARCHAR(255),
-  `TELEFONO` VARCHAR(255),
-  `CAPITALE` INTEGER,
-  `ATTIVITA'` VARCHAR(255),
-  `CODICI-ATTIVITA` VARCHAR(255),
-  `VALUTA-CAPITALE` VARCHAR(255),
-  `INFORMAZIONE-AGGIORNATA` VARCHAR(255),
-  `STATO-IMPRESA` VARCHAR(255),
-  `IND_PEC` VARCHAR(255),
-  `INFORMAZIONE-AGGIORNARA` VARCHAR(255),
   `IDImport` INTEGER,
   `NomeFile` VARCHAR(255),
   `DataImport` DATETIME
