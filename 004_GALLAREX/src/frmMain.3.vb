@@ -48,12 +48,14 @@ Riprova:
     End Sub
 
     Private Sub RiepilogoFlussiToolStripMenuItem4_Click(sender As System.Object, e As System.EventArgs) Handles RiepilogoFlussiToolStripMenuItem4.Click
-        ' Initialises the database connection first; the generic summary form is given a
-        ' water-import model to show.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLCurrentServerWithAccertamento)
+        ' Initialises the database connection first (GALLAREX's own database, where the water
+        ' imports write the flows); the generic summary form is given a water-import model to show.
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto)
         Dim frm As Form = New UIElement.Forms.frmImportResume(New GALLAREX.Model.Base.UtenzaAcqua.UtenzaAcquaImport)
         frm.Icon = My.Resources.gallarexIcona
         frm.ShowDialog()
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 
     ''' <summary>

@@ -9,7 +9,9 @@ Public Class frmPartiteIVAImport
 
     Public Sub New()
         Text = "Import dati partite IVA"
-        Connessione = TipoConnessioneDatabase.Principale
+        ' GALLAREX's own database, which Sincronizza banche dati copies into the Enterprise tables
+        ' that the search reads.
+        Connessione = TipoConnessioneDatabase.Prodotto
         AddHandler impFlus.MessaggioImport, AddressOf MostraMessaggio
     End Sub
 
@@ -19,5 +21,10 @@ Public Class frmPartiteIVAImport
 
     Protected Overrides Sub EseguiImport(ByVal pathFile As String)
         impFlus.EseguiImport(pathFile, String.Empty, String.Empty)
+    End Sub
+
+    Private Sub frmPartiteIVAImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 End Class

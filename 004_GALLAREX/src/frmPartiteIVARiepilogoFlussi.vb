@@ -36,8 +36,14 @@ Public Class frmPartiteIVARiepilogoFlussi
     End Sub
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Opens the connection before the first load reads the summary.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.ConnesioneGenerale)
+        ' Opens the connection before the first load reads the summary: GALLAREX's own database,
+        ' where the import writes the flows.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto)
         Me.CaricaRiepilogo()
+    End Sub
+
+    Private Sub frmPartiteIVARiepilogoFlussi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 End Class

@@ -230,7 +230,13 @@ Public Class frmSuccessioniImport
 
     Private Sub frmSuccessioniImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' This runs on Load, before any button can be clicked, so the connection is set up before
-        ' any file is loaded or imported.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLServer, Nothing)
+        ' any file is loaded or imported: GALLAREX's own database, which Sincronizza banche dati
+        ' copies into the Enterprise tables that the searches read.
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
+    End Sub
+
+    Private Sub frmSuccessioniImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 End Class

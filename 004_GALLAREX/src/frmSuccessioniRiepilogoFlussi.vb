@@ -42,10 +42,16 @@ Public Class frmSuccessioniRiepilogoFlussi
     End Sub
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
-        ' Must precede CaricaRiepilogo, which reads the database.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Wintrust, Nothing)
+        ' Must precede CaricaRiepilogo, which reads GALLAREX's own database, where the import
+        ' writes the flows.
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
 
         CaricaRiepilogo()
+    End Sub
+
+    Private Sub frmSuccessioniRiepilogoFlussi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 
 End Class

@@ -219,7 +219,14 @@ Public Class frmUtenzeAcquaImport
     End Sub
 
     Private Sub frmUtenzeAcquaImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' The water database connection must exist before CaricaFile or ImportaDati run.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Acqua, Nothing)
+        ' The water database connection must exist before CaricaFile or ImportaDati run: GALLAREX's
+        ' own database, which Sincronizza banche dati copies into the Enterprise tables that the
+        ' searches read.
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
+    End Sub
+
+    Private Sub frmUtenzeAcquaImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 End Class

@@ -253,10 +253,17 @@ Public Class frmUtenzeAcquaImport2
     Private Sub frmUtenzeAcquaImport_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         'INIZIALIZZO LA CONNESSIONE AL DB
+        ' The supplies go to GALLAREX's own database, which Sincronizza banche dati copies into the
+        ' Enterprise tables that the searches read.
         Dim dbConn As Orm.Data.OrmDb = Nothing
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.CONN_TEMP_ACQUA, dbConn)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, dbConn)
 
 
+    End Sub
+
+    Private Sub frmUtenzeAcquaImport2_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        Dichiarazioni.InizializzaConnessioneDatabase()
     End Sub
 
 End Class

@@ -226,7 +226,14 @@ Public Class frmUtenzeGasImport
     End Sub
 
     Private Sub frmUtenzeGasImport_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.GALLAREX_Standard, Nothing)
+        ' The supplies go to GALLAREX's own database, which Sincronizza banche dati copies into the
+        ' Enterprise tables that the searches read.
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
+    End Sub
+
+    Private Sub frmUtenzeGasImport_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 
 End Class

@@ -46,8 +46,14 @@ Public Class frmUtenzeGasRiepilogoFlussi
     End Sub
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        ' Connection setup has to come before CaricaRiepilogo, the first data access of the form.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        ' Connection setup has to come before CaricaRiepilogo, the first data access of the form:
+        ' GALLAREX's own database, where the import writes the flows.
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
         CaricaRiepilogo()
+    End Sub
+
+    Private Sub frmUtenzeGasRiepilogoFlussi_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 End Class

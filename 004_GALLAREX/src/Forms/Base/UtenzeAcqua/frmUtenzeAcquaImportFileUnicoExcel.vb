@@ -18,10 +18,17 @@ Public Class frmUtenzeAcquaImportFileUnicoExcel
 
 
     ''' <summary>
-    ''' Only the connection is set up; this form has no lookups to fill.
+    ''' Only the connection is set up; this form has no lookups to fill. The supplies go to
+    ''' GALLAREX's own database, which Sincronizza banche dati copies into the Enterprise tables
+    ''' that the searches read.
     ''' </summary>
     Private Sub frmImportDati_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DB, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto, Nothing)
+    End Sub
+
+    Private Sub frmImportDati_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' The windows opened next read the edition's database again.
+        InizializzaConnessioneDatabase()
     End Sub
 
 
