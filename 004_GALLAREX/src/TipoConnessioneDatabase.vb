@@ -44,7 +44,6 @@ Public Enum TipoConnessioneDatabase
     Catasto = Automatica
     CON_REPORT = Automatica
     ADO_CAT = Automatica
-    Wintrust = Automatica
     UnaSolaConnessione = Automatica
     TipoGESDAT = Automatica
     SqlConnection = Automatica
@@ -56,7 +55,6 @@ Public Enum TipoConnessioneDatabase
     InAmbienteUtente = Automatica
     GestionaleForma2 = Automatica
     GallarexAccerta = Automatica
-    GALLAREX_Standard = Automatica
     GALLAREX_ANAGRAFE_RESIDENTI = Automatica
     EsercizioAdSelezione = Automatica
     Dichiarazioni = Automatica
@@ -65,14 +63,11 @@ Public Enum TipoConnessioneDatabase
     DBGisSql2005 = Automatica
     DBGallarexLocale = Automatica
     ControparteMobile = Automatica
-    ConnesioneGenerale = Automatica
     Client = Automatica
     CRM = Automatica
-    CONN_TEMP_ACQUA = Automatica
     BonificaTemp = Automatica
     Aziende = Automatica
     Applicativo = Automatica
-    Acqua = Automatica
     AccountSpecifico = Automatica
     AccertaClnt = Automatica
     ADOnet = Automatica
