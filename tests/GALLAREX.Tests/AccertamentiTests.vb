@@ -32,23 +32,31 @@ Public Class AccertamentiTests
         Assert.Single(Programma.Leggi("SELECT IDMotivazione FROM accertamenti_motivazioni WHERE DescrizioneMotivazione='Omessa denuncia TARI'"))
     End Sub
 
+    ''' <summary>
+    ''' A new letter model in Modelli lettere for the first reason and the year, saved with each folder in
+    ''' turn (SALVA after each, as the user tries one folder and then another).
+    ''' </summary>
+    Private Sub SalvaModello(descrizione As String, anno As String, ParamArray cartelle As String())
+        P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmLettere)(P.Principale.ModelliLettereToolStripMenuItem,
+            Sub(f)
+                f.crud.btnNuovo.PerformClick()
+                f.txtDescrizione.Text = descrizione
+                f.cmbMotivazione.SelectedIndex = 0
+                f.txtAnnoRiferimento.Text = anno
+                For Each percorso In cartelle
+                    f.txtPathModelloLettere.Text = percorso
+                    f.crud.btnSalva.PerformClick()
+                Next
+            End Sub)
+    End Sub
+
     ''' <summary>77: a letter model from a folder with its HTML page (a folder without one is refused).</summary>
     <Fact>
     Public Sub ModelliLettere_ModelloDaCartellaHtml()
         Dim vuota = Directory.CreateDirectory(Path.Combine(Cartella, "vuota")).FullName
         Dim modello = Directory.CreateDirectory(Path.Combine(Cartella, "modello")).FullName
         File.WriteAllText(Path.Combine(modello, "lettera.htm"), "<html><body>Gentile çCognomeç</body></html>")
-        P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmLettere)(P.Principale.ModelliLettereToolStripMenuItem,
-            Sub(f)
-                f.crud.btnNuovo.PerformClick()
-                f.txtDescrizione.Text = "Lettera di prova"
-                f.cmbMotivazione.SelectedIndex = 0
-                f.txtAnnoRiferimento.Text = "2026"
-                f.txtPathModelloLettere.Text = vuota
-                f.crud.btnSalva.PerformClick()
-                f.txtPathModelloLettere.Text = modello
-                f.crud.btnSalva.PerformClick()
-            End Sub)
+        SalvaModello("Lettera di prova", "2026", vuota, modello)
         Assert.Equal({"Attenzione: Non sembra esserci un modello HTML valido nel percorso"}, P.Messaggi)
         Dim id = Programma.Leggi("SELECT IDMotivazioneModello FROM accertamenti_motivazioni_modelli WHERE Descrizione='Lettera di prova'").Single()(0)
         Assert.True(File.Exists(Path.Combine(GALLAREX.Model.Moduli.Accertamenti.ModelloLettera.PathModelli, id.ToString(), "lettera.htm")))
@@ -92,15 +100,7 @@ Public Class AccertamentiTests
         Dim csv = Path.Combine(Cartella, "casi.csv")
         Dim modello = Directory.CreateDirectory(Path.Combine(Cartella, "modello")).FullName
         File.WriteAllText(Path.Combine(modello, "lettera.htm"), "<html><body>Gentile çNomeç çCognomeç</body></html>")
-        P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmLettere)(P.Principale.ModelliLettereToolStripMenuItem,
-            Sub(f)
-                f.crud.btnNuovo.PerformClick()
-                f.txtDescrizione.Text = "Lettera 2016"
-                f.cmbMotivazione.SelectedIndex = 0
-                f.txtAnnoRiferimento.Text = "2016"
-                f.txtPathModelloLettere.Text = modello
-                f.crud.btnSalva.PerformClick()
-            End Sub)
+        SalvaModello("Lettera 2016", "2016", modello)
         Dim inizio = Date.Now
         P.FileDaScegliere.Enqueue(Cartella)
         P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmCruscotto)(P.Principale.CruscottoToolStripMenuItem,
