@@ -40,9 +40,13 @@ namespace Enc
         /// </summary>
         internal static bool Avvia()
         {
+            // The licence in use (none at the first start) is in use again after the updates, which select each in turn.
+            ProductConfiguration.LicenzaComune inUso = ProductConfiguration.Current.LicenzaUtilizzata;
             if (!ProductConfiguration.Check())
                 return false;
             ApplicaAggiornamentiPrimaLogin();
+            if (inUso != null)
+                ProductConfiguration.Current.ElencoLicenzeComune.Find(l => l.NomeComune == inUso.NomeComune)?.Utilizza();
             Declarations.InizializzaConnessioneDatabase();
             return true;
         }

@@ -128,10 +128,7 @@ Namespace LicenseManager
         ''' </summary>
         Public Shared Function Check() As Boolean
             Init()
-            If String.IsNullOrWhiteSpace(Current.NomeDatabase) Then
-                MessageBox.Show("La configurazione non indica il database del programma.", "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                Return False
-            End If
+            If Not IndicaDatabase(Current.NomeDatabase) Then Return False
             ' Each municipality licence has a database of its own, created the same way.
             If Not {Current.NomeDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.NomeDataBase)) _
                 .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct().All(Function(n) CreaSeManca(n, Dialetto(), "Template.sql")) Then Return False
@@ -140,6 +137,13 @@ Namespace LicenseManager
             Return {Current.SQLServerDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.SqlServerDataBase)) _
                 .Where(Function(n) Not String.IsNullOrWhiteSpace(n)).Distinct() _
                 .All(Function(n) CreaSeManca(n, OrmDb.SqlDialect.SQLServer, "Template.sql", "TemplateEnterprise.sql"))
+        End Function
+
+        ''' <summary>Check's first step, also run by frmConfigurazione before saving: a database is named; tells the user when it is not.</summary>
+        Friend Shared Function IndicaDatabase(nomeDatabase As String) As Boolean
+            If Not String.IsNullOrWhiteSpace(nomeDatabase) Then Return True
+            MessageBox.Show("La configurazione non indica il database del programma.", "Configurazione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Return False
         End Function
 
         ''' <summary>The dialect of the program's database: MYSQL where App.config's DialettoDatabase says so, else SQLite.</summary>

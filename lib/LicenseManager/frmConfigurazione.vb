@@ -58,6 +58,8 @@ Namespace LicenseManager
         End Sub
 
         Private Sub Salva(sender As Object, e As EventArgs)
+            ' A configuration the start-up check refuses for naming no database is not saved: the window says so and stays open.
+            If Not ProductConfiguration.IndicaDatabase(txtNomeDatabase.Text) Then Return
             Dim c = ProductConfiguration.Current
             c.NomeDatabase = txtNomeDatabase.Text.Trim()
             c.PathFile = txtPathFile.Text.Trim()

@@ -89,6 +89,36 @@ namespace Enc.Tests
             Assert.Equal(12, attivita);
         }
 
+        /// <summary>With municipal licences, the one in use stays in use, as the label and the menu say.</summary>
+        [Fact]
+        public void ConfigurazioneInizialeTieneLaLicenzaInUso()
+        {
+            Ambiente.Chiudi(database);
+            Ambiente.Prepara(cartella + "L", database + "_sede",
+                "<LicenzaComune NomeComune=\"Comune B\" NomeDataBase=\"Database/" + database + "_b\" SqlServerDataBase=\"\" />" +
+                "<LicenzaComune NomeComune=\"Comune C\" NomeDataBase=\"Database/" + database + "_c\" SqlServerDataBase=\"\" />");
+            Ambiente.Accedi("admin");
+            Ambiente.Voce("Comune B").PerformClick();
+            Ambiente.Apri<LicenseManager.frmConfigurazione>(Ambiente.Voce("Configurazione iniziale").PerformClick, f => f.btnOK.PerformClick());
+            Assert.EndsWith(database + "_b", Declarations.DB.DatabaseName);
+            Assert.Equal("Comune B", LicenseManager.ProductConfiguration.Current.LicenzaUtilizzata.NomeComune);
+        }
+
+        /// <summary>A configuration naming no database is not saved: the window says so and stays open.</summary>
+        [Fact]
+        public void ConfigurazioneInizialeSenzaDatabaseNonSalvata()
+        {
+            string file = Path.Combine(cartella, "Configurazione.xml"), prima = File.ReadAllText(file);
+            Ambiente.Apri<LicenseManager.frmConfigurazione>(Ambiente.Voce("Configurazione iniziale").PerformClick, f =>
+            {
+                f.txtNomeDatabase.Text = "";
+                f.btnOK.PerformClick();
+                Assert.Equal(DialogResult.None, f.DialogResult);
+            });
+            Assert.Equal(new[] { "La configurazione non indica il database del programma." }, Ambiente.Messaggi);
+            Assert.Equal(prima, File.ReadAllText(file));
+        }
+
         [Fact]
         public void NuovoSerialeRifiutatoDalServizioLicenze()
         {
