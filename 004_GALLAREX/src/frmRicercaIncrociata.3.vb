@@ -25,10 +25,10 @@ Partial Public Class frmRicercaIncrociata
             For I = 0 To tblUE.Columns.Count - 1
                 ' Copies by column position, so tblUG and tblUI must have at least as many columns
                 ' as tblUE, in the same order. The value goes in as text and is converted to the
-                ' column type on assignment. An empty value in an Int32 or Single column becomes
+                ' column type on assignment. An empty value in an Int32, Int64 or Single column becomes
                 ' "0", because "" would not convert to a number. In text columns a null is stored
                 ' as an empty string.
-                utenzaRow(I) = IIf((tblUE.Columns(I).DataType.ToString = "System.Int32" Or tblUE.Columns(I).DataType.ToString = "System.Single") And tblUG.Rows(C).Item(I).ToString() = "", "0", tblUG.Rows(C).Item(I).ToString())
+                utenzaRow(I) = IIf((tblUE.Columns(I).DataType.ToString = "System.Int32" Or tblUE.Columns(I).DataType.ToString = "System.Int64" Or tblUE.Columns(I).DataType.ToString = "System.Single") And tblUG.Rows(C).Item(I).ToString() = "", "0", tblUG.Rows(C).Item(I).ToString())
             Next
 
             tblUE.Rows.Add(utenzaRow)
@@ -38,7 +38,7 @@ Partial Public Class frmRicercaIncrociata
             utenzaRow = tblUE.NewRow
             For I = 0 To tblUE.Columns.Count - 1
                 ' Same copy rule as for tblUG. These rows follow the tblUG rows before sorting.
-                utenzaRow(I) = IIf((tblUE.Columns(I).DataType.ToString = "System.Int32" Or tblUE.Columns(I).DataType.ToString = "System.Single") And tblUI.Rows(C).Item(I).ToString() = "", "0", tblUI.Rows(C).Item(I).ToString())
+                utenzaRow(I) = IIf((tblUE.Columns(I).DataType.ToString = "System.Int32" Or tblUE.Columns(I).DataType.ToString = "System.Int64" Or tblUE.Columns(I).DataType.ToString = "System.Single") And tblUI.Rows(C).Item(I).ToString() = "", "0", tblUI.Rows(C).Item(I).ToString())
             Next
 
             tblUE.Rows.Add(utenzaRow)
@@ -150,7 +150,10 @@ Partial Public Class frmRicercaIncrociata
 
         ' The grid is filled through EseguiThreadForm with this form, not directly. Further work
         ' on the grid belongs in the same lambda.
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdLocazioni, tbl))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdLocazioni, tbl)
+                                 lblContLocazioni.Text = If(tbl IsNot Nothing, tbl.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 #End Region
 
@@ -199,7 +202,10 @@ Partial Public Class frmRicercaIncrociata
             tbl = FiltraUltimoRisultato(tbl, {"T", "CodiceFiscale", "Sezione", "Foglio", "Numero", "Denominatore", "Subalterno", "Indirizzo"}, "Anno")
         End If
 
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdDocfa, tbl))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdDocfa, tbl)
+                                 lblContDocfa.Text = If(tbl IsNot Nothing, tbl.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 #End Region
 
@@ -222,7 +228,10 @@ Partial Public Class frmRicercaIncrociata
             tbl = FiltraUltimoRisultato(tbl, {"CodiceFiscale"}, "AnnoRiferimento")
         End If
 
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdRuolo, tbl))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdRuolo, tbl)
+                                 lblContRuolo.Text = If(tbl IsNot Nothing, tbl.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 #End Region
 
@@ -245,7 +254,10 @@ Partial Public Class frmRicercaIncrociata
             tbl = FiltraUltimoRisultato(tbl, {"T", "CodiceFiscale", "SezioneUrbana", "Foglio", "Numero", "Denominatore", "Subalterno", "Indirizzo"}, "Data")
         End If
 
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdCatasto, tbl))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdCatasto, tbl)
+                                 lblContCatasto.Text = If(tbl IsNot Nothing, tbl.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 
     Public Sub SettaGrigliaCatasto()
@@ -317,7 +329,10 @@ Partial Public Class frmRicercaIncrociata
             tbl = FiltraUltimoRisultato(tbl, {"ANA_COD_FIS"}, "ANA_ANNO_ANAGRAFICA")
         End If
 
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdAnagrafe, tbl))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdAnagrafe, tbl)
+                                 lblContAnagrafe.Text = If(tbl IsNot Nothing, tbl.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 
     Public Sub SettaGrigliaAnagrafe()
@@ -702,6 +717,7 @@ Partial Public Class frmRicercaIncrociata
         EseguiThreadForm(Me, Sub()
                                  GrigliaRiempi(grdRedditi, tbl)
                                  SettaPulsanteRB(grdRedditi)
+                                 lblContRedditi.Text = tbl.Rows.Count.ToString
                              End Sub)
     End Sub
 

@@ -71,7 +71,10 @@ Partial Public Class frmRicercaIncrociata
             ' columns change.
             dt = FiltraUltimoRisultato(dt, New String() {"T", "CF", "SezUrb", "Foglio", "Numero", "Denominatore", "Sub", "IndirizzoFabbricato"}, "Anno")
         End If
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdTarsu, dt))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdTarsu, dt)
+                                 lblContDatiTarsu.Text = If(dt IsNot Nothing, dt.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 
     Public Sub SettaGrigliaTarsu()
@@ -145,7 +148,10 @@ Partial Public Class frmRicercaIncrociata
             ' Subalterno, Indirizzo).
             dt = FiltraUltimoRisultato(dt, New String() {"T", "CF", "Sezione", "Foglio", "Numero", "Denominatore", "Subalterno", "Indirizzo"}, "Anno")
         End If
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdIci, dt))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdIci, dt)
+                                 lblContVariazioniICI.Text = If(dt IsNot Nothing, dt.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 
     Public Sub SettaGrigliaIci()
@@ -208,7 +214,10 @@ Partial Public Class frmRicercaIncrociata
             dt = FiltraUltimoRisultato(dt, New String() {"CodiceFiscale", "Sez", "Fog", "Num", "Sub", "ImmIndirizzo"}, "AnnoDichiarazione")
         End If
 
-        EseguiThreadForm(Me, Sub() GrigliaRiempi(grdENC, dt))
+        EseguiThreadForm(Me, Sub()
+                                 GrigliaRiempi(grdENC, dt)
+                                 lblContENC.Text = If(dt IsNot Nothing, dt.Rows.Count.ToString, "0")
+                             End Sub)
     End Sub
 
     Public Sub SettaGrigliaEnc()

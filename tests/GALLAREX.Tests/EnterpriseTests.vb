@@ -117,4 +117,20 @@ Public Class EnterpriseTests
         LicenseManager.ProductSettings.Ricarica()
     End Sub
 
+    ''' <summary>35.3: the cross search in this edition lists the supplies of a taxpayer, a water one with blank spending and a gas one with blank year among them.</summary>
+    <Fact>
+    Public Sub RicercaIncrociataUtenzeConSpesaEAnnoVuoti()
+        Aggiorna()
+        Dim enterprise As New Orm.Data.OrmDb
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.Enterprise, enterprise)
+        enterprise.ExecQry("INSERT INTO GDT_utenzeelettriche (IDUtenzaElettrica,AnnoRiferimento,CodiceFiscaleTitolare,SpesaConsumo) VALUES (1,2015,'CNTFNC55E05F205W',123.5)")
+        enterprise.ExecQry("INSERT INTO GDT_utenzeacqua (IDUtenzaAcqua,AnnoRiferimento,CodiceFiscaleTitolare) VALUES (1,2016,'CNTFNC55E05F205W')")
+        enterprise.ExecQry("INSERT INTO GDT_utenzegas (IDUtenzaGas,CodiceFiscaleTitolare,SpesaConsumo) VALUES (1,'CNTFNC55E05F205W',0)")
+        Dim messaggi As New List(Of String)
+        Dim frm = RicercaTests.RicercaIncrociata("CNTFNC55E05F205W", messaggi)
+        Assert.Empty(messaggi)
+        Assert.Equal({"I", "E", "G"}, frm.grdUtenze.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("T").Value.ToString()))
+        frm.Dispose()
+    End Sub
+
 End Class

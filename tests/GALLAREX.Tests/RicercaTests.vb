@@ -154,4 +154,48 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
+    ''' <summary>The cross search of a tax code as the user runs it; the message boxes it shows are closed and their titles kept.</summary>
+    Friend Shared Function RicercaIncrociata(cf As String, messaggi As List(Of String)) As GALLAREX.frmRicercaIncrociata
+        Dim frm As New GALLAREX.frmRicercaIncrociata
+        frm.Show()
+        frm.txtRCFFiltroCodiceFiscalePIVA.Text = cf
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f IsNot frm Then messaggi.Add(f.Text) : f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        frm.btnCerca.PerformClick()
+        Programma.Attendi(Function() Not frm.bckRicercaCodiceFiscale.IsBusy)
+        Application.DoEvents()
+        t.Stop()
+        Return frm
+    End Function
+
+    ''' <summary>35.3: an electricity supply and a water supply whose spending is blank (as the water imports keep it) are both listed.</summary>
+    <Fact>
+    Public Sub RicercaIncrociata_UtenzaElettricaEIdricaSenzaSpesa()
+        Esegui("INSERT INTO utenzeelettriche (IDUtenzaElettrica,fIDUtenzaElettricaImport,AnnoRiferimento,CodiceFiscaleTitolare,SpesaConsumo,KWhFatturati) VALUES (1,1,2015,'CNTFNC55E05F205W',123.5,2500)")
+        Esegui("INSERT INTO utenzeacqua (IDUtenzaAcqua,fIDImport,AnnoRiferimento,CodiceFiscaleTitolare) VALUES (1,1,2016,'CNTFNC55E05F205W')")
+        Dim messaggi As New List(Of String)
+        Dim frm = RicercaIncrociata("CNTFNC55E05F205W", messaggi)
+        Assert.Empty(messaggi)
+        Assert.Equal({"I", "E"}, frm.grdUtenze.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("T").Value.ToString()))
+        Assert.Equal("2", frm.lblContUtenze.Text)
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>35.4: each section's counter gives the rows it lists (a lease and a registry entry here).</summary>
+    <Fact>
+    Public Sub RicercaIncrociata_ContatoriDelleSezioni()
+        Esegui("INSERT INTO locazioniimport (IDImport,fIDLocazioniTipoImport) VALUES (1,1)")
+        Esegui("INSERT INTO locazionicontrattitelematicidati (IDDati,fIDImport,Anno,Numero,ImportoCanone) VALUES (3,1,2014,77,480000)")
+        Esegui("INSERT INTO locazionicontrattitelematicisoggetti (IDSoggetto,fIDDati,ProgressivoSoggetto,TipoSoggetto,CodiceFiscale) VALUES (1,3,1,'A','CNTFNC55E05F205W')")
+        Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,'CNTFNC55E05F205W','CONTI','FRANCO')")
+        Dim frm = RicercaIncrociata("CNTFNC55E05F205W", New List(Of String))
+        Assert.Equal({"1", "1"}, {frm.lblContLocazioni.Text, frm.lblContAnagrafe.Text})
+        frm.Dispose()
+    End Sub
+
 End Class

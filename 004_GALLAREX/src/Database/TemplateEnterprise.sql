@@ -6,7 +6,7 @@
 
 -- ===== GDT_: copies of GALLAREX's own banks, filled by Sincronizzazione: the columns of Template.sql (the release steps add the later ones to both) =====
 -- (AnnoRiferimento a BIGINT here: report 2 reads it as a Long)
-CREATE TABLE `GDT_utenzeelettriche` (`IDUtenzaElettrica` INTEGER, `fIDUtenzaElettricaImport` INTEGER, `AnnoRiferimento` BIGINT, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `CodiceMerceologico` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` DOUBLE, `KWhFatturati` DOUBLE, `NumeroMesiFatturazione` INTEGER, `TipoTracciato` VARCHAR(255));
+CREATE TABLE `GDT_utenzeelettriche` (`IDUtenzaElettrica` INTEGER, `fIDUtenzaElettricaImport` INTEGER, `AnnoRiferimento` BIGINT, `CodiceCatastale` VARCHAR(255), `CodiceFiscaleErogante` VARCHAR(255), `CodiceFiscaleTitolare` VARCHAR(255), `TipoSoggetto` DOUBLE, `Denominazione` VARCHAR(255), `Sesso` VARCHAR(255), `DataNascita` DATETIME, `ComuneNascita` VARCHAR(255), `ProvinciaNascita` VARCHAR(255), `CodiceIdentificativo` VARCHAR(255), `CodiceMerceologico` VARCHAR(255), `TipoUtenza` VARCHAR(255), `IndirizzoSede` VARCHAR(255), `CapSede` VARCHAR(255), `SpesaConsumo` SINGLE, `KWhFatturati` SINGLE, `NumeroMesiFatturazione` INTEGER, `TipoTracciato` VARCHAR(255));
 
 CREATE TABLE `GDT_utenzeelettricheimport` (`IDUtenzaElettricaImport` INTEGER, `IdentificativoFornitura` VARCHAR(255), `ProgressivoFornitura` INTEGER, `DataFornitura` DATETIME, `TotaleRecord` INTEGER);
 
