@@ -1,13 +1,20 @@
 -- Stand-in for the database of the TARSU product (Leggi Tarsu: building units, metric data and
 -- holders of the waste-tax supplies), which is not in this repository. Leggi Ruolo reads it through
--- Dichiarazioni.DBTarsu (ProductType.Prodotto5); these are the tables and columns its queries use.
+-- Dichiarazioni.DBTarsu (ProductType.Prodotto5), Leggi Catasto's Leggi Dati Tares synchronisation through
+-- Dichiarazioni.DBTares; these are the tables and columns their queries use.
 -- Empty, in the newer layout (DatiNuovi present).
 -- DatiRichiesta: one imported supply
 CREATE TABLE `DatiRichiesta` (
   `IDImport` INTEGER,
   `DataIniziale` VARCHAR(8),
   `N_File` INTEGER,
-  `N_File_Tot` INTEGER
+  `N_File_Tot` INTEGER,
+  `fIDTipoImport` INTEGER
+);
+-- DatiTipoImport: kinds of supply (the units Leggi Catasto's Leggi Dati Tares synchronisation reads carry their short description)
+CREATE TABLE `DatiTipoImport` (
+  `IDTipoImport` INTEGER,
+  `DescrizioneShortTipoImport` VARCHAR(255)
 );
 -- DatiOut: municipality of a supply
 CREATE TABLE `DatiOut` (
@@ -29,7 +36,9 @@ CREATE TABLE `Identificativo` (
   `Foglio` VARCHAR(4),
   `Numero` VARCHAR(5),
   `Denominatore` VARCHAR(4),
-  `Sub` VARCHAR(4)
+  `Sub` VARCHAR(4),
+  `IncrociaDocfa` VARCHAR(1),
+  `IncrociaPlanimetria` VARCHAR(1)
 );
 -- Indirizzo: address of a unit
 CREATE TABLE `Indirizzo` (

@@ -98,6 +98,29 @@ Public Class IncrociTests
     End Sub
 
     <Fact>
+    Public Sub SincronizzazioneConLeggiDatiTaresSulDatabaseDelModello()
+        ' A Leggi Tarsu database made from the stand-in template, with the building's metric data.
+        Dim tarsu = Path.Combine(Cartella, "Database", "LeggiTarsu.db")
+        Ambiente.CreaDatabase("LeggiTarsu", tarsu)
+        Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Sqlite, .DatabaseName = tarsu}
+        db.ExecQry("INSERT INTO Uiu (IDImport, Uiu_Id, Categoria) VALUES (1, '1-1', 'A02')")
+        db.ExecQry("INSERT INTO Identificativo (IDImport, Uiu_Id, Foglio, Numero, Denominatore, Sub) VALUES (1, '1-1', '12', '345', '0', '3')")
+        db.ExecQry("INSERT INTO DatiNuovi (IDImport, Uiu_Id, SuperficieTotale) VALUES (1, '1-1', 92)")
+        db.ExecQry("INSERT INTO DatiMetrici (IDImport, Uiu_Id, Ambiente, SuperficieA) VALUES (1, '1-1', 'A', 80), (1, '1-1', 'B', 15)")
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.Tarsu30, LicenseManager.ProductSettings.DATABASE, "Database/LeggiTarsu.db")
+        LeggiCatasto.Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
+        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
+                            frm.chkLeggiDatiTares.Checked = True
+                            frm.btnAvviaSincronizzazione.PerformClick()
+                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Si")))
+                        End Sub)
+        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+        Assert.Equal("S 92 95", Valore("SELECT IncrociaTares & ' ' & IncrocioTaresSupCalpestabile & ' ' & IncrocioTaresTotAmbienti FROM CAT_FabbricatiIdentificativi WHERE Numero='345'"))
+    End Sub
+
+    <Fact>
     Public Sub SincronizzazioneCatastoGestionaleCreaGliIncroci()
         Ambiente.Esegui(AddressOf Ambiente.Principale().btnSincronizzaCatastoGestionaleICI.PerformClick,
                         Sub(f)

@@ -140,14 +140,14 @@ Partial Friend Module Ambiente
         For Each istruzione In String.Join(vbLf, modello).Split(";"c).Where(Function(i) i.Trim() <> "")
             db.ExecQry(istruzione)
         Next
-        For Each riga In {"INSERT INTO Comuni VALUES ('H501','ROMA','RM','00100')", "INSERT INTO DatiRichiesta VALUES (1,'20240101',1,1)", "INSERT INTO DatiOut VALUES (1,'H501')",
+        For Each riga In {"INSERT INTO Comuni VALUES ('H501','ROMA','RM','00100')", "INSERT INTO DatiRichiesta VALUES (1,'20240101',1,1,NULL)", "INSERT INTO DatiOut VALUES (1,'H501')",
                           "INSERT INTO TipCategorieFabbricati VALUES ('A02','Abitazioni di tipo civile')", "INSERT INTO TipCategorieFabbricati VALUES ('C06','Autorimesse')",
                           "INSERT INTO Pf (IDImport,Pf_Id,Soggetti_Id,CF,Cognome,Nome,Sesso,DataNascita,Comune) VALUES (1,'PF1','S1','RSSMRA60C15H501X','ROSSI','MARIO',1,'15031960','H501')",
                           "INSERT INTO Pf (IDImport,Pf_Id,Soggetti_Id,CF,Cognome,Nome,Sesso,DataNascita,Comune) VALUES (1,'PF2','S2','NRIPLA70A01H501Q','NERI','PAOLO',1,'01011970','H501')",
                           "INSERT INTO Soggetti VALUES (1,'S1','U1')", "INSERT INTO Soggetti VALUES (1,'S2','U2')", "INSERT INTO Soggetti VALUES (1,'S2','U3')",
                           "INSERT INTO Uiu VALUES (1,'U1','A02',90)", "INSERT INTO Uiu VALUES (1,'U2','C06',18)", "INSERT INTO Uiu VALUES (1,'U3','A02',70)",
-                          "INSERT INTO Identificativo VALUES (1,'U1','','12','345','0','3')", "INSERT INTO Identificativo VALUES (1,'U2','','12','400','0','7')",
-                          "INSERT INTO Identificativo VALUES (1,'U3','','12','400','0','8')", "INSERT INTO Indirizzo VALUES (1,'U1','VIA','ROMA','12','ROMA')",
+                          "INSERT INTO Identificativo VALUES (1,'U1','','12','345','0','3',NULL,NULL)", "INSERT INTO Identificativo VALUES (1,'U2','','12','400','0','7',NULL,NULL)",
+                          "INSERT INTO Identificativo VALUES (1,'U3','','12','400','0','8',NULL,NULL)", "INSERT INTO Indirizzo VALUES (1,'U1','VIA','ROMA','12','ROMA')",
                           "INSERT INTO Indirizzo VALUES (1,'U2','PIAZZA','DANTE','1','ROMA')", "INSERT INTO Indirizzo VALUES (1,'U3','PIAZZA','DANTE','1','ROMA')",
                           "INSERT INTO DatiMetrici VALUES (1,'U1','A',80)", "INSERT INTO DatiMetrici VALUES (1,'U2','C',18)", "INSERT INTO DatiMetrici VALUES (1,'U3','A',65)"}
             db.ExecQry(riga)
