@@ -1008,7 +1008,8 @@ CREATE TABLE `TRS_DatiRichiesta` (
   `IDImport` INTEGER,
   `DataIniziale` VARCHAR(8),
   `N_File` INTEGER,
-  `N_File_Tot` INTEGER
+  `N_File_Tot` INTEGER,
+  `fIDTipoImport` INTEGER
 );
 
 CREATE TABLE `TRS_EsitiAgenzia` (
@@ -1026,7 +1027,9 @@ CREATE TABLE `TRS_Identificativo` (
   `Foglio` VARCHAR(4),
   `Numero` VARCHAR(5),
   `Denominatore` VARCHAR(4),
-  `Sub` VARCHAR(4)
+  `Sub` VARCHAR(4),
+  `IncrociaDocfa` VARCHAR(1),
+  `IncrociaPlanimetria` VARCHAR(1)
 );
 
 CREATE TABLE `TRS_Indirizzo` (
