@@ -22,7 +22,7 @@ Public Class MenuAzioniBancheTests
         Directory.Delete(Cartella, True)
     End Sub
 
-    ''' <summary>47, 48, 49: a succession with its heir and building imported, found by the surname (the deceased and the heir) with the heir in its detail, the flow listed.</summary>
+    ''' <summary>47, 48, 49: a succession with its heir and building imported, found by the surname (the deceased and the heir) with the heir in its detail, the flow listed; 26: the cross search of the heir finds it.</summary>
     <Fact>
     Public Sub Successioni_ImportRicercaERiepilogo()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "successioni.txt"),
@@ -56,6 +56,16 @@ Public Class MenuAzioniBancheTests
         Dim flussi = 0
         P.Apri(Of GALLAREX.frmSuccessioniRiepilogoFlussi)(P.Principale.RiepilogoFlussiToolStripMenuItem2, Sub(f) flussi = f.grdRiepilogoFlussi.Rows.Count)
         Assert.Equal(1, flussi)
+        Dim successioni = ""
+        P.Apri(Of GALLAREX.frmRicercaIncrociata)(P.Principale.mnuAzioniRicercaCodiceFiscale,
+            Sub(f)
+                f.txtRCFFiltroCodiceFiscalePIVA.Text = "RSSLGI60A01H501U"
+                f.btnCerca.PerformClick()
+                Programma.Attendi(Function() Not f.bckRicercaCodiceFiscale.IsBusy)
+                Application.DoEvents()
+                successioni = f.lblContSuccessioni.Text
+            End Sub)
+        Assert.Equal("1", successioni)
     End Sub
 
     ''' <summary>51, 52: VAT numbers imported from a worksheet, found by name with their detail, the flow listed.</summary>

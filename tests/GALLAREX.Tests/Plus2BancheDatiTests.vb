@@ -173,8 +173,8 @@ Public Class Plus2BancheDatiTests
     Public Sub GestionaleIciExcel_Import()
         Dim file_ = Path.Combine(Cartella, "ici.xls")
         Using wb As New ClosedXML.Excel.XLWorkbook(), s As New FileStream(file_, FileMode.Create)
-            Dim righe = {"IDAnagrafica;AnagraficaCognome;CodiceFiscale;DataDenuncia;NumeroDichiarazione;ToponimiUbicazioneDescrizione;Foglio;Numero;CategoriaLettera;CategoriaNumero;RenditaEuro;FlagAbitazPr",
-                         "9;VERDI;VRDLCU70A01H501U;15/05/2011;3;VIA MILANO;12;346;A;2;612,50;VERO",
+            Dim righe = {"IDAnagrafica;AnagraficaCognome;CodiceFiscale;DataDenuncia;NumeroDichiarazione;ToponimiUbicazioneDescrizione;Foglio;Numero;CategoriaLettera;CategoriaNumero;RenditaEuro;FlagAbitazPr;ComuniResidenzaNomeComune;ComuniResidenzaProvincia",
+                         "9;VERDI;VRDLCU70A01H501U;15/05/2011;3;VIA MILANO;12;346;A;2;612,50;VERO;GALLARATE;VA",
                          "10;;;15/05/2011;4;VIA PO;1;1;A;2;1;FALSO"}
             Dim foglio = wb.Worksheets.Add("Foglio1")
             For r = 0 To righe.Length - 1
@@ -202,6 +202,8 @@ Public Class Plus2BancheDatiTests
         Assert.StartsWith("Attenzione: Se si è scelto di calcolare la rendita", P.Messaggi(0))
         Assert.Equal("Import completato con successo", esito)
         Assert.Equal(612.5, CDbl(Programma.Leggi("SELECT RenditaDichiarata FROM ENT_ICIOggetti WHERE DenominazioneVia='VIA MILANO' AND AbitazionePrincipale='S'").Single()(0)))
+        ' The municipality of residence as the file carries it gives its ISTAT code.
+        Assert.Equal(12070, CDbl(Programma.Leggi("SELECT ComuneISTATResidenza FROM ENT_ICIAnagraficheContribuenti WHERE Cognome='VERDI'").Single()(0)))
         Assert.Contains("AnagraficaCognome", File.ReadAllText(Path.Combine(Cartella, "excel.log")))
     End Sub
 

@@ -27,7 +27,6 @@ Public Class RicercaTests
 
     <Fact>
     Public Sub BonificiBancari_RicercaDalCodiceFiscalePassatoEDettaglio()
-        Esegui("INSERT INTO comuni VALUES ('A001','ABANO TERME','PD','35031','028001')")
         Esegui("INSERT INTO bonificibancari (IDBonificoBancario,fIDImport,AnnoRiferimento,CodiceCatastaleBenificiario,CodiceFiscaleBeneficiario,CodiceFiscaleOrdinante,CodiceFiscaleAmministratore,Valuta,ImportoBonifico,NumeroBonifico,DataBonifico) " &
                "VALUES (1,1,2013,'A001','RSSMRA80A01H501U','VRDLGU70B02F205X','','E',123456,'BON1','2013-05-02')")
         Esegui("INSERT INTO bonificibancari (IDBonificoBancario,fIDImport,AnnoRiferimento,CodiceFiscaleBeneficiario,CodiceFiscaleOrdinante,Valuta,ImportoBonifico) VALUES (2,1,2013,'BNCGNN60C03L219Y','VRDLGU70B02F205X','E',500)")
@@ -45,7 +44,7 @@ Public Class RicercaTests
         frm.btnRicerca.PerformClick()
         Assert.Equal(1, frm.grdBonifici.Rows.Count)
         frm.TabControl1.SelectedIndex = 1
-        Assert.Equal("ABANO TERME", frm.txtDettaglioComune.Text)
+        Assert.Equal("Abano Terme", frm.txtDettaglioComune.Text)
         Assert.Equal("VRDLGU70B02F205X", frm.txtDettaglioCodiceFiscaleOrdinante.Text)
         Assert.Equal(1234.56, CDbl(frm.txtDettaglioImporto.Text), 2)
         frm.Dispose()
