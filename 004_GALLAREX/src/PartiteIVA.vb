@@ -262,7 +262,7 @@ Public Class PartiteIVA
 
     Public Shared Function OttieniRiepilogoFlussi() As DataTable
         Dim dt As New DataTable
-        DB.ExecQry("SELECT IDImport,NomeFile," & DB.fDateR("DataImport") & " AS FDataImport FROM partite_iva_import", dt)
+        DB.ExecQry("SELECT IDImport,NomeFile," & DB.fDateR("DataImport") & " AS FDataImport FROM " & Sincronizzazione.MappaTabella("partite_iva_import", Sincronizzazione.BancaDati.PartiteIVA), dt)
         Return dt
     End Function
 

@@ -28,7 +28,7 @@ Public Class PlusSincronizzazioneImportTests
     ''' a bank transfer, a water supply from each of the three water imports, a succession and a VAT number
     ''' of one taxpayer and a gas supply (layout of 2012) of another imported and their flows listed, the
     ''' banks synchronised, then each found by its search (the gas supply with its kind) and by the cross
-    ''' search.
+    ''' search, and the VAT-number flow listed and analysed by report 9.
     ''' </summary>
     <Fact>
     Public Sub ImportDaAzioni_SincronizzazioneERicerche()
@@ -162,6 +162,19 @@ Public Class PlusSincronizzazioneImportTests
             End Sub)
         ' The electricity supply and the three water supplies; the VAT number.
         Assert.Equal("4|1|1|True", incrociata)
+
+        ' Report 9 lists the VAT-number flow the synchronisation copied and analyses it.
+        Dim report9 = Path.Combine(Cartella, "report9.csv")
+        P.Messaggi.Clear()
+        P.Apri(Of GALLAREX.frmEnterpriseReport09)(P.Principale.Report9SoggettiConPartiteIVA,
+            Sub(f)
+                f.cmbFiltroFlusso.SelectedIndex = f.cmbFiltroFlusso.FindString("P.IVA: partiteiva.xls")
+                f.txtNomeFile.Text = report9
+                f.btnAvviaElaborazione.PerformClick()
+                Programma.Attendi(Function() P.Messaggi.Count = 1)
+            End Sub)
+        Assert.Equal("Elaborazione conclusa con successo:" & vbNewLine & " - Verificate 1 partite IVA ", P.Messaggi.Single().Substring(2))
+        Assert.Contains("01234567890", File.ReadAllText(report9))
     End Sub
 
 End Class

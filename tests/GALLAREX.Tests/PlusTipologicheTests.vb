@@ -17,7 +17,8 @@ Public Class PlusTipologicheTests
     ''' <summary>
     ''' 115: a reason of benefit, refused without a name, then saved under a code of its own (after reasons 9 and 10);
     ''' its yearly amounts (2017: 20-120, contribution 60) and its requirements of 2016 (the equivalence scale
-    ''' ticked) saved on their tabs, then found again as the tabs reload for the reason.
+    ''' ticked) saved on their tabs, then found again as the tabs reload for the reason; the yearly amount,
+    ''' saved with the percentage empty, then deleted.
     ''' </summary>
     <Fact>
     Public Sub AgevolazioniMotivazioni_NuovaMotivazione()
@@ -49,11 +50,14 @@ Public Class PlusTipologicheTests
                 f.tabTributiAtti.SelectedTab = f.tabpMotivazioni
                 f.tabTributiAtti.SelectedTab = f.tabpImportiAnnui
                 righe.AddRange(f.dgvMotivazioneIA.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Concat(r.Cells("Anno").Value, " ", r.Cells("ImportoMin").Value, "-", r.Cells("Importo").Value, " ", r.Cells("Contributo").Value)))
+                f.dgvMotivazioneIA.Rows(0).Selected = True
+                f.btnEliminaImportoAnnuo.PerformClick()
                 f.tabTributiAtti.SelectedTab = f.tabpRequisitiControllare
                 righe.AddRange(f.grdMotivazioneRA.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Concat(r.Cells("Anno").Value, ": ", r.Cells("NumeroRequisitiAbilitati").Value)))
             End Sub)
-        Assert.Equal({"Attenzione: Inserire il nome della motivazione"}, P.Messaggi)
+        Assert.Equal({"Attenzione: Inserire il nome della motivazione", "Attenzione: Eliminare l'elemento selezionato?"}, P.Messaggi)
         Assert.Equal({"2017 20-120 60", "2016: 1"}, righe)
+        Assert.Empty(Programma.Leggi("SELECT * FROM ENT_AgevolazioniMotivazioniImportoAnno WHERE Anno=2017"))
         Assert.Equal(0, CInt(Programma.Leggi("SELECT COUNT(*) - COUNT(DISTINCT IDAgevolazioneMotivazione) FROM ENT_AgevolazioniMotivazioni").Single()(0)))
     End Sub
 

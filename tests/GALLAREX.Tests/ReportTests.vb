@@ -152,7 +152,7 @@ Public Class ReportTests
     End Sub
 
     Private Sub PartitaIVA()
-        Inserisci("INSERT INTO partite_iva_import VALUES (1,'piva.txt','2010-01-01')",
+        Inserisci("INSERT INTO GDT_partite_iva_import VALUES (1,'piva.txt','2010-01-01')",
                   "INSERT INTO GDT_partite_iva_dati (IDDato,fIDImport,DENOMINAZIONE,INDIRIZZO,COMUNE,[C-FISCALE],[PARTITA-IVA],[STATO-IMPRESA],[INFORMAZIONE-AGGIORNATA],[DT-INI-AT],ALTRE_INFORMAZIONI) " &
                   "VALUES (1,1,'ROSSI MARIO','VIA ROMA 1','ROMA','" & CF & "','01234567890','','S','2000-01-01','ALBO ARTIGIANI')")
     End Sub

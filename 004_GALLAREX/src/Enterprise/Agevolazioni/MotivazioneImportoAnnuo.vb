@@ -25,8 +25,8 @@ Public Class MotivazioneImportoAnnuo
         Anno = dttMotiv.Rows(0).Item("Anno")
         Importo = dttMotiv.Rows(0).Item("Importo")
         ImportoMin = dttMotiv.Rows(0).Item("ImportoMin")
-        Contributo = dttMotiv.Rows(0).Item("Contributo")
-        ContributoPercentuale = dttMotiv.Rows(0).Item("ContributoPercentuale")
+        Contributo = dttMotiv.Rows(0).Item("Contributo").ToString
+        ContributoPercentuale = dttMotiv.Rows(0).Item("ContributoPercentuale").ToString
         IDMotivazioneImportoAnno = IdMotiv
         fIDMotivazione = dttMotiv.Rows(0).Item("fIDAgevolazioneMotivazione").ToString
     End Sub
