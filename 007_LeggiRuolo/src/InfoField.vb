@@ -71,7 +71,8 @@ Public Class InfoField
 
     ''' <summary>The value in the form its literal needs: numbers with "." and implied decimals placed, dates as dd/MM/yyyy; "" for none.</summary>
     Private Function Pulisci(valore As String) As String
-        If RimuoviZeroIniziali Then valore = valore.TrimStart("0"c)
+        ' Dates keep their leading zeros: "01011980" is the 1st of January 1980.
+        If RimuoviZeroIniziali AndAlso Not {Tipo.Data, Tipo.DataGGMMAA, Tipo.DataGGMMAAAA, Tipo.DataAAAAMMGG}.Contains(TipoDato) Then valore = valore.TrimStart("0"c)
         Select Case TipoDato
             Case Tipo.Numerico, Tipo.NumericoVirgola
                 valore = valore.Replace(",", ".")

@@ -51,7 +51,7 @@ Public Class ImportTests
                      Righe("SELECT CFIntestatarioRuolo, Cognome, Nome, NumeroCivico, Km, DenominazioneSocieta FROM Intestatario ORDER BY IDIntestatario"))
         Dim dt As DataTable = Nothing
         LeggiRuolo.Dichiarazioni.DB.ExecQry("SELECT DataNascita FROM Intestatario WHERE Cognome='ROSSI'", dt)
-        Assert.Equal(New Date(1960, 3, 15), CDate(dt.Rows(0)(0)))
+        Assert.Equal(New Date(1980, 1, 1), CDate(dt.Rows(0)(0)))
         ' An ordinance date that is no date (31/13/99) drops it and the fields after it.
         Assert.Equal({"123.45||", "980||"}, Righe("SELECT Imposta, DataOrdinanza, TargaAutomobilistica FROM DatiContabili ORDER BY IDDatiContabili"))
         Assert.Equal({"RSSLRA62M55H501Z|LAURA"}, Righe("SELECT CodiceFiscaleDebitore, Nome FROM Cointestatario"))
