@@ -97,7 +97,7 @@ Public Class frmMain
         frm.Icon = My.Resources.docfa
         If frm.ShowDialog = DialogResult.OK Then
             ProductConfiguration.Init()
-            InizializzaConnessioneDatabase()
+            If ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
         End If
     End Sub
 

@@ -443,7 +443,7 @@ Partial Public Class frmMain
         ' Configuration is reloaded and the database reconnected only when the dialog returns OK.
         If frmConfigurazione.ShowDialog = DialogResult.OK Then
             LicenseManager.ProductConfiguration.Init()
-            InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
         End If
 
 

@@ -229,7 +229,7 @@ Public Class frmMain
             LicenseManager.ProductConfiguration.Init()
 
             ' reinizializzo la connessione al database per puntare alla nuova sorgente dati
-            Dichiarazioni.InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then Dichiarazioni.InizializzaConnessioneDatabase()
 
         End If
     End Sub

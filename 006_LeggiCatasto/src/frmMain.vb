@@ -187,7 +187,7 @@ Public Class frmMain
         ' Configuration is reloaded and the database reconnected only on OK.
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
             LicenseManager.ProductConfiguration.Init()
-            InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
         End If
     End Sub
 

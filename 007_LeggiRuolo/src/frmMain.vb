@@ -109,7 +109,7 @@ Public Class frmMain
         frm.Icon = My.Resources.leggiRuoloIcona
         If frm.ShowDialog = DialogResult.OK Then
             ProductConfiguration.Init()
-            InizializzaConnessioneDatabase()
+            If ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
         End If
     End Sub
 

@@ -204,7 +204,7 @@ Public Class frmMain
         frm.Icon = My.Resources.TaresIcona
         If frm.ShowDialog = DialogResult.OK Then
             LicenseManager.ProductConfiguration.Init()
-            InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
         End If
     End Sub
 

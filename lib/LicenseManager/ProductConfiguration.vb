@@ -124,10 +124,19 @@ Namespace LicenseManager
 
         ''' <summary>
         ''' Start-up check: the configuration names a database; when it (or the database of a municipality
-        ''' licence) does not exist yet it is created from the program's Database/Template.sql.
+        ''' licence) does not exist yet it is created from the program's Database/Template.sql (a database without
+        ''' the template's first table counts as missing).
         ''' </summary>
         Public Shared Function Check() As Boolean
             Init()
+            Return CreaDatabaseMancanti()
+        End Function
+
+        ''' <summary>
+        ''' Check after reading the configuration, also run by File > Configurazione iniziale once saved, before
+        ''' the program reconnects: creates the databases the configuration names that do not exist yet.
+        ''' </summary>
+        Public Shared Function CreaDatabaseMancanti() As Boolean
             If Not IndicaDatabase(Current.NomeDatabase) Then Return False
             ' Each municipality licence has a database of its own, created the same way.
             If Not {Current.NomeDatabase}.Concat(Current.ElencoLicenzeComune.Select(Function(l) l.NomeDataBase)) _
@@ -157,12 +166,13 @@ Namespace LicenseManager
             Dim db As New OrmDb With {.SelctedSQLDialect = dialetto, .DatabaseName = nomeDatabase}
             Dim mariaDB = db.IsMariaDB
             Dim file_ = FileDatabase(nomeDatabase)
-            If Not mariaDB AndAlso File.Exists(file_) Then Return True
+            Dim esiste = mariaDB OrElse File.Exists(file_)
             Try
                 db.Password = License.CurrentProductInfo.DatabasePassword
                 Dim istruzioni = modelli.SelectMany(Function(m) IstruzioniModello(Path.Combine(Percorsi.CartellaProgramma, "Database", m))).ToList()
-                If mariaDB Then
-                    ' The server database exists when the first table of the template is there.
+                If esiste Then
+                    ' The database exists when the first table of the template is there (an SQLite file may be
+                    ' the empty one a connection to a missing file leaves).
                     Dim tabella = Regex.Match(String.Join(vbLf, istruzioni), "CREATE\s+TABLE\s+[\[`""]?(\w+)", RegexOptions.IgnoreCase).Groups(1).Value
                     Try
                         db.ExecQry("SELECT COUNT(*) FROM " & tabella)
@@ -175,7 +185,8 @@ Namespace LicenseManager
                 Next
                 Return True
             Catch ex As Exception
-                If Not mariaDB Then
+                ' Only a file made here is removed: a user's file stays as it is.
+                If Not esiste Then
                     For Each f In {file_, file_ & "-wal", file_ & "-shm"}
                         File.Delete(f)
                     Next

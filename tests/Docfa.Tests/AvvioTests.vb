@@ -141,6 +141,18 @@ Public Class AvvioTests
         Assert.Equal({"Alfa 1/35", "Beta 35/35"}, versioni)
     End Sub
 
+    ''' <summary>An empty file named as the database (left by a connection to a missing one) is made from the template at the start.</summary>
+    <Fact>
+    Public Sub FileVuotoDelDatabaseFattoDalModelloAllAvvio()
+        LicenseManager.ProductConfiguration.Current.NomeDatabase = Path.Combine(Cartella, "Vuoto.db")
+        LicenseManager.ProductConfiguration.Current.Salva()
+        File.WriteAllBytes(Path.Combine(Cartella, "Vuoto.db"), {})
+        Docfa.My.MyApplication.Avvia()
+        Dim login = Ambiente.Accedi()
+        Assert.Single(Application.OpenForms.OfType(Of Docfa.frmMain))
+        Ambiente.Chiudi(login)
+    End Sub
+
     <Fact>
     Public Sub ComandoEsploraImmobileApreEsploraDatiConIFiltri()
         ' The sending product finds Docfa through its configured link (a do-nothing program here).

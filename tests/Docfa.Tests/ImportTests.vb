@@ -136,6 +136,28 @@ Public Class ImportTests
         Assert.True(Directory.Exists(Path.Combine(Cartella, "Dati", "Archivio", "2")))
     End Sub
 
+    ''' <summary>
+    ''' File > Configurazione iniziale naming a new database makes it from the template: Riepilogo flussi
+    ''' reads it in the same run, and the next start logs in on it.
+    ''' </summary>
+    <Fact>
+    Public Sub ConfigurazioneInizialeConUnNuovoDatabase()
+        Ambiente.Esegui(AddressOf Ambiente.Principale().mnuConfigurazioneIniziale.PerformClick,
+                        Sub(f)
+                            CType(f, LicenseManager.frmConfigurazione).txtNomeDatabase.Text = "Database/Nuovo.db"
+                            CType(f, LicenseManager.frmConfigurazione).btnOK.PerformClick()
+                        End Sub)
+        Assert.Equal(Path.Combine(Cartella, "Database/Nuovo.db"), Docfa.Dichiarazioni.DB.DatabaseName)
+        Dim flussi = ""
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnRiepilogoFlussi.PerformClick, Sub(f) flussi = CType(f, Docfa.frmRiepilogoFlussi).lblNumeroFlussiImportati.Text)
+        Assert.Equal("0", flussi)
+
+        Ambiente.Chiudi(Login)
+        Docfa.My.MyApplication.Avvia()
+        Ambiente.Accedi()
+        Assert.Single(Application.OpenForms.OfType(Of Docfa.frmMain))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Ambiente.Termina()
     End Sub

@@ -27,8 +27,9 @@ Public Class AvvioTests
         db.ExecQry("SELECT Username FROM Utenti", dt)
         Assert.Equal("admin", dt.Rows(0)("Username"))
         ' An existing database is left as it is.
-        ScriviModello("CREATE TABLE Altro (X TEXT(5));")
         Assert.True(ProductConfiguration.Check())
+        db.ExecQry("SELECT Username FROM Utenti", dt)
+        Assert.Equal(1, dt.Rows.Count)
     End Sub
 
     <Fact>
