@@ -443,7 +443,11 @@ Partial Public Class frmMain
         ' Configuration is reloaded and the database reconnected only when the dialog returns OK.
         If frmConfigurazione.ShowDialog = DialogResult.OK Then
             LicenseManager.ProductConfiguration.Init()
-            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then
+                InizializzaConnessioneDatabase()
+                ' A new database also gets the version updates, as a municipality licence's does when it is selected.
+                EseguiAggiornamentiVersione()
+            End If
         End If
 
 

@@ -229,7 +229,11 @@ Public Class frmMain
             LicenseManager.ProductConfiguration.Init()
 
             ' reinizializzo la connessione al database per puntare alla nuova sorgente dati
-            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then Dichiarazioni.InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then
+                Dichiarazioni.InizializzaConnessioneDatabase()
+                ' A new database also gets the version updates, as a municipality licence's does when it is selected.
+                EseguiAggiornamentiVersione()
+            End If
 
         End If
     End Sub

@@ -187,7 +187,11 @@ Public Class frmMain
         ' Configuration is reloaded and the database reconnected only on OK.
         If f.ShowDialog = Windows.Forms.DialogResult.OK Then
             LicenseManager.ProductConfiguration.Init()
-            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then
+                InizializzaConnessioneDatabase()
+                ' A new database also gets the version updates, as a municipality licence's does when it is selected.
+                EseguiAggiornamentiVersione()
+            End If
         End If
     End Sub
 

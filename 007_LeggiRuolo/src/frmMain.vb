@@ -109,7 +109,11 @@ Public Class frmMain
         frm.Icon = My.Resources.leggiRuoloIcona
         If frm.ShowDialog = DialogResult.OK Then
             ProductConfiguration.Init()
-            If ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
+            If ProductConfiguration.CreaDatabaseMancanti() Then
+                InizializzaConnessioneDatabase()
+                ' A new database also gets the version updates, as a municipality licence's does when it is selected.
+                EseguiAggiornamentiVersione()
+            End If
         End If
     End Sub
 

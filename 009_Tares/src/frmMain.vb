@@ -204,7 +204,11 @@ Public Class frmMain
         frm.Icon = My.Resources.TaresIcona
         If frm.ShowDialog = DialogResult.OK Then
             LicenseManager.ProductConfiguration.Init()
-            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then InizializzaConnessioneDatabase()
+            If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then
+                InizializzaConnessioneDatabase()
+                ' A new database also gets the version updates, as a municipality licence's does when it is selected.
+                EseguiAggiornamentiVersione()
+            End If
         End If
     End Sub
 

@@ -137,8 +137,8 @@ Public Class ImportTests
     End Sub
 
     ''' <summary>
-    ''' File > Configurazione iniziale naming a new database makes it from the template: Riepilogo flussi
-    ''' reads it in the same run, and the next start logs in on it.
+    ''' File > Configurazione iniziale naming a new database makes it from the template: a supply imports
+    ''' into it in the same run, and the next start logs in on it.
     ''' </summary>
     <Fact>
     Public Sub ConfigurazioneInizialeConUnNuovoDatabase()
@@ -148,9 +148,8 @@ Public Class ImportTests
                             CType(f, LicenseManager.frmConfigurazione).btnOK.PerformClick()
                         End Sub)
         Assert.Equal(Path.Combine(Cartella, "Database/Nuovo.db"), Docfa.Dichiarazioni.DB.DatabaseName)
-        Dim flussi = ""
-        Ambiente.Esegui(AddressOf Ambiente.Principale().btnRiepilogoFlussi.PerformClick, Sub(f) flussi = CType(f, Docfa.frmRiepilogoFlussi).lblNumeroFlussiImportati.Text)
-        Assert.Equal("0", flussi)
+        Dim zip = Ambiente.FornituraDocfa(Path.Combine(Cartella, "Fornitura"))
+        Assert.Equal("Import completato con successo", Importa(Sub(frm) Ambiente.Esegui(AddressOf frm.btnAggiungiDocfa.PerformClick, files:={zip})).Single())
 
         Ambiente.Chiudi(Login)
         Docfa.My.MyApplication.Avvia()
