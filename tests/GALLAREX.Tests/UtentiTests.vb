@@ -35,6 +35,38 @@ Public Class UtentiTests
         Assert.Equal("pw1", Programma.Leggi("SELECT password FROM utenti WHERE username='lbianchi'").Single()(0))
     End Sub
 
+    ''' <summary>37.1: a new user's municipality from the picker, its name search narrowed to the province of Varese.</summary>
+    <Fact>
+    Public Sub GestioneUtenti_ComuneSceltoPerProvincia()
+        Dim province = 0, tutti = 0, comuni As New List(Of String)
+        P.Apri(Of GALLAREX.frmUtente)(P.Principale.mnuUtentiGestioneUtenti,
+            Sub(f)
+                f.crud.btnNuovo.PerformClick()
+                P.Apri(Of GALLAREX.frmComuni)(Sub() f.cntComune.btnSfoglia.PerformClick(),
+                    Sub(c)
+                        province = c.cmbProvincia.Items.Count
+                        c.txtNomeComune.Text = "gall"
+                        tutti = c.dgvComuni.Rows.Count
+                        c.cmbProvincia.SelectedIndex = c.cmbProvincia.FindStringExact("Varese")
+                        comuni.AddRange(c.dgvComuni.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value.ToString() & " " & r.Cells(2).Value.ToString()))
+                        c.btnSeleziona.PerformClick()
+                    End Sub)
+                f.txtDenominazione.Text = "Anna Neri"
+                f.txtCognome.Text = "Neri"
+                f.txtNome.Text = "Anna"
+                f.rdbInterno.Checked = True
+                f.txtUsername.Text = "aneri"
+                f.txtPassword.Text = "pw2"
+                f.txtConfermaPassword.Text = "pw2"
+                f.cmbProfilo.SelectedIndex = f.cmbProfilo.FindStringExact("Amministratore")
+                f.crud.btnSalva.PerformClick()
+            End Sub)
+        ' The blank choice and the 107 provinces; 26 municipalities named so, two of them in Varese's.
+        Assert.Equal({108, 26}, {province, tutti})
+        Assert.Equal({"Gallarate VA", "Galliate Lombardo VA"}, comuni)
+        Assert.Equal("012070", Programma.Leggi("SELECT fcodice_istat FROM utenti WHERE username='aneri'").Single()(0))
+    End Sub
+
     ''' <summary>64: a profile with one function enabled.</summary>
     <Fact>
     Public Sub Profili_NuovoProfiloConUnaFunzione()
