@@ -395,7 +395,7 @@ Partial Public Class frmEnterpriseRicercaIncrociata
 
     Private Sub grdAnagrafeDati_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles grdAnagrafeDati.SelectionChanged
 
-        If Me.grdAnagrafeDati.SelectedRows.Count > 0 Then
+        If Me.grdAnagrafeDati.SelectedRows.Count > 0 AndAlso Not IsDBNull(Me.grdAnagrafeDati.SelectedRows(0).Cells("ANA_NUM_FAM").Value) Then
 
             ' The aliases (ANA_DES_COM_NAS, FANA_DATA_NAS, FANA_DATA_MOR) must match the column
             ' names set in SettaGrigliaNuceloFamiliare. Dates go through DB.fDateR so they arrive
@@ -403,8 +403,8 @@ Partial Public Class frmEnterpriseRicercaIncrociata
             Dim vNF As String = "ANA_COD_FIS,ANA_COGNOME,ANA_NOME,GDT_comuni.comune ANA_DES_COM_NAS," & Dichiarazioni.DB.fDateR("ANA_DATA_NAS") & " FANA_DATA_NAS," & Dichiarazioni.DB.fDateR("ANA_DATA_MOR") & " FANA_DATA_MOR,ANA_INDIRIZZO,ANA_NUM_COMP_FAM,ANA_NUM_FAM "
             Dim vNE As String = "ANA_COD_FIS,ANA_COGNOME,ANA_NOME"
 
-            ' This is an implicit conversion from the cell value, so a DBNull family number or
-            ' year throws here rather than returning an empty string.
+            ' This is an implicit conversion from the cell value. A DBNull family number takes the Else
+            ' branch instead (a blank one would list the whole year); the imports always set the year.
             Dim vNUM_FAM As String = Me.grdAnagrafeDati.SelectedRows(0).Cells("ANA_NUM_FAM").Value
             Dim vANA_ANNO_ANAGRAFICA As String = Me.grdAnagrafeDati.SelectedRows(0).Cells("ANA_ANNO_ANAGRAFICA").Value
             Dim vFiltriAggiuntivi As String = ""

@@ -48,6 +48,35 @@ Public Class MenuAzioniAnagrafeTests
         Assert.Equal("ROSSI", Programma.Leggi("SELECT ANA_COGNOME FROM ENT_AnagrafeResidenti WHERE ANA_ANNO_ANAGRAFICA=2015 AND ANA_COD_FIS='RSSMRA80A01H501U'").Single()(0))
     End Sub
 
+    ''' <summary>37.3: a LAC registry row with a blank family code is listed by the cross search, twice in the same window.</summary>
+    <Fact>
+    Public Sub AnagrafeLAC_SenzaFamigliaNellaRicercaIncrociata()
+        Dim file = Path.Combine(Cartella, "lac.xls")
+        ImportTests.ScriviXls(file, {New String() {"Codfiscale", "Tipores", "Codicefam", "Cognome", "Nome", "Datanas", "Sesso", "Relpar", "Denominazione", "Civico", "Cap", "Ncomp"},
+                                     New String() {"GLLLCU85M41F205K", "1", "", "GALLI", "LUCIA", "01/08/1985", "2", "1", "VIA MILANO", "5", "21013", "1"}})
+        P.Apri(Of GALLAREX.frmAnagrafeResidentiImportaFileLAC)(P.Principale.AnagrafeLACToolStripMenuItem,
+            Sub(f)
+                f.txtAnnoImportazione.Text = "2013"
+                f.txtFileLog.Text = Path.Combine(Cartella, "lac.log")
+                f.txtPathAnagrafeResidenti.Text = file
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() P.Messaggi.Count = 2 AndAlso Not f.bckImport.IsBusy)
+            End Sub)
+        Dim contatori As New List(Of String)
+        P.Apri(Of GALLAREX.frmRicercaIncrociata)(P.Principale.mnuAzioniRicercaCodiceFiscale,
+            Sub(f)
+                f.txtRCFFiltroCodiceFiscalePIVA.Text = "GLLLCU85M41F205K"
+                For i = 1 To 2
+                    f.btnCerca.PerformClick()
+                    Programma.Attendi(Function() Not f.bckRicercaCodiceFiscale.IsBusy)
+                    Application.DoEvents()
+                    contatori.Add(f.lblAnagrafeContatore.Text)
+                Next
+            End Sub)
+        Assert.Equal({"Attenzione: Avviare l'import dei file?", "Attenzione: Importazione completata con successo"}, P.Messaggi)
+        Assert.Equal({"1", "1"}, contatori)
+    End Sub
+
     ''' <summary>58: the registry of the yearly text files imported (refused first without the file).</summary>
     <Fact>
     Public Sub AnagrafeFilesAnnuali_Import()
