@@ -160,8 +160,8 @@ Namespace Orm.Data
 #Region "Queries"
 
         ''' <summary>The type Jet gives, whatever the rows, to the columns of the last SELECT whose expression
-        ''' is a number (Long or Double), a text literal or COUNT; Nothing for the others. SQLite tells no
-        ''' type of an expression column of an empty result.</summary>
+        ''' is a number (Long or Double), a text literal, COUNT, ROUND (Double) or an IIF whose typed branches
+        ''' agree; Nothing for the others. SQLite tells no type of an expression column of an empty result.</summary>
         Friend Function SelectTypes(sql As String) As List(Of Type)
             Dim s = Sig(SplitAt(Tokenize(sql), ";").Last(Function(x) Sig(x).Count > 0))
             While s.Count > 0 AndAlso s(0).Kind = K.Group : s = Sig(s(0).Items) : End While
@@ -177,14 +177,22 @@ Namespace Orm.Data
                 ElseIf item.Count > 1 AndAlso (item.Last().Kind = K.Word OrElse item.Last().Kind = K.QId) AndAlso Not item(item.Count - 2).IsOp(".") Then
                     item.RemoveAt(item.Count - 1)
                 End If
-                If item.Count = 2 AndAlso item(0).IsOp("-") Then item.RemoveAt(0)
-                Dim ty As Type = Nothing
-                If item.Count = 1 AndAlso item(0).Kind = K.Num Then ty = If(item(0).Text.IndexOfAny({"."c, "e"c, "E"c}) >= 0, GetType(Double), GetType(Long))
-                If item.Count = 1 AndAlso item(0).Kind = K.Str Then ty = GetType(String)
-                If item.Count = 2 AndAlso item(0).IsWord("COUNT") AndAlso item(1).Kind = K.Group Then ty = GetType(Long)
-                result.Add(ty)
+                result.Add(ExprType(item))
             Next
             Return result
+        End Function
+
+        Private Function ExprType(item As List(Of Tok)) As Type
+            If item.Count = 2 AndAlso item(0).IsOp("-") Then item = item.Skip(1).ToList()
+            If item.Count = 1 AndAlso item(0).Kind = K.Num Then Return If(item(0).Text.IndexOfAny({"."c, "e"c, "E"c}) >= 0, GetType(Double), GetType(Long))
+            If item.Count = 1 AndAlso item(0).Kind = K.Str Then Return GetType(String)
+            If item.Count <> 2 OrElse item(1).Kind <> K.Group Then Return Nothing
+            If item(0).IsWord("COUNT") Then Return GetType(Long)
+            If item(0).IsWord("ROUND") Then Return GetType(Double)
+            If Not item(0).IsWord("IIF") Then Return Nothing
+            ' IIF(c, ROUND(x,2), NULL): the type of the branches whose type is known.
+            Dim types = SplitAt(Sig(item(1).Items), ",").Skip(1).Select(AddressOf ExprType).Where(Function(t) t IsNot Nothing).Distinct().ToList()
+            Return If(types.Count = 1, types(0), Nothing)
         End Function
 
         ''' <summary>Jet stores a date written into a text column as its short date text (with the time

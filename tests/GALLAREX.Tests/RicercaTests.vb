@@ -153,11 +153,13 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
-    ''' <summary>The cross search of a tax code as the user runs it; the message boxes it shows are closed and their titles kept.</summary>
-    Friend Shared Function RicercaIncrociata(cf As String, messaggi As List(Of String)) As GALLAREX.frmRicercaIncrociata
+    ''' <summary>The cross search of a tax code as the user runs it (with a registry year, including the household members); the message boxes it shows are closed and their titles kept.</summary>
+    Friend Shared Function RicercaIncrociata(cf As String, messaggi As List(Of String), Optional annoAnagrafe As String = "") As GALLAREX.frmRicercaIncrociata
         Dim frm As New GALLAREX.frmRicercaIncrociata
         frm.Show()
         frm.txtRCFFiltroCodiceFiscalePIVA.Text = cf
+        frm.chkRCFIncludiMembriNucleoFamiliare.Checked = annoAnagrafe <> ""
+        frm.txtRCFFiltroAnnoAnagrafe.Text = annoAnagrafe
         Dim t As New Timer With {.Interval = 300}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
@@ -182,6 +184,22 @@ Public Class RicercaTests
         Assert.Empty(messaggi)
         Assert.Equal({"I", "E"}, frm.grdUtenze.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("T").Value.ToString()))
         Assert.Equal("2", frm.lblContUtenze.Text)
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>The household option: the taxpayer's lease is listed beside the registry rows of a member who has no lease.</summary>
+    <Fact>
+    Public Sub RicercaIncrociata_NucleoFamiliareConLocazioneDelContribuente()
+        Esegui("INSERT INTO locazioniimport (IDImport,fIDLocazioniTipoImport) VALUES (1,1)")
+        Esegui("INSERT INTO locazionicontrattitelematicidati (IDDati,fIDImport,Anno,Numero,ImportoCanone) VALUES (3,1,2014,77,480000)")
+        Esegui("INSERT INTO locazionicontrattitelematicisoggetti (IDSoggetto,fIDDati,ProgressivoSoggetto,TipoSoggetto,CodiceFiscale) VALUES (1,3,1,'A','CNTFNC55E05F205W')")
+        Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_NUM_FAM,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,40,'CNTFNC55E05F205W','CONTI','FRANCO')")
+        Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_NUM_FAM,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,40,'CNTMRA60A41F205X','CONTI','MARIA')")
+        Dim messaggi As New List(Of String)
+        Dim frm = RicercaIncrociata("CNTFNC55E05F205W", messaggi, "2014")
+        Assert.Empty(messaggi)
+        Assert.Equal(4800.0, CDbl(frm.grdLocazioni.Rows.Cast(Of DataGridViewRow).Single().Cells("ImpCanone").Value))
+        Assert.Equal({"CNTFNC55E05F205W", "CNTMRA60A41F205X"}, frm.grdAnagrafe.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("ANA_COD_FIS").Value.ToString()).OrderBy(Function(c) c))
         frm.Dispose()
     End Sub
 

@@ -433,6 +433,20 @@ Public Class SqliteOrmTests
         Assert.Equal(GetType(Long), dt.Columns("NumeroCatasto").DataType)
     End Sub
 
+    <Fact>
+    Public Sub ARoundColumnOfAnEmptyResultIsDouble()
+        DB.ExecQry("CREATE TABLE Contratti (CF VARCHAR(16), Canone INTEGER, Num INTEGER, Den INTEGER)")
+        DB.ExecQry("INSERT INTO Contratti VALUES ('RSSMRA',480000,1,2)")
+        ' 004 household cross search: the taxpayer's rent and share merged with a member's empty result.
+        Dim dt As New DataTable
+        For Each cf In {"RSSMRA", "BNCGNN"}
+            Dim t As DataTable = Nothing
+            DB.ExecQry("SELECT " & DB.fImpR("Canone/100.00") & " AS ImpCanone," & DB.IIf("Num IS NULL", "NULL", DB.fDblR(DB.fCnDbl("Num") & "/" & DB.fCnDbl("Den") & " * 100")) & " AS Quota FROM Contratti WHERE CF=" & DB.fStr(cf), t)
+            dt.Merge(t)
+        Next
+        Assert.Equal(New Object() {4800.0, 50.0}, dt.Rows.Cast(Of DataRow).Single().ItemArray)
+    End Sub
+
     Public Overrides Sub Dispose()
         For Each f In {_file, _file & "-wal", _file & "-shm"}
             File.Delete(f)
