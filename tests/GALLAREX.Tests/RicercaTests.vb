@@ -18,6 +18,8 @@ Public Class RicercaTests
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Avvio.Dispose()
+        ' The products' connections a test named are those of its program folder only.
+        LicenseManager.ProductSettings.Ricarica()
         If File.Exists(FileCsv) Then File.Delete(FileCsv)
     End Sub
 
@@ -182,6 +184,54 @@ Public Class RicercaTests
         Assert.Empty(messaggi)
         Assert.Equal({"I", "E"}, frm.grdUtenze.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("T").Value.ToString()))
         Assert.Equal("2", frm.lblContUtenze.Text)
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>
+    ''' A taxpayer with an ICI variation (a building bought, 10/200/3) in Leggi ICI's database as its template makes it,
+    ''' named in the products' connections: the cross search lists the ICI row and the registry section searched after
+    ''' it; "Ricerca dati incrociati" by the cadastral identifier finds the ICI row too.
+    ''' </summary>
+    <Fact>
+    Public Sub RicercaIncrociata_VariazioneICINelDatabaseDiLeggiICI()
+        Dim cartella = LicenseManager.Percorsi.CartellaProgramma
+        Dim ici As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = Path.Combine(cartella, "Database", "ICI.db")}
+        Dim modello = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(RicercaTests).Assembly.Location), "Database", "ICI.sql"))
+        For Each istruzione In String.Join(vbLf, modello.Where(Function(r) Not r.Trim().StartsWith("--"))).Split(";"c).Where(Function(s) s.Trim() <> "")
+            ici.ExecQry(istruzione)
+        Next
+        For Each istruzione In {"INSERT INTO DatiGenerali VALUES (1,'H501','01012012','31122012','','')",
+                                "INSERT INTO Nota VALUES (1,1,'T','1001','1','2012-03-15','15032012','15032012','15032012','R1001','1')",
+                                "INSERT INTO trascrizione VALUES (1,1,'','',1)", "INSERT INTO Rogante VALUES (1,1,'BNCGPP50A01H501A','BIANCHI GIUSEPPE','H501')",
+                                "INSERT INTO variazione VALUES (1,1,1)", "INSERT INTO Soggetti VALUES (1,1,1)", "INSERT INTO Soggetto VALUES (1,1,1)",
+                                "INSERT INTO PersonaFisica VALUES (1,1,'CNTFNC55E05F205W','CONTI','FRANCO','1','05051955','F205')",
+                                "INSERT INTO datiTitolarita VALUES (1,1,1)", "INSERT INTO Titolarita VALUES (1,1,'1',1)",
+                                "INSERT INTO Acquisizione VALUES (1,1,'1','1000','1','P')", "INSERT INTO immobili VALUES (1,1,1)",
+                                "INSERT INTO Fabbricato VALUES (1,1,'1','','1','','',1)",
+                                "INSERT INTO Classamento (IDImport,Categoria,RenditaEuro,Fabbricato_Id) VALUES (1,'A02','52000',1)",
+                                "INSERT INTO identificativi VALUES (1,1,1)",
+                                "INSERT INTO IdentificativoDefinitivo (IDImport,identificativi_Id,Foglio,Numero,denominatore,Subalterno) VALUES (1,1,'10','200','0','3')",
+                                "INSERT INTO UbicazioneCatasto (IDImport,Fabbricato_Id,toponimo,indirizzo,civico1) VALUES (1,1,'1','APPIA','5')"}
+            Assert.Equal(1, ici.ExecQry(istruzione))
+        Next
+        File.WriteAllText(Path.Combine(cartella, "Prodotti.ini"), "ICI.Database=" & ici.DatabaseName)
+        LicenseManager.ProductSettings.Ricarica()
+        Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,'CNTFNC55E05F205W','CONTI','FRANCO')")
+
+        Dim messaggi As New List(Of String)
+        Dim frm = RicercaIncrociata("CNTFNC55E05F205W", messaggi)
+        Assert.Empty(messaggi)
+        Dim riga = frm.grdIci.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"10", "200", "3", "CONTI FRANCO"}, {"Foglio", "Numero", "Subalterno", "Denominazione"}.Select(Function(c) riga.Cells(c).Value.ToString()))
+        Assert.Equal({"1", "1"}, {frm.lblContVariazioniICI.Text, frm.lblContAnagrafe.Text})
+
+        frm.tabcRicercaIncrociata.SelectedTab = frm.tabpRicercaDatiIncrociati
+        frm.txtRDIFiltroFoglio.Text = "10"
+        frm.txtRDIFiltroNumero.Text = "200"
+        frm.btnCercaIncrociata.PerformClick()
+        Programma.Attendi(Function() frm.btnCercaIncrociata.Enabled)
+        Dim incrocio = frm.grdRisultati.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"CNTFNC55E05F205W", "1"}, {incrocio.Cells("CFPIVA").Value.ToString(), incrocio.Cells("NumeroICI").Value.ToString()})
         frm.Dispose()
     End Sub
 
