@@ -34,21 +34,6 @@ Public Class EnterpriseTests
         GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
     End Sub
 
-    ''' <summary>A product database (Access dialect, a SQLite file here) made from a template of the test's Database folder.</summary>
-    Private Function CreaDaModello(file_ As String, modello As String) As Orm.Data.OrmDb
-        Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = file_}
-        Dim istruzione As New Text.StringBuilder
-        For Each riga In File.ReadAllLines(Path.Combine(Origine, modello))
-            If riga.Trim().StartsWith("--") Then Continue For
-            istruzione.AppendLine(riga)
-            If riga.TrimEnd().EndsWith(";") Then
-                db.ExecQry(istruzione.ToString().Trim().TrimEnd(";"c))
-                istruzione.Clear()
-            End If
-        Next
-        Return db
-    End Function
-
     ''' <summary>What frmMain_Load runs first: the version updates, then the Enterprise ones.</summary>
     Private Shared Sub Aggiorna()
         GALLAREX.AggiornamentiVersione.Applica()
@@ -96,7 +81,7 @@ Public Class EnterpriseTests
     <Fact>
     Public Sub SincronizzazioneCopiaLeDichiarazioniRedditi()
         Aggiorna()
-        Dim redditi = CreaDaModello(Path.Combine(Cartella, "Database", "Redditi.db"), "Redditi.sql")
+        Dim redditi = Programma.CreaDaModello(Path.Combine(Cartella, "Database", "Redditi.db"), "Redditi.sql")
         redditi.ExecQry("INSERT INTO Dichiarazioni (IDDichiarazione, fIDFlusso, TipoModello, CodiceFiscaleDichiarante, Cognome, Nome) VALUES (1, 1, '730', 'RSSMRA70A01F205X', 'ROSSI', 'MARIO')")
         Dim errori As Integer
         Dim registro = Path.Combine(Cartella, "sincronizzazione.log")

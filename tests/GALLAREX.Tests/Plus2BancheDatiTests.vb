@@ -45,11 +45,7 @@ Public Class Plus2BancheDatiTests
     ''' </summary>
     <Fact>
     Public Sub SincronizzaBancheDati_UtenzeEDichiarazioniRedditi()
-        Dim redditi As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = Path.Combine(P.Cartella, "Database", "Redditi.db")}
-        Dim modello = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Programma).Assembly.Location), "Database", "Redditi.sql"))
-        For Each istruzione In String.Join(vbLf, modello.Where(Function(r) Not r.Trim().StartsWith("--"))).Split(";"c).Where(Function(s) s.Trim() <> "")
-            redditi.ExecQry(istruzione)
-        Next
+        Dim redditi = Programma.CreaDaModello(Path.Combine(P.Cartella, "Database", "Redditi.db"), "Redditi.sql")
         redditi.ExecQry("INSERT INTO Dichiarazioni (IDDichiarazione, fIDFlusso, TipoModello, CodiceFiscaleDichiarante, Cognome) VALUES (1, 1, '730', 'RSSMRA70A01F205X', 'ROSSI')")
         Dim gallarex As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = Path.Combine(P.Cartella, "Database", "GALLAREX.db")}
         gallarex.ExecQry("INSERT INTO utenzeelettriche (IDUtenzaElettrica, AnnoRiferimento, Denominazione) VALUES (1, 2015, 'BIANCHI ANNA')")

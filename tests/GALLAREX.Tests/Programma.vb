@@ -182,6 +182,21 @@ Public Class Programma
         Return dt.Rows.Cast(Of DataRow).ToArray()
     End Function
 
+    ''' <summary>A product database (Access dialect, a SQLite file here) made from a template of the test's Database folder.</summary>
+    Public Shared Function CreaDaModello(file_ As String, modello As String) As Orm.Data.OrmDb
+        Dim db As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = file_}
+        Dim istruzione As New Text.StringBuilder
+        For Each riga In File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(Programma).Assembly.Location), "Database", modello))
+            If riga.Trim().StartsWith("--") Then Continue For
+            istruzione.AppendLine(riga)
+            If riga.TrimEnd().EndsWith(";") Then
+                db.ExecQry(istruzione.ToString().Trim().TrimEnd(";"c))
+                istruzione.Clear()
+            End If
+        Next
+        Return db
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Automa.Stop()
         Principale.disconnessione = True

@@ -213,11 +213,7 @@ Public Class RicercaTests
     <Fact>
     Public Sub RicercaIncrociata_VariazioneICINelDatabaseDiLeggiICI()
         Dim cartella = LicenseManager.Percorsi.CartellaProgramma
-        Dim ici As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = Path.Combine(cartella, "Database", "ICI.db")}
-        Dim modello = File.ReadAllLines(Path.Combine(Path.GetDirectoryName(GetType(RicercaTests).Assembly.Location), "Database", "ICI.sql"))
-        For Each istruzione In String.Join(vbLf, modello.Where(Function(r) Not r.Trim().StartsWith("--"))).Split(";"c).Where(Function(s) s.Trim() <> "")
-            ici.ExecQry(istruzione)
-        Next
+        Dim ici = Programma.CreaDaModello(Path.Combine(cartella, "Database", "ICI.db"), "ICI.sql")
         For Each istruzione In {"INSERT INTO DatiGenerali VALUES (1,'H501','01012012','31122012','','')",
                                 "INSERT INTO Nota VALUES (1,1,'T','1001','1','2012-03-15','15032012','15032012','15032012','R1001','1')",
                                 "INSERT INTO trascrizione VALUES (1,1,'','',1)", "INSERT INTO Rogante VALUES (1,1,'BNCGPP50A01H501A','BIANCHI GIUSEPPE','H501')",
