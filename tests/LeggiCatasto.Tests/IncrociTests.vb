@@ -51,6 +51,19 @@ Public Class IncrociTests
                         End Sub)
     End Sub
 
+    ''' <summary>Sincronizza > the window with one box ticked, run to its closing message, which must tell of success; dopo reads the window before it closes.</summary>
+    Private Shared Sub SincronizzaDalMenu(spunta As Func(Of LeggiCatasto.frmSincronizzaCatastoBancheDati, CheckBox), Optional dopo As Action(Of LeggiCatasto.frmSincronizzaCatastoBancheDati) = Nothing)
+        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
+                            spunta(frm).Checked = True
+                            frm.btnAvviaSincronizzazione.PerformClick()
+                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Si")))
+                            dopo?.Invoke(frm)
+                        End Sub)
+        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+    End Sub
+
     Private Shared Function Valore(sql As String) As String
         Dim dt As DataTable = Nothing
         LeggiCatasto.Dichiarazioni.DB.ExecQry(sql, dt)
@@ -60,15 +73,7 @@ Public Class IncrociTests
     <Fact>
     Public Sub SincronizzazioneConLePlanimetrie()
         Dim sincronizzate As Boolean
-        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
-                        Sub(f)
-                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
-                            frm.chkPlanimetrie.Checked = True
-                            frm.btnAvviaSincronizzazione.PerformClick()
-                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Sincronizzazione")))
-                            sincronizzate = frm.lblPlanimetrieSincronizzate.Visible
-                        End Sub)
-        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+        SincronizzaDalMenu(Function(frm) frm.chkPlanimetrie, Sub(frm) sincronizzate = frm.lblPlanimetrieSincronizzate.Visible)
         Assert.True(sincronizzate)
         Assert.Equal("S", Valore("SELECT IncrociaPlanimetria FROM CAT_FabbricatiIdentificativi WHERE Numero='345'"))
     End Sub
@@ -86,14 +91,7 @@ Public Class IncrociTests
                             f.AcceptButton.PerformClick()
                         End Sub)
         ' In the same run, Sincronizza > Docfa reads that database.
-        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
-                        Sub(f)
-                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
-                            frm.chkDocfa.Checked = True
-                            frm.btnAvviaSincronizzazione.PerformClick()
-                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Si")))
-                        End Sub)
-        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+        SincronizzaDalMenu(Function(frm) frm.chkDocfa)
         Assert.Equal("S", Valore("SELECT IncrociaDocfa FROM CAT_FabbricatiIdentificativi WHERE Numero='345'"))
     End Sub
 
@@ -109,14 +107,7 @@ Public Class IncrociTests
         db.ExecQry("INSERT INTO DatiMetrici (IDImport, Uiu_Id, Ambiente, SuperficieA) VALUES (1, '1-1', 'A', 80), (1, '1-1', 'B', 15)")
         LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.Tarsu30, LicenseManager.ProductSettings.DATABASE, "Database/LeggiTarsu.db")
         LeggiCatasto.Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
-        Ambiente.Esegui(AddressOf Ambiente.Principale().CatastoPlanimetrieToolStripMenuItem.PerformClick,
-                        Sub(f)
-                            Dim frm = CType(f, LeggiCatasto.frmSincronizzaCatastoBancheDati)
-                            frm.chkLeggiDatiTares.Checked = True
-                            frm.btnAvviaSincronizzazione.PerformClick()
-                            Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Si")))
-                        End Sub)
-        Assert.Equal("Sincronizzazione avvenuta con successo", Ambiente.Messaggi.Last())
+        SincronizzaDalMenu(Function(frm) frm.chkLeggiDatiTares)
         Assert.Equal("S 92 95", Valore("SELECT IncrociaTares & ' ' & IncrocioTaresSupCalpestabile & ' ' & IncrocioTaresTotAmbienti FROM CAT_FabbricatiIdentificativi WHERE Numero='345'"))
     End Sub
 
