@@ -445,7 +445,9 @@ Partial Public Class frmMain
             LicenseManager.ProductConfiguration.Init()
             If LicenseManager.ProductConfiguration.CreaDatabaseMancanti() Then
                 InizializzaConnessioneDatabase()
-                ' A new database also gets the version updates, as a municipality licence's does when it is selected.
+                ' A new database first gets the first-login updates the start runs before login (the version updates need them),
+                ' then the version updates, as a municipality licence's does when it is selected.
+                AggiornamentiVersione.ApplicaPrimaLogin()
                 EseguiAggiornamentiVersione()
             End If
         End If

@@ -151,3 +151,42 @@ Public Class MenuFileEsciTests
     End Sub
 
 End Class
+
+''' <summary>File > Configurazione iniziale of the Standard edition naming a new database: a start of its own, as the next start follows.</summary>
+Public Class MenuFileNuovoDatabaseTests
+    Implements IClassFixture(Of ProgrammaRiaccesso)
+
+    Private ReadOnly P As ProgrammaRiaccesso
+
+    Public Sub New(programma As ProgrammaRiaccesso)
+        P = programma
+    End Sub
+
+    ''' <summary>13: the new database made from the template and brought up to date; a cross search on it in the same run; the next start logs in on it.</summary>
+    <Fact>
+    Public Sub ConfigurazioneIniziale_NuovoDatabase()
+        P.Apri(Of LicenseManager.frmConfigurazione)(P.Principale.mnuFileConfigurazioneIniziale,
+            Sub(f)
+                f.txtNomeDatabase.Text = "Database/GALLAREXR6.db"
+                f.btnOK.PerformClick()
+            End Sub)
+        Assert.Empty(P.Messaggi)
+        Assert.EndsWith("GALLAREXR6.db", GALLAREX.Dichiarazioni.DB.DatabaseName)
+        Programma.Esegui("INSERT INTO bonificibancari (IDBonificoBancario,fIDImport,AnnoRiferimento,CodiceFiscaleBeneficiario,CodiceFiscaleOrdinante,Valuta,ImportoBonifico) VALUES (1,1,2013,'RSSMRA80A01H501U','VRDLGU70B02F205X','E',500)")
+        Dim bonifici = ""
+        P.Apri(Of GALLAREX.frmRicercaIncrociata)(P.Principale.mnuAzioniRicercaCodiceFiscale,
+            Sub(f)
+                f.txtRCFFiltroCodiceFiscalePIVA.Text = "RSSMRA80A01H501U"
+                f.btnCerca.PerformClick()
+                Programma.Attendi(Function() Not f.bckRicercaCodiceFiscale.IsBusy)
+                Application.DoEvents()
+                bonifici = f.lblContBonifici.Text
+            End Sub)
+        Assert.Equal("1", bonifici)
+        ' The next start, behind the licence check, and the login.
+        Programma.Avvia()
+        P.Riaccedi()
+        Assert.EndsWith("GALLAREXR6.db", GALLAREX.Dichiarazioni.DB.DatabaseName)
+    End Sub
+
+End Class

@@ -75,6 +75,11 @@ Public Class Programma
         LicenseManager.ProductSettings.Ricarica()
         LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
         LicenseManager.ProductConfiguration.Current.GALLAREXEnterpise = enterprise
+        Avvia()
+    End Sub
+
+    ''' <summary>What MyApplication_Startup runs after the licence check, on the configuration saved: the check, the first-login updates, the connections.</summary>
+    Public Shared Sub Avvia()
         Assert.True(LicenseManager.ProductConfiguration.Check())
         Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
         GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
