@@ -261,4 +261,24 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
+    ''' <summary>43.2: after a search on "Ricerca dati incrociati" the first tab keeps its sections, and ICI and Redditi scroll into its visible area.</summary>
+    <Fact>
+    Public Sub RicercaIncrociata_SezioniVisibiliDopoLaRicercaDatiIncrociati()
+        Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,'CNTFNC55E05F205W','CONTI','FRANCO')")
+        Dim frm = RicercaIncrociata("CNTFNC55E05F205W", New List(Of String))
+        frm.tabcRicercaIncrociata.SelectedTab = frm.tabpRicercaDatiIncrociati
+        frm.txtRDIFiltroDenominazione.Text = "CONTI"
+        frm.btnCercaIncrociata.PerformClick()
+        Programma.Attendi(Function() frm.btnCercaIncrociata.Enabled)
+        Assert.Equal(1, frm.grdRisultati.Rows.Count)
+        frm.tabcRicercaIncrociata.SelectedTab = frm.tabpRicercaCodiceFiscale
+        Dim pagina = frm.tabpRicercaCodiceFiscale
+        For Each sezione In {frm.grdIci, frm.grdRedditi}
+            frm.pnlIncrocioBancheDati.ScrollControlIntoView(sezione)
+            Assert.True(sezione.Visible, sezione.Name)
+            Assert.True(pagina.ClientRectangle.Contains(pagina.RectangleToClient(sezione.RectangleToScreen(sezione.ClientRectangle))), sezione.Name)
+        Next
+        frm.Dispose()
+    End Sub
+
 End Class
