@@ -152,7 +152,7 @@ Public Class ICI
         ' parcel and owner seen in several imports collapse into one row.
         cf &= " UNION  "
 
-        cf &= " SELECT " & TblIdentificativoDefinitivo & ".sezioneCensuaria AS Sezione, " & TblIdentificativoDefinitivo & ".Foglio, " & TblIdentificativoDefinitivo & ".Numero," & TblIdentificativoDefinitivo & _
+        cf &= " SELECT " & TblIdentificativoDefinitivo & ".sezioneUrbana AS Sezione, " & TblIdentificativoDefinitivo & ".Foglio, " & TblIdentificativoDefinitivo & ".Numero," & TblIdentificativoDefinitivo & _
                 ".Denominatore, " & TblIdentificativoDefinitivo & ".Subalterno, " & _
                 Dichiarazioni.DBIci.Concat(TblTipToponimiFabbricati & _
                 ".Descrizione", "' '", TblUbicazioneCatasto & ".indirizzo", "' '", TblUbicazioneCatasto & _
@@ -190,7 +190,7 @@ Public Class ICI
             cf &= " AND " & Dichiarazioni.DBIci.Concat(TblPersonaFisica & ".Cognome", "' '", TblPersonaFisica & ".Nome") & "  LIKE " & Dichiarazioni.DB.fStr("%" & CognDenom & "%")
         End If
         If sez.Trim <> "" Then
-            cf &= " AND " & TblIdentificativoDefinitivo & ".sezioneCensuaria = " & Dichiarazioni.DB.fStr(sez)
+            cf &= " AND " & TblIdentificativoDefinitivo & ".sezioneUrbana = " & Dichiarazioni.DB.fStr(sez)
         End If
         If fog.Trim <> "" Then
             cf &= " AND " & TblIdentificativoDefinitivo & ".Foglio = " & Dichiarazioni.DB.fStr(fog)
@@ -263,7 +263,7 @@ Public Class ICI
         cf &= " UNION  "
 
         ' Same structure as the second branch, with legal persons in place of natural persons.
-        cf &= " SELECT " & TblIdentificativoDefinitivo & ".sezioneCensuaria, " & TblIdentificativoDefinitivo & ".Foglio, " & TblIdentificativoDefinitivo & ".Numero," & TblIdentificativoDefinitivo & _
+        cf &= " SELECT " & TblIdentificativoDefinitivo & ".sezioneUrbana, " & TblIdentificativoDefinitivo & ".Foglio, " & TblIdentificativoDefinitivo & ".Numero," & TblIdentificativoDefinitivo & _
                 ".Denominatore , " & TblIdentificativoDefinitivo & ".Subalterno, " & _
                 Dichiarazioni.DBIci.Concat(TblTipToponimiFabbricati & _
                 ".Descrizione", "' '", TblUbicazioneCatasto & ".indirizzo", "' '", TblUbicazioneCatasto & _
@@ -298,7 +298,7 @@ Public Class ICI
             cf &= " AND " & TblPersonaGiuridica & ".Denominazione  LIKE " & Dichiarazioni.DB.fStr("%" & CognDenom & "%")
         End If
         If sez.Trim <> "" Then
-            cf &= " AND " & TblIdentificativoDefinitivo & ".sezioneCensuaria = " & Dichiarazioni.DB.fStr(sez)
+            cf &= " AND " & TblIdentificativoDefinitivo & ".sezioneUrbana = " & Dichiarazioni.DB.fStr(sez)
         End If
         If fog.Trim <> "" Then
             cf &= " AND " & TblIdentificativoDefinitivo & ".Foglio = " & Dichiarazioni.DB.fStr(fog)
@@ -697,7 +697,7 @@ Public Class ICI
         ' Both branches are held to the single import passed in.
         sql &= " AND " & TblTerreno & ".IDImport=" & Dichiarazioni.DBIci.fNum(IDImport)
         sql &= " UNION"
-        sql &= " SELECT " & TblFabbricato & ".IDImport," & Dichiarazioni.DBIci.Concat(TblFabbricato & ".IDImport", "'-'", TblFabbricato & ".ref_immobile") & " AS ref_immobile,'' AS Lotto,'Fabbricato' AS Immobile, " & TblClassamento & ".Categoria, " & TblIdentificativoDefinitivo & ".sezioneCensuaria, "
+        sql &= " SELECT " & TblFabbricato & ".IDImport," & Dichiarazioni.DBIci.Concat(TblFabbricato & ".IDImport", "'-'", TblFabbricato & ".ref_immobile") & " AS ref_immobile,'' AS Lotto,'Fabbricato' AS Immobile, " & TblClassamento & ".Categoria, " & TblIdentificativoDefinitivo & ".sezioneUrbana, "
         sql &= TblIdentificativoDefinitivo & ".Foglio, " & TblIdentificativoDefinitivo & ".Numero, " & TblIdentificativoDefinitivo & ".Denominatore, " & TblIdentificativoDefinitivo & ".subalterno, " & TblFabbricato & ".CodiceEsito," & Dichiarazioni.DBIci.IIf(TblFabbricato & ".CodiceEsito =''", "'Voltura eseguita'", "''") & " AS Esito,"
         sql &= Dichiarazioni.DBIci.IIf(TblFabbricato & ".CodiceEsito =''", "''", Dichiarazioni.DBIci.Concat(TblFabbricato & ".CodiceEsito", "' - '", TblEsiti & ".Descrizione")) & " AS Descrizione,Right(" & TblDatiGenerali & ".DataFinale,4) AS Anno, "
         ' A null toponym becomes ''. The civic number gets its leading space only when present.

@@ -168,7 +168,7 @@ Public Class ReportTests
                   "INSERT INTO ICI_Fabbricato VALUES (1,1,'1','','',1,'F','')",
                   "INSERT INTO ICI_Classamento (IDImport,Categoria,RenditaEuro,Fabbricato_Id) VALUES (1,'A02','500',1)",
                   "INSERT INTO ICI_identificativi VALUES (1,1,1)",
-                  "INSERT INTO ICI_IdentificativoDefinitivo VALUES (1,1,'','10','20','','3','','')",
+                  "INSERT INTO ICI_IdentificativoDefinitivo VALUES (1,1,'','10','20','','3','')",
                   "INSERT INTO ICI_UbicazioneCatasto (IDImport,Fabbricato_Id,toponimo,indirizzo,civico1) VALUES (1,1,'1','ROMA','1')",
                   "INSERT INTO ICI_UbicazioneNota (IDImport,Fabbricato_Id,toponimo,indirizzo,civico1) VALUES (1,1,'1','ROMA','1')",
                   "INSERT INTO ICI_TipToponimiFabbricati VALUES ('1','VIA')",

@@ -212,9 +212,7 @@ Public Class RicercaTests
     ''' </summary>
     <Fact>
     Public Sub RicercaIncrociata_VariazioneICINelDatabaseDiLeggiICI()
-        Dim cartella = LicenseManager.Percorsi.CartellaProgramma
-        Dim ici = Programma.CreaDaModello(Path.Combine(cartella, "Database", "ICI.db"), "ICI.sql")
-        For Each istruzione In {"INSERT INTO DatiGenerali VALUES (1,'H501','01012012','31122012','','')",
+        CreaDatabaseDiLeggiICI({"INSERT INTO DatiGenerali VALUES (1,'H501','01012012','31122012','','')",
                                 "INSERT INTO Nota VALUES (1,1,'T','1001','1','2012-03-15','15032012','15032012','15032012','R1001','1')",
                                 "INSERT INTO trascrizione VALUES (1,1,'','',1)", "INSERT INTO Rogante VALUES (1,1,'BNCGPP50A01H501A','BIANCHI GIUSEPPE','H501')",
                                 "INSERT INTO variazione VALUES (1,1,1)", "INSERT INTO Soggetti VALUES (1,1,1)", "INSERT INTO Soggetto VALUES (1,1,1)",
@@ -225,11 +223,7 @@ Public Class RicercaTests
                                 "INSERT INTO Classamento (IDImport,Categoria,RenditaEuro,Fabbricato_Id) VALUES (1,'A02','52000',1)",
                                 "INSERT INTO identificativi VALUES (1,1,1)",
                                 "INSERT INTO IdentificativoDefinitivo (IDImport,identificativi_Id,Foglio,Numero,denominatore,Subalterno) VALUES (1,1,'10','200','0','3')",
-                                "INSERT INTO UbicazioneCatasto (IDImport,Fabbricato_Id,toponimo,indirizzo,civico1) VALUES (1,1,'1','APPIA','5')"}
-            Assert.Equal(1, ici.ExecQry(istruzione))
-        Next
-        File.WriteAllText(Path.Combine(cartella, "Prodotti.ini"), "ICI.Database=" & ici.DatabaseName)
-        LicenseManager.ProductSettings.Ricarica()
+                                "INSERT INTO UbicazioneCatasto (IDImport,Fabbricato_Id,toponimo,indirizzo,civico1) VALUES (1,1,'1','APPIA','5')"})
         Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,'CNTFNC55E05F205W','CONTI','FRANCO')")
 
         Dim messaggi As New List(Of String)
@@ -246,6 +240,41 @@ Public Class RicercaTests
         Programma.Attendi(Function() frm.btnCercaIncrociata.Enabled)
         Dim incrocio = frm.grdRisultati.Rows.Cast(Of DataGridViewRow).Single()
         Assert.Equal({"CNTFNC55E05F205W", "1"}, {incrocio.Cells("CFPIVA").Value.ToString(), incrocio.Cells("NumeroICI").Value.ToString()})
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>Leggi ICI's database made from its template with these rows, named in the products' connections.</summary>
+    Private Shared Sub CreaDatabaseDiLeggiICI(righe As String())
+        Dim cartella = LicenseManager.Percorsi.CartellaProgramma
+        Dim ici = Programma.CreaDaModello(Path.Combine(cartella, "Database", "ICI.db"), "ICI.sql")
+        For Each istruzione In righe
+            Assert.Equal(1, ici.ExecQry(istruzione))
+        Next
+        File.WriteAllText(Path.Combine(cartella, "Prodotti.ini"), "ICI.Database=" & ici.DatabaseName)
+        LicenseManager.ProductSettings.Ricarica()
+    End Sub
+
+    ''' <summary>
+    ''' 43.3: a building in sezione urbana B, 7/89, kept in Leggi ICI's database as its flow import keeps a building's
+    ''' section (IdentificativoDefinitivo.sezioneUrbana): "Ricerca dati incrociati" with Sezione B, Foglio 7, Numero 89 lists its ICI row.
+    ''' </summary>
+    <Fact>
+    Public Sub RicercaIncrociata_SezioneUrbanaDiUnFabbricatoDiLeggiICI()
+        CreaDatabaseDiLeggiICI({"INSERT INTO variazione VALUES (1,1,1)", "INSERT INTO Soggetti VALUES (1,1,1)", "INSERT INTO Soggetto VALUES (1,1,1)",
+                                "INSERT INTO PersonaFisica VALUES (1,1,'CNTFNC55E05F205W','CONTI','FRANCO','1','05051955','F205')",
+                                "INSERT INTO immobili VALUES (1,1,1)", "INSERT INTO Fabbricato VALUES (1,1,'1','','1','','',1)", "INSERT INTO identificativi VALUES (1,1,1)",
+                                "INSERT INTO IdentificativoDefinitivo (IDImport,identificativi_Id,sezioneUrbana,Foglio,Numero,Subalterno) VALUES (1,1,'B','7','89','4')",
+                                "INSERT INTO UbicazioneCatasto (IDImport,Fabbricato_Id,toponimo,indirizzo,civico1) VALUES (1,1,'1','APPIA','5')"})
+        Dim frm As New GALLAREX.frmRicercaIncrociata
+        frm.Show()
+        frm.tabcRicercaIncrociata.SelectedTab = frm.tabpRicercaDatiIncrociati
+        frm.txtRDIFiltroSezione.Text = "B"
+        frm.txtRDIFiltroFoglio.Text = "7"
+        frm.txtRDIFiltroNumero.Text = "89"
+        frm.btnCercaIncrociata.PerformClick()
+        Programma.Attendi(Function() frm.btnCercaIncrociata.Enabled)
+        Dim incrocio = frm.grdRisultati.Rows.Cast(Of DataGridViewRow).Single()
+        Assert.Equal({"B", "CNTFNC55E05F205W", "1"}, {"Sezione", "CFPIVA", "NumeroICI"}.Select(Function(c) incrocio.Cells(c).Value.ToString()))
         frm.Dispose()
     End Sub
 

@@ -444,8 +444,7 @@ CREATE TABLE `ICI_IdentificativoDefinitivo` (
   `Numero` VARCHAR(255),
   `denominatore` VARCHAR(255),
   `Subalterno` VARCHAR(255),
-  `edificialita` VARCHAR(255),
-  `sezioneCensuaria` VARCHAR(255)
+  `edificialita` VARCHAR(255)
 );
 
 CREATE TABLE `ICI_identificativoProvvisorio` (

@@ -278,8 +278,7 @@ CREATE TABLE `IdentificativoDefinitivo` (
   `Numero` VARCHAR(255),
   `denominatore` VARCHAR(255),
   `Subalterno` VARCHAR(255),
-  `edificialita` VARCHAR(255),
-  `sezioneCensuaria` VARCHAR(255)
+  `edificialita` VARCHAR(255)
 );
 CREATE TABLE `IdentificativoProvvisorio` (
   `IDImport` INTEGER
