@@ -20,10 +20,7 @@ Public Class AvvioTests
         File.WriteAllText(Path.Combine(Cartella, "Configurazione.xml"), "<Configurazione><NomeDatabase>Database/GALLAREX.db</NomeDatabase><PathFile>Archivio</PathFile></Configurazione>")
         LicenseManager.Percorsi.CartellaProgramma = Cartella
         LicenseManager.License.ImpostaLicenzaPerTest("GALLAREX-TEST", "Comune di Prova", Nothing)
-        Assert.True(LicenseManager.ProductConfiguration.Check())
-        Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        Programma.Avvia()
     End Sub
 
     ''' <summary>Closes, from a timer, the message boxes a step shows (every open form but the login and the main window).</summary>

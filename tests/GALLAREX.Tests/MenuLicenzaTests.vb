@@ -28,10 +28,7 @@ Public Class MenuLicenzaTests
                 f.btnOK.PerformClick()
             End Sub)
         ' What the program runs at its next start, behind the licence check: each licence's database made and brought up to date.
-        Assert.True(LicenseManager.ProductConfiguration.Check())
-        Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        Programma.Avvia()
         Dim principale = P.Riaccedi()
 
         Assert.True(principale.mnuLicenza.Visible)
