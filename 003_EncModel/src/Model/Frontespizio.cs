@@ -265,7 +265,7 @@ namespace EncModel.Model
         
         [OrmColumnDefinition]
             
-		[FieldFixedLength(684, 16, true)] 
+		[FieldFixedLength(684, 11, true)] 
         public System.String  CodiceFiscaleSocietaEnteDichiarante { get; set; }
         
         [ExportDefinition(350, "NumeroImmobiliQuadroA")]        
@@ -385,7 +385,7 @@ namespace EncModel.Model
         {
             get
             {
-                if (this.SessoRappresentate.ToUpper() == "M")
+                if (this.SessoRappresentate != null && this.SessoRappresentate.ToUpper() == "M")
                     return "X";
                 else
                     return "";
@@ -398,7 +398,7 @@ namespace EncModel.Model
         {
             get
             {
-                if (this.SessoRappresentate.ToUpper() == "F")
+                if (this.SessoRappresentate != null && this.SessoRappresentate.ToUpper() == "F")
                     return "X";
                 else
                     return "";
@@ -448,7 +448,7 @@ namespace EncModel.Model
         {
             get
             {
-                if (CodiceFiscaleSocietaEnteDichiarante.Length > 11)
+                if (CodiceFiscaleSocietaEnteDichiarante != null && CodiceFiscaleSocietaEnteDichiarante.Length > 11)
                     return CodiceFiscaleSocietaEnteDichiarante.Substring(0, 11);
                 else
                     return CodiceFiscaleSocietaEnteDichiarante;
