@@ -11,7 +11,7 @@ CREATE TABLE `Testa` (
   `TipoRecord` VARCHAR(1),
   `CodiceFornitura` VARCHAR(5),
   `TipoFornitore` VARCHAR(2),
-  `CodiceFiscalefornitore` VARCHAR(6),
+  `CodiceFiscalefornitore` VARCHAR(16),
   `ProgressivoInvioTelematico` BIGINT,
   `NumeroTotaleInviiTelematici` BIGINT,
   `SpazioRiservatoServizioTelematico` VARCHAR(200)

@@ -44,7 +44,7 @@ namespace EncModel.Model
         public string TipoFornitore { get; set; }
 
         [OrmColumnDefinition("")]
-        [FieldFixedLength(16, 6, true)]
+        [FieldFixedLength(22, 16, true)]
         public string CodiceFiscalefornitore { get; set; }
 
         /// <summary>
