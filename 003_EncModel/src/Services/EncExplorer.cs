@@ -253,8 +253,8 @@ namespace EncModel.Services
             {
                 if (filtroTipoImmobile == TipologiaImmobile.Immobili_tutti.ToString("d"))
                 {
-                    sQry += " AND ((QuadroA.ImmCaratteristiche<>'' OR QuadroA.ImmCaratteristiche IS NOT NULL) " +
-                            "OR (QuadroB.ImmTipologiaAttivitaCaratteristiche<>'' OR QuadroB.ImmTipologiaAttivitaCaratteristiche IS NOT NULL))";
+                    sQry += " AND ((QuadroA.ImmCaratteristiche<>'' AND QuadroA.ImmCaratteristiche IS NOT NULL) " +
+                            "OR (QuadroB.ImmTipologiaAttivitaCaratteristiche<>'' AND QuadroB.ImmTipologiaAttivitaCaratteristiche IS NOT NULL))";
                 }
 
                 if (filtroTipoImmobile == TipologiaImmobile.Nessun_Immobile.ToString("d"))
