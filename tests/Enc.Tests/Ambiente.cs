@@ -292,8 +292,8 @@ namespace Enc.Tests
             string file = Path.Combine(cartella, cf + ".txt");
             List<string> righe = new List<string>
             {
-                Riga('0', 15, "ENC16"),
-                Riga('B', 1, cf, 89, "2015", 93, "2014", 151, denominazione, 211, cf),
+                Riga('0', 15, "ENC16", 22, "RSSMRA80A01H501U"),
+                Riga('B', 1, cf, 89, "2015", 93, "2014", 151, denominazione, 211, cf, 684, cf, 695, "000000001"),
                 // Three property blocks on the line: the empty ones (number 0000) go at the end of the import.
                 Riga('C', 1, cf, 89, "0001", 93, "3", 96, "VIA ROMA 1", 202, "A", 205, "12", 209, "345", 223, "A/2", 283, "000000000100000", 359, "0000", 629, "0000"),
                 Riga('D', 1, cf, 89, "0001", 93, "1000000000", 106, "VIA MILANO 2", 233, "B1", 293, "000000000200000"),

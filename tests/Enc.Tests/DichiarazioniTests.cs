@@ -45,6 +45,9 @@ namespace Enc.Tests
             Assert.Equal(new[] { "Importazione terminata: 1 file importati, 0 non importati, 0 errori di riga." }, Ambiente.Messaggi);
             // The two empty property blocks of quadro A were left out.
             Assert.Equal(new[] { 1, 1, 1, 1, 1 }, new[] { "Frontespizio", "QuadroA", "QuadroB", "QuadroCD", "Coda" }.Select(Conta));
+            // The supplier's tax code (16 characters after the supplier type) and the society's (11, before the property count).
+            Assert.Equal("RSSMRA80A01H501U", Ambiente.Query("SELECT CodiceFiscalefornitore FROM Testa").Rows[0][0]);
+            Assert.Equal("80012345678", Ambiente.Query("SELECT CodiceFiscaleSocietaEnteDichiarante FROM Frontespizio").Rows[0][0]);
         }
 
         [Fact]
@@ -69,6 +72,8 @@ namespace Enc.Tests
         {
             Ambiente.Importa(Ambiente.FileEnc(cartella, "80012345678", "PARROCCHIA DI PROVA", true));
             Ambiente.Importa(Ambiente.FileEnc(cartella, "97011110580", "ASSOCIAZIONE SPORTIVA", true));
+            // The association's property has no characteristics code: it counts as no property.
+            Ambiente.Query("UPDATE QuadroA SET ImmCaratteristiche='' WHERE CodiceFiscaleSoggettoDicharante='97011110580'");
             string csv = Path.Combine(cartella, "enc.csv");
             Ambiente.Accedi("admin");
             Ambiente.Apri<Forms.Enc.frmExploreData>(Ambiente.Voce("Esplora dati").PerformClick, esplora =>
@@ -93,6 +98,11 @@ namespace Enc.Tests
                 esplora.cmbCategoria.SelectedValue = "A02";
                 esplora.btnCerca.PerformClick();
                 Assert.Equal(2, esplora.dgvFrontespizio.Rows.Count);
+                // "Immobili (sia fabbricati che terreni)" leaves out the declaration without a property.
+                esplora.btnSvuotaFiltri.PerformClick();
+                esplora.cmbTipoImmobile.SelectedValue = 0;
+                esplora.btnCerca.PerformClick();
+                Assert.Equal(1, esplora.dgvFrontespizio.Rows.Count);
             });
             // One line per record of the declaration found, each behind the header of its kind.
             Assert.Equal(new[] { "F", "A", "B", "C", "D" },
