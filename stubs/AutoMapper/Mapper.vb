@@ -1,5 +1,6 @@
 ' Stand-in for the AutoMapper library's old static API (Mapper.CreateMap/Initialize/Map, Profile.Configure),
-' which the served AutoMapper versions no longer have. It copies properties by name.
+' which the served AutoMapper versions that still have it (3.x, 4.x) carry with reported security flaws
+' and the later ones dropped. It copies properties by name.
 Imports System.Linq.Expressions
 Imports System.Reflection
 
