@@ -219,7 +219,7 @@ namespace Enc
         {
             // Version parts 2, 1, 14 are the same ones shown in the title "v. 2.1 Build 14". Keep
             // them in step.
-            System.Windows.Forms.Form f = new UIElement.Forms.frmInfoVersione(Convert.ToString(2), Convert.ToString(1), Convert.ToString(14), "NOVITA E MODIFICHE VERSIONI:\n\n1.0.0\n-Rilascio versione");
+            System.Windows.Forms.Form f = new UIElement.Forms.frmInfoVersione(Convert.ToString(RisorseGlobali.RELEASE), Convert.ToString(RisorseGlobali.VERSIONE), Convert.ToString(RisorseGlobali.BUILD), "NOVITA E MODIFICHE VERSIONI:\n\n1.0.0\n-Rilascio versione");
             f.Icon = global::Enc.Properties.Resources.enc;
             f.ShowDialog();
 
@@ -231,7 +231,7 @@ namespace Enc
 
 
             // Same version parts as in the version window and the title.
-            System.Windows.Forms.Form f = new UIElement.Forms.frmInfo(RisorseGlobali.NOME_ASSISTENZA, RisorseGlobali.TELEFONO_ASSISTENZA, RisorseGlobali.MAIL_ASSISTENZA, Convert.ToString(2), Convert.ToString(1), Convert.ToString(14));
+            System.Windows.Forms.Form f = new UIElement.Forms.frmInfo(RisorseGlobali.NOME_ASSISTENZA, RisorseGlobali.TELEFONO_ASSISTENZA, RisorseGlobali.MAIL_ASSISTENZA, Convert.ToString(RisorseGlobali.RELEASE), Convert.ToString(RisorseGlobali.VERSIONE), Convert.ToString(RisorseGlobali.BUILD));
             f.Icon = global::Enc.Properties.Resources.enc;
             f.ShowDialog();
 
