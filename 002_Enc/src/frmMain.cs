@@ -253,8 +253,7 @@ namespace Enc
                 // The action is marked read before the command is executed.
                 LicenseManager.ProductLink.SetActionAsRead();
 
-                var comando = a.Comando;
-                if (comando == "EsploraDati_CF")
+                if (a.Comando == "EsploraDati_CF")
                 {
                     // Parametri must be a List<string> with at least one element. Element 0 is
                     // passed to the explore form.
@@ -284,10 +283,7 @@ namespace Enc
         public void AvviaThread(System.Threading.ParameterizedThreadStart del, object par)
         {
 
-            Thread myThread;
-
-            myThread = new Thread(del);
-            myThread.Start(par);
+            new Thread(del).Start(par);
         }
         #endregion //ThreadStatic
 
