@@ -31,13 +31,13 @@ namespace EncModel.Services
         /// </summary>
         public void ExecuteImport(string fileName)
         {
-            TextETL eneaETL = new TextETL();
-            eneaETL.AddModel(typeof(Testa));
-            eneaETL.AddModel(typeof(Frontespizio));
-            eneaETL.AddModel(typeof(QuadroA));
-            eneaETL.AddModel(typeof(QuadroB));
-            eneaETL.AddModel(typeof(QuadroCD));
-            eneaETL.AddModel(typeof(Coda));
+            TextETL etl = new TextETL();
+            etl.AddModel(typeof(Testa));
+            etl.AddModel(typeof(Frontespizio));
+            etl.AddModel(typeof(QuadroA));
+            etl.AddModel(typeof(QuadroB));
+            etl.AddModel(typeof(QuadroCD));
+            etl.AddModel(typeof(Coda));
 
             using (DbConnection conn = Declarations.DB.GetNewConnection())
             {
@@ -51,7 +51,7 @@ namespace EncModel.Services
                 // Records are linked by the order they arrive in. A Frontespizio takes the most
                 // recent Testa, and each section takes the most recent Testa and Frontespizio. A
                 // section or Frontespizio that comes before its parent gets a null reference here.
-                eneaETL.RecordReadyMethod = (curr, num, rec, ex) =>
+                etl.RecordReadyMethod = (curr, num, rec, ex) =>
                 {
                     ImportMessage("Import riga " + curr + " di " + num, fileName);
 
@@ -101,7 +101,7 @@ namespace EncModel.Services
                 };
 
 
-                eneaETL.Import(fileName);
+                etl.Import(fileName);
                 // Cleanup runs only after the whole file has been read.
                 FinalizeImport();
             }
