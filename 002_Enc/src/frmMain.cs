@@ -217,8 +217,7 @@ namespace Enc
         #region Info
         private void mnuInfoVersione_Click(System.Object sender, System.EventArgs e)
         {
-            // Version parts 2, 1, 14 are the same ones shown in the title "v. 2.1 Build 14". Keep
-            // them in step.
+            // The same version parts as shown in the title "v. 2.1 Build 14".
             System.Windows.Forms.Form f = new UIElement.Forms.frmInfoVersione(Convert.ToString(RisorseGlobali.RELEASE), Convert.ToString(RisorseGlobali.VERSIONE), Convert.ToString(RisorseGlobali.BUILD), "NOVITA E MODIFICHE VERSIONI:\n\n1.0.0\n-Rilascio versione");
             f.Icon = global::Enc.Properties.Resources.enc;
             f.ShowDialog();
