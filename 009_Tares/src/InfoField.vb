@@ -334,7 +334,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -350,7 +350,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -364,7 +364,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -424,7 +424,7 @@ Public Class InfoField
                     valore = aaaa & "/" & mm & "/" & gg
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -493,7 +493,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -509,7 +509,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -648,7 +648,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -662,7 +662,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
@@ -678,7 +678,7 @@ Public Class InfoField
                     valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
-                    res = CStr(DB.fDateCmp(valore))
+                    res = DB.fDateCmp(valore)
                 Else
                     res = DB.fDate(valore)
                 End If
