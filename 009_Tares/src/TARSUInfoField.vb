@@ -77,11 +77,11 @@ Public Class TARSUInfoField
                 End If
 
                 If v <> "" Then
-                    Dim aa As String = v.Substring(2, 2)
-                    Dim mm As String = v.Substring(4, 2)
-                    Dim gg As String = "20" & v.Substring(0, 2)
+                    Dim mm As String = v.Substring(2, 2)
+                    Dim gg As String = v.Substring(4, 2)
+                    Dim aaaa As String = "20" & v.Substring(0, 2)
 
-                    v = mm & "/" & aa & "/" & gg
+                    v = gg & "/" & mm & "/" & aaaa
                 End If
 
                 If confronto Then
@@ -219,11 +219,11 @@ Public Class TARSUInfoField
                 End If
 
                 If v <> "" Then
-                    Dim aa As String = v.Substring(2, 2)
-                    Dim mm As String = v.Substring(4, 2)
-                    Dim gg As String = "20" & v.Substring(0, 2)
+                    Dim mm As String = v.Substring(2, 2)
+                    Dim gg As String = v.Substring(4, 2)
+                    Dim aaaa As String = "20" & v.Substring(0, 2)
 
-                    v = mm & "/" & aa & "/" & gg
+                    v = gg & "/" & mm & "/" & aaaa
                 End If
 
                 If confronto Then
@@ -372,11 +372,11 @@ Public Class TARSUInfoField
                 End If
 
                 If valore <> "" Then
-                    Dim aa As String = valore.Substring(2, 2)
-                    Dim mm As String = valore.Substring(4, 2)
-                    Dim gg As String = "20" & valore.Substring(0, 2)
+                    Dim mm As String = valore.Substring(2, 2)
+                    Dim gg As String = valore.Substring(4, 2)
+                    Dim aaaa As String = "20" & valore.Substring(0, 2)
 
-                    valore = mm & "/" & aa & "/" & gg
+                    valore = gg & "/" & mm & "/" & aaaa
                 End If
 
                 If confronto Then
