@@ -80,7 +80,7 @@ Public Class frmMain
 
     Public Sub InizializzaInformazioniVersioneLicenzaUtente()
         lblDescrizioneLogIn.Text = "Utente attualmente connesso:" + Sicurezza.Username + " in data " + Date.Now.ToString
-        Me.Text = LicenseManager.License.CurrentProductInfo.Name & " v. " & CStr(2) & "." & CStr(1) & " Build " & CStr(15)
+        Me.Text = LicenseManager.License.CurrentProductInfo.Name & " v. " & CStr(RisorseGlobali.RELEASE) & "." & CStr(RisorseGlobali.VERSIONE) & " Build " & CStr(RisorseGlobali.BUILD)
         lblInfoLicenza.Text = "Prodotto concesso in licenza all'ente: " & LicenseManager.License.CurrentSerialInfo.Comune
         ' Left empty when the serial has no expiry date.
         lblSubscriptionInformation.Text = If(LicenseManager.License.CurrentSerialInfo.ExpireDate.HasValue, $"Servizio valido fino al {LicenseManager.License.CurrentSerialInfo.ExpireDate.Value.ToShortDateString}", String.Empty)
@@ -172,7 +172,7 @@ Public Class frmMain
     Private Sub btnControllaAggiornamenti_Click(sender As Object, e As EventArgs) Handles btnControllaAggiornamenti.Click
         Try
             Dim ag As New Classi.Aggiornamento
-            ag.ControllaAggiornamento(15, True)
+            ag.ControllaAggiornamento(RisorseGlobali.BUILD, True)
         Catch ex As Exception
             MessageBox.Show("Impossibile controllare la presenza di aggiornamenti." & vbCrLf & "-" & ex.Message & vbCrLf & vbCrLf & "Scaricare il pacchetto 'Live update' sul sito http://www.software.example", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
         End Try
