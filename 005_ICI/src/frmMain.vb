@@ -74,9 +74,8 @@ Public Class frmMain
     Sub InizializzaInformazioniVersioneLicenzaUtente()
 
         Me.lblDescrizioneLogIn.Text = "Utente attualmente connesso:" & Sicurezza.Username & " in data " & DateTime.Now.ToString()
-        ' The build number 56 also appears in the ControllaAggiornamento call; both must change
-        ' together. Example title: "<name> v. 4.1 Build 56".
-        Me.Text = LicenseManager.License.CurrentProductInfo.Name & " v. " & 4 & "." & 1 & " Build " & 56
+        ' Example title: "<name> v. 4.1 Build 56".
+        Me.Text = LicenseManager.License.CurrentProductInfo.Name & " v. " & RisorseGlobali.RELEASE & "." & RisorseGlobali.VERSIONE & " Build " & RisorseGlobali.BUILD
         Me.lblInfoLicenza.Text = "Prodotto concesso in licenza all'ente: " & LicenseManager.License.CurrentSerialInfo.Comune
 
         ' gestione della licenza in sottoscrizione 
@@ -202,7 +201,7 @@ Public Class frmMain
     Private Sub btnControllaAggiornamenti_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnControllaAggiornamenti.Click
         Try
             Dim myUpdater As New Updater.Classi.Aggiornamento
-            myUpdater.ControllaAggiornamento(56, True)
+            myUpdater.ControllaAggiornamento(RisorseGlobali.BUILD, True)
         Catch ex As Exception
             MessageBox.Show("Impossibile controllare la presenza di aggiornamenti." & ControlChars.NewLine & "-" & ex.Message & ControlChars.NewLine & ControlChars.NewLine & _
                             "Scaricare il pacchetto 'Live update' sul sito http://www.pellazo.example", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
