@@ -472,15 +472,15 @@ Public Class Dichiarazione
     ''' </summary>
     Public Sub RimuoviNoteDoppioni(ByRef tblNote As DataTable)
         Dim lstRowsToDelete As New List(Of Integer)
-        For result1 As Integer = 0 To tblNote.Rows.Count - 2
-            For result2 As Integer = result1 + 1 To tblNote.Rows.Count - 1
+        For i As Integer = 0 To tblNote.Rows.Count - 2
+            For j As Integer = i + 1 To tblNote.Rows.Count - 1
                 ' The Contains check stops an index matched by several earlier rows from being
                 ' queued twice. Example: with three identical notes, index 2 would otherwise
                 ' be queued for both row 0 and row 1.
-                If tblNote.Rows(result1).Item("NumeroNota").ToString = tblNote.Rows(result2).Item("NumeroNota").ToString And _
-                            tblNote.Rows(result1).Item("DataAtto").ToString = tblNote.Rows(result2).Item("DataAtto").ToString And _
-                            Not lstRowsToDelete.Contains(result2) Then
-                    lstRowsToDelete.Add(result2)
+                If tblNote.Rows(i).Item("NumeroNota").ToString = tblNote.Rows(j).Item("NumeroNota").ToString And _
+                            tblNote.Rows(i).Item("DataAtto").ToString = tblNote.Rows(j).Item("DataAtto").ToString And _
+                            Not lstRowsToDelete.Contains(j) Then
+                    lstRowsToDelete.Add(j)
                 End If
             Next
         Next
