@@ -199,7 +199,7 @@ Public Class Dichiarazione
         ' break the Integer.Parse of lotti inside the loop above.
         Call SettaBarraImmobiliSoggetti(tblImmobili, tblSoggetti)
 
-        Dim dRtem As New List(Of DataRow)
+        Dim righeDaRimuovere As New List(Of DataRow)
 
         'Creo gli oggetti Contitolare
         For Each dr As DataRow In tblSoggetti.Rows
@@ -216,15 +216,15 @@ Public Class Dichiarazione
             Else
                 ' Rows whose co-owner cannot be loaded are collected and removed after the
                 ' loop, because the Rows collection cannot change during For Each.
-                dRtem.Add(dr)
+                righeDaRimuovere.Add(dr)
             End If
         Next
 
-        For i As Integer = dRtem.Count - 1 To 0 Step -1
-            tblSoggetti.Rows.Remove(dRtem(i))
+        For i As Integer = righeDaRimuovere.Count - 1 To 0 Step -1
+            tblSoggetti.Rows.Remove(righeDaRimuovere(i))
         Next
 
-        dRtem = New List(Of DataRow)
+        righeDaRimuovere = New List(Of DataRow)
 
         'Creo gli oggetti Immobile
         For Each dr As DataRow In tblImmobili.Rows
@@ -232,7 +232,7 @@ Public Class Dichiarazione
             ' Rows are dropped when CaricaImmobile fails or the lotto is empty. Or evaluates
             ' both sides, so CaricaImmobile runs even for rows with no lotto.
             If Not imm.CaricaImmobile(dr.Item("IDImport").ToString, dr.Item("ref_immobile").ToString, dr.Item("Immobile").ToString = "Fabbricato", dr.Item("Lotto").ToString, tblFabbricati, tblTerreni) Or dr.Item("Lotto").ToString = "" Then
-                dRtem.Add(dr)
+                righeDaRimuovere.Add(dr)
             Else
                 imm.Lotto = dr.Item("Lotto").ToString
                 imm.Possesso = dr.Item("Possesso").ToString.Replace("%", "")
@@ -251,8 +251,8 @@ Public Class Dichiarazione
             End If
         Next
 
-        For i As Integer = dRtem.Count - 1 To 0 Step -1
-            tblImmobili.Rows.Remove(dRtem(i))
+        For i As Integer = righeDaRimuovere.Count - 1 To 0 Step -1
+            tblImmobili.Rows.Remove(righeDaRimuovere(i))
         Next
 
         ' Applied to the final list only, after rows with no lotto or a failed load have been
