@@ -177,10 +177,10 @@ Public Class frmStampaDichiarazione
         ' The half width goes through a String and is converted back to Integer on assignment. For
         ' example, width 982 makes both buttons 491 wide, with the properties button starting at x
         ' = 492.
-        Dim TRE As String = Me.Width / 2
-        btnModelloImmobili.Width = TRE
-        btnModelloContitolari.Width = TRE
-        btnModelloImmobili.Location = New Point(TRE + 1, btnModelloImmobili.Location.Y)
+        Dim metaLarghezza As String = Me.Width / 2
+        btnModelloImmobili.Width = metaLarghezza
+        btnModelloContitolari.Width = metaLarghezza
+        btnModelloImmobili.Location = New Point(metaLarghezza + 1, btnModelloImmobili.Location.Y)
     End Sub
 
     Private Sub btnEsportaPdf_Click(sender As Object, e As EventArgs) Handles btnEsportaPdf.Click
