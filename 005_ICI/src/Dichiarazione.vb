@@ -199,7 +199,7 @@ Public Class Dichiarazione
         ' break the Integer.Parse of lotti inside the loop above.
         Call SettaBarraImmobiliSoggetti(tblImmobili, tblSoggetti)
 
-        Dim dRtem As New List(Of DataRow)
+        Dim righeDaRimuovere As New List(Of DataRow)
 
         'Creo gli oggetti Contitolare
         For Each dr As DataRow In tblSoggetti.Rows
@@ -216,15 +216,15 @@ Public Class Dichiarazione
             Else
                 ' Rows whose co-owner cannot be loaded are collected and removed after the
                 ' loop, because the Rows collection cannot change during For Each.
-                dRtem.Add(dr)
+                righeDaRimuovere.Add(dr)
             End If
         Next
 
-        For i As Integer = dRtem.Count - 1 To 0 Step -1
-            tblSoggetti.Rows.Remove(dRtem(i))
+        For i As Integer = righeDaRimuovere.Count - 1 To 0 Step -1
+            tblSoggetti.Rows.Remove(righeDaRimuovere(i))
         Next
 
-        dRtem = New List(Of DataRow)
+        righeDaRimuovere = New List(Of DataRow)
 
         'Creo gli oggetti Immobile
         For Each dr As DataRow In tblImmobili.Rows
@@ -232,7 +232,7 @@ Public Class Dichiarazione
             ' Rows are dropped when CaricaImmobile fails or the lotto is empty. Or evaluates
             ' both sides, so CaricaImmobile runs even for rows with no lotto.
             If Not imm.CaricaImmobile(dr.Item("IDImport").ToString, dr.Item("ref_immobile").ToString, dr.Item("Immobile").ToString = "Fabbricato", dr.Item("Lotto").ToString, tblFabbricati, tblTerreni) Or dr.Item("Lotto").ToString = "" Then
-                dRtem.Add(dr)
+                righeDaRimuovere.Add(dr)
             Else
                 imm.Lotto = dr.Item("Lotto").ToString
                 imm.Possesso = dr.Item("Possesso").ToString.Replace("%", "")
@@ -251,8 +251,8 @@ Public Class Dichiarazione
             End If
         Next
 
-        For i As Integer = dRtem.Count - 1 To 0 Step -1
-            tblImmobili.Rows.Remove(dRtem(i))
+        For i As Integer = righeDaRimuovere.Count - 1 To 0 Step -1
+            tblImmobili.Rows.Remove(righeDaRimuovere(i))
         Next
 
         ' Applied to the final list only, after rows with no lotto or a failed load have been
@@ -472,15 +472,15 @@ Public Class Dichiarazione
     ''' </summary>
     Public Sub RimuoviNoteDoppioni(ByRef tblNote As DataTable)
         Dim lstRowsToDelete As New List(Of Integer)
-        For result1 As Integer = 0 To tblNote.Rows.Count - 2
-            For result2 As Integer = result1 + 1 To tblNote.Rows.Count - 1
+        For i As Integer = 0 To tblNote.Rows.Count - 2
+            For j As Integer = i + 1 To tblNote.Rows.Count - 1
                 ' The Contains check stops an index matched by several earlier rows from being
                 ' queued twice. Example: with three identical notes, index 2 would otherwise
                 ' be queued for both row 0 and row 1.
-                If tblNote.Rows(result1).Item("NumeroNota").ToString = tblNote.Rows(result2).Item("NumeroNota").ToString And _
-                            tblNote.Rows(result1).Item("DataAtto").ToString = tblNote.Rows(result2).Item("DataAtto").ToString And _
-                            Not lstRowsToDelete.Contains(result2) Then
-                    lstRowsToDelete.Add(result2)
+                If tblNote.Rows(i).Item("NumeroNota").ToString = tblNote.Rows(j).Item("NumeroNota").ToString And _
+                            tblNote.Rows(i).Item("DataAtto").ToString = tblNote.Rows(j).Item("DataAtto").ToString And _
+                            Not lstRowsToDelete.Contains(j) Then
+                    lstRowsToDelete.Add(j)
                 End If
             Next
         Next
