@@ -194,7 +194,7 @@ Public Class Fn
         If combo.SelectedIndex < 0 Then
             Return ""
         Else
-            Return CStr(CType(combo.SelectedItem, ElementoLista).Valore)
+            Return CType(combo.SelectedItem, ElementoLista).Valore
         End If
     End Function
 
