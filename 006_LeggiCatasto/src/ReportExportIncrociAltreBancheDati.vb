@@ -117,14 +117,14 @@ Public Class ReportExportIncrociAltreBancheDati
                     If DatiExport.Rows(i).Item("Gestionale").ToString = "S" Then
                         'aggiunto indirizzo in quanto a parita di identificativi catastali
                         'puo esistere piu soggetti gestionali su un'uniico foglio/numero
-                        If tipoSincronizzazione = 0 Then
+                        If tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO Then
                             ' tipoSincronizzazione 0 and 1 select the two declaration layouts. Any
                             ' other value leaves datiGestionale Nothing, so neither the
                             ' declaration block nor its holder codes take part.
                             datiGestionale = Catasto.OttieniDettaglioGestionaleICI_TracciatoProprietario(DatiExport.Rows(i).Item("Sezione").ToString, _
                                                                 DatiExport.Rows(i).Item("Foglio").ToString, DatiExport.Rows(i).Item("Numero").ToString, DatiExport.Rows(i).Item("Subalterno").ToString, _
                                                                 indirizzo:=DatiExport.Rows(i).Item("IndirizzoGestionale").ToString(), EscludiSoggettiSenzaCF:=EscludiImmobiliSoggettiSenzaCF)
-                        ElseIf tipoSincronizzazione = 1 Then
+                        ElseIf tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC Then
                             datiGestionale = Catasto.OttieniDettaglioGestionaleICI_TracciatoAnciCNC(DatiExport.Rows(i).Item("Sezione").ToString, _
                                                                 DatiExport.Rows(i).Item("Foglio").ToString, DatiExport.Rows(i).Item("Numero").ToString, DatiExport.Rows(i).Item("Subalterno").ToString, _
                                                                 indirizzo:=DatiExport.Rows(i).Item("IndirizzoGestionale").ToString(), EscludiSoggettiSenzaCF:=EscludiImmobiliSoggettiSenzaCF)
@@ -610,7 +610,7 @@ Public Class ReportExportIncrociAltreBancheDati
                         ' AnnoDichiarazione, NumeroDichiarazione and AbitazionePrincipale; layout
                         ' 1 reads Anno, Protocollo and FlagAbitazionePrincipale, with the title
                         ' line changed to match.
-                        If tipoSincronizzazione = 0 Then
+                        If tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO Then
                             Riga2 = Fn.FormattaValoreCsv(i + 1) & ";" _
                                & Fn.FormattaValoreCsv("G") & ";" _
                                & Fn.FormattaValoreCsv("T") & ";" _
@@ -701,7 +701,7 @@ Public Class ReportExportIncrociAltreBancheDati
                                 report.sw.WriteLine(Riga2)
                                 report.contaRecordFile += 1
                             Next
-                        ElseIf tipoSincronizzazione = 1 Then
+                        ElseIf tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC Then
                             Riga2 = Fn.FormattaValoreCsv(i + 1) & ";" _
                                & Fn.FormattaValoreCsv("G") & ";" _
                                & Fn.FormattaValoreCsv("T") & ";" _

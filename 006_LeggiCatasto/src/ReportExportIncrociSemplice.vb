@@ -121,7 +121,7 @@ Public Class ReportExportIncrociSemplice
 
                     ' 0 and 1 select two tax-record layouts with different columns; any other
                     ' value writes no "G" block.
-                    If tipoSincronizzazione = 0 Then
+                    If tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO Then
                         DettaglioDoc = CType(Catasto.OttieniDettaglioGestionaleICI_TracciatoProprietario(DatiExport.Rows(rigaCorrenteIncrocio)("Sezione").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Foglio").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Numero").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Subalterno").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("IndirizzoGestionale").ToString), DataTable)
 
                         If DettaglioDoc.Rows.Count > 0 Then
@@ -140,7 +140,7 @@ Public Class ReportExportIncrociSemplice
                             reportFileCorrente.contaRecordFile += 1
                         Next
 
-                    ElseIf tipoSincronizzazione = 1 Then
+                    ElseIf tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC Then
                         DettaglioDoc = Catasto.OttieniDettaglioGestionaleICI_TracciatoAnciCNC(DatiExport.Rows(rigaCorrenteIncrocio)("Sezione").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Foglio").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Numero").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Subalterno").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("IndirizzoGestionale").ToString)
 
                         If DettaglioDoc.Rows.Count > 0 Then

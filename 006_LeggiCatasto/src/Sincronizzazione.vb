@@ -569,7 +569,7 @@ Public Class Sincronizzazione
         ' SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO and SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC.
         sql = "UPDATE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) &
               " SET CatastoGestionaleICISincronizzati=" & DB.fStr("N") &
-              ",TipoSincronizzazione=" & DB.fNum(If(SincronizzazioneAnciCNC, 1, 0))
+              ",TipoSincronizzazione=" & DB.fNum(If(SincronizzazioneAnciCNC, SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC, SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO))
         DB.ExecQry(sql, connCat)
 
         Dim dtConfrontoCatastoImmobili As DataTable
@@ -949,7 +949,7 @@ Public Class Sincronizzazione
             DB.ExecQry("UPDATE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) &
                        " SET CatastoGestionaleICISincronizzati=" & DB.fStr("S") &
                        ",fIDFlussoCatasto=" & DB.fNum(IDImportFlussoFabbricatiIncrociare) & ",TipoSincronizzazione=" &
-                       DB.fNum(If(SincronizzazioneAnciCNC, 1, 0)), connCat)
+                       DB.fNum(If(SincronizzazioneAnciCNC, SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC, SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO)), connCat)
         End If
 
     End Sub

@@ -322,10 +322,10 @@ Partial Public Class frmEsploraIncrocio
         ' Scarica i dati gestionali ICI quando si fa il doppio click sulla riga di incrocio
         ' --------------------------------------------------------------------------------------
 
-        If Me.tipoSincronizzazione = 0 Then
+        If Me.tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO Then
             ' Sincronizzazione col tracciato per proprietario
             Fn.GrigliaRiempi(Me.grdDatiGestionaleICI, Catasto.OttieniDettaglioGestionaleICI_TracciatoProprietario(grdIncroci.SelectedRows(0).Cells("Sezione").Value.ToString, grdIncroci.SelectedRows(0).Cells("Foglio").Value.ToString, grdIncroci.SelectedRows(0).Cells("Numero").Value.ToString, grdIncroci.SelectedRows(0).Cells("Subalterno").Value.ToString, grdIncroci.SelectedRows(0).Cells("IndirizzoGestionale").Value.ToString, Nothing, False))
-        ElseIf Me.tipoSincronizzazione = 1 Then
+        ElseIf Me.tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC Then
             ' Sincronizzazione col tracciato CNC / ANCI
             Fn.GrigliaRiempi(Me.grdDatiGestionaleICI, Catasto.OttieniDettaglioGestionaleICI_TracciatoAnciCNC(grdIncroci.SelectedRows(0).Cells("Sezione").Value.ToString, grdIncroci.SelectedRows(0).Cells("Foglio").Value.ToString, grdIncroci.SelectedRows(0).Cells("Numero").Value.ToString, grdIncroci.SelectedRows(0).Cells("Subalterno").Value.ToString, grdIncroci.SelectedRows(0).Cells("IndirizzoGestionale").Value.ToString, Nothing, False))
 

@@ -12,7 +12,7 @@ Partial Public Class frmEsploraIncrocio
             ' Each branch expects the columns produced by its own data layout. A column name that
             ' is not in the filled data makes Columns(...) return Nothing, and setting its header
             ' then throws.
-            If tipoSincronizzazione = 0 Then
+            If tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_PROPRIETARIO Then
                 .Columns("AnnoDichiarazione").HeaderText = "AnnoDich."
                 .Columns("AnnoDichiarazione").Width = 75
                 .Columns("NumeroDichiarazione").HeaderText = "N.Dich."
@@ -41,7 +41,7 @@ Partial Public Class frmEsploraIncrocio
                 .Columns("FDataFine").Width = 100
                 .Columns("CodiceFiscaleComodatario").HeaderText = "C.F.Comodatario"
                 .Columns("CodiceFiscaleComodatario").Width = 135
-            ElseIf tipoSincronizzazione = 1 Then
+            ElseIf tipoSincronizzazione = Sincronizzazione.SINCRONIZZAZIONE_CATASTO_ICI_ANCI_CNC Then
 
                 .Columns("Anno").HeaderText = "Anno denunc."
                 .Columns("Anno").Width = 100
