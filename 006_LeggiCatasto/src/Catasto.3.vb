@@ -295,19 +295,19 @@ Partial Public Class Catasto
                     ' The record type is the sixth pipe-separated field. Comparing the string to a
                     ' number converts it, so a non-numeric type throws and the line is reported as
                     ' failed.
-                    If tRecord = 1 Then
+                    If tRecord = TerreniTipoRecord.Dati Then
                         Tracciato = Tracciato_TerrenoDati
                         DbIDTabella = Tracciato_TerrenoDati_ID_TABELLA
                         DbNOMETabella = Tracciato_TerrenoDati_NOME_TABELLA
-                    ElseIf tRecord = 2 Then
+                    ElseIf tRecord = TerreniTipoRecord.Deduzioni Then
                         Tracciato = Tracciato_TerrenoDeduzioni
                         DbIDTabella = Tracciato_TerrenoDeduzioni_ID_TABELLA
                         DbNOMETabella = Tracciato_TerrenoDeduzioni_NOME_TABELLA
-                    ElseIf tRecord = 3 Then
+                    ElseIf tRecord = TerreniTipoRecord.Riserve Then
                         Tracciato = Tracciato_TerrenoRiserve
                         DbIDTabella = Tracciato_TerrenoRiserve_ID_TABELLA
                         DbNOMETabella = Tracciato_TerrenoRiserve_NOME_TABELLA
-                    ElseIf tRecord = 4 Then
+                    ElseIf tRecord = TerreniTipoRecord.Porzioni Then
                         Tracciato = Tracciato_TerrenoPorzioni
                         DbIDTabella = Tracciato_TerrenoPorzioni_ID_TABELLA
                         DbNOMETabella = Tracciato_TerrenoPorzioni_NOME_TABELLA
@@ -427,23 +427,23 @@ Partial Public Class Catasto
                     'Determina il tipo record 
                     Dim tRecord As String = riga.Split("|")(5)
 
-                    If tRecord = 1 Then
+                    If tRecord = FabbricatiTipoRecord.Dati Then
                         Tracciato = Tracciato_FabbricatiDati
                         DbIDTabella = Tracciato_FabbricatiDati_ID_TABELLA
                         DbNOMETabella = Tracciato_FabbricatiDati_NOME_TABELLA
-                    ElseIf tRecord = 2 Then
+                    ElseIf tRecord = FabbricatiTipoRecord.Identificativi Then
                         Tracciato = Tracciato_FabbricatiIdentificativi
                         DbIDTabella = Tracciato_FabbricatiIdentificativi_ID_TABELLA
                         DbNOMETabella = Tracciato_FabbricatiIdentificativi_NOME_TABELLA
-                    ElseIf tRecord = 3 Then
+                    ElseIf tRecord = FabbricatiTipoRecord.Indirizzi Then
                         Tracciato = Tracciato_FabbricatiIndirizzi
                         DbIDTabella = Tracciato_FabbricatiIndirizzi_ID_TABELLA
                         DbNOMETabella = Tracciato_FabbricatiIndirizzi_NOME_TABELLA
-                    ElseIf tRecord = 5 Then
+                    ElseIf tRecord = FabbricatiTipoRecord.RecordRiserve Then
                         Tracciato = Tracciato_FabbricatiRecordRiserve
                         DbIDTabella = Tracciato_FabbricatiRecordRiserve_ID_TABELLA
                         DbNOMETabella = Tracciato_FabbricatiRecordRiserve_NOME_TABELLA
-                    ElseIf tRecord = 4 Then
+                    ElseIf tRecord = FabbricatiTipoRecord.UtilitaComuni Then
                         Tracciato = Tracciato_FabbricatiUtilitaComuni
                         DbIDTabella = Tracciato_FabbricatiUtilitaComuni_ID_TABELLA
                         DbNOMETabella = Tracciato_FabbricatiUtilitaComuni_NOME_TABELLA
