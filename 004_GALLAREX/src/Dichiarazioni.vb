@@ -33,7 +33,7 @@ Public Class Dichiarazioni
     ''' Le modifiche alla struttura vanno fatte durante l'aggiornamento automatico
     ''' </summary>
     ''' <remarks>
-    ''' issue #515233, modificato aggiornamento perchè per il quale era generica la parte per facility tares e leggi dati 
+    ''' Modificato aggiornamento perchè per il quale era generica la parte per facility tares e leggi dati 
     ''' perchè come per catasto le eventuali modifiche alla struttura del database
     ''' vanno fatte durante l'aggiornamento automatico dell'applicativo e non durante la login dell'operatore (#V020201)
     ''' </remarks>
@@ -109,7 +109,6 @@ Public Class Dichiarazioni
         Else
             TipoConnessioneDatabaseImpostataProdotti = TipoConnessioneDatabase.Prodotto
 
-            'issue #515233
             DBIci.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access
             ' Without Enterprise, each product points at its own registered Access database with
             ' its own password.
