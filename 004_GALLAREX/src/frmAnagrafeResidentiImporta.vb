@@ -5,7 +5,7 @@ Public Class frmAnagrafeResidentiImporta
 
     Private Sub frmEnterpriseAnagrafeResidentiImporta_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Inizializzo la connessione
-        InizializzaConnessioneDatabase(0, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
     End Sub
 
     Private Sub btnSfogliaAnagrafeResidenti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfogliaAnagrafeResidenti.Click

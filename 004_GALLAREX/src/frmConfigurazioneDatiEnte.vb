@@ -9,7 +9,7 @@ Public Class frmConfigurazioneDatiEnte
     Dim c As DatiEnte
 
     Private Sub frmConfigurazioneDatiEnte_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim TipoConnessione As Integer = 1
+        Dim TipoConnessione As TipoConnessioneDatabase = TipoConnessioneDatabase.Prodotto
         Dim db As OrmDb = Nothing
         Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessione, db)
 

@@ -10,7 +10,7 @@ Public Class frmEnterprisePermessiCostruireRicerca
     Private Sub frmUtenzeElettricheRicerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connection is set up before the first Ricerca call, which fills the subject type
         ' list.
-        Dichiarazioni.InizializzaConnessioneDatabase(0, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         ' All filters are empty here, so the list holds every distinct M1_TAB_DES value.
         Fn.ComboRiempi(cmbFiltroTipoSoggetto, PermessiCostruire.Ricerca("DISTINCT M1_TAB_DES", "M1_TAB_DES", "", "", "", "", "", "", "", "", "", "", "", "", "", ""), "M1_TAB_DES", "M1_TAB_DES", True, True)
     End Sub

@@ -2,8 +2,8 @@ Public Class frmEnterpriseReport28
 	Private WithEvents myElab As New Report28VerificaRedditiPosizioniTARSU
 
 	Private Sub frmEnterpriseReport20_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-		InizializzaConnessioneDatabase(CType(2, TipoConnessioneDatabase), Nothing)
-		InizializzaConnessioneDatabaseProdotti(CType(2, TipoConnessioneDatabase), Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+		InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
+		InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 	End Sub
 
 	Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)

@@ -378,7 +378,7 @@ Public Class frmLocazioniRicerca
     ''' from a query.
     ''' </summary>
     Private Sub frmLocazioniRicerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        InizializzaConnessioneDatabase(0, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
 
         Fn.ComboRiempi(cmbFiltroOggetto, Locazioni.OttieniTipologicaOggetti(), "DescrizioneOggetto", "CodiceOggetto", True, True)
         Fn.ComboRiempi(cmbFiltroFlusso, Locazioni.OttieniTipologicaTipoImport(True), "DescrizioneTipoImport", "IDLocazioniTipoImport", True, True)
