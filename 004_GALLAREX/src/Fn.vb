@@ -193,7 +193,7 @@ Public Class Fn
     ''' <summary>The value of the chosen item, "" when none is chosen.</summary>
     Public Shared Function ComboOttieniValore(combo As ComboBox) As String
         If combo.SelectedIndex < 0 Then Return ""
-        Return CStr(CType(combo.SelectedItem, ElementoLista).Valore)
+        Return CType(combo.SelectedItem, ElementoLista).Valore
     End Function
 
     Public Shared Sub ComboSelezionaValore(combo As ComboBox, valore As String)

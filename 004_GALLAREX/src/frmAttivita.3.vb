@@ -185,7 +185,7 @@ Partial Public Class frmAttivita
                 .ProtocolloGenerale = txtProtocolloGenerale.Text
                 .DataPresaCarico = txtDataPresaCarico.Text
                 .ProtocolloUfficioTributi = txtProtocolloUfficioTributi.Text
-                .AttivitaTipo = CStr(Fn.ComboOttieniValore(cmbAttivita))
+                .AttivitaTipo = Fn.ComboOttieniValore(cmbAttivita)
                 .AnnoRiferimento = txtAnnoRiferimento.Text
                 .ResponsabileProcedimento = cntResponsabileProcedimento.IDUtenteSelezionato
                 .DataAssegnazione = txtDataAssegnazione.Text
@@ -195,8 +195,8 @@ Partial Public Class frmAttivita
                 .QuantitaOperazioni = txtQuantitaOperazioni.Text
                 .DescrizioneOperazioni = txtDescrizioneOperazioni.Text
                 .Note = txtNote.Text
-                .Tributo = CStr(Fn.ComboOttieniValore(cmbTributo))
-                .Atto = CStr(Fn.ComboOttieniValore(cmbAtto))
+                .Tributo = Fn.ComboOttieniValore(cmbTributo)
+                .Atto = Fn.ComboOttieniValore(cmbAtto)
                 .DataInizio = txtDataInizioAttivita.Text
 
                 ' Stato and DataChiusura come from the state combo and closing date of the role in
@@ -205,10 +205,10 @@ Partial Public Class frmAttivita
                 ' like AndAlso, so the officer combo is read even when a manager saves.
                 If tipoUtenteModifica = TipoUtente.Funzionario _
                     And Fn.ComboOttieniValore(cmbStatoAvanzamento) <> "" Then
-                    .Stato = CStr(Fn.ComboOttieniValore(cmbStatoAvanzamento))
+                    .Stato = Fn.ComboOttieniValore(cmbStatoAvanzamento)
                     .DataChiusura = txtDataChiusuraAttivita.Text
                 ElseIf tipoUtenteModifica = TipoUtente.Responsabile Then
-                    .Stato = CStr(Fn.ComboOttieniValore(cmbStatoAvanzamentoResponsabile))
+                    .Stato = Fn.ComboOttieniValore(cmbStatoAvanzamentoResponsabile)
                     .DataChiusura = txtDataChiusuraAttivitaResponsabile.Text
                 End If
 
@@ -262,7 +262,7 @@ Partial Public Class frmAttivita
                 .ProtocolloGenerale = txtProtocolloGenerale.Text
                 .DataPresaCarico = txtDataPresaCarico.Text
                 .ProtocolloUfficioTributi = txtProtocolloUfficioTributi.Text
-                .AttivitaTipo = CStr(Fn.ComboOttieniValore(cmbAttivita))
+                .AttivitaTipo = Fn.ComboOttieniValore(cmbAttivita)
                 .AnnoRiferimento = txtAnnoRiferimento.Text
                 .ResponsabileProcedimento = cntResponsabileProcedimento.IDUtenteSelezionato
                 .DataAssegnazione = txtDataAssegnazione.Text
@@ -272,8 +272,8 @@ Partial Public Class frmAttivita
                 .QuantitaOperazioni = txtQuantitaOperazioni.Text
                 .DescrizioneOperazioni = txtDescrizioneOperazioni.Text
                 .Note = txtNote.Text
-                .Tributo = CStr(Fn.ComboOttieniValore(cmbTributo))
-                .Atto = CStr(Fn.ComboOttieniValore(cmbAtto))
+                .Tributo = Fn.ComboOttieniValore(cmbTributo)
+                .Atto = Fn.ComboOttieniValore(cmbAtto)
                 .DataInizio = txtDataInizioAttivita.Text
 
                 ' Same rule as in Salva. Stato and DataChiusura come only from the role held in
@@ -281,10 +281,10 @@ Partial Public Class frmAttivita
                 ' leaves both at whatever mgrAttivita already held.
                 If tipoUtenteModifica = TipoUtente.Funzionario _
                     And Fn.ComboOttieniValore(cmbStatoAvanzamento) <> "" Then
-                    .Stato = CStr(Fn.ComboOttieniValore(cmbStatoAvanzamento))
+                    .Stato = Fn.ComboOttieniValore(cmbStatoAvanzamento)
                     .DataChiusura = txtDataChiusuraAttivita.Text
                 ElseIf tipoUtenteModifica = TipoUtente.Responsabile Then
-                    .Stato = CStr(Fn.ComboOttieniValore(cmbStatoAvanzamentoResponsabile))
+                    .Stato = Fn.ComboOttieniValore(cmbStatoAvanzamentoResponsabile)
                     .DataChiusura = txtDataChiusuraAttivitaResponsabile.Text
                 End If
 

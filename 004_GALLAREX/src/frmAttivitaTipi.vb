@@ -128,7 +128,7 @@ Public Class frmAttivitaTipi
                 .Descrizione = txtDescrizione.Text
                 .Mnemonico = txtMnemonico.Text
                 .OreDefault = txtOreDefault.Text
-                .IDSettore = CType(Fn.ComboOttieniValore(cmbSettore), String)
+                .IDSettore = Fn.ComboOttieniValore(cmbSettore)
                 .Salva()
             End With
         Catch ex As Exception
@@ -142,7 +142,7 @@ Public Class frmAttivitaTipi
                 .Descrizione = txtDescrizione.Text
                 .Mnemonico = txtMnemonico.Text
                 .OreDefault = txtOreDefault.Text
-                .IDSettore = CType(Fn.ComboOttieniValore(cmbSettore), String)
+                .IDSettore = Fn.ComboOttieniValore(cmbSettore)
                 .Modifica()
             End With
         Catch ex As Exception

@@ -320,8 +320,8 @@ Partial Public Class frmEnterpriseAgevolazioni
              txtFiltroIndirizzo.Text, _
              txtFiltroNumProtocollo.Text, _
              txtFiltroDataProtocollo.Text, _
-             CStr(Fn.ComboOttieniValore(cmbFiltroMotivazione)), _
-             CStr(Fn.ComboOttieniValore(cmbFiltroEsito)), _
+             Fn.ComboOttieniValore(cmbFiltroMotivazione), _
+             Fn.ComboOttieniValore(cmbFiltroEsito), _
              cmbFiltroDomandaPersonalizzata.Text, _
              cmbFiltroDirezione.Text, _
              cmbFiltroServizio.Text, _

@@ -202,12 +202,12 @@ Public Class frmUtente
                 .PartitaIVA = txtPartitaIva.Text
                 .Password = txtPassword.Text
                 .PosizioneResponsabile = If(rdbInterno.Checked, "I", "E")
-                .Ruolo = CStr(ComboOttieniValore(cmbProfilo))
+                .Ruolo = ComboOttieniValore(cmbProfilo)
                 .UfficioAppartenenza = txtUfficioAppartenenza.Text
                 .Username = txtUsername.Text
                 .Bloccato = cbxBloccato.Checked
                 .PredefinitoAccertamento = cbxPredefinitoAccertamenti.Checked
-                .SettoreDefault = CStr(ComboOttieniValore(cmbSettoreDefault))
+                .SettoreDefault = ComboOttieniValore(cmbSettoreDefault)
                 .Salva()
             End With
         Catch ex As Exception
@@ -229,12 +229,12 @@ Public Class frmUtente
                 .PartitaIVA = txtPartitaIva.Text
                 .Password = txtPassword.Text
                 .PosizioneResponsabile = If(rdbInterno.Checked, "I", "E")
-                .Ruolo = CStr(ComboOttieniValore(cmbProfilo))
+                .Ruolo = ComboOttieniValore(cmbProfilo)
                 .UfficioAppartenenza = txtUfficioAppartenenza.Text
                 .Username = txtUsername.Text
                 .Bloccato = cbxBloccato.Checked
                 .PredefinitoAccertamento = cbxPredefinitoAccertamenti.Checked
-                .SettoreDefault = CStr(ComboOttieniValore(cmbSettoreDefault))
+                .SettoreDefault = ComboOttieniValore(cmbSettoreDefault)
                 .Modifica()
             End With
         Catch ex As Exception
