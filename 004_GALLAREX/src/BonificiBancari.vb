@@ -62,7 +62,7 @@ Public Class BonificiBancari
     End With
 
     If Not tipoTracc = TipoTracciato.InformazioniComuni Then
-      Select Case CType(tipoTracc, TipoTracciato)
+      Select Case tipoTracc
         Case TipoTracciato.Fino2012
 
           ReDim VettDett(13)

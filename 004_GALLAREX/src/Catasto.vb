@@ -293,7 +293,7 @@ Public Class Catasto
         Dim valori As New List(Of String)
         For Each valore As String In filtro.Split(","c)
             If valore.Trim <> "" Then
-                valori.Add(CStr(DB.fNum(valore.Trim)))
+                valori.Add(DB.fNum(valore.Trim))
             End If
         Next
         Return String.Join(",", valori)

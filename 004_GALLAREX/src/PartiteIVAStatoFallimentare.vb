@@ -115,7 +115,7 @@ Public Class PartiteIVAStatoFallimentare
         sqlCampi = sqlCampi & ",[" & campoTracciato.Nome & "]"
         Dim valore As String
         'verifico che il contenuto della cella non sia gia Date, per impostare il valore giusto al metodo FormattaValore DB
-        If CType(sheet.getCell(i, rigacorrente).Value, Object).GetType Is GetType(Date) Then
+        If sheet.getCell(i, rigacorrente).Value.GetType Is GetType(Date) Then
           valore = DirectCast(sheet.getCell(i, rigacorrente).Value, DateTime).ToShortDateString
         Else
           valore = sheet.getCell(i, rigacorrente).Contents.Trim

@@ -738,7 +738,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             If Not tblNucleoFamiliare Is Nothing Then
                 'ricerca dati anagrafici
                 For i As Integer = 0 To tblNucleoFamiliare.Rows.Count - 1
-                    If tblNucleoFamiliare.Rows(i)("ANA_COD_FIS").ToString = CStr(cf) Then
+                    If tblNucleoFamiliare.Rows(i)("ANA_COD_FIS").ToString = cf Then
                         codNucleo = tblNucleoFamiliare.Rows(i)("ANA_NUM_FAM").ToString
                         cognome = tblNucleoFamiliare.Rows(i)("ANA_COGNOME").ToString
                         nome = tblNucleoFamiliare.Rows(i)("ANA_NOME").ToString
@@ -781,7 +781,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             ' One output line per kept income row of this member. Matching on the tax code is
             ' exact and case-sensitive.
             For j As Integer = 0 To tblRedditiImponibiliTotali.Rows.Count - 1
-                If tblRedditiImponibiliTotali.Rows(j)("CodiceFiscale").ToString = CStr(cf) Then
+                If tblRedditiImponibiliTotali.Rows(j)("CodiceFiscale").ToString = cf Then
                     Dim rigaToAdd As String = testoRitornoDaLavorare.Replace("çMODELLOç", Fn.FormattaValoreCsv(CodificaDescrizioneModello(tblRedditiImponibiliTotali.Rows(j)("TipoModello").ToString))).Replace _
                     ("çQUADROç", Fn.FormattaValoreCsv(DichiarazioniRedditiSintetiche.ReplacePrefissoQuadro(tblRedditiImponibiliTotali.Rows(j)("CodiceQuadro").ToString))).Replace _
                     ("çVALORE_REDDITOç", Fn.FormattaValoreCsv(tblRedditiImponibiliTotali.Rows(j)("ValoreQuadro").ToString))

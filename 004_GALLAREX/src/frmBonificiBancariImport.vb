@@ -206,7 +206,7 @@ Public Class frmBonificiBancariImport
                 Else
                     ' Codes: -1 running, 0 done, 1 done with errors, 2 failed, 3 deleting old
                     ' flow, 4 invalid file. Any other value leaves the row unchanged.
-                    Select Case CType(stato, Integer)
+                    Select Case stato
                         Case -1
                             itmListView.SubItems(2).Text = "Import in corso..."
                             itmListView.SubItems(2).ForeColor = Drawing.Color.DimGray

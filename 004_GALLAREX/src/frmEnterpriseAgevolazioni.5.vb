@@ -366,7 +366,7 @@ Partial Public Class frmEnterpriseAgevolazioni
         Dim csIsp As Double = cnDouble(txtCSISP.Text)
         ' ISE is ISR plus 20% of ISP. For example, with ISR 10000 and ISP 50000: 10000 + 50000 /
         ' 100 * 20 = 20000.
-        csIse = CDbl(csIsr) + (CDbl(csIsp) / 100 * 20)
+        csIse = csIsr + (csIsp / 100 * 20)
         txtCSISE.Text = FormattaImportiVisualizza(csIse)
         Return True
     End Function

@@ -181,7 +181,7 @@ Public Class frmEnterpriseReport28
 			pbxStatoElaborazione.Value = myElab.ProgressoCorrente
             lblMessaggio.Text = "Analisi in corso della riga " & myElab.ProgressoCorrente.ToString & " di " & myElab.NumeroRecordElaborare.ToString & ", riscontrati " & myElab.NumeroDenunceRedditoSuperiore.ToString & " denunce che superano il reddito e " & myElab.NumeroDenunceRedditoInferiore.ToString & " verifiche con " & myElab.NumeroErrori.ToString & " denunce inferiori il reddito "
             ' For example, row 250 of 1000 shows "25.00%".
-            lblPercentuale.Text = String.Format("{0:F2}%", Math.Round(CDbl(myElab.ProgressoCorrente / myElab.NumeroRecordElaborare * 100), 2))
+            lblPercentuale.Text = String.Format("{0:F2}%", Math.Round(myElab.ProgressoCorrente / myElab.NumeroRecordElaborare * 100, 2))
 		End If
 	End Sub
 

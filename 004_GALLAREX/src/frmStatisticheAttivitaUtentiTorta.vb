@@ -77,9 +77,9 @@ Public Class frmStatisticheAttivitaUtentiTorta
     Public Sub InizializzaDate()
 
         ' Moves back Day - 1 days, so on the 15th it steps back 14 to day 1.
-        Me.txtDataAssegnazioneDal.Text = CDate(Now.AddDays(-Now.Day + 1)).ToShortDateString()
+        Me.txtDataAssegnazioneDal.Text = Now.AddDays(-Now.Day + 1).ToShortDateString()
         ' On the 15th of a 30-day month this adds 15 days, reaching the last day.
-        Me.txtDataAssegnazioneAl.Text = CDate(Now.AddDays((DateTime.DaysInMonth(Now.Year, Now.Month)) - (Now.Day))).ToShortDateString
+        Me.txtDataAssegnazioneAl.Text = Now.AddDays((DateTime.DaysInMonth(Now.Year, Now.Month)) - (Now.Day)).ToShortDateString
     End Sub
     Public Sub InizializzaAnno()
         Me.cmbAnno.Items.Add("")

@@ -151,10 +151,10 @@ Public Class RequisitoDatiCalcolati
       ' Requires exactly one minor, and both rows must appear in the analytic or synthetic
       ' taxable-income lists.
       If rwCapoFamiglia IsNot Nothing And rwCapoFamigliaConiuge IsNot Nothing And NumFigliMinorenni = 1 Then
-        Dim CapoFamigliaRedditoAnalitico As Boolean = (From x In Dc.DichAnalRedditoImponibileElenco Where CBool(x.Field(Of String)("CodiceFiscale") = rwCapoFamiglia.Field(Of String)("ANA_COD_FIS"))).Count > 0 Or _
-                                                      (From x In Dc.DichSintRedditoImponibileElenco Where CBool(x.Field(Of String)("CodiceFiscale") = rwCapoFamiglia.Field(Of String)("ANA_COD_FIS"))).Count > 0
-        Dim CapoFamigliaConiugeAnalitico As Boolean = (From x In Dc.DichAnalRedditoImponibileElenco Where CBool(x.Field(Of String)("CodiceFiscale") = rwCapoFamigliaConiuge.Field(Of String)("ANA_COD_FIS"))).Count > 0 Or _
-                                                      (From x In Dc.DichSintRedditoImponibileElenco Where CBool(x.Field(Of String)("CodiceFiscale") = rwCapoFamigliaConiuge.Field(Of String)("ANA_COD_FIS"))).Count > 0
+        Dim CapoFamigliaRedditoAnalitico As Boolean = (From x In Dc.DichAnalRedditoImponibileElenco Where x.Field(Of String)("CodiceFiscale") = rwCapoFamiglia.Field(Of String)("ANA_COD_FIS")).Count > 0 Or _
+                                                      (From x In Dc.DichSintRedditoImponibileElenco Where x.Field(Of String)("CodiceFiscale") = rwCapoFamiglia.Field(Of String)("ANA_COD_FIS")).Count > 0
+        Dim CapoFamigliaConiugeAnalitico As Boolean = (From x In Dc.DichAnalRedditoImponibileElenco Where x.Field(Of String)("CodiceFiscale") = rwCapoFamigliaConiuge.Field(Of String)("ANA_COD_FIS")).Count > 0 Or _
+                                                      (From x In Dc.DichSintRedditoImponibileElenco Where x.Field(Of String)("CodiceFiscale") = rwCapoFamigliaConiuge.Field(Of String)("ANA_COD_FIS")).Count > 0
         If CapoFamigliaRedditoAnalitico And CapoFamigliaConiugeAnalitico Then
           Dc.ScEqMaggiorazione1Figlio2GenitoriRedditoValida = True
         End If

@@ -103,11 +103,11 @@ Namespace Model.Base.AnagrafeResidenti.Services
             If Not String.IsNullOrWhiteSpace(dt.Rows(i)("ANA_DATA_CB_ABIT").ToString) Then
               Dim d As Date = cnDate(dt.Rows(i)("ANA_DATA_CB_ABIT"))
               If d.Year > GenerationYear Then
-                If dt.AsEnumerable.Where(Function(x) dt.Rows(i)("IDAnagrafe") <> DirectCast(x.Field(Of Int64)("IDAnagrafe"), Long) AndAlso (x.Field(Of DateTime?)("ANA_DATA_CB_ABIT") < dt.Rows(i)("ANA_DATA_CB_ABIT"))).Count > 0 Then
+                If dt.AsEnumerable.Where(Function(x) dt.Rows(i)("IDAnagrafe") <> x.Field(Of Int64)("IDAnagrafe") AndAlso (x.Field(Of DateTime?)("ANA_DATA_CB_ABIT") < dt.Rows(i)("ANA_DATA_CB_ABIT"))).Count > 0 Then
                   del = True
                 End If
               End If
-              If dt.AsEnumerable.Where(Function(x) dt.Rows(i)("IDAnagrafe") <> DirectCast(x.Field(Of Int64)("IDAnagrafe"), Long) AndAlso
+              If dt.AsEnumerable.Where(Function(x) dt.Rows(i)("IDAnagrafe") <> x.Field(Of Int64)("IDAnagrafe") AndAlso
                                          (x.Field(Of DateTime?)("ANA_DATA_CB_ABIT") > dt.Rows(i)("ANA_DATA_CB_ABIT")) AndAlso
                                          ((x.Field(Of DateTime?)("ANA_DATA_CB_ABIT")).Value.Year <= GenerationYear)
               ).Count > 0 Then
