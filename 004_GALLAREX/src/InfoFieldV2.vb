@@ -674,8 +674,7 @@ Public Class InfoFieldV2
         ' Only the slice and Trim are applied: no empty-value list and no type rules.
         If IgnoraOffset Then offset = 0
 
-        Dim valoreCampo = str.Substring(offset + InizioCampo, Lunghezza).Trim
-        Return valoreCampo
+        Return str.Substring(offset + InizioCampo, Lunghezza).Trim
     End Function
 
     ''' <summary>
