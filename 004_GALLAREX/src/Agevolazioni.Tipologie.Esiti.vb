@@ -146,7 +146,7 @@ Public Class frmEnterpriseAgevolazioniEsiti
 
     Private Sub frmEnterpriseAgevolazioniEsiti_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connection must be set up before Cerca queries the outcomes.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.MSSQL_GALLAREX_ENTERPRISE, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
         SettaInterfaccia(StatoForm.Ricerca)
         Cerca()
         ' The designer adds no grid columns, so the named columns can only be configured after

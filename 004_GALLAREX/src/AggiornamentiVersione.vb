@@ -15,7 +15,7 @@ Partial Public Class AggiornamentiVersione
             ' the release steps finish.
             Dim tipoconnessione = Dichiarazioni.TipoConnessioneDatabaseImpostata
 
-            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.GallarexPlus)
+            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
 
             ' Each step runs when the stored version is at or below its threshold. The checks are
             ' independent Ifs, so a low version runs every later step in this order. For example,
@@ -178,7 +178,7 @@ Partial Public Class AggiornamentiVersione
             Dim VersioneEnterpriseDb As Integer = GetDatabaseVersionInfo(True, True)
             Dim tipoconnessione = Dichiarazioni.TipoConnessioneDatabaseImpostata
 
-            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.GallarexPlus)
+            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
 
             Dichiarazioni.InizializzaConnessioneDatabase(tipoconnessione)
 
@@ -328,7 +328,7 @@ Partial Public Class AggiornamentiVersione
     ''' </summary>
     Public Shared Function GetDatabaseVersionInfo(ByVal PrimaLogin As Boolean, ByVal enterprise As Boolean) As Integer
         Dim VersioneDb As Integer
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Standard)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         If enterprise = True Then
             Try
 

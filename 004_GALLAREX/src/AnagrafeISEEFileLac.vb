@@ -125,7 +125,7 @@ Public Class AnagrafeISEEFileLAC
         Dim rigacorrente As Integer
         Dim righeTotali As Integer
         Dim so As OrmDb = Nothing
-        Dim tcf As TipoConnessioneDatabase = TipoConnessioneDatabase.AccountSpecifico
+        Dim tcf As TipoConnessioneDatabase = TipoConnessioneDatabase.Automatica
 
         InizializzaConnessioneDatabase(tcf, so)
         RaiseEvent MessaggioImport("Inizializzazione import in corso", 0, 100, ImportNumeroErrori)

@@ -202,7 +202,7 @@ Public Class AnagrafeResidenti
     Sub ImportaTracciato(ByVal path As String, ByVal tracciato As List(Of InfoFieldV2), ByVal nomeTabella As String, ByVal svuotaDati As Boolean, ByVal logErrore As IO.StreamWriter)
 
         Dim bancaDati As Orm.Data.OrmDb = Nothing
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.GALLAREX_ANAGRAFE_RESIDENTI, bancaDati)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, bancaDati)
 
         'Invio messaggio di notifica inizio import
         RaiseEvent MessaggioImport("Inizializzazione import in corso", 0, 100, ImportNumeroErrori)

@@ -142,7 +142,7 @@ Public Class AnagrafeResidentiFileLAC
     Sub ImportaTracciato(path As String, svuotaDati As Boolean, annoAnagrafica As String, conn As DbConnection, logErrore As StreamWriter)
 
 
-        Dim _db As TipoConnessioneDatabase = TipoConnessioneDatabase.GALLAREX
+        Dim _db As TipoConnessioneDatabase = TipoConnessioneDatabase.Enterprise
         'Utilizzo esclusivamente il database associato Gallarex
         Dim dbImport As Orm.Data.OrmDb = Nothing
         ' Inizializza il database associato ai dati da importare

@@ -114,7 +114,7 @@ Public Class AnagrafeResidentiFileUnicoExcel
     Public Sub ImportaTracciato(ByVal path As String, ByVal svuotaDati As Boolean, ByVal annoAnagrafica As String, ByVal conn As System.Data.Common.DbConnection, ByVal logErrore As System.IO.StreamWriter)
         Dim tdb As Orm.Data.OrmDb = Nothing
 
-        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.SqlServer, tdb)
+        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, tdb)
 
         RaiseEvent MessaggioImport("Inizializzazione import in corso", 0, 100, ImportNumeroErrori)
 

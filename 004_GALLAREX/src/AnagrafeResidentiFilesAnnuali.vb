@@ -191,7 +191,7 @@ Public Class AnagrafeResidentiFilesAnnuali
     ''' Legge il flusso di una tabella legge solo tracciati posizionali
     ''' </summary>
     Public Sub ImportaTracciato(ByVal path As String, ByVal tracciato As List(Of InfoFieldV2), ByVal nomeTabella As String, ByVal svuotaDati As Boolean, ByVal logErrore As IO.StreamWriter)
-        Dim db As TipoConnessioneDatabase = TipoConnessioneDatabase.GallarexAccerta
+        Dim db As TipoConnessioneDatabase = TipoConnessioneDatabase.Automatica
         Dim dbAccerta As Orm.Data.OrmDb = Nothing
         Call Dichiarazioni.InizializzaConnessioneDatabase(db, dbAccerta)
 

@@ -104,7 +104,7 @@ Public Class frmUtenteSeleziona
     Private Sub frmUtentiSeleziona_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The connection must be initialised before the first search, which runs as the dialog
         ' opens.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Applicativo, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         Me.Cerca()
         Me.SettaGriglia()
     End Sub

@@ -295,7 +295,7 @@ Public Class ICIGestionaleImportPiuTipologie
     End Sub
 
     Public Sub ImportaTracciato(ByVal path As String, ByVal tracciato As List(Of InfoFieldV2), ByVal nomeTabella As String, ByVal campoChiave As String, ByVal eliminadati As Boolean, ByVal conn As Data.Common.DbConnection, ByVal trans As Data.Common.DbTransaction, ByVal logErrore As System.IO.StreamWriter)
-        Dim tipoCon As Integer = TipoConnessioneDatabase.DBGisSql2005
+        Dim tipoCon As Integer = TipoConnessioneDatabase.Automatica
         Dim dbMySql As Orm.Data.OrmDb = Nothing
         Dim campi, vals, qry As String
 

@@ -412,12 +412,12 @@ Public Class Sincronizzazione
             Dim tipoconn As TipoConnessioneDatabase
 
             'contatore gallarex
-            tipoconn = TipoConnessioneDatabase.Gallarex
+            tipoconn = TipoConnessioneDatabase.Enterprise
             ' Both counts use the same classeDbUtilizzare. Only these initialisation calls differ
             ' before each query, so their order relative to each query matters.
             InizializzaConnessioneDatabase(tipoconn)
 
-            tipoconn = TipoConnessioneDatabase.Gallarex
+            tipoconn = TipoConnessioneDatabase.Enterprise
             InizializzaConnessioneDatabaseProdotti(tipoconn)
 
             sql = "SELECT COUNT(*) FROM " & prefissoUtilizzare & tabella
@@ -471,8 +471,8 @@ Public Class Sincronizzazione
 
         ' This runs for every row, so the connection setting is Gallarex after each insert. The
         ' caller re-initialises Prodotto before reading the next table.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Gallarex)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise)
 
         For Each riga As DataRow In rd.GetSchemaTable.Rows
             campi &= ",[" & riga("ColumnName").ToString & "]"
@@ -726,14 +726,14 @@ Public Class Sincronizzazione
 
                 Dim cndDb As Common.DbConnection
 
-                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
-                InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Gallarex)
+                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
+                InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise)
 
 
                 cndDb = DB.GetNewConnection()
 
-                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
-                InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Gallarex)
+                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
+                InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise)
 
 
                 ' svuoto la tabella  

@@ -7,7 +7,7 @@ Public Class frmAnagrafeResidentiAttualeGeneraStorico
     Private myGenServ As New GALLAREX.Model.Base.AnagrafeResidenti.Services.AnagrafeStoricoGeneratorService()
 
     Private Sub frmAnagrafeResidentiAttualeGeneraStorico_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
         myGenServ.ProgressMessage = AddressOf myGenServ_ProgressMessage
     End Sub
 

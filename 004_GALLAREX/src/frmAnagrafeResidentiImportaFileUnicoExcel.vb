@@ -8,7 +8,7 @@ Public Class frmAnagrafeResidentiImportaFileUnicoExcel
 #Region "Form"
 
     Private Sub frmEnterpriseAnagrafeResidentiImporta_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.InAmbienteUtente, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
     End Sub
 
     Private Sub btnSfogliaAnagrafeResidenti_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfogliaAnagrafeResidenti.Click

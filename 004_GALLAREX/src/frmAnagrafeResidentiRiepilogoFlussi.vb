@@ -1,7 +1,7 @@
 Public Class frmAnagrafeResidentiRiepilogoFlussi
 
     Private Sub frmAnagrafeResidentiRiepilogoFlussi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
         Me.CaricaRiepilogo()
     End Sub
 

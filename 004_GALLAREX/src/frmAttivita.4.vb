@@ -271,7 +271,7 @@ Partial Public Class frmAttivita
 
     Private Sub frmAttivita_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim connDb As Orm.Data.OrmDb = Nothing
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.NonSpecificato, connDb)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, connDb)
 
 
         ' The header shows the user's name only when the user has the AttivitaFunzionario function

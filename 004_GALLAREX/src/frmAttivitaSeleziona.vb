@@ -173,7 +173,7 @@ Public Class frmAttivitaSeleziona
 
     Private Sub frmAttivitaSeleziona_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        Dim tipoConnessione As TipoConnessioneDatabase = TipoConnessioneDatabase.EsercizioAdSelezione
+        Dim tipoConnessione As TipoConnessioneDatabase = TipoConnessioneDatabase.Automatica
         Dim db As OrmDb = Nothing
 
         ' The connection must be ready before the combo and the first search query the database.

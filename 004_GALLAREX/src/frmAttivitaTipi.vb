@@ -202,7 +202,7 @@ Public Class frmAttivitaTipi
     Private Sub frmAttivitaTipi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
         ' The connection is set before Cerca, which queries the database on the first fill.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing) 'dichiaro su quale database devo collegarmi
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing) 'dichiaro su quale database devo collegarmi
 
         SettaInterfaccia(StatoForm.Ricerca)
         ' Cerca runs before SettaGriglia so the columns being formatted already exist.

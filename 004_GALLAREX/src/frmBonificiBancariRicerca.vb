@@ -13,7 +13,7 @@ Public Class frmBonificiBancariRicerca
     End Sub
 
     Private Sub frmBonificiBancariRicerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         If txtFiltroCodiceFiscaleBeneficiario.Text <> "" Or txtFiltroCodiceFiscaleOrdinante.Text <> "" Or txtFiltroCodiceFiscaleAmministratore.Text <> "" Then
             btnRicerca.PerformClick()
         End If

@@ -46,7 +46,7 @@ Public Class frmCambiResponsabile
 
     Private Sub frmCambiResponsabile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connection is initialised before the history query that follows.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Client, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
 
         Fn.GrigliaRiempi(grdCambi, mgrAttivita.RicercaCronologiaCambi(IDAttivita))
 

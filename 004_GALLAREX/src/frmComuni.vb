@@ -100,7 +100,7 @@ Public Class frmComuni
 
     Private Sub frmComuni_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
     End Sub
 

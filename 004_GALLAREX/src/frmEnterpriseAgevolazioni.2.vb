@@ -18,9 +18,9 @@ Partial Public Class frmEnterpriseAgevolazioni
         Try
 
             'Inizializziamo la connessione ai database
-            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.CRM, Nothing)
+            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
             'istanzio le connessioni normali dei prodotti normali
-            Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.ProdottiNormali, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+            Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
             'Carichiamo i combobox che devono essere precaricati
             'motivazione

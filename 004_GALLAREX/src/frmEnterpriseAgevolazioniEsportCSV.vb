@@ -18,7 +18,7 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
     End Sub
 
     Private Sub frmEsportCSV_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Interna, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
     End Sub
 
     Private Sub btnChiudi_Click(sender As Object, e As EventArgs) Handles btnChiudi.Click

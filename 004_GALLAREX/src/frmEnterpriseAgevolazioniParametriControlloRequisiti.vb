@@ -26,7 +26,7 @@ Public Class frmEnterpriseAgevolazioniParametriControlloRequisiti
     ''' created by the grid fill.
     ''' </summary>
     Private Sub frmEnterpriseAgevolazioniEsiti_Load(sender As Object, e As EventArgs) Handles Me.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Dati)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         SettaInterfaccia(OperazioneRichiestaForm.Ricerca)
         RiempiCombo()
         Cerca()

@@ -23,7 +23,7 @@ Public Class frmEnterpriseAgevolazioniProfiliMotivazioni
 
         ' Reasons are read on the Gallarex connection; the Enterprise connection is restored
         ' afterwards.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
         'Carichi tutte le motivazioni
         GrigliaRiempi(grdMotivazioniProfilo, (New Enterprise.Agevolazioni.Motivazione).Ricerca(""))
         SettaGrigliaMotivazioni()

@@ -45,7 +45,7 @@ Public Class frmEnterpriseAgevolazioniRiepilogoFussi
 
     Private Sub frmEnterpriseAgevolazioniRiepilogoFussi_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim db As Orm.Data.OrmDb = Nothing
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.GallarexEnterprise, db)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, db)
         CaricaRiepilogo()
     End Sub
 End Class

@@ -11,7 +11,7 @@ Public Class frmEnterpriseBonificaCodiciFiscaliAcquaDaAnagrafe
     Private ReadOnly bonifica As New UtenzeAcquaBonifica()
 
     Private Sub frmEnterpriseBonificaCodiciFiscaliAcquaDaAnagrafe_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLServer)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         CercaUtenze()
     End Sub
 

@@ -6,7 +6,7 @@ Public Class frmEnterpriseCruscottoBonificaUtenzeAcqua
     ''' </summary>
     Private WithEvents myUtenzeIdricheBonifica As New Model.Enterprise.BancheDati.UtenzeAcquaBonifica
     Private Sub frmEnterpriseCruscottoBonificaUtenzeIdriche_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLServer)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
 
     End Sub
 

@@ -44,7 +44,7 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
     ''' </summary>
     Private Sub frmEnterpriseDichiarazioniRedditiAnaliticheRicerca_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Dim ormDb As Orm.Data.OrmDb = Nothing
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.DBVQR_VQR_Enterprise, ormDb)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, ormDb)
 
         ' Both highlight labels start hidden. At most one is turned on below, and only when the
         ' form opens for a given subject.

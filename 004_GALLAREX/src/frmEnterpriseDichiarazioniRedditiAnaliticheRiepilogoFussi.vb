@@ -9,7 +9,7 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRiepilogoFussi
     Private Sub frmEnterpriseDichiarazioniRedditiAnaliticheRiepilogoFussi_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connection is set up before CaricaRiepilogo so the first query has a database to
         ' read from.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.GestionaleForma2, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         CaricaRiepilogo()
     End Sub
 

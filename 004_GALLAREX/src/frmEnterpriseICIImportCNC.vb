@@ -248,7 +248,7 @@ Public Class frmEnterpriseICIImportCNC
 
     Private Sub frmEnterpriseICIImportCNC_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The database connection is set up on load, before any file check or import uses it.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.ORM_DA_FILE, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
     End Sub
 
 

@@ -13,7 +13,7 @@ Public Class frmEnterpriseICIImporta2
     Private Sub frmEnterpriseICIImporta2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' The enterprise database connection must be set up before ControllaFile or the import
         ' run.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.ENTERPRISE)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
     End Sub
 
 

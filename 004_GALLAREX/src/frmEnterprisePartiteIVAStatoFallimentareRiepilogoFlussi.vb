@@ -50,7 +50,7 @@ Public Class frmEnterprisePartiteIVAStatoFallimentareRiepilogoFlussi
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         ' The connection must be open before the summary loads.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.ConnessioneEnterprise, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
         CaricaRiepilogo()
 

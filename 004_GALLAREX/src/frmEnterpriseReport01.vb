@@ -231,9 +231,9 @@ Public Class frmEnterpriseReport01
     ''' </summary>
     Private Sub frmEnterpriseReport1_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         'Inizializzo DB termini
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.BonificaTemp)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         'Inizializzo TIA produttività
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.RipartizioneProduttivita)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
 
         RiempiCombo()
     End Sub

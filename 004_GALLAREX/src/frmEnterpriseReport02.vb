@@ -192,10 +192,10 @@ Public Class frmEnterpriseReport02
 
     Private Sub frmEnterpriseReport1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'connessione db report
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.CON_REPORT)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
 
         'connessione db prodotti
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.CON_REPORT)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
 
         'riempio la combo della lista dei flussi
         RiempiCombo()

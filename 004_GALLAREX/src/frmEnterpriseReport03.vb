@@ -147,8 +147,8 @@ Public Class frmEnterpriseReport03
 
     Private Sub frmEnterpriseReport1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connections must be initialised before RiempiCombo queries the imported flows.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.SqlServer, Nothing)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.SqlServer, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         RiempiCombo()
 
     End Sub

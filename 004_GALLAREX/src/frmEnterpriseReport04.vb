@@ -160,8 +160,8 @@ Public Class frmEnterpriseReport04
 
     Private Sub frmEnterpriseReport1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The database connections are opened on load, before any run can start.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.OleDb, Nothing)
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.OleDb, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
     End Sub
 

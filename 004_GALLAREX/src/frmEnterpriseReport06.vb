@@ -150,8 +150,8 @@ Public Class frmEnterpriseReport06
 #End Region
 
     Private Sub frmEnterpriseReport1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.ConnessioneEasyRoute)
-        Call InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.ConnessioneEasyRoute)
+        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        Call InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
     End Sub
 
     Private Sub frmEnterpriseReport1_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -18,7 +18,7 @@ Public Class frmEnterpriseReport09
     Private Sub frmEnterpriseReport09_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Call RiempiCombo()
         ' Leaves the Fallimenti connection active after the combos are filled.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Fallimenti)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
     End Sub
     ''' <summary>
     ''' Riempie la combo
@@ -31,9 +31,9 @@ Public Class frmEnterpriseReport09
 
 
         'Ottiene l'elenco di tutti gli import effettuato di Partita IVA e P.IVA fallite
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
         dtPIVA = PartiteIVA.OttieniRiepilogoFlussi()
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Fallimenti)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         dtPIVAFallite = PartiteIVAStatoFallimentare.OttieniRiepilogoFlussi
         dt = New DataTable
         dt.Columns.Add("IDImport", GetType(String))
@@ -50,7 +50,7 @@ Public Class frmEnterpriseReport09
         ComboRiempi(cmbFiltroFlusso, dt, "Descrizione", "IDImport", True, True)
 
         'Combo dell'estrazione catasto fabbricati
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Fallimenti)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         ' Builds Descrizione from TipologiaEstrazione plus " del " and DataElaborazione when
         ' DataSelezione is NULL, otherwise " al " and DataSelezione, followed by the record count.
         ComboRiempi(cmbPVFlussoCatastoFabbricati, Catasto.RicercaRiepilogoFlussi("IDImport," & _

@@ -144,10 +144,10 @@ Public Class frmEnterpriseReport11
 
     Private Sub frmEnterpriseReport11_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Preparo la connessione al database
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DataBaseGravami, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
 
 
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.DataBaseGravami, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
         InizializzaFiltriCasistiche()
     End Sub

@@ -119,8 +119,8 @@ Public Class frmEnterpriseReport12
     End Sub
 
     Private Sub frmEnterpriseReport1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.NonSpecificato, Nothing)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.NonSpecificato, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         Me.RiempiCombo()
     End Sub
     Sub RiempiCombo()

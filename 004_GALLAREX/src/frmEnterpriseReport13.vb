@@ -143,8 +143,8 @@ Public Class frmEnterpriseReport13
     Private Sub frmEnterpriseReport1_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
 
         ' Connections are opened before RiempiCombo runs its queries.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.ADO_CAT)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.ADO_CAT)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
         RiempiCombo()
 
     End Sub

@@ -130,8 +130,8 @@ Public Class frmEnterpriseReport14
 
     Private Sub frmEnterpriseReport1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Connections are opened before RiempiCombo, which queries the database.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.DB_SQLSERVER_NET)
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.DB_SQLSERVER_NET)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
         RiempiCombo()
     End Sub
 

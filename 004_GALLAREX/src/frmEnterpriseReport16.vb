@@ -11,8 +11,8 @@ Public Class frmEnterpriseReport16
     ''' The connections are opened before RiempiCombo, which reads the flow list.
     ''' </summary>
     Private Sub frmEnterpriseReport1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.DatabaseGestioneTarsu)
-        Call Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.DatabaseGestioneTarsu)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        Call Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
         RiempiCombo()
     End Sub
 

@@ -6,8 +6,8 @@ Public Class frmEnterpriseReport17
 #Region "Gestione Form"
 
     Private Sub frmEnterpriseReport1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Protocollo, Nothing)
-        Call InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Protocollo, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        Call InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         Call Me.RiempiCombo()
     End Sub
 

@@ -5,8 +5,8 @@ Public Class frmEnterpriseReport18
     Private Sub frmEnterpriseReport1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The connections must be ready before RiempiCombo queries the flussi.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.GALLAREX, Nothing)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.GALLAREX, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
         RiempiCombo()
         ' The default payment years are the current year and the four before it, separated by

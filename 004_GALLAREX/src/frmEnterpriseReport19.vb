@@ -4,8 +4,8 @@ Public Class frmEnterpriseReport19
 
   Private Sub frmEnterpriseReport1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
     ' The connections must be open before RiempiCombo queries the import list.
-    InizializzaConnessioneDatabase(TipoConnessioneDatabase.Gallarex, Nothing)
-    InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Gallarex, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+    InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
+    InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Enterprise, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
     RiempiCombo()
   End Sub
   Public Sub RiempiCombo()

@@ -9,10 +9,10 @@ Public Class frmEnterpriseReport20
 
     Private Sub frmEnterpriseReport20_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         'inizializza database
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLServer, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
 
         'inizializza database
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.SQLServer,
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica,
                                                              Nothing,
                                                              Nothing,
                                                              Nothing,

@@ -9,8 +9,8 @@ Public Class frmEnterpriseReport21
 #Region "gestione form"
 
     Private Sub frmEnterpriseReport21_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.PostgreSQL, Nothing)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.PostgreSQL, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
     End Sub
 

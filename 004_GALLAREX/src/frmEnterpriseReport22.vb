@@ -7,8 +7,8 @@ Public Class frmEnterpriseReport22
 
     Private Sub frmEnterpriseReport22_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
 
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.SqlClient)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.SqlClient)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
     End Sub
 
     Private Sub frmEnterpriseReport22_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing

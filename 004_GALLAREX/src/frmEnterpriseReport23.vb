@@ -5,8 +5,8 @@ Public Class frmEnterpriseReport23
     Private WithEvents myElab As New Report23VerificaContrattiLocazioneUtenze
 
     Private Sub frmEnterpriseReport23_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.IN_PROCEDURA)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.IN_PROCEDURA)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
     End Sub
 
     Private Sub frmEnterpriseReport23_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

@@ -6,8 +6,8 @@ Public Class frmEnterpriseReport24
 
     Private Sub frmEnterpriseReport23_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DbCEDCAP)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.DbCEDCAP)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
 
     End Sub
 

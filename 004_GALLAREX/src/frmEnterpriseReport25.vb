@@ -4,8 +4,8 @@ Public Class frmEnterpriseReport25
 
     Private Sub frmEnterpriseReport25_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         ' Connections must exist before RiempiCombo queries the registry extracts.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Normale, Nothing)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Normale, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         Call RiempiCombo()
     End Sub
 

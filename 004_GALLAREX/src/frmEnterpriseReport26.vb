@@ -172,8 +172,8 @@ Public Class frmEnterpriseReport26
 
     Private Sub frmEnterpriseReport1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Connections are opened before RiempiCombo, which queries the database.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.GESTIONE)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.GESTIONE)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
 
         RiempiCombo()
     End Sub

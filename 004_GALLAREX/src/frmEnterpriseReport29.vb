@@ -10,8 +10,8 @@ Public Class frmEnterpriseReport29
 
     Private Sub frmEnterpriseReport20_Load(sender As Object, e As EventArgs) Handles Me.Load
 
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Catasto)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Catasto)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
 
         Fn.ComboRiempi(Me.cmbFiltroFlusso, PartiteIVAStatoFallimentare.OttieniRiepilogoFlussi(), "NomeFile", "IDImport", True, True)
 

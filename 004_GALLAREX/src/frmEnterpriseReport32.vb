@@ -14,8 +14,8 @@ Partial Public Class frmEnterpriseReport32
     Private WithEvents myElab As New GALLAREX.Enterprise.Report.Report32VerificaCompratoriNoteVariazioneAnagrafeResidenti
 
     Private Sub frmEnterpriseReport32_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DaConfigFile)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.DaConfigFile)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
     End Sub
 
     Private Sub btnSalvaNome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalvaNome.Click

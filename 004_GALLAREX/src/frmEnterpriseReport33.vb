@@ -9,8 +9,8 @@ Public Class frmEnterpriseReport33
 
     Private Sub frmEnterpriseReport33_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '--------inizializzazione connessione database
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.DatabaseUFP)
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.DatabaseUFP)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
     End Sub
 
     Private Sub btnSalvaNome_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalvaNome.Click

@@ -142,8 +142,8 @@ Public Class frmEnterpriseReport34
 
     Private Sub frmEnterpriseReport34_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Both database connections are set up on load, before any run can start.
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SqlServer, Nothing)
-        Call Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.SqlServer, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        Call Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
 
         Me.cmbIncludiCFPIVA.SelectedIndex = 0

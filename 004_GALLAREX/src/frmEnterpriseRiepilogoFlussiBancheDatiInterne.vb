@@ -2,7 +2,7 @@ Public Class frmEnterpriseRiepilogoFlussiBancheDatiInterne
 
     Private Sub frmEnterpriseRiepilogoFlussiBancheDatiInterne_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The database connection is set up before the summaries are loaded below.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Aziende, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         CaricaRiepilogoFlussi()
     End Sub
 

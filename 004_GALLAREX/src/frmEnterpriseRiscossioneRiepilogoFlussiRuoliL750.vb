@@ -7,7 +7,7 @@ Public Class frmEnterpriseRiscossioneRiepilogoFlussiRuoliL750
 
         ' The connection is initialised before loading, because the summary query runs against the
         ' database.
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.UnaSolaConnessione)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         Call CaricaRiepilogo()
 
     End Sub

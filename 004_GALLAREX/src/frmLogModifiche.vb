@@ -51,6 +51,6 @@ Public Class frmLogModifiche
 
     Private Sub frmLogModifiche_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Runs at load, so the connection is set before any search.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Remoto)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
     End Sub
 End Class

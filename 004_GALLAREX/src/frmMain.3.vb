@@ -399,7 +399,7 @@ Riprova:
     ''' Re-initialises the database connection before the login window is shown again.
     ''' </summary>
     Private Sub btnLogout_Click(sender As System.Object, e As System.EventArgs) Handles mnuFileLogout.Click
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLCurrentServerWithAccertamento)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         ' Set before Close, so it is already True when the closing events run.
         disconnessione = True
         frmLogIn.Visible = True

@@ -263,7 +263,7 @@ Partial Public Class frmMain
     Private Sub btnUtenzeIdricheImportaDatiTracciatoUnicoExcel_Click(sender As Object, e As EventArgs) Handles btnUtenzeIdricheImportaDatiTracciatoUnicoExcel.Click
         ' The connection is set up before the import model and form are built, so they start
         ' against the enterprise database.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DataBaseGallarexEnterprise, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
         Dim frm As New Forms.Base.UtenzeAcqua.frmUtenzeAcquaImportFileUnicoExcel(New Model.Base.UtenzaAcqua.UtenzaAcquaImport)
         frm.ShowDialog()
@@ -286,7 +286,7 @@ Partial Public Class frmMain
 
     Private Sub btnAccertamentiImportDati_Click(sender As Object, e As EventArgs) Handles btnAccertamentiImportDati.Click
         ' The connection is initialised before the ImportDati model is created.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DataBaseGallarexEnterprise, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
         Dim frm As New Accertamenti.frmImportDati(New Model.Moduli.Accertamenti.ImportDati)
         frm.ShowDialog()
@@ -296,7 +296,7 @@ Partial Public Class frmMain
     Private Sub btnAccertamentiRiepilogoFlussi_Click(sender As Object, e As EventArgs) Handles btnAccertamentiRiepilogoFlussi.Click
         ' A new ImportDati model is passed here, the same type the import form uses, so the
         ' summary lists that same import flow.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DataBaseGallarexEnterprise, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
         Dim frm As New UIElement.Forms.frmImportResume(New Model.Moduli.Accertamenti.ImportDati)
         frm.ShowDialog()
@@ -334,7 +334,7 @@ Partial Public Class frmMain
     Private Sub ImportaDatiTracciatoAnagrafeAttualeToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ImportaDatiTracciatoAnagrafeAttualeToolStripMenuItem.Click
         ' This import alone targets the operational enterprise database rather than the GALLAREX
         ' enterprise one.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DatabaseOperativoEnterprise, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
 
         Dim frm As New UIElement.Forms.frmImport(New Model.Base.AnagrafeResidenti.AnagrafeImportService)
         frm.ShowDialog()

@@ -40,7 +40,7 @@ Public Class frmMorosiRiepilogoFussi
 
     Private Sub frmMorosiRiepilogoFlussi_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' The connection must be open before the first load.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         CaricaRiepilogo()
     End Sub
 

@@ -10,7 +10,7 @@ Public Class frmPartiteIVARicerca
     End Sub
 
     Private Sub frmUtenzeElettricheRicerca_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.ControparteMobile, Nothing)
+        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
     End Sub
 
     ''' <summary>

@@ -198,7 +198,7 @@ Public Class frmProfili
     Private Sub frmProfili_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim ormConnection As Orm.Data.OrmDb = Nothing
 
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SqlServer, ormConnection)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, ormConnection)
 
         RiempiCombo()
         CaricaFunzioniDisponibili()

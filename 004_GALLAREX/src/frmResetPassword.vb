@@ -110,7 +110,7 @@ Public Class frmResetPassword
 
     Private Sub frmResetPassword_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Opens the main database connection on load, before any search or reset can run.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
 
     End Sub
 End Class

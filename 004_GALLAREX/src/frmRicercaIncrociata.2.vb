@@ -226,8 +226,8 @@ Partial Public Class frmRicercaIncrociata
     End Sub
 
     Public Sub CercaCodiceFiscale()
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.ConnessioneGallarex)
-        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.ConnessioneGallarex)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+        InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
 
         ' All grids and counters are cleared first, so a registry that is unchecked or not
         ' connected does not keep the results of a previous search.

@@ -278,10 +278,10 @@ Partial Public Class frmRicercaIncrociata
             End If
 
             'Connessione
-            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Intranet, Nothing)
+            Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
             ' Both connections are opened before any search below, since CercaRedditi and the
             ' summary read from them.
-            Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Intranet, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+            Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
 
             Dim frmStampa As New frmStampaHtml
             'CERCO I REDDITI (SE L'UTENTE HA SELEZIONATO LA DITTA INDIVIDUALE NON TROVERà CMQ NIENTE)
@@ -359,8 +359,8 @@ Partial Public Class frmRicercaIncrociata
     End Sub
 
     Public Function CercaDatiIncrociati() As DataTable
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Intranet, Nothing)
-        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Intranet, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
+        Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         Dim RicercaIncrociataRiepilogo2 As New RicercaIncrociataRiepilogo
         Dim lstCF As New List(Of String)
         'aggiungo eventuali membri del nucleo familiare

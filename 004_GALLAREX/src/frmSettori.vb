@@ -143,7 +143,7 @@ Public Class frmSettori
     End Sub
 
     Private Sub frmSettori_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         SettaInterfaccia(StatoForm.Ricerca)
         Cerca()
         ' Runs after Cerca because the named columns exist only once the grid has been filled with

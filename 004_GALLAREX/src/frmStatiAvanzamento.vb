@@ -143,7 +143,7 @@ Public Class frmStatiAvanzamento
         Dim x As Orm.Data.OrmDb = Nothing
 
         ' The connection has to be set up before Cerca queries the database.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.DbSus, x)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, x)
 
         Me.SettaInterfaccia(StatoForm.Ricerca)
 

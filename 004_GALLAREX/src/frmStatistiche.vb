@@ -48,7 +48,7 @@ Public Class frmStatistiche
     Private Sub frmStatistiche_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         Dim db As OrmDb = Nothing
 
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.TipoGESDAT, db)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, db)
 
     End Sub
 

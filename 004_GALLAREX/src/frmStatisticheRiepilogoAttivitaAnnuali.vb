@@ -37,7 +37,7 @@ Public Class frmStatisticheRiepilogoAttivitaAnnuali
         Dim TipoDBPerConnessione As Integer
         ' The connection must be ready before CaricaCombo, which loads the user and department
         ' lists.
-        TipoDBPerConnessione = TipoConnessioneDatabase.DBGallarexLocale
+        TipoDBPerConnessione = TipoConnessioneDatabase.Automatica
 
 
         InizializzaConnessioneDatabase(TipoDBPerConnessione)

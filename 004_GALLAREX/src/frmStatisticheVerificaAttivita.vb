@@ -86,7 +86,7 @@ Public Class frmStatisticheVerificaAttivita
     End Sub
 
     Private Sub frmStatisticheVerificaAttivita_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
-        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.SqlConnection)
+        Call Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         ' Must run before InizializzaDate: setting the dates fires TextChanged, which sets
         ' cmbAnno.SelectedIndex to 0 and needs the items to exist.
         Call InizializzaAnno()

@@ -8,7 +8,7 @@ Public Class frmSuccessioniRicerca
         '
         'inizializzo la connessione al db
         '
-        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.GALLAREX, Nothing)
+        Call InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise, Nothing)
         '
         'caricamento combo
         '

@@ -456,7 +456,7 @@ Public Class frmTrbutiAtti
     Private Sub frmTrbutiAtti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' The connection must be set up before the first search loads the tax grid.
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.AccertaClnt, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         CercaTributo()
         SettaGrigliaTributo()
 

@@ -278,7 +278,7 @@ Public Class frmUtente
 
     Private Sub frmUtenti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            InizializzaConnessioneDatabase(TipoConnessioneDatabase.ADOnet, Nothing)
+            InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
             CaricaProfili()
             CaricaCombo()
             InizializzaPermessi()

@@ -37,7 +37,7 @@ Public Class frmUtenzeAcquaRiepilogoFlussi
 
     Private Sub frmUtenzeElettricheRiepilogoFlussi_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' The connection is set up before the first query runs.
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Principale)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
         CaricaRiepilogo()
     End Sub
 End Class

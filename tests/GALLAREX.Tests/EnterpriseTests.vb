@@ -30,8 +30,8 @@ Public Class EnterpriseTests
         Assert.True(LicenseManager.ProductConfiguration.Check())
         Assert.True(File.Exists(enterprise))
         Call New GALLAREX.My.MyApplication().ApplicaAggiornamentiPrimaLogin()
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.SQLServer)
-        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.SQLServer)
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabase(GALLAREX.TipoConnessioneDatabase.Automatica)
+        GALLAREX.Dichiarazioni.InizializzaConnessioneDatabaseProdotti(GALLAREX.TipoConnessioneDatabase.Automatica)
     End Sub
 
     ''' <summary>What frmMain_Load runs first: the version updates, then the Enterprise ones.</summary>

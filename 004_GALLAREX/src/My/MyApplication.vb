@@ -20,8 +20,8 @@ Namespace My
                 ApplicaAggiornamentiPrimaLogin()
 
                 ' This replaces whatever connection the update step left open.
-                InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLServer)
-                InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.SQLServer)
+                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+                InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
             Catch ex As Exception
                 ' Exceptions thrown with an empty message skip the dialog, so a failed licence or
                 ' configuration check cancels startup without showing a message.
@@ -43,13 +43,13 @@ Namespace My
                     ' Connections are opened again after Utilizza, so ApplicaPrimaLogin runs once
                     ' for each shared licence.
                     licenzaComune.Utilizza()
-                    InizializzaConnessioneDatabase(TipoConnessioneDatabase.SQLServer)
-                    InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.SQLServer)
+                    InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
+                    InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica)
                     AggiornamentiVersione.ApplicaPrimaLogin()
                 Next
             Else
                 ' With no shared licence, updates run on the Access connection instead.
-                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Access)
+                InizializzaConnessioneDatabase(TipoConnessioneDatabase.Prodotto)
                 AggiornamentiVersione.ApplicaPrimaLogin()
             End If
         End Sub

@@ -154,10 +154,10 @@ Namespace Enterprise.Agevolazioni
                 ' The role's motivations are in the security database. The connection is switched
                 ' there for the read and back to Dichiarazioni before returning, because callers
                 ' run the returned filter against the request tables.
-                Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Sicurezza, Nothing)
+                Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
                 Dim motivazioniProfilo As New MotivazioniProfili(Nothing)
                 Dim tblMotivazioni As DataTable = motivazioniProfilo.OttieniMotivazioni(Sicurezza.UtenteInformazioni.Ruolo)
-                Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Dichiarazioni, Nothing)
+                Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
                 ' fIDMotivazione is read as Integer and turned into text for DB.InFilter.
                 lstMotivazioni = tblMotivazioni.AsEnumerable().Select(Function(x) x.Field(Of Integer)("fIDMotivazione").ToString()).ToList()
                 filtro = " AND " & DB.InFilter(lstMotivazioni, "IDAgevolazioneMotivazione", False, True)

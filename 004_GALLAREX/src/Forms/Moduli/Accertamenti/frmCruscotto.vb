@@ -21,7 +21,7 @@ Public Class frmCruscotto
         InitializeComponent()
 
         'Inizializziamo DB
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Remoto)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
 
         ' Eseguire le eventuali aggiunte di inizializzazione dopo la chiamata a InitializeComponent().
 
@@ -931,7 +931,7 @@ Public Class frmCruscotto
         End If
 
         'Connessione al Database
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Locale)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
 
         ' The last argument is empty here; btnIndirizzoDaStorico_Click passes the reference year
         ' in the same place.
@@ -940,7 +940,7 @@ Public Class frmCruscotto
         End If
 
         'Connessione al Database
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Remoto)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
 
         If Not FoundSomething Then
             MessageBox.Show("Informazioni anagrafiche non trovate", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -988,7 +988,7 @@ Public Class frmCruscotto
         Dim strProvincia As String = String.Empty
 
         'Connessione al Database
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Locale)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
 
         ' Only the historic address field is filled. CAP, Comune and Provincia are left as they
         ' are.
@@ -999,7 +999,7 @@ Public Class frmCruscotto
         End If
 
         'Connessione al Database
-        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Remoto)
+        Dichiarazioni.InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica)
     End Sub
 
     Private Sub btnRilevaDaAnagrafe_Click(sender As Object, e As EventArgs) Handles btnRilevaDaAnagrafe.Click

@@ -23,7 +23,7 @@ Public Class frmImportDati
     ''' The connection must be set up before RiempiCombo, which builds its lookups on DB.
     ''' </summary>
     Private Sub frmImportDati_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        InizializzaConnessioneDatabase(TipoConnessioneDatabase.DB, Nothing)
+        InizializzaConnessioneDatabase(TipoConnessioneDatabase.Automatica, Nothing)
         RiempiCombo()
     End Sub
 
