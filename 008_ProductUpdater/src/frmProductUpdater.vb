@@ -1,9 +1,6 @@
 Imports System.Configuration
 Imports System.IO
 
-Public Class ProductUpdaterForm
-    Inherits System.Windows.Forms.Form
-End Class
 Public Class frmProductUpdater
 
     ' Impostate dall'app
