@@ -62,9 +62,9 @@ Public Class FMDImport
         ' Seleziono solo i NomeFile distinti
         Dim retVal As New List(Of String)
         For Each filename As String In elencoFileNameParteIniziale
-            Dim nilfrag As String = Path.GetFileName(filename)
-            If Not GridFiller.ListaRicerca(retVal, nilfrag.Substring(0, 15)) Then
-                retVal.Add(nilfrag.Substring(0, 15))
+            Dim nomeFile As String = Path.GetFileName(filename)
+            If Not GridFiller.ListaRicerca(retVal, nomeFile.Substring(0, 15)) Then
+                retVal.Add(nomeFile.Substring(0, 15))
             End If
         Next
         Return retVal.ToArray
