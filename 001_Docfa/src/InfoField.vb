@@ -58,10 +58,10 @@ Public Class InfoField
                 ' rebuilt as day/month/year. For example "230415" becomes "15/04/2023". "000000"
                 ' counts as empty.
                 If s <> "" Then
-                    Dim aa As String = s.Substring(2, 2)
-                    Dim mm As String = s.Substring(4, 2)
-                    Dim gg As String = "20" + s.Substring(0, 2)
-                    s = mm & "/" & aa & "/" & gg
+                    Dim mm As String = s.Substring(2, 2)
+                    Dim gg As String = s.Substring(4, 2)
+                    Dim aa As String = "20" + s.Substring(0, 2)
+                    s = gg & "/" & mm & "/" & aa
                 End If
                 ' confronto picks fDateCmp for comparisons and fDate for values going into the
                 ' database.
@@ -173,10 +173,10 @@ Public Class InfoField
                     s = ""
                 End If
                 If s <> "" Then
-                    Dim aa As String = s.Substring(2, 2)
-                    Dim mm As String = s.Substring(4, 2)
-                    Dim gg As String = "20" + s.Substring(0, 2)
-                    s = mm & "/" & aa & "/" & gg
+                    Dim mm As String = s.Substring(2, 2)
+                    Dim gg As String = s.Substring(4, 2)
+                    Dim aa As String = "20" + s.Substring(0, 2)
+                    s = gg & "/" & mm & "/" & aa
                 End If
 
                 If confronto Then
