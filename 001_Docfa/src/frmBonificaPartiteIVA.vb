@@ -4,7 +4,7 @@ Imports Dichiarazioni
 Public Class frmBonificaPartiteIVA
 
     Private puoChiudere As Boolean = False
-    Private Sub frmFiltroAddizionaleDichiaranteConiuge_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
+    Private Sub frmBonificaPartiteIVA_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Me.BackgroundWorker1.RunWorkerAsync()
     End Sub
 
@@ -64,7 +64,7 @@ Public Class frmBonificaPartiteIVA
     End Sub
 
 
-    Private Sub frmFiltroAddizionaleDichiaranteConiuge_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmBonificaPartiteIVA_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Closing is refused until the worker has finished.
         If Not puoChiudere Then
             e.Cancel = True

@@ -40,7 +40,7 @@ Public Class frmSincronizza
     ''' Flags are reset before the worker starts, so a cancel from an earlier run cannot stop this
     ''' one.
     ''' </summary>
-    Private Sub frmSincronizzaTarsuRuolo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmSincronizza_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         annullaOperazione = False
         pausaOperazione = False
 
