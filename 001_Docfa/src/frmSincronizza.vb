@@ -508,8 +508,8 @@ Public Class frmSincronizza
 
         Dim sql As String
         Dim tab As DataTable = Nothing
-        Dim tab2 As DataTable = Nothing
-        Dim tab3 As DataTable = Nothing
+        Dim unitaTab As DataTable = Nothing
+        Dim beniNonCensibiliTab As DataTable = Nothing
         Dim conn As Common.DbConnection = DB.GetNewConnection
 
         '--resetto il flag FMD in UnitaImmobiliari e anche i vecchi FMDImmobili
@@ -543,8 +543,8 @@ Public Class frmSincronizza
             sql += "    AND Numero=" & DB.fStr(tab.Rows(k).Item("FPart").ToString)
             sql += "    AND Subalterno=" & DB.fStr(tab.Rows(k).Item("FSub").ToString)
 
-            DB.ExecQry(sql, tab2, conn)
-            If tab2.Rows.Count > 0 Then
+            DB.ExecQry(sql, unitaTab, conn)
+            If unitaTab.Rows.Count > 0 Then
                 sql = "  UPDATE UnitaImmobiliari SET FMD='S',"
                 sql += "        FMDOrigSez=" & DB.fStr(tab.Rows(k).Item("TSez").ToString) & ","
                 sql += "        FMDOrigFog=" & DB.fStr(tab.Rows(k).Item("TFoglio").ToString) & ","
@@ -552,7 +552,7 @@ Public Class frmSincronizza
                 sql += "        fIDFMDImmobile=" & DB.fStr(tab.Rows(k).Item("IDFMDImmobile").ToString) & ","
                 sql += "        FMDPeriodoRiferimento=" & DB.fStr(tab.Rows(k).Item("PeriodoRiferimento").ToString)
                 ' Only the first matching unit is flagged, even when several match.
-                sql += " WHERE IDUnitaImmobiliari= " & DB.fNum(tab2.Rows(0).Item("IDUnitaImmobiliari").ToString)
+                sql += " WHERE IDUnitaImmobiliari= " & DB.fNum(unitaTab.Rows(0).Item("IDUnitaImmobiliari").ToString)
                 DB.ExecQry(sql, conn)
 
                 ' IncrociaDocfa becomes 'S' only on a match. After the reset, unmatched records
@@ -583,8 +583,8 @@ Public Class frmSincronizza
             sql += "            AND Numero6=" & DB.fStr(tab.Rows(k).Item("FPart").ToString) & " AND Subalterno6=" & DB.fStr(tab.Rows(k).Item("FSub").ToString)
             sql += "        )"
 
-            DB.ExecQry(sql, tab3, conn)
-            If tab3.Rows.Count > 0 Then
+            DB.ExecQry(sql, beniNonCensibiliTab, conn)
+            If beniNonCensibiliTab.Rows.Count > 0 Then
                 ' BeneNonCensibile is not part of the reset above. This method only ever sets it
                 ' to 'S' and never clears it.
                 sql = "  UPDATE FMDImmobili SET BeneNonCensibile='S' "
