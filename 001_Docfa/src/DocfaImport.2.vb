@@ -203,7 +203,7 @@ Partial Public Class DocfaImport
                         ' whose type has no mapping, such as "7", are skipped. A line shorter
                         ' than 17 characters throws, which aborts the whole step with the
                         ' current file name in the message.
-                        If Not SettaTracciatoDocfa(riga.Substring(16, 1), tracciatoUtilizzare, nomeTabella, nomeIDTabella) Then
+                        If Not SettaTracciatoDocfa(riga.Substring(INDICE_CARETTERE_ID_TRACCIATO_DOC_DAT, 1), tracciatoUtilizzare, nomeTabella, nomeIDTabella) Then
                             Continue Do
                         End If
                         ' The column list opens with the ID, fIDImport, fIDDocfa and
