@@ -158,7 +158,7 @@ Partial Public Class DocfaImport
             End If
         Next
 
-        sqlControllo &= " AND fIDTipoImport=" & Dichiarazioni.DB.fNum(CInt(0).ToString)
+        sqlControllo &= " AND fIDTipoImport=" & Dichiarazioni.DB.fNum(CInt(TipoImport.File).ToString)
 
         Dim dt As DataTable = Nothing
         Dichiarazioni.DB.ExecQry(sqlControllo, dt)
@@ -279,7 +279,7 @@ Partial Public Class DocfaImport
             Directory.CreateDirectory(directoryDestinazione)
 
             sql = "  INSERT INTO ImportDocfa(IDImport,fIDTipoImport)"
-            sql &= " VALUES (" & Dichiarazioni.DB.fNum(ID) & "," & Dichiarazioni.DB.fNum(CInt(1).ToString) & ")"
+            sql &= " VALUES (" & Dichiarazioni.DB.fNum(ID) & "," & Dichiarazioni.DB.fNum(CInt(TipoImport.Cartella).ToString) & ")"
             Dichiarazioni.DB.ExecQry(sql, tmpConnection, tmpTrans)
 
             Dim di As New DirectoryInfo(path)
