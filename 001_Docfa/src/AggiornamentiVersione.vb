@@ -37,7 +37,7 @@ Public Class AggiornamentiVersione
     End Sub
 
     ''' <summary>
-    ''' Any failure returns 1 after creating DatabaseInfo: a missing table, no row for Rows(0), or a
+    ''' Any failure returns 1 after creating or completing DatabaseInfo: a missing table, no row for Rows(0), or a
     ''' value that does not convert to Integer. A result of 1 makes Applica run the old-release
     ''' steps.
     ''' </summary>
@@ -49,7 +49,20 @@ Public Class AggiornamentiVersione
             Return If(PrimaLogin, dt.Rows(0)("VersionePrimaLogin"), dt.Rows(0)("Versione"))
 
         Catch ex As Exception
-            CreateDatabaseVersionInfo()
+            Try
+                CreateDatabaseVersionInfo()
+            Catch
+                ' DatabaseInfo already exists: add the column or the row that an older table lacks.
+                Try
+                    DB.ExecQry("ALTER TABLE `DatabaseInfo` ADD COLUMN `VersionePrimaLogin` INTEGER")
+                Catch
+                End Try
+                Dim dtRighe As DataTable = Nothing
+                DB.ExecQry("SELECT COUNT(*) FROM DatabaseInfo", dtRighe)
+                If SharedUtils.Utils.GridFiller.cnInt(dtRighe.Rows(0)(0).ToString) <= 0 Then
+                    DB.ExecQry(" INSERT INTO DatabaseInfo(Versione,VersionePrimaLogin)  VALUES (1,1) ")
+                End If
+            End Try
             Return 1
         End Try
     End Function

@@ -351,7 +351,18 @@ Partial Public Class AggiornamentiVersione
                 VersioneDb = CInt(If(PrimaLogin, dt.Rows(0).Item("VersionePrimaLogin"), dt.Rows(0).Item("Versione")))
 
             Catch ex As Exception
-                CreateDatabaseVersionInfo()
+                Try
+                    CreateDatabaseVersionInfo()
+                Catch
+                    ' DatabaseInfo already exists: add the column or the row that an older table lacks.
+                    Try
+                        Dichiarazioni.DB.ExecQry("ALTER TABLE `DatabaseInfo` ADD COLUMN `VersionePrimaLogin` INTEGER")
+                    Catch
+                    End Try
+                    Dim dtRighe As DataTable = Nothing
+                    Dichiarazioni.DB.ExecQry("SELECT COUNT(*) FROM DatabaseInfo", dtRighe)
+                    If CInt(dtRighe.Rows(0)(0)) = 0 Then Dichiarazioni.DB.ExecQry(" INSERT INTO DatabaseInfo(Versione,VersionePrimaLogin)  VALUES (1,1) ")
+                End Try
                 VersioneDb = 1
             End Try
         End If

@@ -86,9 +86,19 @@ Public Class AggiornamentiVersione
 
             ' Recreating the table stores the row (1,1), so returning 1 matches what is now stored
             ' and makes Applica run every step. If the table exists but the read failed for
-            ' another reason, such as no rows or a null value, CREATE TABLE is rejected and that
-            ' exception leaves this function uncaught.
-            CreateDatabaseVersionInfo()
+            ' another reason, such as no rows or a null value, the table is completed instead.
+            Try
+                CreateDatabaseVersionInfo()
+            Catch
+                ' DatabaseInfo already exists: add the column or the row that an older table lacks.
+                Try
+                    Dichiarazioni.DB.ExecQry("ALTER TABLE `DatabaseInfo` ADD COLUMN `VersionePrimaLogin` INTEGER")
+                Catch
+                End Try
+                Dim dtRighe As DataTable = Nothing
+                Dichiarazioni.DB.ExecQry("SELECT COUNT(*) FROM DatabaseInfo", dtRighe)
+                If CInt(dtRighe.Rows(0)(0)) = 0 Then Dichiarazioni.DB.ExecQry(" INSERT INTO DatabaseInfo(Versione,VersionePrimaLogin)  VALUES (1,1) ")
+            End Try
             Return 1
 
         End Try

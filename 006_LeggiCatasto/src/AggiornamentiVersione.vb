@@ -84,8 +84,20 @@ Public Class AggiornamentiVersione
 
     Catch ex As Exception
       ' Every failure is handled the same way as a missing table. The table is created with its
-      ' (1,1) row and 1 is returned, and 1 makes Applica run every step.
-      CreateDatabaseVersionInfo()
+      ' (1,1) row, or completed where it exists, and 1 is returned, and 1 makes Applica run every step.
+      Try
+        CreateDatabaseVersionInfo()
+      Catch
+        ' DatabaseInfo already exists: add the column or the row that an older table lacks.
+        Dim tabella As String = Enterprise.MappaTabella("DatabaseInfo", Enterprise.BancaDati.Catasto)
+        Try
+          Dichiarazioni.DB.ExecQry("ALTER TABLE " & tabella & " ADD COLUMN VersionePrimaLogin INTEGER")
+        Catch
+        End Try
+        Dim dtRighe As DataTable = Nothing
+        Dichiarazioni.DB.ExecQry("SELECT COUNT(*) FROM " & tabella, dtRighe)
+        If CInt(dtRighe.Rows(0)(0)) = 0 Then Dichiarazioni.DB.ExecQry(" INSERT INTO " & tabella & "(Versione,VersionePrimaLogin)  VALUES (1,1) ")
+      End Try
       'It doesn't exist
       Return 1
     End Try

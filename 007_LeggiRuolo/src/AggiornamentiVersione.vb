@@ -36,7 +36,18 @@ Public Class AggiornamentiVersione
          End If
 
       Catch ex As Exception
-         CreateDatabaseVersionInfo()
+         Try
+            CreateDatabaseVersionInfo()
+         Catch
+            ' DatabaseInfo already exists: add the column or the row that an older table lacks.
+            Try
+               Dichiarazioni.DB.ExecQry("ALTER TABLE `DatabaseInfo` ADD COLUMN `VersionePrimaLogin` INTEGER")
+            Catch
+            End Try
+            Dim dtRighe As DataTable = Nothing
+            Dichiarazioni.DB.ExecQry("SELECT COUNT(*) FROM DatabaseInfo", dtRighe)
+            If CInt(dtRighe.Rows(0)(0)) = 0 Then Dichiarazioni.DB.ExecQry(" INSERT INTO DatabaseInfo(Versione,VersionePrimaLogin)  VALUES (1,1) ")
+         End Try
          Return 1
       End Try
    End Function

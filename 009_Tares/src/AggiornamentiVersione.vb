@@ -41,7 +41,18 @@ Public Class AggiornamentiVersione
         Catch ex As Exception
             ' Any read failure leads here: a missing table, no rows, or a null value. Version 1 is
             ' returned so that the old-release steps run.
-            CreateDatabaseVersionInfo()
+            Try
+                CreateDatabaseVersionInfo()
+            Catch
+                ' DatabaseInfo already exists: add the column or the row that an older table lacks.
+                Try
+                    DB.ExecQry("ALTER TABLE `DatabaseInfo` ADD COLUMN `VersionePrimaLogin` INTEGER")
+                Catch
+                End Try
+                Dim dtRighe As DataTable = Nothing
+                DB.ExecQry("SELECT COUNT(*) FROM DatabaseInfo", dtRighe)
+                If CInt(dtRighe.Rows(0)(0)) = 0 Then DB.ExecQry(" INSERT INTO DatabaseInfo(Versione,VersionePrimaLogin)  VALUES (1,1) ")
+            End Try
             Return 1
         End Try
     End Function

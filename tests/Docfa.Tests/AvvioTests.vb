@@ -115,6 +115,19 @@ Public Class AvvioTests
         Assert.False(Docfa.DocfaEsplora.DatiSincronizzati)
     End Sub
 
+    ''' <summary>A version table of an older release, without the first-login counter, is completed at the start and brought to 35.</summary>
+    <Fact>
+    Public Sub TabellaVersioniDiUnaVecchiaReleaseCompletata()
+        Docfa.Dichiarazioni.DB.ExecQry("DROP TABLE DatabaseInfo")
+        Docfa.Dichiarazioni.DB.ExecQry("CREATE TABLE DatabaseInfo (Versione INTEGER)")
+        Docfa.Dichiarazioni.DB.ExecQry("INSERT INTO DatabaseInfo(Versione) VALUES (1)")
+        Docfa.My.MyApplication.Avvia()
+        Ambiente.Chiudi(Ambiente.Accedi())
+        Dim dt As DataTable = Nothing
+        Docfa.Dichiarazioni.DB.ExecQry("SELECT Versione, VersionePrimaLogin FROM DatabaseInfo", dt)
+        Assert.Equal("35|35", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+    End Sub
+
     ''' <summary>
     ''' With municipality licences each one's database gets the first-login updates; the main window
     ''' then works on the licence start-up left in use and shows it.

@@ -41,7 +41,8 @@ namespace Enc.Common
         #endregion
         /// <summary>
         /// Any failure, such as a missing table, no row or a non-numeric value, is treated as a
-        /// database with no version info. That creates the table and reports version 1, so Applica
+        /// database with no version info. That creates the table (or completes one that lacks the
+        /// first-login column or its row) and reports version 1, so Applica
         /// then runs every step.
         /// </summary>
         public static int GetDatabaseVersionInfo(bool PrimaLogin=false)
@@ -54,7 +55,25 @@ namespace Enc.Common
             }
             catch (Exception)
             {
-                CreateDatabaseVersionInfo();
+                try
+                {
+                    CreateDatabaseVersionInfo();
+                }
+                catch (Exception)
+                {
+                    // DatabaseInfo already exists: add the column or the row that an older table lacks.
+                    try
+                    {
+                        Declarations.DB.ExecQry("ALTER TABLE `DatabaseInfo` ADD COLUMN `VersionePrimaLogin` INTEGER");
+                    }
+                    catch (Exception)
+                    {
+                    }
+                    System.Data.DataTable righe = null;
+                    Declarations.DB.ExecQry("SELECT COUNT(*) FROM DatabaseInfo", ref righe, null, null);
+                    if (Convert.ToInt32(righe.Rows[0][0]) == 0)
+                        Declarations.DB.ExecQry(" INSERT INTO DatabaseInfo(Versione,VersionePrimaLogin)  VALUES (1,1) ");
+                }
                 return 1;
             }
         }
