@@ -93,9 +93,9 @@ Partial Friend Module Ambiente
     ''' <summary>
     ''' A DOCFA supply in its three zips (prefix A123P000001) in the folder: declaration D00012345 with
     ''' every record type (owner ROSSI MARIO, unit 12/345/3 A02, declarer BIANCHI LUCA), its census
-    ''' data, metric data and plan PLAN001 (sheet 1, image in a nested zip). Returns the first zip.
+    ''' data, metric data and plan PLAN001 (sheet 1, image in a nested zip), campiN in its N record. Returns the first zip.
     ''' </summary>
-    Friend Function FornituraDocfa(cartella As String) As String
+    Friend Function FornituraDocfa(cartella As String, ParamArray campiN As Object()) As String
         Directory.CreateDirectory(cartella)
         ' Record 9 (notes) is the one layout shorter than 350 characters.
         Dim righe As New List(Of String) From {
@@ -104,7 +104,7 @@ Partial Friend Module Ambiente
             Record("3"c, 24, "V", 28, "  12", 32, "  345", 41, "   3", 45, " 00001VIA ROMA", 162, "A02", 165, "3 ", 179, "0000065074"),
             Record("A"c, 17, "BIANCHI", 41, "LUCA"),
             Record("9"c, 17, "NOTA DI PROVA").Substring(0, 317)}
-        righe.AddRange("45678BCHILMNOPQR".Select(Function(c) Record(c)))
+        righe.AddRange("45678BCHILMNOPQR".Select(Function(c) If(c = "N"c, Record(c, campiN), Record(c))))
         Dim p = "A123P000001"
         Dim planimetria = New IO.MemoryStream()
         Using zs As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(planimetria)

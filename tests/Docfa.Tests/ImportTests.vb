@@ -62,6 +62,17 @@ Public Class ImportTests
         Assert.Equal("Non sono presenti file importabili in lista", Ambiente.Messaggi.Single())
     End Sub
 
+    ''' <summary>The gross and covered areas of an N record (six digits each, from 201 and 207) go into their columns.</summary>
+    <Fact>
+    Public Sub AreeDelRecordNImportate()
+        Dim zip = Ambiente.FornituraDocfa(Path.Combine(Cartella, "Fornitura"), 201, "012345", 207, "000800")
+        Dim docfa_ As New Docfa.DocfaImport
+        docfa_.EseguiImport(Path.GetDirectoryName(zip), "A123P000001", Docfa.DocfaImport.TipoImport.File)
+        Dim dt As DataTable = Nothing
+        Docfa.Dichiarazioni.DB.ExecQry("SELECT AreaTotaleLorda, AreaCoperta FROM RecordN", dt)
+        Assert.Equal("12345|800", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+    End Sub
+
     <Fact>
     Public Sub FornituraFMDImportataConIMessaggi()
         Dim riepilogo = Ambiente.FornituraFMD(Path.Combine(Cartella, "FMD"))
