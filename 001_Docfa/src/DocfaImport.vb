@@ -91,6 +91,7 @@ Partial Public Class DocfaImport
                 If FileName.Name.Contains(fileNameParteIniziale & "_DC") Then isDC = True
                 If FileName.Name.Contains(fileNameParteIniziale & "_DM") Then isDM = True
             Next
+            Z.Close()
         Next
 
         Return isDOC And isDC And isDM
@@ -123,6 +124,7 @@ Partial Public Class DocfaImport
                 pathFileLIS = directoryDestinazione & "\" & fileNameParteIniziale & "_DOC.LIS"
                 lineLIS = New StreamReader(pathFileLIS)
                 Dim lineDOC As String
+                Try
                 While Not lineLIS.EndOfStream
                     lineDOC = lineLIS.ReadLine()
                     For Each campo In Tracciato_DOC_LIS
@@ -130,7 +132,9 @@ Partial Public Class DocfaImport
                     Next
                     Exit While 'Prendo solo la prima riga del file DOC,se ce ne sono più di una, il resto delle riche non serve
                 End While
-                lineLIS.Close()
+                Finally
+                    lineLIS.Close()
+                End Try
             ElseIf file.Name.Contains("_DC") Then
                 pathFileLIS = directoryDestinazione & "\" & fileNameParteIniziale & "_DC.LIS"
                 lineLIS = New StreamReader(pathFileLIS)
@@ -229,7 +233,7 @@ Partial Public Class DocfaImport
             Dim diPlanimetrie As DirectoryInfo = New DirectoryInfo(directoryDestinazione)
             Dim fiPlanimetrie As FileInfo() = diPlanimetrie.GetFiles(nomeFileIniziale & "*.zip")
             For Each archiveFileP As FileInfo In fiPlanimetrie
-                If archiveFileP.Length = 0 Then Exit For
+                If archiveFileP.Length = 0 Then Continue For
                 Dim dnsPlanimetrie As Zip.FastZip = New Zip.FastZip
                 dnsPlanimetrie.ExtractZip(archiveFileP.FullName, directoryDestinazione & "\" & NOME_CARTELLA_IMMAGINI_PLANIMETRIE, "")
                 File.Delete(archiveFileP.FullName) 'Cancello il file ZIP subito dopo l'estrazione
@@ -294,6 +298,7 @@ Partial Public Class DocfaImport
                 Dim strDati() As String
                 Dim numArgomenti As Integer
                 Dim Tracciato As List(Of InfoField) = Nothing
+                Try
                 Do While Not lineDAT.EndOfStream
                     rigaDAT = lineDAT.ReadLine
                     strDati = rigaDAT.Split("|"c)
@@ -316,6 +321,8 @@ Partial Public Class DocfaImport
                             fieldsArea = "  INSERT INTO ImportCartelleIdentificativi (IDImportCartelleIdentificativi,fIDImport"
                             valuesArea = " VALUES (" & Dichiarazioni.DB.fNum(Dichiarazioni.DB.ProssimoID("IDImportCartelleIdentificativi", "ImportCartelleIdentificativi", tmpConnection, tmpTrans)) & "," & Dichiarazioni.DB.fNum(ID)
                             Tracciato = Tracciato_ImportCartelleIdentificativi
+                        Case Else
+                            Continue Do
                     End Select
                     For Each campo In Tracciato
                         fieldsArea &= "," & campo.Nome
@@ -324,7 +331,9 @@ Partial Public Class DocfaImport
                     sql = fieldsArea & ")" & valuesArea & ")"
                     Dichiarazioni.DB.ExecQry(sql, tmpConnection, tmpTrans)
                 Loop
-                lineDAT.Close()
+                Finally
+                    lineDAT.Close()
+                End Try
             Next
 
             'Copia le planimetrie
@@ -336,6 +345,9 @@ Partial Public Class DocfaImport
         Catch ex As Exception
             tmpTrans.Rollback()
             Throw ex
+        Finally
+            tmpTrans.Dispose()
+            tmpConnection.Dispose()
         End Try
     End Sub
 

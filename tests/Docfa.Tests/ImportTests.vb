@@ -122,6 +122,19 @@ Public Class ImportTests
         Assert.Equal("Cucina", dt.Rows(0)(0))
     End Sub
 
+    ''' <summary>A .DAT of the old layout that ends with an empty line imports its record.</summary>
+    <Fact>
+    Public Sub CartellaVecchioTracciatoConRigaVuotaFinale()
+        Dim vecchio = Path.Combine(Cartella, "Vecchio")
+        Directory.CreateDirectory(vecchio)
+        File.WriteAllText(Path.Combine(vecchio, "IMMOBILI.DAT"), Ambiente.Campi(10, 0, "A123", 2, "5", 4, "12", 5, "345", 7, "3") & vbCrLf & vbCrLf)
+        Dim docfa_ As New Docfa.DocfaImport
+        docfa_.EseguiImport(vecchio, "", Docfa.DocfaImport.TipoImport.Cartella)
+        Dim dt As DataTable = Nothing
+        Docfa.Dichiarazioni.DB.ExecQry("SELECT Foglio, Numero, Subalterno FROM ImportCartelleImmobili", dt)
+        Assert.Equal("12|345|3", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+    End Sub
+
     ''' <summary>The summary lists both supplies; a deleted one leaves its tables and its archive folder.</summary>
     <Fact>
     Public Sub RiepilogoFlussiEdEliminazione()
