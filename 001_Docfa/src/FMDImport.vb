@@ -136,6 +136,7 @@ Public Class FMDImport
             ' field index.
             If fiEstratto.Name.Contains("_DOC") Then
                 Dim sr As New StreamReader(PathCartellaControllo & "\" & fileNameParteIniziale & "_DOC.LIS")
+                Try
                 Dim lineaCorrente As String
                 Do While Not sr.EndOfStream
                     lineaCorrente = sr.ReadLine
@@ -144,7 +145,9 @@ Public Class FMDImport
                     Next
                     Exit Do
                 Loop
-                sr.Close()
+                Finally
+                    sr.Close()
+                End Try
             ElseIf fiEstratto.Name.Contains("_DC") Then
                 Dim sr As New StreamReader(PathCartellaControllo & "\" & fileNameParteIniziale & "_DC.LIS")
                 Dim lineaCorrente As String
@@ -288,7 +291,7 @@ Public Class FMDImport
             Dim fdi2() As FileInfo = di2.GetFiles(nomeFileIniziale & "*.zip")
             For Each fi As FileInfo In fdi2
                 ' File vuoto
-                If fi.Length = 0 Then Exit For
+                If fi.Length = 0 Then Continue For
 
                 EstraiZip(fi.FullName, pathArchivio & "\" & NOME_CARTELLA_IMMAGINI_PLANIMETRIE)
                 File.Delete(fi.FullName)
