@@ -15,7 +15,7 @@ Public Class frmEsploraDati
         txtFiltroSubalterno.Text = filtroSub
         own.Activate()
         own.BringToFront()
-        MyBase.ShowDialog(own)
+        Return MyBase.ShowDialog(own)
     End Function
 
 #End Region
@@ -331,6 +331,13 @@ Public Class frmEsploraDati
 
     End Sub
 
+    Private WithEvents tmrRiabilitaGeneraDocfa As New System.Windows.Forms.Timer
+
+    Private Sub tmrRiabilitaGeneraDocfa_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tmrRiabilitaGeneraDocfa.Tick
+        tmrRiabilitaGeneraDocfa.Stop()
+        btnGeneraDocfa.Enabled = True
+    End Sub
+
     Private Sub btnGeneraDocfa_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnGeneraDocfa.Click
         If grdDichiarazioni.SelectedRows.Count = 0 Then
             MessageBox.Show("Selezionare una riga corrispondente al DOCFA da visualizzare", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -350,10 +357,10 @@ Public Class frmEsploraDati
         Catch exc As Exception
             MessageBox.Show(exc.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' Keeps the button disabled and blocks the UI thread for two seconds. This runs after the
-        ' Try, so the button is re-enabled even when opening the PDF fails.
-        System.Threading.Thread.Sleep(2000)
-        DirectCast(sender, Button).Enabled = True
+        ' Keeps the button disabled for two seconds without blocking the UI thread. This runs after
+        ' the Try, so the button is re-enabled even when opening the PDF fails.
+        tmrRiabilitaGeneraDocfa.Interval = 2000
+        tmrRiabilitaGeneraDocfa.Start()
     End Sub
 
     Private Sub btnMostraPlanimetria_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMostraPlanimetria.Click

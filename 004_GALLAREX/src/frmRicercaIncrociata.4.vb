@@ -520,6 +520,13 @@ Partial Public Class frmRicercaIncrociata
 
     End Sub
 
+    Private WithEvents tmrRiabilitaDocfaGeneraPdf As New System.Windows.Forms.Timer
+
+    Private Sub tmrRiabilitaDocfaGeneraPdf_Tick(sender As Object, e As EventArgs) Handles tmrRiabilitaDocfaGeneraPdf.Tick
+        tmrRiabilitaDocfaGeneraPdf.Stop()
+        btnDocfaGeneraPdf.Enabled = True
+    End Sub
+
     Private Sub btnDocfaGeneraPdf_Click(sender As Object, e As EventArgs) Handles btnDocfaGeneraPdf.Click
         If grdDocfa.SelectedRows.Count = 0 Then
             MessageBox.Show("Selezionare una riga corrispondente al DOCFA da visualizzare", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -533,10 +540,10 @@ Partial Public Class frmRicercaIncrociata
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        ' This blocks the UI thread for two seconds after the PDF call returns, and the button
-        ' stays disabled for that time.
-        System.Threading.Thread.Sleep(2000)
-        DirectCast(sender, Button).Enabled = True
+        ' The button stays disabled for two seconds after the PDF call returns, without blocking
+        ' the UI thread.
+        tmrRiabilitaDocfaGeneraPdf.Interval = 2000
+        tmrRiabilitaDocfaGeneraPdf.Start()
     End Sub
 
 #Region "Menu"
