@@ -212,6 +212,8 @@ Public Class frmImport
                 ' status set when they were added.
                 If i.IDImport = "" Then
                     AggiornaImportato(i.Path, i.NomeFile, -1, "Import in corso...")
+                    RemoveHandler myDocfaImport.MessaggioImport, AddressOf Me.Import_MessaggioImport
+                    RemoveHandler myFMDImport.MessaggioImport, AddressOf Me.Import_MessaggioImport
                     AddHandler myDocfaImport.MessaggioImport, AddressOf Me.Import_MessaggioImport
                     AddHandler myFMDImport.MessaggioImport, AddressOf Me.Import_MessaggioImport
                     If i.Tipo = DocfaImport.TipoImport.Cartella Or i.Tipo = DocfaImport.TipoImport.File Then
