@@ -510,7 +510,7 @@ Public Class frmSincronizza
         Dim tab As DataTable = Nothing
         Dim unitaTab As DataTable = Nothing
         Dim beniNonCensibiliTab As DataTable = Nothing
-        Dim conn As Common.DbConnection = DB.GetNewConnection
+        Using conn As Common.DbConnection = DB.GetNewConnection
 
         '--resetto il flag FMD in UnitaImmobiliari e anche i vecchi FMDImmobili
         sql = " UPDATE UnitaImmobiliari SET FMD=NULL,FMDOrigSez=NULL,FMDOrigFog=NULL,FMDOrigNum=NULL,fIDFMDImmobile=NULL,FMDPeriodoRiferimento=NULL"
@@ -597,6 +597,7 @@ Public Class frmSincronizza
                 Exit For
             End If
         Next
+        End Using
     End Sub
     ''' <summary>
     ''' Runs on the UI thread. Worker calls go through Invoke, which blocks the worker until the
