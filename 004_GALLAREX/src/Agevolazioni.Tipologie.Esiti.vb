@@ -30,6 +30,7 @@ Public Class frmEnterpriseAgevolazioniEsiti
     ''' Imposta la griglia 
     ''' </summary>
     Public Sub SettaGriglia()
+        If Not grdEsiti.Columns.Contains("IDAgevolazioneEsito") OrElse Not grdEsiti.Columns.Contains("DescrizioneAgevolazioneEsito") Then Exit Sub
         With grdEsiti.Columns("IDAgevolazioneEsito")
             .HeaderText = "ID"
             .Width = 78
