@@ -32,7 +32,7 @@ Partial Public Class AggiornamentiVersione
             Qry = "ALTER TABLE locazionicontrattitelematicidati ADD COLUMN [CodiceNegozio] VARCHAR(5),COLUMN [Sottonumero] INTEGER,COLUMN [ProgressivoNegozio] INTEGER  "
             DB.ExecQry(Qry)
 
-            Qry = "ALTER TABLE locazionicontrattitelemat\oggetti ADD COLUMN  [Sottonumero] INTEGER,COLUMN [ProgressivoNegozio] INTEGER  "
+            Qry = "ALTER TABLE locazionicontrattitelematicisoggetti ADD COLUMN  [Sottonumero] INTEGER,COLUMN [ProgressivoNegozio] INTEGER  "
             DB.ExecQry(Qry)
 
             ' Once this table exists, the probe at the top succeeds and this block is never
