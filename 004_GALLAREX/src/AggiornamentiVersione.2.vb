@@ -6,15 +6,15 @@ Partial Public Class AggiornamentiVersione
     ''' <summary>
     ''' This upgrade step loads the 2015 to 2017 revaluation percentages and multipliers for every
     ''' cadastral category. It writes them into CAT_Moltiplicatori and, with identical values, into
-    ''' ENT_AgevolazioniMoltiplicatoriRendite. It is written to run once: after a run that reaches
+    ''' ENT_AgevolazioniMoltiplicatoriRendite. It is written to run once: after a run that writes
     ''' the second table, the check at its start ends every later call at once. It takes no input
-    ''' and returns nothing, so the caller cannot tell whether rows were written, skipped or left
-    ''' partly done.
+    ''' and returns nothing; a failure is passed on to the caller as an exception.
     ''' </summary>
     Private Shared Sub ApplicaRelease20180316_Plus()
-        ' An exception from any statement ends the step at that point and is not passed on to the
-        ' caller. Rows already written by earlier statements stay in place, as nothing in this
-        ' method removes them after a failure.
+        ' An exception from any statement ends the step at that point and is passed on to the
+        ' caller. If it occurs after the check below, the relief rows for years after 2014 are
+        ' removed first, so that a later call runs the step again.
+        Dim controlloSuperato As Boolean = False
         Try
             ' This table is filled only so its rows can be counted; its columns are not read.
             Dim dt As New DataTable
@@ -28,6 +28,7 @@ Partial Public Class AggiornamentiVersione
             ' A single row is enough to skip the step. The number of rows, and which years or
             ' categories they cover, are not checked.
             If dt.Rows.Count > 0 Then Exit Sub
+            controlloSuperato = True
             ' Only CAT_Moltiplicatori is cleared. The relief table needs no DELETE, because
             ' reaching this line means it holds no year after 2014, so the inserts below cannot
             ' meet existing rows for these years there. The bound here is the same 2014 used by
@@ -159,9 +160,9 @@ Partial Public Class AggiornamentiVersione
             DB.ExecQry("INSERT INTO CAT_Moltiplicatori(Anno,Categoria,PercentualeRivalutazione,Moltiplicatore) VALUES (2017,'D10', 5,65)")
 
             ' These rows mirror the 108 rows above one for one, with AnnoRiferimento in place of
-            ' Anno. This block must stay after the CAT_Moltiplicatori inserts. As soon as its
-            ' first row is stored, the check at the top treats the step as done, so any statement
-            ' placed after it is not run again by a later call if it fails.
+            ' Anno. This block must stay after the CAT_Moltiplicatori inserts. Its rows are what
+            ' the check at the top reads to treat the step as done; after a failure they are
+            ' removed so that a later call runs the step again.
             DB.ExecQry("INSERT INTO ENT_AgevolazioniMoltiplicatoriRendite(AnnoRiferimento,Categoria,PercentualeRivalutazione,Moltiplicatore) VALUES (2015,'A01', 5,160)")
             DB.ExecQry("INSERT INTO ENT_AgevolazioniMoltiplicatoriRendite(AnnoRiferimento,Categoria,PercentualeRivalutazione,Moltiplicatore) VALUES (2015,'A02', 5,160)")
             DB.ExecQry("INSERT INTO ENT_AgevolazioniMoltiplicatoriRendite(AnnoRiferimento,Categoria,PercentualeRivalutazione,Moltiplicatore) VALUES (2015,'A03', 5,160)")
@@ -277,6 +278,10 @@ Partial Public Class AggiornamentiVersione
 
 
         Catch ex As Exception
+            If controlloSuperato Then
+                DB.ExecQry("DELETE FROM ENT_AgevolazioniMoltiplicatoriRendite WHERE AnnoRiferimento > 2014")
+            End If
+            Throw
 
         End Try
 
