@@ -361,7 +361,8 @@ Partial Public Class AggiornamentiVersione
             Dim cont As Long = 1
             ' The source is read through a connection from GetNewConnection, while every INSERT
             ' goes through Dichiarazioni.DB.
-            Dim rdr As DbDataReader = Dichiarazioni.DB.ExecDataReader("SELECT * FROM ENT_AnagrafeResidentiTemp", Dichiarazioni.DB.GetNewConnection())
+            Using conn As DbConnection = Dichiarazioni.DB.GetNewConnection()
+            Using rdr As DbDataReader = Dichiarazioni.DB.ExecDataReader("SELECT * FROM ENT_AnagrafeResidentiTemp", conn)
             Dim ana As New Model.Base.AnagrafeResidenti.AnagrafeResidenti
             ana.Db = Dichiarazioni.DB
             While rdr.Read
@@ -385,12 +386,17 @@ Partial Public Class AggiornamentiVersione
                     ' "...ANA_COD_FIS" followed by " ) VALUES( 1,<value>)".
                     Dichiarazioni.DB.ExecQry(str.Substring(0, str.Length - 1) & strValues.Substring(0, strValues.Length - 1) & ")")
                 Catch exInsert As Exception
-                    ' A failed insert propagates before the DROP. The temp table then still holds
-                    ' every original row, and the new table holds the rows copied so far.
+                    ' A failed insert propagates before the DROP. The new table is discarded and
+                    ' the temp table, which still holds every original row, gets its name back.
+                    rdr.Close()
+                    Dichiarazioni.DB.ExecQry("DROP TABLE ENT_AnagrafeResidenti")
+                    Dichiarazioni.DB.ExecQry("sp_rename ENT_AnagrafeResidentiTemp, ENT_AnagrafeResidenti")
                     Throw exInsert
                 End Try
                 cont += 1
             End While
+            End Using
+            End Using
             ' The DROP runs only after every row has been copied.
             Dichiarazioni.DB.ExecQry("DROP TABLE ENT_AnagrafeResidentiTemp")
         End Try
