@@ -35,6 +35,8 @@ Partial Public Class AggiornamentiVersione
             ' they become visible together at the commit.
             Dim dbconn As DbConnection = DB.GetNewConnection
             Dim dbTrans As DbTransaction = dbconn.BeginTransaction()
+            Dim rdr As DbDataReader = Nothing
+            Try
             ' SELECT INTO takes the current column set, which has no IDAnagrafeResidenti. The
             ' reinsert loop reads its column names from this copy.
             DB.ExecQry("SELECT * INTO ENT_AnagrafeResidentiTemp FROM ENT_AnagrafeResidenti", dbconn, dbTrans)
@@ -91,7 +93,7 @@ Partial Public Class AggiornamentiVersione
             ' Identifiers start at 1 and follow reader order. For example, three copied rows get
             ' 1, 2 and 3. With an empty table no row is inserted.
             Dim index As Long = 1
-            Dim rdr As DbDataReader = DB.ExecDataReader("SELECT * FROM ENT_AnagrafeResidentiTemp", dbconn, dbTrans)
+            rdr = DB.ExecDataReader("SELECT * FROM ENT_AnagrafeResidentiTemp", dbconn, dbTrans)
             ' This object is used only to format values as SQL literals. It is bound to the same
             ' connection and transaction as the inserts.
             Dim obj As New Model.Base.AnagrafeResidenti.AnagrafeResidenti(DB, dbconn, dbTrans)
@@ -117,10 +119,17 @@ Partial Public Class AggiornamentiVersione
                 DB.ExecQry(sql.Substring(0, sql.Length - 1) & sqlv.Substring(0, sqlv.Length - 1) & ")", dbconn, dbTrans)
                 index += 1
             End While
+            rdr.Close()
             ' Until here the old table is gone only inside the transaction.
             dbTrans.Commit()
-            dbconn.Close()
-            dbconn.Dispose()
+            Catch
+                If rdr IsNot Nothing AndAlso Not rdr.IsClosed Then rdr.Close()
+                dbTrans.Rollback()
+                Throw
+            Finally
+                dbconn.Close()
+                dbconn.Dispose()
+            End Try
 
             ' This runs on its own connection after the commit. If the temp table were still there
             ' on a later run, SELECT INTO would fail because its target already exists.
