@@ -284,6 +284,7 @@ Partial Public Class AggiornamentiVersione
         ApplicaRelease201303()
 
         ApplicaRelease2013092()
+        ApplicaRelease20130912()
         ' ApplicaRelease201312 writes to funzioni.GallarexPlus, a column that only
         ' ApplicaRelease20130912 adds.
         ApplicaRelease201312()
