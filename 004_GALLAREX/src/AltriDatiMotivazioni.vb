@@ -139,7 +139,7 @@ Public Class MotivazioniProfili
     End Sub
     Function OttieniMotivazioni(fidprofilo As String) As Data.DataTable
         Dim tbl As Data.DataTable = Nothing
-        Dichiarazioni.DB.ExecQry("SELECT fIDMotivazione FROM AgevolazioniProfiliMotivazioni WHERE fIDProfilo=" & Dichiarazioni.DB.fNum(fidprofilo), tbl)
+        DB.ExecQry("SELECT fIDMotivazione FROM AgevolazioniProfiliMotivazioni WHERE fIDProfilo=" & Dichiarazioni.DB.fNum(fidprofilo), tbl)
         Return tbl
     End Function
     ''' <summary>
