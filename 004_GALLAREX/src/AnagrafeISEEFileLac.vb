@@ -56,9 +56,10 @@ Public Class AnagrafeISEEFileLAC
         Dim cn As DbConnection
         cn = DB.GetNewConnection()
         ' The log file is overwritten on each import.
-        Dim sw As New StreamWriter(fileLog)
+        Dim sw As StreamWriter = Nothing
 
         Try
+            sw = New StreamWriter(fileLog)
             ImportaTracciato(pathTabAnagrafica, svuotaDatiEsistenti, annoImportazione, cn, sw)
             ' The connection and log are closed on both the success path and the error path.
             cn.Close()
@@ -66,7 +67,7 @@ Public Class AnagrafeISEEFileLAC
 
         Catch ex As Exception
             cn.Close()
-            sw.Close()
+            If sw IsNot Nothing Then sw.Close()
             Throw ex
         End Try
     End Sub
@@ -132,15 +133,14 @@ Public Class AnagrafeISEEFileLAC
 
         qry = ""
 
-        If svuotaDati Then
-            ' Only rows of the chosen year are deleted. This runs before the workbook is opened
-            ' and outside the Try below, so if the file cannot be read the year is left empty and
-            ' the error reaches the caller unwrapped.
-            DB.ExecQry("DELETE FROM ENT_AnagrafeISEE  WHERE ANA_ANNO_ANAGRAFICA=" & DB.fNum(annoAnagrafica), conn)
-        End If
         Dim w As NExcel.Workbook = NExcel.Workbook.getWorkbook(path)
         righeTotali = w.Sheets(0).Rows
         Try
+            If svuotaDati Then
+                ' Only rows of the chosen year are deleted. This runs after the workbook is opened,
+                ' so if the file cannot be read the year's rows are kept.
+                DB.ExecQry("DELETE FROM ENT_AnagrafeISEE  WHERE ANA_ANNO_ANAGRAFICA=" & DB.fNum(annoAnagrafica), conn)
+            End If
             rigacorrente = 0
             ' Row 0 holds the column headers, so data starts at row 1. righeTotali includes the
             ' header row, so the last reported row number is one less than the total.
@@ -266,6 +266,8 @@ Public Class AnagrafeISEEFileLAC
         Catch ex As Exception
             ' Only the message text is kept in the wrapped exception.
             Throw New Exception("Errore nell'import del file:" & ex.Message)
+        Finally
+            w.close()
         End Try
 
     End Sub

@@ -163,6 +163,25 @@ Public Class PlusBancheDatiTests
         Assert.Equal("M", persona(1))
     End Sub
 
+    ''' <summary>85: an ISEE import that clears the year, on a file that is no workbook, keeps the year's registry.</summary>
+    <Fact>
+    Public Sub AnagrafeIseeLac_FileIlleggibileConservaAnno()
+        Programma.Esegui("INSERT INTO ENT_AnagrafeISEE (ANA_ANNO_ANAGRAFICA, IdIndividuo, ANA_COD_FIS) VALUES (2015, 1, 'VRDLGU70B02F205X')")
+        Dim file = Path.Combine(Cartella, "lac.xlsx")
+        IO.File.WriteAllText(file, "Codfiscale;Cognome")
+        P.Apri(Of GALLAREX.frmEnterpriseAnagrafeISEEImportaFileLAC)(P.Principale.btnAnagrafeIseeImportTracciatoTesto,
+            Sub(f)
+                f.txtPathAnagrafeISEE.Text = file
+                f.txtFileLog.Text = Path.Combine(Cartella, "lac.log")
+                f.txtAnnoImportazione.Text = "2015"
+                f.chkSvuotaDatiEsistenti.Checked = True
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() P.Messaggi.Count = 2 AndAlso Not f.bckImport.IsBusy)
+            End Sub)
+        Assert.StartsWith("Attenzione: Importazione completata con errori:", P.Messaggi(1))
+        Assert.Single(Programma.Leggi("SELECT ANA_COD_FIS FROM ENT_AnagrafeISEE WHERE ANA_ANNO_ANAGRAFICA=2015"))
+    End Sub
+
     ''' <summary>92, 93: benefit requests imported from a worksheet, then listed among the imported files.</summary>
     <Fact>
     Public Sub DomandeAgevolazione_ImportERiepilogo()
