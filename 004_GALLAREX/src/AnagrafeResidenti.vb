@@ -486,9 +486,9 @@ Public Class AnagrafeResidenti
             sql &= "        AND ENT_AnagrafeResidenti.ANA_ANNO_ANAGRAFICA= " & DB.fNum(anno)
         End If
         If filtroCf.Trim <> "" Then
-            ' The subquery takes its year from anno. The tax-code filter therefore returns every
+            ' The subquery takes its year from anno when one is given. The tax-code filter therefore returns every
             ' member of the families the person belonged to in that year, not just the person.
-            sql &= " AND ENT_AnagrafeResidenti.ANA_NUM_FAM IN (SELECT ar.ANA_NUM_FAM FROM ENT_AnagrafeResidenti ar WHERE ar.ANA_COD_FIS=" & DB.fStr(filtroCf) & " AND ar.ANA_ANNO_ANAGRAFICA=" & DB.fNum(anno) & ")"
+            sql &= " AND ENT_AnagrafeResidenti.ANA_NUM_FAM IN (SELECT ar.ANA_NUM_FAM FROM ENT_AnagrafeResidenti ar WHERE ar.ANA_COD_FIS=" & DB.fStr(filtroCf) & If(anno.Trim <> "", " AND ar.ANA_ANNO_ANAGRAFICA=" & DB.fNum(anno), "") & ")"
         End If
         If colonneOrdinamnento.Trim <> "" Then
             sql &= " ORDER BY  " & colonneOrdinamnento
@@ -503,7 +503,7 @@ Public Class AnagrafeResidenti
         ' names; the check is a plain substring match.
         If ultimoNucleo And result.Rows.Count > 0 And filtroCf <> "" And colonneElenco.Contains("ANA_COD_FIS") And colonneElenco.Contains("DATA_USCITA_FAMIGLIA") And colonneElenco.Contains("ANA_NUM_FAM") Then
             Dim valoreFiltro As String = String.Empty
-            Dim ris = result.AsEnumerable().Where(Function(x) x.Field(Of String)("ANA_COD_FIS") = filtroCf)
+            Dim ris = result.AsEnumerable().Where(Function(x) x.Field(Of String)("ANA_COD_FIS") = filtroCf.TrimEnd)
             Dim dr = ris.Where(Function(y) y.Field(Of Date?)("DATA_USCITA_FAMIGLIA") Is Nothing).FirstOrDefault
             If Not dr Is Nothing Then
                 valoreFiltro = dr("ANA_NUM_FAM").ToString
@@ -547,12 +547,12 @@ Public Class AnagrafeResidenti
     ''' Ottiene l'anno anagrafico su cui lavorare, ovvero ultimo presente prima o uguale all'anno in lavorazione
     ''' </summary>
     Public Shared Function OttieniAnnoAnagrafica(ByVal annoAnalizzare As String) As Integer
-        ' Years below the earliest stored year are raised to that year. Any other year comes back
-        ' unchanged, even if it is not stored. Example: with 2015, 2016 and 2018 stored, "2012"
-        ' gives 2015 and "2017" gives 2017. AnniAnagraficaDisponibili must already be filled with
+        ' Years below the earliest stored year are raised to that year. Any other year gives the
+        ' latest stored year at or before it. Example: with 2015, 2016 and 2018 stored, "2012"
+        ' gives 2015 and "2017" gives 2016. AnniAnagraficaDisponibili must already be filled with
         ' at least one year.
         If cnInt(annoAnalizzare) < AnniAnagraficaDisponibili(0) Then Return AnniAnagraficaDisponibili(0)
-        Return annoAnalizzare
+        Return AnniAnagraficaDisponibili.Where(Function(a) a <= cnInt(annoAnalizzare)).Max()
     End Function
 
 End Class
