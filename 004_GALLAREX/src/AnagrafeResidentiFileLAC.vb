@@ -116,12 +116,12 @@ Public Class AnagrafeResidentiFileLAC
 
         Dim conn As DbConnection = Dichiarazioni.DB.GetNewConnection()
 
-        Dim sw As StreamWriter
-        ' The log file is created or overwritten at each import.
-        sw = New StreamWriter(fileLog)
+        Dim sw As StreamWriter = Nothing
 
 
         Try
+            ' The log file is created or overwritten at each import.
+            sw = New StreamWriter(fileLog)
 
 
             ImportaTracciato(pathTabAnagrafica, svuotaDatiEsistenti, annoImportazione, conn, sw)
@@ -133,7 +133,7 @@ Public Class AnagrafeResidentiFileLAC
         Catch ex As Exception
 
             conn.Close()
-            sw.Close()
+            If sw IsNot Nothing Then sw.Close()
             Throw (ex)
         End Try
 
@@ -154,20 +154,18 @@ Public Class AnagrafeResidentiFileLAC
 
         Dim sql As String = ""
 
-        If svuotaDati Then
-            ' This runs before the workbook is opened, so a file that cannot be read still leaves
-            ' the chosen year's rows deleted. Other years are kept.
-            Dichiarazioni.DB.ExecQry("DELETE FROM ENT_AnagrafeResidenti WHERE ANA_ANNO_ANAGRAFICA=" & Dichiarazioni.DB.fNum(annoAnagrafica), conn)
-        End If
-
-
         Dim rigacorrente As Integer = 0
         Dim righeTotali As Integer
+        Dim wb As NExcel.Workbook = Nothing
 
         Try
-            Dim wb As NExcel.Workbook
 
             wb = NExcel.Workbook.getWorkbook(path)
+            If svuotaDati Then
+                ' This runs after the workbook is opened, so a file that cannot be read keeps the
+                ' chosen year's rows. Other years are kept.
+                Dichiarazioni.DB.ExecQry("DELETE FROM ENT_AnagrafeResidenti WHERE ANA_ANNO_ANAGRAFICA=" & Dichiarazioni.DB.fNum(annoAnagrafica), conn)
+            End If
 
 
             ' Rows includes the header row, so the reported total is one more than the number of
@@ -393,6 +391,10 @@ Public Class AnagrafeResidentiFileLAC
             ' Every failure, cancellation included, reaches the caller as a new exception whose
             ' message is prefixed with this text.
             Throw New Exception("Errore nell'import del file:" & ex.Message)
+        Finally
+            If wb IsNot Nothing Then
+                wb.close()
+            End If
         End Try
 
 
