@@ -94,16 +94,17 @@ Public Class AnagrafeResidentiFileUnicoExcel
         ImportNumeroErrori = 0
 
         Dim conn As System.Data.Common.DbConnection = DB.GetNewConnection
-        Dim logErrore As New System.IO.StreamWriter(fileLog)
+        Dim logErrore As System.IO.StreamWriter = Nothing
 
         Try
+            logErrore = New System.IO.StreamWriter(fileLog)
             ImportaTracciato(pathTabAnagrafica, svuotaDatiEsistenti, annoImportazione, conn, logErrore)
 
             conn.Close()
             logErrore.Close()
         Catch ex As Exception
             conn.Close()
-            logErrore.Close()
+            If logErrore IsNot Nothing Then logErrore.Close()
             Throw ex
         End Try
     End Sub
@@ -118,11 +119,6 @@ Public Class AnagrafeResidentiFileUnicoExcel
 
         RaiseEvent MessaggioImport("Inizializzazione import in corso", 0, 100, ImportNumeroErrori)
 
-        If svuotaDati Then
-            ' Without this delete, rows for the year that are already stored remain next to the
-            ' newly imported ones.
-            DB.ExecQry("DELETE FROM ENT_AnagrafeResidenti  WHERE ANA_ANNO_ANAGRAFICA=" & DB.fNum(annoAnagrafica), conn, Nothing)
-        End If
 
 
         Dim importer2 As ISingleModelProviderETL
@@ -139,6 +135,9 @@ Public Class AnagrafeResidentiFileUnicoExcel
                         ' escapes Import, rows already saved stay in the table, and the
                         ' finalization steps do not run.
                         If Me.ImportAnnullato Then Throw New Exception("Procedura d'import annullata")
+                        ' Without this delete, rows for the year that are already stored remain next to the
+                        ' newly imported ones. It runs once the file has been read, so a file that cannot be read keeps them.
+                        If curr = 1 AndAlso svuotaDati Then DB.ExecQry("DELETE FROM ENT_AnagrafeResidenti  WHERE ANA_ANNO_ANAGRAFICA=" & DB.fNum(annoAnagrafica), conn, Nothing)
                         RaiseEvent MessaggioImport("Import in corso riga " & curr.ToString & " di " & CStr(max) & " con " & Me.ImportNumeroErrori & " errori", curr, max, Me.ImportNumeroErrori)
                         Try
                             If ex Is Nothing Then

@@ -184,8 +184,9 @@ Public Class TARSUGestionaleImportPiuTipologie
         mImportNumeroErrori = 0
         Dim conn As System.Data.Common.DbConnection = DB.GetNewConnection()
         'stream di scrittura per effettuare il log degli errori
-        Dim logErrore As New StreamWriter(fileLog)
+        Dim logErrore As StreamWriter = Nothing
         Try
+            logErrore = New StreamWriter(fileLog)
             'import tracciato
             ImportaTracciato(pathTabDenunce, Tracciato_TARSU_DENUNCE, Tracciato_TARSU_DENUNCE_NOME_TABELLA, conn, logErrore)
             ImportaTracciato(pathTabOggetti, Tracciato_TARSU_OGGETTI, Tracciato_TARSU_OGGETTI_NOME_TABELLA, conn, logErrore)
@@ -195,7 +196,7 @@ Public Class TARSUGestionaleImportPiuTipologie
         Catch ex As Exception
             'chiudiamo la connessione e il log prima di uscire
             conn.Close()
-            logErrore.Close()
+            If logErrore IsNot Nothing Then logErrore.Close()
             ' The connection and log are already closed here, so the caller gets the exception
             ' with the log complete on disk.
             Throw ex

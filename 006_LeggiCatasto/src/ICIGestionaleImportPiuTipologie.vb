@@ -174,9 +174,10 @@ Public Class ICIGestionaleImportPiuTipologie
         Dim connWrite As DbConnection = DB.GetNewConnection
         Dim tWrite As DbTransaction = connWrite.BeginTransaction
         ' StreamWriter(path) overwrites an existing log file, so each import starts a fresh log.
-        Dim logErrore As StreamWriter = New StreamWriter(fileLog)
+        Dim logErrore As StreamWriter = Nothing
 
         Try
+            logErrore = New StreamWriter(fileLog)
 
             ' A blank path skips that file. The other file can still be imported, and both share
             ' one transaction.
@@ -198,7 +199,7 @@ Public Class ICIGestionaleImportPiuTipologie
             ' tables as they were before the call.
             tWrite.Rollback()
             connWrite.Close()
-            logErrore.Close()
+            If logErrore IsNot Nothing Then logErrore.Close()
             Throw ex
         End Try
 
@@ -211,9 +212,10 @@ Public Class ICIGestionaleImportPiuTipologie
 
         Dim connWrite As DbConnection = DB.GetNewConnection
         Dim tWrite As DbTransaction = connWrite.BeginTransaction
-        Dim logErrore As StreamWriter = New StreamWriter(fileLog)
+        Dim logErrore As StreamWriter = Nothing
 
         Try
+            logErrore = New StreamWriter(fileLog)
 
             ' The four files are imported in this order, each one first emptying its table. Any
             ' exception rolls all four back together with the flag update below.
@@ -233,7 +235,7 @@ Public Class ICIGestionaleImportPiuTipologie
         Catch ex As Exception
             tWrite.Rollback()
             connWrite.Close()
-            logErrore.Close()
+            If logErrore IsNot Nothing Then logErrore.Close()
             Throw ex
         End Try
 
