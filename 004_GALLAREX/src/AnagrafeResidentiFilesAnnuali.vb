@@ -622,8 +622,8 @@ Public Class AnagrafeResidentiFilesAnnuali
             If ultimoNucleo And dt.Rows.Count > 0 And filtroCf <> "" And colonneElenco.Contains("ANA_COD_FIS") And colonneElenco.Contains("DATA_USCITA_FAMIGLIA") And colonneElenco.Contains("ANA_NUM_FAM") Then
                 'determina la famiglia piu recente nella quale la persona trovata e lo stesso lascia nucleo con lui anche il coniuge
                 Dim numFam As String = String.Empty
-                ' Only rows whose stored code equals the upper-cased filter are considered.
-                Dim filtroLinq1 = From x As DataRow In dt Where x.Field(Of String)("ANA_COD_FIS") = filtroCf.ToUpper
+                ' Only rows whose stored code equals the upper-cased filter, without trailing spaces, are considered.
+                Dim filtroLinq1 = From x As DataRow In dt Where x.Field(Of String)("ANA_COD_FIS") = filtroCf.TrimEnd.ToUpper
                 ' A family with no exit date is the one the person is still in, so it wins over
                 ' any family they have left.
                 Dim primaLinq = From y As DataRow In filtroLinq1 Where Not y.Field(Of DateTime?)("DATA_USCITA_FAMIGLIA").HasValue Select y
