@@ -138,8 +138,8 @@ Public Class AnagrafeValidaService
                 giorno = (Fn.cnInt(giorno) - 40).ToString()
             End If
 
-            ' The century is always written as 19, so "85" gives 1985.
-            Return giorno.PadLeft(2, "0"c) + "/" + mese + "/19" + anno
+            ' A year after the current two-digit year is in the 1900s, otherwise in the 2000s.
+            Return giorno.PadLeft(2, "0"c) + "/" + mese + "/" + If(Fn.cnInt(anno) > Date.Today.Year Mod 100, "19", "20") + anno
 
         Catch ex As Exception
             Return String.Empty

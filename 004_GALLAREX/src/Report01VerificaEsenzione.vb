@@ -306,11 +306,11 @@ Public Class Report01VerificaEsenzione
 
         Dim annoNascita As Integer
         ' The declarant's age is taken from the fiscal code: characters 7-8 are read as a year in
-        ' the 1900s. Example: "45" with annoVerifica "2009" gives 2009 - 1945 = 64, so the value
-        ' is an age, not a birth year. It is computed on every call, before the household branch.
+        ' the 1900s when after the current two-digit year, otherwise in the 2000s. Example: "45"
+        ' with annoVerifica "2009" gives 2009 - 1945 = 64, so the value is an age, not a birth year. It is computed on every call, before the household branch.
         ' A trimmed CF shorter than 8 characters therefore raises ArgumentOutOfRangeException even
         ' when the household table would be used, and the denuncia ends in the error log.
-        annoNascita = cnInt(annoVerifica) - cnInt("19" & cf.Trim.Substring(6, 2))
+        annoNascita = cnInt(annoVerifica) - cnInt(If(cnInt(cf.Trim.Substring(6, 2)) > Date.Today.Year Mod 100, "19", "20") & cf.Trim.Substring(6, 2))
         If tblNucleoFamiliare Is Nothing OrElse tblNucleoFamiliare.Rows.Count = 0 Then
             ' Without household data only the declarant is considered, so the result is either
             ' UNICO or NESSUN.

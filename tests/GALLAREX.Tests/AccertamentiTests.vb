@@ -138,6 +138,12 @@ Public Class AccertamentiTests
         Assert.Contains("Gentile NICOLÒ PERRÌ", File.ReadAllText(lettera))
     End Sub
 
+    ''' <summary>The birth date the assessments take from a tax code, for a person born in 2005.</summary>
+    <Fact>
+    Public Sub DataNascitaDaCodiceFiscale_Nato2005()
+        Assert.Equal("01/01/2005", GALLAREX.AnagrafeValidaService.EstraiDataNascitaCF("RSSMRA05A01H501X"))
+    End Sub
+
     ''' <summary>81: the tutorial documents the menu lists are shipped in the archive the program unpacks at start.</summary>
     <Fact>
     Public Sub Tutorial_DocumentiDelMenuNellArchivio()
