@@ -167,7 +167,7 @@ Public Class Attivita
                 ' June, 120 hours. The shifted deadline is the first of July, DateDiff gives 4,
                 ' and the average is 30. Both dates are parsed with the current culture and must
                 ' parse whenever the flag is set, and OrePreviste must be numeric text.
-                OrePrevisteMediaMensile = OrePreviste / DateDiff(DateInterval.Month, Date.Parse(Me.DataAssegnazione), Date.Parse(DataScadenza).AddDays(1))
+                OrePrevisteMediaMensile = OrePreviste / Math.Max(1, DateDiff(DateInterval.Month, Date.Parse(Me.DataAssegnazione), Date.Parse(DataScadenza).AddDays(1)))
             Else
                 ' Activities without the flag yield an empty string, and that is what DB.fDbl
                 ' receives on save.
@@ -591,7 +591,7 @@ Public Class Attivita
             dtUtente = New DataTable
             ' Per-type sums for one user under the referente charging rule. The period clauses are
             ' added only when the bounds are given.
-            qry = " SELECT DISTINCT attivita.fidutente,attivita.fidattivitatipo,Sum(attivita.orepreviste) AS SommaDiorepreviste," & _
+            qry = " SELECT DISTINCT attivita.fidattivitatipo,Sum(attivita.orepreviste) AS SommaDiorepreviste," & _
                   "SUM(oreprevistemediamensile) AS SommaDioreprevistemediamensile" & _
                   ",MAX(flagattivitamensile) AS MassimoDiflagattivitamensile " & _
                   " FROM attivita " & _
@@ -606,7 +606,7 @@ Public Class Attivita
             If dataAssegnazioneAl <> "" Then
                 qry = qry & " AND dataassegnazione<=" & DB.fDateCmp(dataAssegnazioneAl)
             End If
-            qry = qry & " GROUP BY  attivita.fidutente,attivita.fidattivitatipo"
+            qry = qry & " GROUP BY  attivita.fidattivitatipo"
             DB.ExecQry(qry, dtUtente, Nothing, Nothing)
 
             Dim flagUtenteTrovato As Boolean
@@ -913,7 +913,7 @@ Public Class Attivita
                 ' cleared for the next group.
                 sommaOreMedieMensili(i) += infoMesi(i).OrePrevisteMediaMensile
                 infoMesi(i).OrePreviste = 0
-                infoMesi(i).AttivitaMensile = "-"
+                infoMesi(i).AttivitaMensile = ""
                 infoMesi(i).OrePrevisteMediaMensile = 0
             Next
 
@@ -962,9 +962,9 @@ Public Class Attivita
             If dtUtenti.Rows.Count = 0 Then
                 dt.Rows.Add(dt.NewRow)
 
-                dt.Rows(dt.Rows.Count - 1).Item("idAttivita") = rw.Item("idtipoattivita").ToString
+                dt.Rows(dt.Rows.Count - 1).Item("idsettore") = rw.Item("idsettore").ToString
 
-                dt.Rows(dt.Rows.Count - 1).Item("DescrizioneAttivita") = rw.Item("descrizione").ToString
+                dt.Rows(dt.Rows.Count - 1).Item("descrizionesettore") = rw.Item("descrizione").ToString
             End If
 
             For Each rwUtenti As DataRow In dtUtenti.Rows
@@ -1020,7 +1020,7 @@ Public Class Attivita
                 Next
                 sommaOreMedieMensili(i) += infoMesi(i).OrePrevisteMediaMensile
                 infoMesi(i).OrePreviste = 0
-                infoMesi(i).AttivitaMensile = "-"
+                infoMesi(i).AttivitaMensile = ""
                 infoMesi(i).OrePrevisteMediaMensile = 0
             Next
 
@@ -1067,9 +1067,9 @@ Public Class Attivita
             If dtUtenti.Rows.Count = 0 Then
                 dt.Rows.Add(dt.NewRow)
 
-                dt.Rows(dt.Rows.Count - 1).Item("idAttivita") = rw.Item("idtipoattivita").ToString
+                dt.Rows(dt.Rows.Count - 1).Item("idsettore") = rw.Item("idsettore").ToString
 
-                dt.Rows(dt.Rows.Count - 1).Item("DescrizioneAttivita") = rw.Item("descrizione").ToString
+                dt.Rows(dt.Rows.Count - 1).Item("descrizionesettore") = rw.Item("descrizione").ToString
             End If
 
             For Each rwUtenti As DataRow In dtUtenti.Rows
@@ -1122,7 +1122,7 @@ Public Class Attivita
                 Next
                 sommaOreMedieMensili(i) += infoMesi(i).OrePrevisteMediaMensile
                 infoMesi(i).OrePreviste = 0
-                infoMesi(i).AttivitaMensile = "-"
+                infoMesi(i).AttivitaMensile = ""
                 infoMesi(i).OrePrevisteMediaMensile = 0
             Next
 
@@ -1290,7 +1290,7 @@ Public Class Attivita
                 Next
                 sommaOreMedieMensili(i) += infoMesi(i).OrePrevisteMediaMensile
                 infoMesi(i).OrePreviste = 0
-                infoMesi(i).AttivitaMensile = "-"
+                infoMesi(i).AttivitaMensile = ""
                 infoMesi(i).OrePrevisteMediaMensile = 0
             Next
 

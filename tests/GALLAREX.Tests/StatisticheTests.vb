@@ -111,4 +111,25 @@ Public Class StatisticheTests
         Assert.EndsWith(";""17"";", tipo)
     End Sub
 
+    ''' <summary>71: the yearly summary of all sectors in CSV, every sector listed, one of them without activity types.</summary>
+    <Fact>
+    Public Sub RiepilogoAttivitaAnnuali_CsvGeneraleSettoreSenzaTipi()
+        Programma.Esegui("INSERT INTO settori (idsettore, descrizione) VALUES (2, 'Catasto')")
+        Try
+            P.FileDaScegliere.Enqueue(Csv)
+            Statistica(Of GALLAREX.frmStatisticheRiepilogoAttivitaAnnuali)(3,
+                Sub(f)
+                    f.cmbAnno.Text = Anno
+                    f.cbxSoloLavorate.Checked = False
+                    f.rdbCSV.Checked = True
+                    f.btnSalva.PerformClick()
+                End Sub)
+            Assert.Empty(P.Messaggi)
+            Assert.Contains(File.ReadAllLines(Csv), Function(r) r.StartsWith("""Catasto"""))
+        Finally
+            Programma.Esegui("DELETE FROM settori WHERE idsettore=2")
+            File.Delete(Csv)
+        End Try
+    End Sub
+
 End Class
