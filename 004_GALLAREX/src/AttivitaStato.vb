@@ -63,7 +63,7 @@ Public Class AttivitaStato
                 'assegnatario
                 Stringa = Stringa & " AND idattivitastato IN (300,400)"
             Case Else
-                Stringa = Stringa & " AND idattivitastato IN ()"
+                Stringa = Stringa & " AND 1=0"
         End Select
 
         Stringa = Stringa & " ORDER BY idattivitastato"
