@@ -303,6 +303,7 @@ Public Class BonificiBancari
       If NumeroRighe = 0 Then testata = sr.ReadLine Else sr.ReadLine()
       NumeroRighe += 1
     End While
+    sr.Close()
 
     Me.NomeFile = fileName
     'verifica se il flusso è già stato importato
@@ -336,6 +337,7 @@ Public Class BonificiBancari
   Public Sub ImportaDati()
 
     Dim sr As New System.IO.StreamReader(NomeFile)
+    Try
     Dim n As Integer = 0
     Dim campiDett As String
     Dim valoriDett As String
@@ -361,7 +363,7 @@ Public Class BonificiBancari
         campiDett = campiDett.Remove(campiDett.Length - 1, 1)
         valoriDett = valoriDett.Remove(valoriDett.Length - 1, 1)
         insertQry = "INSERT INTO bonificibancariimport(" & campiDett & ") VALUES (" & valoriDett & ")"
-        DB.ExecQry(insertQry)
+        EseguiImport(insertQry, idFlusso)
       ElseIf n = NumeroRighe - 1 Then
         campiDett = ""
         valoriDett = ""
@@ -371,7 +373,7 @@ Public Class BonificiBancari
         campiDett = campiDett.Remove(campiDett.Length - 1, 1)
 
         insertQry = "UPDATE bonificibancariimport SET " & campiDett & " WHERE IDImport=" & DB.fNum(idFlusso)
-        DB.ExecQry(insertQry)
+        EseguiImport(insertQry, idFlusso)
       Else
 
         campiDett = "IDBonificoBancario,fIDImport,"
@@ -384,7 +386,7 @@ Public Class BonificiBancari
         campiDett = campiDett.Remove(campiDett.Length - 1, 1)
         valoriDett = valoriDett.Remove(valoriDett.Length - 1, 1)
         insertQry = "INSERT INTO bonificibancari(" & campiDett & ") VALUES (" & valoriDett & ")"
-        DB.ExecQry(insertQry)
+        EseguiImport(insertQry, idFlusso)
       End If
 
       n += 1
@@ -392,6 +394,18 @@ Public Class BonificiBancari
       ' Raised after the line is written; n counts the lines done, starting at 1.
       RaiseEvent NumeroRigaCambiato(n, NomeFile)
     End While
+    Finally
+      sr.Close()
+    End Try
+  End Sub
+
+  Private Sub EseguiImport(ByVal qry As String, ByVal idFlusso As String)
+    Try
+      DB.ExecQry(qry)
+    Catch
+      EliminaFlusso(idFlusso)
+      Throw
+    End Try
   End Sub
 
   ''' <summary>
@@ -533,10 +547,12 @@ Public Class BonificiBancari
     "Valuta,NormativaRiferimento as [Normativa rif]"
     sql += " FROM  " & tabBonifici & _
     "     LEFT JOIN " & tabComuni & " ON " & tabBonifici & ".CodiceCatastaleBenificiario=" & tabComuni & ".codice_catastale "
-    ' A row matches when the code equals the beneficiary, the payer or the administrator exactly.
-    sql += " WHERE [CodiceFiscaleBeneficiario] =" & DB.fStr(filtroCodFiscale)
+    ' A row matches when the code equals the beneficiary, the payer or the administrator exactly,
+    ' and the year when one is given.
+    sql += " WHERE ([CodiceFiscaleBeneficiario] =" & DB.fStr(filtroCodFiscale)
     sql += "    OR [CodiceFiscaleOrdinante]=" & DB.fStr(filtroCodFiscale)
-    sql += "    OR [CodiceFiscaleAmministratore]=" & DB.fStr(filtroCodFiscale)
+    sql += "    OR [CodiceFiscaleAmministratore]=" & DB.fStr(filtroCodFiscale) & ")"
+    If anno <> "" Then sql += " AND " & tabBonifici & ".AnnoRiferimento = " & DB.fNum(anno)
 
     err = DB.ExecQry(sql, dtBonifici)
     Return dtBonifici
