@@ -79,13 +79,13 @@ Public Class ContributoAlloggiativo
 
         Dim dbConn As Common.DbConnection = DB.GetNewConnection()
         Dim dbTrans As Common.DbTransaction = dbConn.BeginTransaction()
-
-        ' The batch ID is drawn inside the same transaction that inserts the rows.
-        Dim IDImport As String = DB.ProssimoID("IDImport", "GDT_contributoalloggiativoimport", dbConn, dbTrans)
-
-        Dim w As Workbook = Workbook.getWorkbook(pathFile)
+        Dim w As Workbook = Nothing
 
         Try
+            ' The batch ID is drawn inside the same transaction that inserts the rows.
+            Dim IDImport As String = DB.ProssimoID("IDImport", "GDT_contributoalloggiativoimport", dbConn, dbTrans)
+
+            w = Workbook.getWorkbook(pathFile)
 
             Dim sql As String
 
@@ -115,7 +115,7 @@ Public Class ContributoAlloggiativo
                 For Each InfoCampo As InfoFieldV2 In Tracciato_ContributoAlloggiativoDomande
                     ' Or rather than OrElse, so every field in the layout is tried and every
                     ' matching column is added. RigaOK only records whether at least one matched.
-                    RigaOK = RigaOK Or AggiungiCampoSeEsiste(w.Sheets(0), i, InfoCampo, sqlCampi, sqlValori)
+                    RigaOK = RigaOK Or AggiungiCampoSeEsiste(w.Sheets(0), i, InfoCampo, sqlCampi, sqlValori, carPrefisso, carPostFisso)
                 Next
 
                 ' A non-empty row with no header matching the layout is skipped without error.
@@ -141,7 +141,7 @@ Public Class ContributoAlloggiativo
                 sqlValori = ""
                 RigaOK = False
                 For Each InfoCampo As InfoFieldV2 In Tracciato_ContributoAlloggiativoLiquidazioni
-                    RigaOK = RigaOK Or AggiungiCampoSeEsiste(w.Sheets(1), i, InfoCampo, sqlCampi, sqlValori)
+                    RigaOK = RigaOK Or AggiungiCampoSeEsiste(w.Sheets(1), i, InfoCampo, sqlCampi, sqlValori, carPrefisso, carPostFisso)
                 Next
 
                 If RigaOK Then
@@ -157,6 +157,9 @@ Public Class ContributoAlloggiativo
         Catch ex As Exception
             dbTrans.Rollback()
             Throw (ex)
+        Finally
+            If w IsNot Nothing Then w.close()
+            dbConn.Dispose()
         End Try
     End Sub
 
