@@ -205,8 +205,8 @@ Public Class Dichiarazioni
     ''' <remarks></remarks>
     Public Shared Function GetConfigValueFromDB(ByVal nomeConf As String) As String
 
-        ' Any exception, including a failed query or a table still Nothing, is swallowed and ends
-        ' in "".
+        ' Any exception, including a failed query or a table still Nothing, is passed on to the
+        ' caller.
         Try
             Dim dtappo As DataTable = Nothing
             DB.ExecQry("SELECT ValoreConfigurazione FROM GDT_configurazione WHERE NomeConfigurazione=" & DB.fStr(nomeConf), dtappo)
@@ -216,10 +216,11 @@ Public Class Dichiarazioni
                 Return dtappo.Rows(0)(0).ToString
             End If
         Catch ex As Exception
+            Throw
         End Try
 
-        ' The same "" is returned for a missing name, an error or an empty stored value, so
-        ' callers cannot tell these cases apart.
+        ' The same "" is returned for a missing name or an empty stored value, so callers
+        ' cannot tell these two cases apart.
         Return ""
     End Function
 
