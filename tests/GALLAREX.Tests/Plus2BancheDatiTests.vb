@@ -113,6 +113,26 @@ Public Class Plus2BancheDatiTests
         Assert.Equal("B1 20000", dettaglio)
     End Sub
 
+    ''' <summary>A 2014 front page of a partnership (record B) keeps its effective sections 44 to 46 and their states, each section's two characters followed by its state.</summary>
+    <Fact>
+    Public Sub DichiarazioniRedditiAnalitiche_FrontespizioSPQuadriEffettivi()
+        Dim righe = {Record(1900, 0, "DRA00001", 8, "002", 11, "001", 14, "03", 21, "0", 31, "02062015", 39, "2014"),
+                     Record(1900, 0, "DRA00001", 11, "1", 12, "000000001", 21, "B", 30, "7301400000000000000000002", 55, "01234567890", 801, "AB3CD1EF2"),
+                     Record(1900, 0, "DRA00001", 8, "002", 11, "001", 14, "03", 21, "9", 31, "02062015", 39, "2014", 65, "000000003")}
+        P.FileDaScegliere.Enqueue(Scrivi("drasp2014.txt", righe))
+        Dim esiti As String() = Nothing
+        P.Apri(Of GALLAREX.frmEnterpriseDichiarazioniRedditiAnaliticheImport)(P.Principale.ImportaDatiDichiarazioniRedditiAnalitiche,
+            Sub(f)
+                f.btnAggiungi.PerformClick()
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() f.btnChiudi.Enabled AndAlso P.Messaggi.Count = 2)
+                esiti = f.lstFileImport.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(2).Text).ToArray()
+            End Sub)
+        Assert.Equal({"Import completato con successo"}, esiti)
+        Dim riga = Programma.Leggi("SELECT QuadroEffettivo44, QuadroEffettivoCodiceStato44, QuadroEffettivo45, QuadroEffettivoCodiceStato45, QuadroEffettivo46, QuadroEffettivoCodiceStato46 FROM RDA_RB_FrontespizioUnicoSP").Single()
+        Assert.Equal({"AB", "3", "CD", "1", "EF", "2"}, riga.ItemArray.Select(Function(v) v.ToString()).ToArray())
+    End Sub
+
     ''' <summary>94: the ICI management data of the four ';' files, refused first without the declarations file.</summary>
     <Fact>
     Public Sub GestionaleIciPiuTipologie_Import()
