@@ -23,7 +23,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("CodiceFiscaleDichiarante", InfoFieldV2.Tipo.Alfanumerico, 55, 16))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("TipoModello2", InfoFieldV2.Tipo.Alfanumerico, 71, 1, True))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("ProgressivoDichiarazione2", InfoFieldV2.Tipo.Numerico, 72, 9, True))
-        Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Numerico, 81, 25, True))
+        Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Alfanumerico, 81, 25, True))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("CodiceFiscaleDichiarante2", InfoFieldV2.Tipo.Alfanumerico, 106, 16))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("CodiceRegione", InfoFieldV2.Tipo.Alfanumerico, 122, 2, True))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("RegioneProvinciaAutonoma", InfoFieldV2.Tipo.Alfanumerico, 124, 30, True))

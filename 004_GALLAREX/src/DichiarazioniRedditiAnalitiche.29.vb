@@ -46,7 +46,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
 
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("ProgressivoDichiarazione2", InfoFieldV2.Tipo.Numerico, 72, 9, True))
 
-        Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Numerico, 81, 25, True))
+        Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Alfanumerico, 81, 25, True))
 
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("CodiceFiscaleDichiarante2", InfoFieldV2.Tipo.Alfanumerico, 106, 16, False))
 

@@ -31,7 +31,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         ' This second block repeats the lengths of the first one (1, 9, 25 and 16 characters),
         ' shifted to offsets 71-121.
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("ProgressivoDichiarazione2", InfoFieldV2.Tipo.Numerico, 72, 9, True))
-        Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Numerico, 81, 25, True))
+        Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("IdentificativoTelematicoDichiarazione2", InfoFieldV2.Tipo.Alfanumerico, 81, 25, True))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("CodiceFiscaleDichiarante2", InfoFieldV2.Tipo.Alfanumerico, 106, 16, False))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("CodiceRegione", InfoFieldV2.Tipo.Alfanumerico, 122, 2, True))
         Tracciato_RECORD_H_FrontespizioIRAP.Add(New InfoFieldV2("RegioneProvinciaAutonoma", InfoFieldV2.Tipo.Alfanumerico, 124, 30, True))
