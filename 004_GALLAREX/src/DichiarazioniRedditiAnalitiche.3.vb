@@ -132,12 +132,12 @@ Partial Public Class DichiarazioniRedditiAnalitiche
                 ' Covers 43 to 61. The counters below start at 65.
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("NomeArchivioTrasmessoTelematicamente", InfoFieldV2.Tipo.Alfanumerico, 43, 19))
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordForniti", InfoFieldV2.Tipo.Numerico, 65, 9))
-                ' The counter offsets follow no fixed stride. C starts at 102 while B ends at
-                ' 97, and the spans after F and after R are skipped. Each offset stands on its
-                ' own and cannot be derived from its neighbour.
+                ' The counter offsets follow a 12-character stride. C starts at 101 while B ends at
+                ' 97, and the spans after F and after R are skipped. Each offset is written out
+                ' on its own.
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordA", InfoFieldV2.Tipo.Numerico, 77, 9))
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordB", InfoFieldV2.Tipo.Numerico, 89, 9))
-                Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordC", InfoFieldV2.Tipo.Numerico, 102, 9))
+                Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordC", InfoFieldV2.Tipo.Numerico, 101, 9))
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordD", InfoFieldV2.Tipo.Numerico, 113, 9))
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordE", InfoFieldV2.Tipo.Numerico, 125, 9))
                 Tracciato_RECORD_9_Coda.Add(New InfoFieldV2("TotaleRecordF", InfoFieldV2.Tipo.Numerico, 137, 9))
