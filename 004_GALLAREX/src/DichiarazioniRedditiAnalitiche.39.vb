@@ -104,9 +104,8 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("FlagPersonaFisicaGiuridica", InfoFieldV2.Tipo.Alfanumerico, 783, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("CodiceAttivita", InfoFieldV2.Tipo.Alfanumerico, 784, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("FlagPartitaIVAAttiva", InfoFieldV2.Tipo.Alfanumerico, 790, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
-        ' This date uses DataAAAAMMGG instead of DataAAAA_MM_GG, yet it still takes
-        ' RE_NUMERO_QUADRI as its length.
-        Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("DataCessazioneAttivita", InfoFieldV2.Tipo.DataAAAAMMGG, 791, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        ' Like the other dates, this one is typed DataAAAA_MM_GG with the width RE_NUMERO_QUADRI.
+        Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("DataCessazioneAttivita", InfoFieldV2.Tipo.DataAAAA_MM_GG, 791, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
         ' DataCessazioneAttivita ends at 791 + 10 = 801, so offsets 801 to 803 belong to no field
         ' before the VAT number.
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("PartitaIVA", InfoFieldV2.Tipo.Alfanumerico, 804, 11, False, Nothing, "", Nothing, "", True, "", Nothing))

@@ -84,9 +84,9 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("FlagPersonaFisicaGiuridica", InfoFieldV2.Tipo.Alfanumerico, 786, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("CodiceAttivita", InfoFieldV2.Tipo.Alfanumerico, 787, 6, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("FlagPartitaIVAAttiva", InfoFieldV2.Tipo.Alfanumerico, 793, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
-        ' Unlike the other dates, this one is typed DataAAAAMMGG, but it keeps the width
+        ' Like the other dates, this one is typed DataAAAA_MM_GG with the width
         ' RE_NUMERO_QUADRI. 794 + 10 = 804, which is exactly where PartitaIVA starts.
-        Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("DataCessazioneAttivita", InfoFieldV2.Tipo.DataAAAAMMGG, 794, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("DataCessazioneAttivita", InfoFieldV2.Tipo.DataAAAA_MM_GG, 794, RE_NUMERO_QUADRI, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("PartitaIVA", InfoFieldV2.Tipo.Alfanumerico, 804, 11, False, Nothing, "", Nothing, "", True, "", Nothing)) 'NON OBBLIGATORIO
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("FlagCodificaCodiceAttivita", InfoFieldV2.Tipo.Alfanumerico, 815, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_O_Frontespisizio770.Add(New InfoFieldV2("PersonaFisicaComuneNascita", InfoFieldV2.Tipo.Alfanumerico, 816, 40, True, Nothing, "", Nothing, "", True, "", Nothing))
