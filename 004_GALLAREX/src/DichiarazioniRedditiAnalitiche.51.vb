@@ -197,7 +197,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
 
         ' The value is trimmed before truncation. It still throws if fewer than 16 characters
         ' remain.
-        cfSet.Invoke(drDb("Colonna702").ToString.Trim.Substring(0, 16), lstFiscali)
+        If drDb("Colonna702").ToString.Trim <> "" Then cfSet.Invoke(drDb("Colonna702").ToString.Trim.Substring(0, 16), lstFiscali)
 
         ' The details are reloaded and normalised again rather than reused from
         ' dic.DettagliContabili.
