@@ -153,7 +153,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         For Each rec In lst
             Dim trovato As Boolean = False
             For i = 0 To lstEscludi.Count - 1
-                If lstEscludi(i).CFSoggetto.ToUpper = rec.TestataDichiarazione("CodiceFiscaleDichiarante").ToString.ToUpper And lstEscludi(i).CFSostitutoImposta.ToUpper = rec.TestataDichiarazione("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lstEscludi(i).CFSoggetto.ToUpper = rec.TestataDichiarazione("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And lstEscludi(i).CFSostitutoImposta.ToUpper = rec.TestataDichiarazione("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                     ' There is no exit after a match, so each later return overwrites the
                     ' identifier and the last one wins. Example: identifiers T1 then T2 for the
                     ' same pair keep T2, and the T1 return is removed in the next pass.
