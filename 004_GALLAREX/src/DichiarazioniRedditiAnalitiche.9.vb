@@ -400,7 +400,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("CodiceFiscaleResponsabileCAF", InfoFieldV2.Tipo.Alfanumerico, 1355, 16))
         Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleResponsabileCAF", InfoFieldV2.Tipo.Alfanumerico, 1371, 1))
         Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleResponsabileCAF", InfoFieldV2.Tipo.Alfanumerico, 1372, 1))
-        Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("CodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1373, 16, False))
+        Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("CodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1373, 11, False))
         Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("FlagCorrettezzaCodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1384, 1))
         Tracciato_RECORD_B_FrontespizioUnicoSP.Add(New InfoFieldV2("FlagValidazioneCodiceFiscaleCAF", InfoFieldV2.Tipo.Alfanumerico, 1385, 1))
         ' The professional's code covers 1386–1401, with its flags at 1402 and 1403 and the
