@@ -83,6 +83,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Dim recordCoda As String = ""
         Dim recordCorrente As String
 
+        Try
         While Not reader.EndOfStream
             recordCorrente = reader.ReadLine()
 
@@ -92,8 +93,9 @@ Partial Public Class DichiarazioniRedditiAnalitiche
                 recordCoda = recordCorrente
             End If
         End While
-
-        reader.Close()
+        Finally
+            reader.Close()
+        End Try
 
         InizializzaTracciato(RecordTestaOttieniAnnoImposta(recordTesta))
 
