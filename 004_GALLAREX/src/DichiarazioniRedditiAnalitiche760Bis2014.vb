@@ -10,7 +10,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
     ''' = 11 is where TipoModello starts. The list is not cleared here, so each call appends another
     ''' full set of fields after whatever the list already holds. The order of the Add calls is not
     ''' the order of positions in the record: the QuadroEffettivoCodiceStato fields at 674 and later
-    ''' are appended only after QuadroEffettivo65 at 863. Anything that needs record order has to
+    ''' are appended only after QuadroEffettivo65 at 864. Anything that needs record order has to
     ''' sort by start position, not by list index.
     ''' </summary>
     Public Sub InizializzaTracciato_D_Frontespizio760Bis2014()
@@ -646,47 +646,47 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         '8
         Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo44", InfoFieldV2.Tipo.Alfanumerico, 801, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo45", InfoFieldV2.Tipo.Alfanumerico, 803, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo45", InfoFieldV2.Tipo.Alfanumerico, 804, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo46", InfoFieldV2.Tipo.Alfanumerico, 806, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo46", InfoFieldV2.Tipo.Alfanumerico, 807, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo47", InfoFieldV2.Tipo.Alfanumerico, 809, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo47", InfoFieldV2.Tipo.Alfanumerico, 810, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo48", InfoFieldV2.Tipo.Alfanumerico, 812, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo48", InfoFieldV2.Tipo.Alfanumerico, 813, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo49", InfoFieldV2.Tipo.Alfanumerico, 815, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo49", InfoFieldV2.Tipo.Alfanumerico, 816, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo50", InfoFieldV2.Tipo.Alfanumerico, 818, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo50", InfoFieldV2.Tipo.Alfanumerico, 819, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo51", InfoFieldV2.Tipo.Alfanumerico, 821, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo51", InfoFieldV2.Tipo.Alfanumerico, 822, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo52", InfoFieldV2.Tipo.Alfanumerico, 824, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo52", InfoFieldV2.Tipo.Alfanumerico, 825, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo53", InfoFieldV2.Tipo.Alfanumerico, 827, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo53", InfoFieldV2.Tipo.Alfanumerico, 828, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo54", InfoFieldV2.Tipo.Alfanumerico, 830, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo54", InfoFieldV2.Tipo.Alfanumerico, 831, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo55", InfoFieldV2.Tipo.Alfanumerico, 833, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo55", InfoFieldV2.Tipo.Alfanumerico, 834, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo56", InfoFieldV2.Tipo.Alfanumerico, 836, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo56", InfoFieldV2.Tipo.Alfanumerico, 837, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo57", InfoFieldV2.Tipo.Alfanumerico, 839, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo57", InfoFieldV2.Tipo.Alfanumerico, 840, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo58", InfoFieldV2.Tipo.Alfanumerico, 842, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo58", InfoFieldV2.Tipo.Alfanumerico, 843, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo59", InfoFieldV2.Tipo.Alfanumerico, 845, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo59", InfoFieldV2.Tipo.Alfanumerico, 846, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo60", InfoFieldV2.Tipo.Alfanumerico, 848, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo60", InfoFieldV2.Tipo.Alfanumerico, 849, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo61", InfoFieldV2.Tipo.Alfanumerico, 851, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo61", InfoFieldV2.Tipo.Alfanumerico, 852, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo62", InfoFieldV2.Tipo.Alfanumerico, 854, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo62", InfoFieldV2.Tipo.Alfanumerico, 855, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo63", InfoFieldV2.Tipo.Alfanumerico, 857, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo63", InfoFieldV2.Tipo.Alfanumerico, 858, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo64", InfoFieldV2.Tipo.Alfanumerico, 860, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo64", InfoFieldV2.Tipo.Alfanumerico, 861, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
         '8
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo65", InfoFieldV2.Tipo.Alfanumerico, 863, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivo65", InfoFieldV2.Tipo.Alfanumerico, 864, 2, True, Nothing, "", Nothing, "", True, "", Nothing))
 
         '  1      caso normale – Codice
         '  attribuito dal software Prodest.
@@ -788,7 +788,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         ' 43.
         Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivoCodiceStato44", InfoFieldV2.Tipo.Alfanumerico, 803, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
         Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivoCodiceStato45", InfoFieldV2.Tipo.Alfanumerico, 806, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
-        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivoCodiceStato46", InfoFieldV2.Tipo.Alfanumerico, 807, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
+        Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivoCodiceStato46", InfoFieldV2.Tipo.Alfanumerico, 809, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
         ' From here to the end, status n again starts at 674 + 3 × (n − 1). For number 47 that is
         ' 674 + 138 = 812.
         Tracciato_RECORD_D_Frontespizio760Bis.Add(New InfoFieldV2("QuadroEffettivoCodiceStato47", InfoFieldV2.Tipo.Alfanumerico, 812, 1, True, Nothing, "", Nothing, "", True, "", Nothing))
