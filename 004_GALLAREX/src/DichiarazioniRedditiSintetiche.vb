@@ -157,9 +157,9 @@ Public Class DichiarazioniRedditiSintetiche
             SQL &= " AND " & TblFlussi & ".Anno=" & Dichiarazioni.DBRedditi.fStr(anno)
         End If
 
-        ' This is a positional sort: 4 is Anno, 9 DescrizioneQuadro, 2 Modello. Inserting or
-        ' moving SELECT columns changes the sort silently.
-        SQL &= " ORDER BY 4,9,2," & Dichiarazioni.DB.fPad(TblDichiarazioniQuadri & ".ValoreContabile", 12, False)
+        ' This is a positional sort: 4 is Anno, 5 CodiceFiscaleDichiarante, 2 Modello, 9
+        ' DescrizioneQuadro. Inserting or moving SELECT columns changes the sort silently.
+        SQL &= " ORDER BY 4,5,2,9," & Dichiarazioni.DB.fPad(TblDichiarazioniQuadri & ".ValoreContabile", 12, False)
         Dichiarazioni.DBRedditi.ExecQry(SQL, tbl, Nothing, Nothing)
 
         ' PrioritaTotaleImponibile reads CodiceQuadroDB, Anno, CodiceFiscaleDichiarante and
@@ -222,12 +222,12 @@ Public Class DichiarazioniRedditiSintetiche
     Public Shared Sub FiltroRedditiPerRiepilogo(ByRef tbl As DataTable)
         Dim tblTmp As DataTable = tbl.Clone
         Dim chkAnniFIno2011 As List(Of String) = New  _
-            String() {"PL002001", "PL001001", "PL003001", "PL004001", "PL0014001", "DB001001", _
+            String() {"PL002001", "PL001001", "PL003001", "PL004001", "PL014001", "DB001001", _
              "RA011009", "RA011010", "RB011008", "RC005002", "RN004001", "RA052009", _
             "RA052010", "RB035009", "RN016001", "RN006002", "RA052009", "RA052010", _
             "RB035008", "RF055002", "RG030002"}.ToList
         Dim chkAnniFinoDopo2012 As List(Of String) = New  _
-            String() {"PL002001", "PL001001", "PL003001", "PL004001", "PL0014001", "DB001001", "RA011010", "RA011011", "RB010013", "RC005003", "RN004001", _
+            String() {"PL002001", "PL001001", "PL003001", "PL004001", "PL014001", "DB001001", "RA011010", "RA011011", "RB010013", "RC005003", "RN004001", _
             "RB035009", "RN016001", "RN006002", "RA027011", "RB010008", "RF055005", "RG030005"}.ToList
 
         ' Each kept row is inserted at position 0, so the result holds the kept rows in reverse
@@ -518,8 +518,8 @@ Public Class DichiarazioniRedditiSintetiche
             For i As Integer = 0 To lisUltimeDichiarazioni.Count - 1
                 ' A DBNull CodiceFiscaleSostituto becomes "" through ToString, so returns without
                 ' a sostituto are grouped under an empty sostituto.
-                If lisUltimeDichiarazioni(i).CFSoggetto.ToUpper = riga("CodiceFiscaleDichiarante").ToString.ToUpper _
-                And lisUltimeDichiarazioni(i).CFSostitutoImposta.ToUpper = riga("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lisUltimeDichiarazioni(i).CFSoggetto.ToUpper = riga("CodiceFiscaleDichiarante").ToString.Trim.ToUpper _
+                And lisUltimeDichiarazioni(i).CFSostitutoImposta.ToUpper = riga("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                     lisUltimeDichiarazioni(i).IdentificativoTelematico = riga("IdentificativoTelematico").ToString.ToUpper
                     trovato = True
                 End If

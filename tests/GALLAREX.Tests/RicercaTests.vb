@@ -310,4 +310,30 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
+    ''' <summary>The income summary of the returns keeps the 730 total-income row (PL014001) with the other income codes.</summary>
+    <Fact>
+    Public Sub RedditiSintetiche_RiepilogoTieneIlRedditoComplessivo730()
+        Dim tbl As New DataTable
+        tbl.Columns.Add("Anno")
+        tbl.Columns.Add("CodiceQuadro")
+        tbl.Rows.Add("2014", "PL014001")
+        tbl.Rows.Add("2010", "PL014001")
+        tbl.Rows.Add("2014", "XX000000")
+        GALLAREX.DichiarazioniRedditiSintetiche.FiltroRedditiPerRiepilogo(tbl)
+        Assert.Equal({"2010", "2014"}, tbl.Rows.Cast(Of DataRow).Select(Function(r) r("Anno").ToString()).ToArray())
+    End Sub
+
+    ''' <summary>Two returns of one declarant with a withholding-agent code padded with spaces: only the latest is kept.</summary>
+    <Fact>
+    Public Sub RedditiSintetiche_UltimaDichiarazioneConSostitutoConSpazi()
+        Dim tbl As New DataTable
+        For Each colonna In {"CodiceFiscaleDichiarante", "CodiceFiscaleSostituto", "IdentificativoTelematico"}
+            tbl.Columns.Add(colonna)
+        Next
+        tbl.Rows.Add("RSSMRA80A01H501U", "01234567890  ", "A1")
+        tbl.Rows.Add("RSSMRA80A01H501U", "01234567890  ", "A2")
+        GALLAREX.DichiarazioniRedditiSintetiche.OttieniRedditiUltimeDichiarazioni(tbl, False)
+        Assert.Equal({"A2"}, tbl.Rows.Cast(Of DataRow).Select(Function(r) r("IdentificativoTelematico").ToString()).ToArray())
+    End Sub
+
 End Class
