@@ -390,6 +390,7 @@ Public Class DocfaEsplora
             p.StartInfo.UseShellExecute = False
             p.StartInfo.Verb = "open"
             p.Start()
+            p.Dispose()
 
         End If
 

@@ -205,6 +205,7 @@ Public Class Docfa
         win.StartInfo.UseShellExecute = False
         win.StartInfo.Verb = "open"
         win.Start()
+        win.Dispose()
 
     End Sub
 
@@ -264,6 +265,7 @@ Public Class Docfa
             End Using
             System.Diagnostics.Process.Start(filePdf)
         Catch ex As Exception
+            MsgBox("Impossibile generare o aprire il PDF " & filePdf & ": " & ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 

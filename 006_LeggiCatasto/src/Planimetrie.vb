@@ -267,6 +267,7 @@ Public Class Planimetrie
             prcMyProcess.StartInfo.Verb = "open"
 
             prcMyProcess.Start()
+            prcMyProcess.Dispose()
 
         End If
 
