@@ -1403,7 +1403,7 @@ Namespace Enterprise.Agevolazioni
                                                     "," & DB.fStr(CodiceFiscaleGenitore) &
                                                     "," & DB.fStr(RecapitoTelefonico) &
                                                     "," & DB.fStr(Provenienza) &
-                                                    "," & DB.fStr(MutuoResiduo) &
+                                                    "," & DB.fDbl(MutuoResiduo) &
                                                     "," & DB.fDbl(ValoreISEEDichiarazione) &
                                                     "," & DB.fStr(flMaggiorazioneEntrambiGenitori) &
                                                     "," & DB.fDbl(CanoneLocazione) &
@@ -1513,6 +1513,7 @@ Namespace Enterprise.Agevolazioni
         ''' </summary>
         Public Sub StampaRiepilogo(ByVal IDRichiesta As String)
 
+            Dim fsPDF As IO.FileStream = Nothing
             Try
 
                 Dim filePDF As String = Fn.GetTempFilePathWithExtension(".pdf")
@@ -1520,7 +1521,8 @@ Namespace Enterprise.Agevolazioni
                 Dim doc As New iTextSharp.text.Document()
                 ' FileMode.CreateNew fails if the file already exists, so every print needs a new
                 ' path.
-                iTextSharp.text.pdf.PdfWriter.GetInstance(doc, New IO.FileStream(filePDF, IO.FileMode.CreateNew))
+                fsPDF = New IO.FileStream(filePDF, IO.FileMode.CreateNew)
+                iTextSharp.text.pdf.PdfWriter.GetInstance(doc, fsPDF)
                 ' Margins in points: left, right, top, bottom.
                 doc.SetMargins(10, 10, 12, 12)
                 doc.Open()
@@ -1545,7 +1547,7 @@ Namespace Enterprise.Agevolazioni
 
                 Dim confermato As Boolean = False
                 ' Only the exact text "SI" counts as confirmed.
-                If tblRichiesta.Rows.Count > 0 AndAlso Not String.IsNullOrEmpty(tblRichiesta.Rows(0)("ConiugeAssociato")) AndAlso tblRichiesta.Rows(0)("ConiugeAssociato").ToString() = "SI" Then
+                If tblRichiesta.Rows.Count > 0 AndAlso Not String.IsNullOrEmpty(tblRichiesta.Rows(0)("ConiugeAssociato").ToString()) AndAlso tblRichiesta.Rows(0)("ConiugeAssociato").ToString() = "SI" Then
                     confermato = True
                 End If
 
@@ -1808,7 +1810,7 @@ Namespace Enterprise.Agevolazioni
                             str_info = If(a.RequisitoAltroDescrizioneAbilitato, a.Altro, String.Empty)
                         Catch ex As Exception
                             str_esito = "Impossibile verificare"
-                            str_info &= ex.Message
+                            str_info = ex.Message
                         End Try
                         .AddCell(itextSharpUtils.NewPdfCell(a.NomeRequisito, 7, 1, 0))
                         .AddCell(itextSharpUtils.NewPdfCell(str_esito, 7, 1, 0))
@@ -2082,6 +2084,7 @@ Namespace Enterprise.Agevolazioni
                 ' is not deleted here.
                 System.Diagnostics.Process.Start(filePDF)
             Catch ex As Exception
+                If fsPDF IsNot Nothing Then fsPDF.Dispose()
                 MessageBox.Show("Impossibile effettuare la stampa. " & ex.Message)
             End Try
         End Sub
@@ -2157,10 +2160,10 @@ Namespace Enterprise.Agevolazioni
             Dim IDImport As String = DB.ProssimoID("IDImport", "ENT_AgevolazioniRichiesteImport", Conn, Trans)
 
 
-            Dim wb As NExcel.Workbook = NExcel.Workbook.getWorkbook(pathFile)
 
 
             Try
+                Dim wb As NExcel.Workbook = NExcel.Workbook.getWorkbook(pathFile)
                 Dim SQLImport As String
                 SQLImport = "  INSERT INTO ENT_AgevolazioniRichiesteImport(IDImport,NomeFile,DataImport,NumeroRecord) "
                 ' NumeroRecord stores the sheet's row count as NExcel reports it, including the
@@ -2292,7 +2295,10 @@ Namespace Enterprise.Agevolazioni
             Catch ex As Exception
                 ' Rolls back the import record together with every row inserted so far.
                 Trans.Rollback()
+                sw.Close()
                 Throw ex
+            Finally
+                Conn.Dispose()
             End Try
 
         End Sub
@@ -2485,7 +2491,7 @@ Namespace Enterprise.Agevolazioni
             Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("ScalaEquiv", InfoFieldV2.Tipo.Decimale))
             Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("flCompilaISEE", InfoFieldV2.Tipo.Alfanumerico))
             Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("NumeroDomanda", InfoFieldV2.Tipo.Alfanumerico))
-            Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("DataDomanda", InfoFieldV2.Tipo.Alfanumerico))
+            Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("DataDomanda", InfoFieldV2.Tipo.Data))
             Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("Direzione", InfoFieldV2.Tipo.Alfanumerico))
             Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("Provenienza", InfoFieldV2.Tipo.Alfanumerico))
             Tracciato_DomandeAgevolazione.Add(New InfoFieldV2("Servizio", InfoFieldV2.Tipo.Alfanumerico))
