@@ -95,7 +95,7 @@ Public Class Report30VerificaStatoDellaRiscossione
                                                  ByVal filtroCodiciEntrata As String) As DataTable
         Dim query As String
         Dim tbl As DataTable = Nothing
-        query = "     SELECT ENT_Riscossione_R7A_AnagraficaDebitore.*       " &
+        query = "     SELECT " & If(filtroCodiciEntrata.Trim <> "", "DISTINCT ", "") & "ENT_Riscossione_R7A_AnagraficaDebitore.*       " &
                 "FROM ENT_Riscossione_R7A_AnagraficaDebitore "
         ' The R7E join is added only for the CodiceEntrata filter, whose condition below refers to
         ' the joined table. The two blocks must stay in step.
@@ -207,6 +207,9 @@ Public Class Report30VerificaStatoDellaRiscossione
         Dim providerDataNonSdr, ProviderDataUnoSdr, ProviderDataMoltiSdr As ExportProvider
         Dim logStream As System.IO.StreamWriter
         Dim pathDestErrLogs As String
+        ' The flag is cleared here, before the debtor query, so an Annulla call made while it runs
+        ' is kept. A call made before AvviaVerifica starts has no effect on this run.
+        mElaborazioneAnnullata = False
         ' The debtor query runs before any output file is created. It sits outside the per-row
         ' Try, so a failure here goes straight to the caller.
         result = RicercaRecordR7ADaVerificare(annoNumRuolo, tipoCodUfficio, annoRif,
@@ -221,11 +224,14 @@ Public Class Report30VerificaStatoDellaRiscossione
         ' carries a yyyyMMddHHmmss timestamp. Two runs started in the same second open the same
         ' file name.
         pathDestErrLogs = String.Format("report30Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
-        logStream = New StreamWriter(pathDestErrLogs)
-
-        ' The flag is cleared here, after the files are opened. A call to Annulla made before
-        ' AvviaVerifica starts therefore has no effect on this run.
-        mElaborazioneAnnullata = False
+        Try
+            logStream = New StreamWriter(pathDestErrLogs)
+        Catch
+            ProviderDataUnoSdr.Close()
+            providerDataNonSdr.Close()
+            ProviderDataMoltiSdr.Close()
+            Throw
+        End Try
 
         ProgressoCorrente = 0
         NumeroRecordSaltati = 0
@@ -359,6 +365,7 @@ Public Class Report30VerificaStatoDellaRiscossione
                     ProviderDataUnoSdr.Close()
                     ProviderDataMoltiSdr.Close()
                     providerDataNonSdr.Close()
+                    ConnessionUtilizzare.Close()
                     Return
                 End If
 
@@ -375,6 +382,7 @@ Public Class Report30VerificaStatoDellaRiscossione
         ProviderDataUnoSdr.Close()
         ProviderDataMoltiSdr.Close()
         providerDataNonSdr.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
     ''' <summary>
