@@ -673,6 +673,26 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report31_VenditoreSuDueDichiarazioniDelGestionale()
+        NotaVariazioneICI()
+        ' The seller declared the building 10/20/3 twice in 2008: the same owner, so the same owners.
+        For Each numero In {5, 6}
+            Inserisci("INSERT INTO ENT_ICIAnagraficheContribuenti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuenteICI,Cognome,Nome,RagioneSociale,TitolareContitolare,CodiceFiscale,PartitaIVA,DataDiNascita) " &
+                      "VALUES (2008," & numero & ",8,'VERDI','LUIGI','','T','VRDLGU50A01H501X','','1950-01-01')",
+                      "INSERT INTO ENT_ICIDichiarazioni (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuenteICI,CodiceDichiaranteICI) VALUES (2008," & numero & ",'2008-06-30',8,8)",
+                      "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,DenominazioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,CodiceCategoriaCatastale,PercentualeDiPossesso,MesiDiPossesso,RenditaCatastale,AbitazionePrincipale) " &
+                      "VALUES (2008," & numero & ",1,'F','VIA ROMA',1,'','10','20','3','A02',100,12,500,'N')")
+        Next
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport31)(Menu.Report31ConfrontoGestionaleICI, Nothing, "report31.csv")
+        Assert.StartsWith("Elaborazione conclusa con successo", esito)
+        Dim ici As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = Path.Combine(Avvio.Cartella, "Database", "ICI.db")}
+        Dim dt As DataTable = Nothing
+        ici.ExecQry("SELECT CodiceFiscale, fIDTipoDichiarazione FROM Report31Dichiarazioni", dt)
+        ' 0: complete identifier, owners matching.
+        Assert.Equal({"VRDLGU50A01H501X", "0"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
+    End Sub
+
+    <Fact>
     Public Sub Report32_CompratoreResidente()
         NotaVariazioneICI()
         Anagrafe(2009)

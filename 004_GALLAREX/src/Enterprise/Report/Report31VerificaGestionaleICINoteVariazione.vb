@@ -541,19 +541,19 @@ Namespace Enterprise.Report
             Sql += " WHERE 1=1 "
             ' IsNULL maps a NULL column to '' before the equality. A plain equality would never
             ' match a NULL identifier column, so without it such rows could not be found.
-            Sql += "  AND  " & DB.IsNULL("eio.SezioneCatastale", "''") & "=" & DB.fStr(filtroSez)
+            If filtroSez IsNot Nothing Then Sql += "  AND  " & DB.IsNULL("eio.SezioneCatastale", "''") & "=" & DB.fStr(filtroSez)
             Sql += "  AND  " & DB.IsNULL("eio.FoglioCatastale", "''") & "=" & DB.fStr(filtroFog)
             Sql += "  AND  " & DB.IsNULL("eio.Mappale", "''") & "=" & DB.fStr(filtroNum)
-            Sql += "  AND  " & DB.IsNULL("eio.Subalterno", "''") & "=" & DB.fStr(filtroSub)
+            If filtroSub IsNot Nothing Then Sql += "  AND  " & DB.IsNULL("eio.Subalterno", "''") & "=" & DB.fStr(filtroSub)
             ' l'istruzione per cui non permetto di trovare intestatari come prima con gli immobili posseduti date le variazioni
             Sql += "  AND eio.AnnoDichiarazione="
             Sql += " ( SELECT MAX(AnnoDichiarazione) "
             Sql += "   FROM  ENT_ICIOggetti AS eiosub "
             Sql += "   WHERE 1=1 "
-            Sql += "        AND  " & DB.IsNULL("eiosub.SezioneCatastale", "''") & "=" & DB.fStr(filtroSez)
+            If filtroSez IsNot Nothing Then Sql += "        AND  " & DB.IsNULL("eiosub.SezioneCatastale", "''") & "=" & DB.fStr(filtroSez)
             Sql += "        AND  " & DB.IsNULL("eiosub.FoglioCatastale", "''") & "=" & DB.fStr(filtroFog)
             Sql += "        AND  " & DB.IsNULL("eiosub.Mappale", "''") & "=" & DB.fStr(filtroNum)
-            Sql += "        AND  " & DB.IsNULL("eiosub.Subalterno", "''") & "=" & DB.fStr(filtroSub)
+            If filtroSub IsNot Nothing Then Sql += "        AND  " & DB.IsNULL("eiosub.Subalterno", "''") & "=" & DB.fStr(filtroSub)
             Sql += "        AND eiosub.AnnoDichiarazione <=" & DB.fNum(annoDichiarazioneICI)
             Sql += " )"
             ' The Render methods read category, rent and address from row 0 only. This ordering
@@ -600,6 +600,7 @@ Namespace Enterprise.Report
             ' Both gestionale searches run on this connection, so ConnessionUtilizzare must be set
             ' before calling them on their own.
             ConnessionUtilizzare = DB.GetNewConnection
+            mElaborazioneAnnullata = False
             Dim tblVariazioneICI_immobili As Data.DataTable = New ICI().FabbricatoRicerca("", "", "", "", "", "", annoNoteVariazioneICI, "")
             ' The suffix is inserted before the last four characters, which assumes a
             ' four-character extension: "out.csv" becomes "out_IMM_ID_COMPLETO.csv". A fileOutput
@@ -610,10 +611,17 @@ Namespace Enterprise.Report
 
             ' The log goes to a LOG folder relative to the current directory and is named after
             ' fileOutput without its extension, so all four outputs of a run share one base name.
-            Dim sw As System.IO.StreamWriter = Fn.CreateStreamWriter("LOG\" & System.IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log")
+            Dim sw As System.IO.StreamWriter = Nothing
+            Try
+                sw = Fn.CreateStreamWriter("LOG\" & System.IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log")
+            Catch
+                swImmobiliIdentificativoABCompleto.Close()
+                swImmobiliIdentificativoABParziale.Close()
+                swAltreFattispecie.Close()
+                Throw
+            End Try
             ' The state is reset on every run. An Annulla call made before AvviaVerifica therefore
             ' has no effect, and NumeroErrori counts this run only.
-            mElaborazioneAnnullata = False
             ProgressoCorrente = 0
             NumeroErrori = 0
 
@@ -672,6 +680,7 @@ Namespace Enterprise.Report
                         swImmobiliIdentificativoABParziale.Close()
                         swImmobiliIdentificativoABCompleto.Close()
                         swAltreFattispecie.Close()
+                        ConnessionUtilizzare.Close()
 
                         Exit Sub
                     End If
@@ -701,7 +710,7 @@ Namespace Enterprise.Report
                     Else
                         ' io faccio una ricerca aggiuntiva per determinare il caso B
                         ' solo dagli immobili trovati da questa query io controllo gli intestatari
-                        Dim tblGestionaleICI_immobili1 As Data.DataTable = GestionaleICIRicercaImmobile(annoDichiarazioneICI, "", tblVariazioneICI_immobili(Riga)("Foglio").ToString(), tblVariazioneICI_immobili(Riga)("Numero").ToString(), "")
+                        Dim tblGestionaleICI_immobili1 As Data.DataTable = GestionaleICIRicercaImmobile(annoDichiarazioneICI, Nothing, tblVariazioneICI_immobili(Riga)("Foglio").ToString(), tblVariazioneICI_immobili(Riga)("Numero").ToString(), Nothing)
                         ' io cerco el immobile incrciadno solo foglio e numero in genere esce fuori solo un immobile
                         ' ma se ricerco la sezione con cui abbiamo cominciato è out order, in quanto va messa in fondo 
                         If tblGestionaleICI_immobili1.Rows.Count > 0 Then
@@ -709,9 +718,9 @@ Namespace Enterprise.Report
                             For Each tblcasisCatastali In (From x In tblGestionaleICI_immobili1
                                                            Select Sez = x.Field(Of String)("SezioneCatastale"), Fog = x.Field(Of String)("FoglioCatastale"), Num = x.Field(Of String)("Mappale"), [Sub] = x.Field(Of String)("Subalterno")
                                                            ).Distinct
-                                ' The fallback search runs with empty sezione and subalterno, but
-                                ' GestionaleICIRicercaImmobile still adds those conditions to the
-                                ' SQL and does not drop them. Each distinct identifier it returns
+                                ' The fallback search passes Nothing for sezione and subalterno,
+                                ' so GestionaleICIRicercaImmobile leaves those conditions out of
+                                ' the SQL. Each distinct identifier it returns
                                 ' is compared and reported on its own, with its own
                                 ' ProgressivoVerifica. VB string equality treats Nothing and ""
                                 ' alike, and every tuple comes from these same rows, so the group
@@ -760,6 +769,7 @@ Namespace Enterprise.Report
             swImmobiliIdentificativoABParziale.Close()
             swImmobiliIdentificativoABCompleto.Close()
             swAltreFattispecie.Close()
+            ConnessionUtilizzare.Close()
 
         End Sub
 
@@ -809,7 +819,7 @@ Namespace Enterprise.Report
         Public Function ControllaICIVariazioniGestionaleStessiIntestatari(tblSoggettiGestionale As Data.DataTable, tblSoggettiVariazioni As Data.DataTable) As Boolean
             'Ordinare per alfabetico cond per CF e PIVA, ma l'utilizzo dello stesso sort nelle due tabelle consente di controllare che siano gli stessi 
             Dim SoggettiGestionale = (From soggettoGestionale In tblSoggettiGestionale
-                                      Select New With {.CfPIVA = If(soggettoGestionale.Field(Of String)("CodiceFiscale").Trim <> "", soggettoGestionale.Field(Of String)("CodiceFiscale").Trim, soggettoGestionale.Field(Of String)("PartitaIVA").Trim)}).Distinct _
+                                      Select New With {Key .CfPIVA = If(soggettoGestionale.Field(Of String)("CodiceFiscale").Trim <> "", soggettoGestionale.Field(Of String)("CodiceFiscale").Trim, soggettoGestionale.Field(Of String)("PartitaIVA").Trim)}).Distinct _
                                       .OrderBy(Function(x) x.CfPIVA)
             ' Variation CF values are used as they come, without Trim. A trailing space therefore
             ' makes a code differ here, unlike in OttieniCasistica, which trims and upper-cases
