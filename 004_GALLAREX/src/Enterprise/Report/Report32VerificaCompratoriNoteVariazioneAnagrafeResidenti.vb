@@ -35,6 +35,10 @@ Public Class Report32VerificaCompratoriNoteVariazioneAnagrafeResidenti
     ''' </summary>
     Public Sub AvviaVerifica(ByVal annoNoteVariazioneICI As String, ByVal fileOutput As String)
 
+        ' The flag is cleared here, so a call to Annulla made before this run starts has no
+        ' effect.
+        mElaborazioneAnnullata = False
+
         'Ricerca i cf duplicati del fornitore di riferimento
         AnagrafeResidentiFilesAnnuali.RicercaCodiceFiscale("", "")
 
@@ -46,11 +50,13 @@ Public Class Report32VerificaCompratoriNoteVariazioneAnagrafeResidenti
         Dim engine As New DataExporter.Engine.CsvExportProvider(fileOutput)
         ' The log name follows the output file, e.g. "verifica2012.csv" gives
         ' "LOG\verifica2012.log". The path is relative as passed.
-        Dim sw As IO.StreamWriter = Fn.CreateStreamWriter("LOG\" & IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log")
-
-        ' The flag is cleared here, so a call to Annulla made before this run starts has no
-        ' effect.
-        mElaborazioneAnnullata = False
+        Dim sw As IO.StreamWriter = Nothing
+        Try
+            sw = Fn.CreateStreamWriter("LOG\" & IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log")
+        Catch
+            engine.Close()
+            Throw
+        End Try
 
         ProgressoCorrente = 0
         NumeroErrori = 0
@@ -73,12 +79,13 @@ Public Class Report32VerificaCompratoriNoteVariazioneAnagrafeResidenti
                     ' output file.
                     sw.Close()
                     engine.Close()
+                    Me.ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
                 'applico la ricerca titolarità compratore
 
-                Dim titolaritàImmobileCompratoriTable As DataTable = New ICI().FabbricatoOttieniIntestatari(dataViewRawNoteIci(i)("IDImport").ToString(), dataViewRawNoteIci(i)("immobili_id").ToString(), dataViewRawNoteIci(i)("ref_immobile").ToString(), ICI.FiltroTitolaritaValori.Favore)
+                Dim titolaritàImmobileCompratoriTable As DataTable = New ICI().FabbricatoOttieniIntestatari(dataViewRawNoteIci.Rows(i)("IDImport").ToString(), dataViewRawNoteIci.Rows(i)("immobili_id").ToString(), dataViewRawNoteIci.Rows(i)("ref_immobile").ToString(), ICI.FiltroTitolaritaValori.Favore)
 
                 ' The registry lookup uses each buyer's own "Anno" value, not the note year.
                 For Each riga In titolaritàImmobileCompratoriTable.Rows
@@ -92,11 +99,11 @@ Public Class Report32VerificaCompratoriNoteVariazioneAnagrafeResidenti
                     If dataTableResidenti.Rows.Count > 0 Then
                         ' For example "VIA ROMA" and "12" give "VIA ROMA 12". An empty civic
                         ' number leaves a trailing space.
-                        indirizzoResidenteAgenzia = dataTableResidenti(0)("ANA_INDIRIZZO").ToString() + " " + dataTableResidenti(0)("ANA_NUM_CIVICO").ToString()
+                        indirizzoResidenteAgenzia = dataTableResidenti.Rows(0)("ANA_INDIRIZZO").ToString() + " " + dataTableResidenti.Rows(0)("ANA_NUM_CIVICO").ToString()
                     End If
 
                     'Qui creo la riga nuova del risultato del file in output
-                    RenderIncrocioVariazioneIntestatarioAnagrafe(engine, dataViewRawNoteIci(i), riga, indirizzoResidenteAgenzia)
+                    RenderIncrocioVariazioneIntestatarioAnagrafe(engine, dataViewRawNoteIci.Rows(i), riga, indirizzoResidenteAgenzia)
 
                 Next
 
@@ -106,13 +113,14 @@ Public Class Report32VerificaCompratoriNoteVariazioneAnagrafeResidenti
                 ' failure remain in the CSV.
                 NumeroErrori += 1
                 ' i is zero-based, so the first note is logged as row 0.
-                sw.WriteLine("Errore durante l'elaborazione della riga " & i.ToString() & ", Sez.: " & dataViewRawNoteIci(i)("sezioneUrbana").ToString() & ", Foglio: " & dataViewRawNoteIci(i)("Foglio").ToString() & ", Numero: " & dataViewRawNoteIci.Rows(i)("Numero").ToString() & ", Sub: " & dataViewRawNoteIci(i)("Subalterno").ToString() & ", Indirizzo: " & dataViewRawNoteIci(i)("Indirizzo").ToString() & ", Err:" & ex.Message)
+                sw.WriteLine("Errore durante l'elaborazione della riga " & i.ToString() & ", Sez.: " & dataViewRawNoteIci.Rows(i)("sezioneUrbana").ToString() & ", Foglio: " & dataViewRawNoteIci.Rows(i)("Foglio").ToString() & ", Numero: " & dataViewRawNoteIci.Rows(i)("Numero").ToString() & ", Sub: " & dataViewRawNoteIci.Rows(i)("Subalterno").ToString() & ", Indirizzo: " & dataViewRawNoteIci.Rows(i)("Indirizzo").ToString() & ", Err:" & ex.Message)
             End Try
 
         Next
 
         sw.Close()
         engine.Close()
+        Me.ConnessionUtilizzare.Close()
 
     End Sub
 
