@@ -141,17 +141,20 @@ Namespace Enterprise.Report
 			' Each run opens a new connection and overwrites the previous one. The query in
 			' CercaDichiarazioniQuadroRM uses this property, so it must be set first.
 			ConnessionUtilizzare = DB.GetNewConnection
+			Dim sw As CsvExportProvider = Nothing
+			Dim swLog As StreamWriter = Nothing
+			Try
 
+			mElaborazioneAnnullata = False
 			Dim dtDichiarazioni As DataTable = CercaDichiarazioniQuadroRM(annoDichiarazioni)
 
-			Dim sw As New CsvExportProvider(fileOutput)
+			sw = New CsvExportProvider(fileOutput)
 
 			' The log goes in the relative LOG folder and takes the output file's name, so
 			' "C:\out\verifica.csv" logs to "LOG\verifica.log".
-			Dim swLog As StreamWriter = Fn.CreateStreamWriter("LOG\" & Path.GetFileNameWithoutExtension(fileOutput) & ".log")
+			swLog = Fn.CreateStreamWriter("LOG\" & Path.GetFileNameWithoutExtension(fileOutput) & ".log")
 			' Counters are reset at every run, so a second call on the same instance does not add
 			' to the previous totals.
-			mElaborazioneAnnullata = False
 			ProgressoCorrente = 0
 			NumeroErrori = 0
 			' Sets the total against which ProgressoCorrente is measured.
@@ -204,6 +207,13 @@ Namespace Enterprise.Report
 
 			swLog.Close()
 			sw.Close()
+			Catch
+				If swLog IsNot Nothing Then swLog.Close()
+				If sw IsNot Nothing Then sw.Close()
+				Throw
+			Finally
+				ConnessionUtilizzare.Dispose()
+			End Try
 		End Sub
 
 #End Region
