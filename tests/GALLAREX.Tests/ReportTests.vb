@@ -728,6 +728,17 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report34_ProprietarioSenzaPartitaIVA()
+        DichiarazioneICI("N")
+        Db.ExecQry("UPDATE ENT_ICIAnagraficheContribuenti SET PartitaIVA=NULL")
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport34)(Menu.Report34VerificaProprietarioImmobileSemplificato, Sub(f) f.txtVerificaResidenzaAnno.Text = "2009", "report34.xlsx")
+        Assert.StartsWith("Elaborazione conclusa con successo", esito)
+        Dim foglio = NExcel.Workbook.getWorkbook(Path.Combine(Avvio.Cartella, "report34.xlsx")).Sheets(0)
+        Assert.Contains(Enumerable.Range(0, foglio.Rows).Select(Function(r) foglio.getCell(6, r).Contents), Function(c) c = CF)
+    End Sub
+
+    <Fact>
     Public Sub Stradario_GenerazioneDagliIndirizziICIEBonifica()
         DichiarazioneICI()
         Dim strade As DataTable = Nothing

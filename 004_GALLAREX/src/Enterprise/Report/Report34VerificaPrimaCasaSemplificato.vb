@@ -70,12 +70,18 @@ Namespace Enterprise.Report
 
             'Ricerchiamo i soggetti con i filtri di CF / PIVA
 
-            Dim dtAnagrafiche As DataTable = RicercaSoggettiDaVerificare(filtroCodiceFiscalePIVA, filtroIncludiCFPiva)
-
-
-            ' Cleared before the loop, so an Annulla call made before this point does not stop the
+            ' Cleared before the search, so an Annulla call made before this point does not stop the
             ' run.
             mElaborazioneAnnullata = False
+            Dim dtAnagrafiche As DataTable = Nothing
+            Try
+                dtAnagrafiche = RicercaSoggettiDaVerificare(filtroCodiceFiscalePIVA, filtroIncludiCFPiva)
+            Catch
+                log.Close()
+                xls.Close()
+                Throw
+            End Try
+
 
             ProgressoCorrente = 0
             NumeroErrori = 0
@@ -100,8 +106,8 @@ Namespace Enterprise.Report
                     Dim gas As DataTable = Nothing
                     Dim anagrafe As DataTable = Nothing
 
-                    If Not String.IsNullOrWhiteSpace(dtAnagrafiche.Rows(indAnagrafica)("CodiceFiscale")) Then lstCF.Add(dtAnagrafiche.Rows(indAnagrafica)("CodiceFiscale"))
-                    If Not String.IsNullOrWhiteSpace(dtAnagrafiche.Rows(indAnagrafica)("PartitaIVA")) Then lstCF.Add(dtAnagrafiche.Rows(indAnagrafica)("PartitaIVA"))
+                    If Not String.IsNullOrWhiteSpace(dtAnagrafiche.Rows(indAnagrafica)("CodiceFiscale").ToString) Then lstCF.Add(dtAnagrafiche.Rows(indAnagrafica)("CodiceFiscale").ToString)
+                    If Not String.IsNullOrWhiteSpace(dtAnagrafiche.Rows(indAnagrafica)("PartitaIVA").ToString) Then lstCF.Add(dtAnagrafiche.Rows(indAnagrafica)("PartitaIVA").ToString)
 
                     ' elettriche receives the rental contracts, gas the electricity and gas
                     ' supplies, and locazioni the declared properties. StampaVerifica is passed
@@ -169,6 +175,7 @@ Namespace Enterprise.Report
                         'Chiudiamo gli oggetti di log ed excel
                         log.Close()
                         xls.Close()
+                        ConnessionUtilizzare.Close()
 
                         ' Log and Excel file are closed on this path because the closing lines
                         ' after the loop are not reached.
@@ -192,6 +199,7 @@ Namespace Enterprise.Report
             'Chiudiamo gli oggetti di log ed excel
             log.Close()
             xls.Close()
+            ConnessionUtilizzare.Close()
 
         End Sub
 
@@ -530,7 +538,7 @@ Namespace Enterprise.Report
 
             strQry &= " UNION "
 
-            strQry &= " SELECT " & tblUtenzeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & tblUtenzeGas & ".AnnoRiferimento, " & tblUtenzeGas & ".CodiceFiscaleTitolare," & tblUtenzeGas & ".Denominazione, " & tblUtenzeGas & ".IndirizzoSede, " & tblUtenzeGas & ".NumeroMesiFatturazione, " & tblUtenzeGas & ".SpesaConsumo,0 AS KWhFatturati , " & tblUtenzeGasTipi & ".Descrizione, " & tblUtenzeGas & ".CodiceIdentificativo, " & tblUtenzeGas & ".CodiceFiscaleErogante," & DB.fDateR(tblUtenzeGas & ".DataNascita") & " AS DataNascita, " & tblUtenzeGas & ".ComuneNascita, " & tblUtenzeGas & ".ProvinciaNascita  "
+            strQry &= " SELECT " & tblUtenzeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & tblUtenzeGas & ".AnnoRiferimento, " & tblUtenzeGas & ".CodiceFiscaleTitolare," & tblUtenzeGas & ".Denominazione, " & tblUtenzeGas & ".IndirizzoSede, " & tblUtenzeGas & ".NumeroMesiFatturazione, " & tblUtenzeGas & ".SpesaConsumo,0 AS KWhFatturati , " & tblUtenzeGasTipi & ".Descrizione, " & tblUtenzeGas & ".CodiceFiscaleErogante, " & tblUtenzeGas & ".CodiceIdentificativo," & DB.fDateR(tblUtenzeGas & ".DataNascita") & " AS DataNascita, " & tblUtenzeGas & ".ComuneNascita, " & tblUtenzeGas & ".ProvinciaNascita  "
             strQry &= " FROM " & tblUtenzeGas & " LEFT JOIN " & tblUtenzeGasTipi & " ON " & tblUtenzeGas & ".TipoUtenza = " & tblUtenzeGasTipi & ".IDTipo  "
             strQry &= " WHERE " & PreparaFiltroCF(lisCF, tblUtenzeGas & ".CodiceFiscaleTitolare")
             strQry &= " ORDER BY 3 DESC"
