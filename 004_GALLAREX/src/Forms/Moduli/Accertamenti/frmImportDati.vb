@@ -58,7 +58,7 @@ Public Class frmImportDati
         End If
 
         Dim imp As ImportDati = CurrentImport
-        Dim savelog As New SaveFileDialog
+        Using savelog As New SaveFileDialog
         savelog.Filter = "File Log (*.log)|*.log"
 
         ' Cancelling the log dialog returns False and leaves the import's parameters untouched.
@@ -74,6 +74,7 @@ Public Class frmImportDati
 
             Return True
         End If
+        End Using
         Return False
     End Function
 End Class
