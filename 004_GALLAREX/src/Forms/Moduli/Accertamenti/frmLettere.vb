@@ -288,7 +288,7 @@ Public Class frmLettere
             Exit Sub
         End If
 
-        Dim frm As New frmRangeAnni()
+        Using frm As New frmRangeAnni()
         If frm.ShowDialog = Windows.Forms.DialogResult.OK Then
             Try
                 Dim m As New Model.Moduli.Accertamenti.ModelloLettera(DB)
@@ -302,6 +302,7 @@ Public Class frmLettere
                 MessageBox.Show("Errore:" & ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
         End If
+        End Using
     End Sub
 End Class
 End Namespace
