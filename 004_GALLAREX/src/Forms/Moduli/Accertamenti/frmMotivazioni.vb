@@ -248,6 +248,7 @@ Public Class frmMotivazioni
         f.Griglia = grdMotivazioni
         f.Intestazione = "ELENCO MOTIVAZIONI"
         f.ShowDialog()
+        f.Dispose()
 
     End Sub
 
