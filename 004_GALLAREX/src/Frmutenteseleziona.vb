@@ -27,6 +27,9 @@ Public Class frmUtenteSeleziona
     ''' Ricerca must keep this column order.
     ''' </summary>
     Public Sub SettaGriglia()
+        ' Nothing to format while the grid has never been filled.
+        If Me.dgvAnagrafiche.Columns.Count < 10 Then Exit Sub
+
         'id
         With Me.dgvAnagrafiche.Columns(0)
             .HeaderText = "ID"
