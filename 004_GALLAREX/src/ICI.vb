@@ -669,7 +669,7 @@ Public Class ICI
         ' Two nested lists: first the transcription ids of the note, then the variation ids of
         ' those transcriptions. Properties are picked by variation.
         wh = Dichiarazioni.DBIci.JoinCode(TblNota, "trascrizione_id", " WHERE IDImport=" & Dichiarazioni.DBIci.fNum(IDImport) & " AND NumeroNota=" & Dichiarazioni.DBIci.fStr(Numero), False)
-        wh = Dichiarazioni.DBIci.JoinCode(TblTrascrizione, "variazione_id", " WHERE trascrizione_id IN " & wh, False)
+        wh = Dichiarazioni.DBIci.JoinCode(TblTrascrizione, "variazione_id", " WHERE IDImport=" & Dichiarazioni.DBIci.fNum(IDImport) & " AND trascrizione_id IN " & wh, False)
 
 
         ' ref_immobile is returned as IDImport-ref_immobile, the same form as the Lotto key built
