@@ -156,7 +156,7 @@ Public Class ICIGestionaleImportAnciCNC
                 RaiseEvent MessaggioImport("Importazione riga " & numRecordCorrente.ToString & " di " & numRecordTotali.ToString, pathFile)
 
                 '--- se riconosce il tracciato ne disegna il contenuto su
-                If SettaTracciato(campiRecordGrezzo.Substring(INDICE_CARETTERE_ID_TRACCIATO, 1), _
+                If campiRecordGrezzo.Length > 0 AndAlso SettaTracciato(campiRecordGrezzo.Substring(INDICE_CARETTERE_ID_TRACCIATO, 1), _
                                     tracciatoCorrente _
                                   ) Then
                     ' Type-3 and type-4 lines pack several fixed-width blocks one after another.
@@ -234,7 +234,7 @@ Public Class ICIGestionaleImportAnciCNC
             ' then divided by 100, so 95238 is stored as 952.38.
             If utilizzaValoreImmobileComeRendita Then
                 DB.ExecQry("UPDATE ENT_ICIOggetti SET RenditaDichiarata=ValoreDichiarato WHERE fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
-                DB.ExecQry("UPDATE ENT_ICIOggetti SET ValoreDichiarato=NULL", connInsert, transInsert)
+                DB.ExecQry("UPDATE ENT_ICIOggetti SET ValoreDichiarato=NULL WHERE fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
                 DB.ExecQry("UPDATE ENT_ICIOggetti SET RenditaDichiarata=RenditaDichiarata/100 WHERE fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
 
             End If
@@ -256,8 +256,8 @@ Public Class ICIGestionaleImportAnciCNC
                 ' Declared values are scaled by year: divided by 1936.27 up to 2001 and by 100
                 ' afterwards. For example, 1936270 in a 2001 declaration becomes 1000, and 100000
                 ' in a 2005 one also becomes 1000.
-                DB.ExecQry("UPDATE ENT_ICIOggetti SET ValoreDichiarato=ValoreDichiarato/1936.27 WHERE AnnoDichiarazione<=2001 AND fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
-                DB.ExecQry("UPDATE ENT_ICIOggetti SET ValoreDichiarato=ValoreDichiarato/100 WHERE AnnoDichiarazione>2001 AND fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
+                DB.ExecQry("UPDATE ENT_ICIOggetti SET ValoreDichiarato=ValoreDichiarato/1936.27 WHERE (AnnoDichiarazione<=2001 OR AnnoDichiarazione>2050) AND fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
+                DB.ExecQry("UPDATE ENT_ICIOggetti SET ValoreDichiarato=ValoreDichiarato/100 WHERE AnnoDichiarazione>2001 AND AnnoDichiarazione<=2050 AND fIDImport=" & DB.fNum(IDImport), connInsert, transInsert)
 
                 '--- prepara il calcolo della rendita
                 DB.ExecQry("SELECT * FROM CAT_Moltiplicatori", oDtMoltip, connInsert, transInsert)
@@ -333,6 +333,11 @@ Public Class ICIGestionaleImportAnciCNC
             transInsert.Rollback()
 
             Throw New Exception("Riga " & numRecordCorrente & ": " & ex.Message)
+
+        Finally
+
+            transInsert.Dispose()
+            connInsert.Close()
 
         End Try
 
@@ -439,7 +444,7 @@ Public Class ICIGestionaleImportAnciCNC
             Dim numDic As String = numDich
             ' The declaration date is always 1 January of the declaration year, for example
             ' 01/01/2005.
-            Dim dataDic As String = "01/01/" & anno
+            Dim dataDic As String = "01/01/" & If(Fn.cnInt(anno) > 2050, (Fn.cnInt(anno) - 100).ToString, anno)
             Dim codCont As String = codContribuente
 
 
