@@ -104,15 +104,18 @@ Public Class ICIGestionaleImportFileUnicoExcel
     ''' </summary>
     Public Sub EseguiImport(ByVal pathFile As String, ByVal eliminaDatiEsistenti As Boolean, ByVal calcolaRenditaValoreImmobile As Boolean, ByVal annoMoltiplicatoriCalcoloRendita As String, ByVal fileLogErrori As String)
         Dim cn As System.Data.Common.DbConnection = Dichiarazioni.DB.GetNewConnection
-        Dim tr As System.Data.Common.DbTransaction = cn.BeginTransaction
-        ' Encoding.Default writes the log in the system's ANSI code page.
-        Dim sw As New System.IO.StreamWriter(fileLogErrori, False, System.Text.Encoding.Default)
+        Dim tr As System.Data.Common.DbTransaction = Nothing
+        Dim sw As System.IO.StreamWriter = Nothing
 
 
         Dim quadro As String = vbNullString
-        Dim Wb As Workbook = Workbook.getWorkbook(pathFile)
+        Dim Wb As Workbook = Nothing
 
         Try
+            tr = cn.BeginTransaction
+            ' Encoding.Default writes the log in the system's ANSI code page.
+            sw = New System.IO.StreamWriter(fileLogErrori, False, System.Text.Encoding.Default)
+            Wb = Workbook.getWorkbook(pathFile)
 
 
             ' These deletes empty all four tables, not just earlier imports. They run inside the
@@ -423,10 +426,13 @@ Public Class ICIGestionaleImportFileUnicoExcel
 
         Catch ex As Exception
 
-            sw.Close()
+            If sw IsNot Nothing Then sw.Close()
 
-            tr.Rollback()
+            If tr IsNot Nothing Then tr.Rollback()
             Throw ex
+        Finally
+            If Wb IsNot Nothing Then Wb.close()
+            cn.Dispose()
         End Try
 
     End Sub
