@@ -227,7 +227,14 @@ Public Class ICIGestionaleImportPiuTipologie
         Dim conn As Data.Common.DbConnection = Dichiarazioni.DB.GetNewConnection
         Dim trans As Data.Common.DbTransaction = conn.BeginTransaction
         ' StreamWriter on a path overwrites any existing log file.
-        Dim logErrore As System.IO.StreamWriter = New StreamWriter(fileLog)
+        Dim logErrore As System.IO.StreamWriter = Nothing
+        Try
+            logErrore = New StreamWriter(fileLog)
+        Catch
+            trans.Rollback()
+            conn.Close()
+            Throw
+        End Try
 
         Try
             ' A blank path skips that file. Whether its table is emptied first is left to the
@@ -263,7 +270,14 @@ Public Class ICIGestionaleImportPiuTipologie
         Dim conn As Data.Common.DbConnection = Dichiarazioni.DB.GetNewConnection
         Dim trans As Data.Common.DbTransaction = conn.BeginTransaction
         ' StreamWriter on a path overwrites any existing log file.
-        Dim logErrore As System.IO.StreamWriter = New StreamWriter(fileLog)
+        Dim logErrore As System.IO.StreamWriter = Nothing
+        Try
+            logErrore = New StreamWriter(fileLog)
+        Catch
+            trans.Rollback()
+            conn.Close()
+            Throw
+        End Try
 
         Try
             ' The four files are imported in this order, each replacing its whole table. Only
@@ -328,6 +342,7 @@ Public Class ICIGestionaleImportPiuTipologie
                 ' A failing line is logged and counted, and the loop goes on. The rows already
                 ' inserted stay in the transaction, so bad lines alone never cause a rollback.
                 Try
+                    qry = String.Empty
                     linea = str.ReadLine
 
                     ' Both lists start with a comma so each field can be appended the same way.
