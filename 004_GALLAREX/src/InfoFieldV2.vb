@@ -52,8 +52,10 @@ Public Class InfoFieldV2
     ''' Returns the normalised value as plain text, without turning it into a database literal.
     ''' </summary>
     Public Function OttieniValoreFormattato(ByVal str As String, Optional offset As Integer = 0) As String
-        ' The line must reach InizioCampo + Lunghezza characters, or Substring throws.
-        Dim valoreCampo = str.Substring(InizioCampo, Lunghezza).Trim
+        If IgnoraOffset Then offset = 0
+
+        ' The line must reach offset + InizioCampo + Lunghezza characters, or Substring throws.
+        Dim valoreCampo = str.Substring(offset + InizioCampo, Lunghezza).Trim
         If VuotoSeValori IsNot Nothing Then
             For Each VuotoSeValore In VuotoSeValori
                 ' The trimmed field must equal a listed value exactly, case included. The first
@@ -168,6 +170,7 @@ Public Class InfoFieldV2
             Case Tipo.NumericoIIIIIIIDDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 4 Then valoreCampo = valoreCampo.PadLeft(4, "0")
                     ' The last three digits are the implied decimals: "12345" becomes "12.345".
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 3) & "." & valoreCampo.Substring(valoreCampo.Length - 3, 3)
                 End If
@@ -181,12 +184,14 @@ Public Class InfoFieldV2
             Case Tipo.NumericoIIIDDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 4 Then valoreCampo = valoreCampo.PadLeft(4, "0")
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 3) & "." & valoreCampo.Substring(valoreCampo.Length - 3, 3)
                 End If
                 Return valoreCampo
             Case Tipo.NumericoIIDDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 4 Then valoreCampo = valoreCampo.PadLeft(4, "0")
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 3) & "." & valoreCampo.Substring(valoreCampo.Length - 3, 3)
                 End If
                 Return valoreCampo
@@ -336,12 +341,14 @@ Public Class InfoFieldV2
             Case Tipo.NumericoIIIIIIIDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 3 Then valoreCampo = valoreCampo.PadLeft(3, "0")
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 2) & "." & valoreCampo.Substring(valoreCampo.Length - 2, 2)
                 End If
                 Return DB.fNum(valoreCampo)
             Case Tipo.NumericoIIIIIIIDDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 4 Then valoreCampo = valoreCampo.PadLeft(4, "0")
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 3) & "." & valoreCampo.Substring(valoreCampo.Length - 3, 3)
                 End If
                 Return DB.fNum(valoreCampo)
@@ -357,12 +364,14 @@ Public Class InfoFieldV2
             Case Tipo.NumericoIIIDDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 4 Then valoreCampo = valoreCampo.PadLeft(4, "0")
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 3) & "." & valoreCampo.Substring(valoreCampo.Length - 3, 3)
                 End If
                 Return DB.fNum(valoreCampo)
             Case Tipo.NumericoIIDDD
                 If RimuoviZeroIniziali Then valoreCampo = RimuoviZeroIniziale(valoreCampo)
                 If valoreCampo <> "" Then
+                    If valoreCampo.Length < 4 Then valoreCampo = valoreCampo.PadLeft(4, "0")
                     valoreCampo = valoreCampo.Substring(0, valoreCampo.Length - 3) & "." & valoreCampo.Substring(valoreCampo.Length - 3, 3)
                 End If
                 Return DB.fNum(valoreCampo)
@@ -600,7 +609,7 @@ Public Class InfoFieldV2
                     Return DB.fDate(valore)
                 End If
             Case Tipo.DataAAAAMMGG
-                If valore = "000000" Then valore = ""
+                If valore = "00000000" Then valore = ""
                 If valore <> "" Then
                     Dim mm = valore.Substring(4, 2)
                     Dim gg = valore.Substring(6, 2)
@@ -656,6 +665,7 @@ Public Class InfoFieldV2
             Case Tipo.NumericoIIIIIIIDD
                 If RimuoviZeroIniziali Then valore = RimuoviZeroIniziale(valore)
                 If valore <> "" Then
+                    If valore.Length < 3 Then valore = valore.PadLeft(3, "0")
                     valore = valore.Substring(0, valore.Length - 2) & "." & valore.Substring(valore.Length - 2, 2)
                 End If
                 Return DB.fNum(valore)

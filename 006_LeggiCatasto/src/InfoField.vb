@@ -147,6 +147,7 @@ Public Class InfoField
 
             Case InfoField.Tipo.NumericoIIIIIIIDDD
                 If RimuoviZeroIniziali Then valore = Fn.RimuoviZeroIniziale(valore)
+                If valore <> "" Then valore = valore.PadLeft(4, "0"c)
                 ' The last three digits are decimals, e.g. "1234567" gives "1234.567".
                 If valore <> "" Then valore = valore.Substring(0, valore.Length - 3) & "." & valore.Substring(valore.Length - 3, 3)
                 rValore = Dichiarazioni.DB.fNum(valore)
@@ -239,6 +240,7 @@ Public Class InfoField
 
             Case InfoField.Tipo.NumericoIIIIIIIDD
                 If RimuoviZeroIniziali Then valore = Fn.RimuoviZeroIniziale(valore)
+                If valore <> "" Then valore = valore.PadLeft(3, "0"c)
                 If valore <> "" Then valore = valore.Substring(0, valore.Length - 2) & "." & valore.Substring(valore.Length - 2, 2)
                 rValore = Dichiarazioni.DB.fNum(valore)
             Case Else

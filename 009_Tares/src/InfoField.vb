@@ -247,8 +247,9 @@ Public Class InfoField
                     valore = Fn.RimuoviZeroIniziale(valore, -1)
                 End If
                 If valore <> "" Then
-                    ' Three implied decimal digits, so "12345" becomes "12.345". The value needs
-                    ' at least three characters here, otherwise Substring throws.
+                    ' Three implied decimal digits, so "12345" becomes "12.345", and "12" becomes
+                    ' "0.012".
+                    If valore.Length < 4 Then valore = valore.PadLeft(4, "0"c)
                     valore = valore.Substring(0, valore.Length - 3) & "." & valore.Substring(valore.Length - 3, 3)
                 End If
                 res = valore
@@ -263,8 +264,8 @@ Public Class InfoField
                     valore = Fn.RimuoviZeroIniziale(valore, -1)
                 End If
                 If valore <> "" Then
-                    ' Same split as the three-decimal case: "12345" becomes "12.345". The value
-                    ' needs at least three characters.
+                    ' Same split as the three-decimal case: "12345" becomes "12.345".
+                    If valore.Length < 4 Then valore = valore.PadLeft(4, "0"c)
                     valore = valore.Substring(0, valore.Length - 3) & "." & valore.Substring(valore.Length - 3, 3)
                 End If
                 res = valore
@@ -390,6 +391,7 @@ Public Class InfoField
                     valore = Fn.RimuoviZeroIniziale(valore, -1)
                 End If
                 If valore <> "" Then
+                    If valore.Length < 3 Then valore = valore.PadLeft(3, "0"c)
                     valore = valore.Substring(0, valore.Length - 2) & "." & valore.Substring(valore.Length - 2, 2)
                 End If
                 res = DB.fNum(valore)
@@ -398,6 +400,7 @@ Public Class InfoField
                     valore = Fn.RimuoviZeroIniziale(valore, -1)
                 End If
                 If valore <> "" Then
+                    If valore.Length < 4 Then valore = valore.PadLeft(4, "0"c)
                     valore = valore.Substring(0, valore.Length - 3) & "." & valore.Substring(valore.Length - 3, 3)
                 End If
                 res = DB.fNum(valore)
@@ -412,6 +415,7 @@ Public Class InfoField
                     valore = Fn.RimuoviZeroIniziale(valore, -1)
                 End If
                 If valore <> "" Then
+                    If valore.Length < 4 Then valore = valore.PadLeft(4, "0"c)
                     valore = valore.Substring(0, valore.Length - 3) & "." & valore.Substring(valore.Length - 3, 3)
                 End If
                 res = DB.fNum(valore)

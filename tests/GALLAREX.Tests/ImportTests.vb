@@ -141,6 +141,12 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub TracciatoFisso_ImportoATreDecimaliDiPocheCifre()
+        ' 0,012 in a six-digit field with three implied decimals (the L290 layout's Km).
+        Assert.Equal("0.012", New GALLAREX.InfoFieldV2("Km", GALLAREX.InfoFieldV2.Tipo.NumericoIIIDDD, 0, 6).OttieniValoreFormattato("000012"))
+    End Sub
+
+    <Fact>
     Public Sub TarsuPiuTipologie_TreFileImportatiDallaSchermata()
         AttivaEnterprise()
         Try
