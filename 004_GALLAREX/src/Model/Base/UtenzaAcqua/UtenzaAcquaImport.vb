@@ -50,6 +50,7 @@ Namespace Model.Base.UtenzaAcqua
             ' fl.IDImport after the header has been saved.
             Dim MV As Boolean = False
             Dim SW As New IO.StreamWriter(IO.File.Open(PathLog, IO.FileMode.Append))
+            Try
 
             SW.WriteLine("***********FILE :" & fileName)
 
@@ -112,6 +113,9 @@ Namespace Model.Base.UtenzaAcqua
                 End Try
 
             End Using
+            Finally
+                SW.Close()
+            End Try
 
 
         End Sub
