@@ -500,7 +500,7 @@ Namespace Model.Enterprise.BancheDati
                 strSQL += "                                   AND oicfin.Uiu_Id = oicfid.Uiu_Id "
                 ' Unlike the Catasto version, this matches TRS_Indirizzo directly on Toponimo and
                 ' Denom, with no lookup table for toponyms.
-                strSQL += " WHERE  oicfin.Toponimo=" & DB.fStr(dt.Rows(i).Item("Specifica").ToString) & " AND oicfin.Denom=" & DB.fStr(dt.Rows(i).Item("Denominazione").ToString)
+                strSQL += " WHERE  " & If(IsDBNull(dt.Rows(i).Item("Specifica")), "oicfin.Toponimo IS NULL", "oicfin.Toponimo=" & DB.fStr(dt.Rows(i).Item("Specifica").ToString)) & " AND oicfin.Denom=" & DB.fStr(dt.Rows(i).Item("Denominazione").ToString)
                 DB.ExecQry(strSQL, dtQRY)
                 If dtQRY.Rows.Count > 0 Then
                     '*** SE LA STRADA è ASSOCIABILE CON FABBRICATI
@@ -744,7 +744,11 @@ Namespace Model.Enterprise.BancheDati
                 DatiMetriciFinalizzazioneStradarioElementoCorrente += 1
                 ' Addresses of a merged street get the target's ID, not the street's own IDStrada.
                 strSQL = "  UPDATE TRS_Indirizzo SET fIDStrada=" & DB.fNum(dtStrade.Rows(i).Item("fIDStradaUnione").ToString)
-                strSQL += " WHERE Toponimo=" & DB.fStr(dtStrade.Rows(i).Item("Specifica").ToString)
+                If IsDBNull(dtStrade.Rows(i).Item("Specifica")) Then
+                    strSQL += " WHERE Toponimo IS NULL"
+                Else
+                    strSQL += " WHERE Toponimo=" & DB.fStr(dtStrade.Rows(i).Item("Specifica").ToString)
+                End If
                 strSQL += "   AND Denom=" & DB.fStr(dtStrade.Rows(i).Item("Denominazione").ToString)
                 DB.ExecQry(strSQL)
                 RaiseEvent DatiMetriciFinalizzazioneStradario_Progresso(DatiMetriciFinalizzazioneStradarioElementoCorrente, DatiMetriciFinalizzazioneStradarioNumeroElementi)
