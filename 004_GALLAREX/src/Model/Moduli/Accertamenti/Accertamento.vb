@@ -14,7 +14,7 @@ Namespace Model.Moduli.Accertamenti
             MyBase.New(Nothing, Nothing, Nothing)
         End Sub
 
-        Public Sub New(Optional db As OrmDb = Nothing, Optional dbConn As Data.Common.DbConnection = Nothing, Optional dbTrans As Data.Common.DbTransaction = Nothing)
+        Public Sub New(db As OrmDb, Optional dbConn As Data.Common.DbConnection = Nothing, Optional dbTrans As Data.Common.DbTransaction = Nothing)
             MyBase.New(db, dbConn, dbTrans)
         End Sub
 
@@ -504,10 +504,10 @@ Namespace Model.Moduli.Accertamenti
 
             ' COPIO IL MODELLO ALL'INTERNO DI UNA TEMP ED LE CAMBIO ESTENSIONE IN PDF
             Dim pMod As String = IO.Path.Combine(ModelloLettera.PathModelli, idMazzoModelli)
-            ' The temporary folder is named from the current time down to the second, so every
+            ' The temporary folder is named from the current time and a unique suffix, so every
             ' export gets its own copy of the template and the stored template folder is never
             ' written to.
-            Dim pTmp As String = IO.Path.Combine(ModelloLettera.PathTemp, Date.Now.ToString("ddMMyyyyhhmmss"))
+            Dim pTmp As String = IO.Path.Combine(ModelloLettera.PathTemp, Date.Now.ToString("ddMMyyyyHHmmss") & "_" & Guid.NewGuid().ToString("N"))
             ' The whole template folder is copied, not just the HTML file, so any files kept
             ' beside the template are still next to it when it is converted.
             Fn.DirectoryCopy(pMod, pTmp, True)
@@ -535,6 +535,9 @@ Namespace Model.Moduli.Accertamenti
             ' depend on it, because all four properties are filled regardless.
             c &= "_Imm" & progImmobileCorrente
             c &= "_" & tblAcc.Rows(0).Item("IDAccertamento").ToString
+            For Each ch As Char In IO.Path.GetInvalidFileNameChars()
+                c = c.Replace(ch, "_"c)
+            Next
             ' File.Move throws IOException if a file with this name is already in pathOut, so
             ' exporting the same record and property twice to one folder fails at this step.
             IO.File.Move(fPdf, IO.Path.Combine(pathOut, c & ".pdf"))
@@ -568,7 +571,7 @@ Namespace Model.Moduli.Accertamenti
 
             ' COPIO IL MODELLO ALL'INTERNO DI UNA TEMP ED LE CAMBIO ESTENSIONE IN PDF
             Dim pMod As String = IO.Path.Combine(ModelloLettera.PathModelli, idMazzoModelli)
-            Dim pTmp As String = IO.Path.Combine(ModelloLettera.PathTemp, Date.Now.ToString("ddMMyyyyhhmmss"))
+            Dim pTmp As String = IO.Path.Combine(ModelloLettera.PathTemp, Date.Now.ToString("ddMMyyyyHHmmss") & "_" & Guid.NewGuid().ToString("N"))
 
             Fn.DirectoryCopy(pMod, pTmp, True)
             Dim f As String = IO.Directory.GetFiles(pTmp, "*.htm*")(0)
