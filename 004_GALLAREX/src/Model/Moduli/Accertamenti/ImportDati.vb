@@ -28,8 +28,9 @@ Public Class ImportDati : Implements IImport
     ' call.
     Dim _sw As New System.IO.StreamWriter(System.IO.File.Open(PathLog, System.IO.FileMode.Append))
     _sw.WriteLine("***********FILE :" & fileName)
-      Dim connection As System.Data.Common.DbConnection = DB.GetNewConnection
+      Dim connection As System.Data.Common.DbConnection = Nothing
       Try
+        connection = DB.GetNewConnection
         Dim transaction = connection.BeginTransaction
         Try
           Dim dbAnagrafe As New Orm.Data.OrmDb
@@ -113,7 +114,7 @@ Public Class ImportDati : Implements IImport
                                         ' Only 16-character tax codes carry birth data. Characters
                                         ' 12-15 hold the cadastral code of the birth place. Other
                                         ' lengths leave these fields as read.
-                                        If Me.OutCalcolaLuogoDataNascita And rec.CodiceFiscale.Length = 16 Then
+                                        If Me.OutCalcolaLuogoDataNascita AndAlso rec.CodiceFiscale IsNot Nothing AndAlso rec.CodiceFiscale.Length = 16 Then
                                           rec.LuogoNascita = (New Comune).OttieniNomeDaCatastale(rec.CodiceFiscale.Substring(11, 4))
                                           rec.DataNascita = CDate(AnagrafeValidaService.EstraiDataNascitaCF(rec.CodiceFiscale))
                                         End If
@@ -138,8 +139,9 @@ Public Class ImportDati : Implements IImport
         Throw ex
         End Try
       Finally
-        ' The connection is released whether the import succeeded or failed.
+        ' The connection and the log are released whether the import succeeded or failed.
         If connection IsNot Nothing Then connection.Dispose()
+        _sw.Dispose()
       End Try
   End Sub
 
