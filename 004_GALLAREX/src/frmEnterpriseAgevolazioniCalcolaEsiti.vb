@@ -52,7 +52,7 @@ Public Class frmEnterpriseAgevolazioniCalcolaEsiti
         Dim er As New Enterprise.Agevolazioni.Richieste
 
         '--- Apriamo il file di log degli errori
-        Dim strErrore As System.IO.StreamWriter = Fn.CreateStreamWriter("LOG\agevolazioniesitocalcoloautomatico" & DateTime.Now.ToString("yyyyMMddhhmmss") & ".log")
+        Dim strErrore As System.IO.StreamWriter = Fn.CreateStreamWriter("LOG\agevolazioniesitocalcoloautomatico" & DateTime.Now.ToString("yyyyMMddHHmmss") & ".log")
 
         '--- Imposta il già calcolato CSRedditi a Nothing per ricalcolarli
         Dim qry = "UPDATE ENT_AgevolazioniRichieste SET EsitoCalcolatoAutomatico=NULL,CSRedditi=NULL,CSRendimentoPatrimonioMobiliare=NULL,CSDetrazioni=NULL,CSPatrimonioImmobiliare=NULL,CSScalaEquiv=NULL,CSPatrimonioMobiliare=PatrimonioMobiliare,CSDetrazionePatrimonioImmobiliare=NULL " & _

@@ -118,9 +118,9 @@ Public Class ModelloLettera
 
   Public Shared Sub AnteprimaModello(codice As String)
     Dim pathModello As String = IO.Path.Combine(PathModelli, codice)
-    ' hh is the 12-hour clock. Two previews in the same second, or twelve hours apart on the same
-    ' day, get the same folder name.
-    Dim pathTemp_ As String = IO.Path.Combine(PathTemp, Date.Now.ToString("ddMMyyyyhhmmss")) & "\"
+    ' The folder name combines the 24-hour time with a unique suffix, so each preview gets its own
+    ' folder.
+    Dim pathTemp_ As String = IO.Path.Combine(PathTemp, Date.Now.ToString("ddMMyyyyHHmmss") & "_" & Guid.NewGuid().ToString("N")) & "\"
     Fn.DirectoryCopy(pathModello, pathTemp_, True)
     ' "*.htm*" matches .htm and .html. Only the first file found is converted, and a folder with
     ' no such file makes this index throw.
