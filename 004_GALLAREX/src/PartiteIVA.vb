@@ -48,9 +48,9 @@ Public Class PartiteIVA
         Dim sql As String
         Dim AggiungiProprietario As Boolean
         Dim IDImport As String = DB.ProssimoID("IDImport", "partite_iva_import", con)
-        Dim badir As Workbook
-        badir = Workbook.getWorkbook(pathFile)
+        Dim badir As Workbook = Nothing
         Try
+            badir = Workbook.getWorkbook(pathFile)
             'REGISTRA IMPORT
             sql = "  INSERT INTO partite_iva_import(IDImport,NomeFile,DataImport) "
             sql = sql & " VALUES (" & DB.fNum(IDImport) & "," & DB.fStr(System.IO.Path.GetFileName(pathFile)) & "," & DB.fDate(DateTime.Now.ToShortDateString) & ")"
@@ -70,7 +70,7 @@ Public Class PartiteIVA
                     AggiungiProprietario = False
 
                     For Each tf In Tracciato_PartiteIVADati
-                        AggiungiProprietario = AggiungiProprietario Or AggiungiCampoSeEsiste(badir.Sheets(0), ir, tf, sqlCampi, sqlValori)
+                        AggiungiProprietario = AggiungiProprietario Or AggiungiCampoSeEsiste(badir.Sheets(0), ir, tf, sqlCampi, sqlValori, carPrefisso, carPostFisso)
                     Next
                     If AggiungiProprietario Then
 
@@ -106,6 +106,9 @@ Public Class PartiteIVA
         Catch ex As Exception
             EliminaFlusso(IDImport)
             Throw ex
+        Finally
+            If badir IsNot Nothing Then badir.close()
+            con.Close()
         End Try
 
 
@@ -294,7 +297,7 @@ Public Class PartiteIVA
         Tracciato_PartiteIVADati.Add(New InfoFieldV2("FRAZIONE", InfoFieldV2.Tipo.Alfanumerico, -1, -1, False, Nothing, "", Nothing, "", True, "", New ValidationRules("FRAZIONE", 100, ValidationRules.ValidationType.StringType)))
         Tracciato_PartiteIVADati.Add(New InfoFieldV2("ALTRE-INDICAZIONI", InfoFieldV2.Tipo.Alfanumerico, -1, -1, False, Nothing, "", Nothing, "", True, "", New ValidationRules("ALTRE-INDICAZIONI", 100, ValidationRules.ValidationType.StringType)))
         Tracciato_PartiteIVADati.Add(New InfoFieldV2("AA-ADD", InfoFieldV2.Tipo.Numerico, -1, -1, False, Nothing, "", Nothing, "", True, "", New ValidationRules("AA-ADD", 4, ValidationRules.ValidationType.IntegerType)))
-        Tracciato_PartiteIVADati.Add(New InfoFieldV2("IND", InfoFieldV2.Tipo.Numerico, -1, -1, False, Nothing, "", Nothing, "", True, "", New ValidationRules("PRG", 5, ValidationRules.ValidationType.IntegerType)))
+        Tracciato_PartiteIVADati.Add(New InfoFieldV2("IND", InfoFieldV2.Tipo.Numerico, -1, -1, False, Nothing, "", Nothing, "", True, "", New ValidationRules("IND", 5, ValidationRules.ValidationType.IntegerType)))
         Tracciato_PartiteIVADati.Add(New InfoFieldV2("DIP", InfoFieldV2.Tipo.Alfanumerico, -1, -1, False, Nothing, "", Nothing, "", True, "", New ValidationRules("DIP", 10, ValidationRules.ValidationType.StringType)))
         Tracciato_PartiteIVADati.Add(New InfoFieldV2("C-FISCALE", InfoFieldV2.Tipo.Alfanumerico, -1, -1, False, Nothing, "0", {11, 16}, "", True, "", New ValidationRules("C-FISCALE", 16, ValidationRules.ValidationType.StringType)))
         Tracciato_PartiteIVADati.Add(New InfoFieldV2("PARTITA-IVA", InfoFieldV2.Tipo.Alfanumerico, -1, -1, False, Nothing, "0", {11, 16}, "", True, "", New ValidationRules("PARTITA-IVA", 16, ValidationRules.ValidationType.StringType)))
