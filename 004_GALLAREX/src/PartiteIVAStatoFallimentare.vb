@@ -50,10 +50,11 @@ Public Class PartiteIVAStatoFallimentare
     Dim pivastimpID = DB.ProssimoID("IDImport", "GDT_partite_iva_statofallimentare_import", cn, c)
     Dim pivastfID As String
     'carico excel
-    Dim book As NExcel.Workbook = NExcel.Workbook.getWorkbook(pathFile)
+    Dim book As NExcel.Workbook = Nothing
 
     Dim nRiga As Integer = 0
     Try
+      book = NExcel.Workbook.getWorkbook(pathFile)
 
 
       'costruisco sql per scrittura testata
@@ -76,7 +77,7 @@ Public Class PartiteIVAStatoFallimentare
         Dim sqlValori As String = ""
         Dim esisteCampo As Boolean = False
         For Each c1 As InfoFieldV2 In Tracciato_PartiteIVADati
-          esisteCampo = esisteCampo Or AggiungiCampoSeEsiste(book.Sheets(0), r, c1, SQLCampi, sqlValori)
+          esisteCampo = esisteCampo Or AggiungiCampoSeEsiste(book.Sheets(0), r, c1, SQLCampi, sqlValori, carPrefisso, carPostFisso)
         Next
 
         'scrivo il dato di riga se esistono campi valorizzati
@@ -96,6 +97,9 @@ Public Class PartiteIVAStatoFallimentare
     Catch ex As Exception
       c.Rollback()
       Throw New Exception("Riga " & nRiga & ":" & ex.Message)
+    Finally
+      If book IsNot Nothing Then book.close()
+      cn.Close()
     End Try
 
   End Sub
