@@ -129,8 +129,9 @@ Public Class PermessiCostruire
     Dim Trans = conn.BeginTransaction()
     Dim sqlFlusso As String
     Dim IDImport As String = DB.ProssimoID("IDImport", "ENT_PermessiCostruireImport", conn, Trans)
-    Dim wb As Workbook = Workbook.getWorkbook(pathFile)
+    Dim wb As Workbook = Nothing
     Try
+      wb = Workbook.getWorkbook(pathFile)
 
       ' insert in import
       sqlFlusso = "  INSERT INTO ENT_PermessiCostruireImport(IDImport,NomeFile                                                   ,DataImport                                                      ,TipoFile) "
@@ -171,7 +172,7 @@ Public Class PermessiCostruire
           For Each f In tracciato
             ' Or, not OrElse: every layout field must be tried so that all matching columns are
             ' appended, even after an earlier field has already returned True.
-            inseriti = inseriti Or AggiungiCampoSeEsiste(wb.Sheets(0), cr, f, sqlCampi, sqlValori)
+            inseriti = inseriti Or AggiungiCampoSeEsiste(wb.Sheets(0), cr, f, sqlCampi, sqlValori, carPrefisso, carPostFisso)
           Next
           ' A row is written only if at least one layout field found both its header and a
           ' non-Nothing cell. Otherwise no ID is drawn for it.
@@ -192,6 +193,9 @@ Public Class PermessiCostruire
     Catch ex As Exception
       Trans.Rollback()
       Throw ex
+    Finally
+      If wb IsNot Nothing Then wb.close()
+      conn.Close()
     End Try
 
   End Sub

@@ -100,8 +100,9 @@ Public Class TARSUGestionaleImportFileUnicoExcel
         Dim query As String
         Dim dt As DataTable = Nothing
         ' The import reads only the first sheet of the workbook.
-        Dim wb As Workbook = Workbook.getWorkbook(pathFile)
+        Dim wb As Workbook = Nothing
         Try
+            wb = Workbook.getWorkbook(pathFile)
             Dim numeroRigheEffettive As Integer = 0
             Dim numeroErrori As Integer = 0
             Dim pageCorrente As Integer = 0
@@ -295,7 +296,11 @@ Public Class TARSUGestionaleImportFileUnicoExcel
             Dichiarazioni.DB.ExecQry(query, cn)
             sw.Close()
         Catch ex As Exception
+            sw.Close()
             Throw ex
+        Finally
+            If wb IsNot Nothing Then wb.close()
+            cn.Close()
         End Try
     End Sub
     ''' <summary>

@@ -36,9 +36,10 @@ Public Class TARSUMorosi
         Dim DBC As DbConnection = Dichiarazioni.DB.GetNewConnection
         Dim DBT As DbTransaction = DBC.BeginTransaction
         Dim IDImportMorosi As String = Dichiarazioni.DB.ProssimoID("IDImportMorosi", "dbo.ENT_TARSU_MorosiImport", DBC, DBT)
-        Dim wb As NExcel.Workbook = NExcel.Workbook.getWorkbook(pathFile)
+        Dim wb As NExcel.Workbook = Nothing
 
         Try
+            wb = NExcel.Workbook.getWorkbook(pathFile)
             Dim SQLComm As String = ""
             'Salvataggio nuova importazione e recupero ID
             SQLComm = "  INSERT INTO ENT_TARSU_MorosiImport(IDImportMorosi,NomeFile,DataImport,NumeroRecord) "
@@ -54,7 +55,7 @@ Public Class TARSUMorosi
                     Dim SQLValori As String = ""
                     Dim almenounocampo As Boolean = False
                     For Each ref As InfoFieldV2 In Tracciato_Morosi
-                        almenounocampo = almenounocampo Or AggiungiCampoSeEsiste(wb.Sheets(0), d, ref, SQLCampi, SQLValori)
+                        almenounocampo = almenounocampo Or AggiungiCampoSeEsiste(wb.Sheets(0), d, ref, SQLCampi, SQLValori, carPrefisso, carPostFisso)
                     Next
 
                     If almenounocampo Then
@@ -73,6 +74,9 @@ Public Class TARSUMorosi
         Catch ex As Exception
             DBT.Rollback()
             Throw ex
+        Finally
+            If wb IsNot Nothing Then wb.close()
+            DBC.Close()
         End Try
     End Sub
 

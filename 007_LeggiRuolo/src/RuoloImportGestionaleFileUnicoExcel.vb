@@ -133,9 +133,10 @@ Public Class RuoloImportGestionaleFileUnicoExcel
         Dim sql As String
         Dim DtbNazioni As DataTable = Nothing
 
-        Dim WSheet As NExcel.Workbook = NExcel.Workbook.getWorkbook(pathFile)
+        Dim WSheet As NExcel.Workbook = Nothing
 
         Try
+            WSheet = NExcel.Workbook.getWorkbook(pathFile)
 
             Dim i As Integer = 0
             Dim numErrori As Integer = 0
@@ -440,8 +441,12 @@ Public Class RuoloImportGestionaleFileUnicoExcel
 
         Catch ex As Exception
 
+            fileErrori.Close()
             Throw ex
 
+        Finally
+            If WSheet IsNot Nothing Then WSheet.close()
+            DBNET.Close()
         End Try
 
 

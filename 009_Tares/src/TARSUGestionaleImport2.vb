@@ -56,8 +56,9 @@ Public Class TARSUGestionaleImport2
         Dim sql As String
         Dim dt As DataTable = Nothing
         ' Only the first sheet of the workbook is read.
-        Dim TARES As NExcel.Workbook = NExcel.Workbook.getWorkbook(pathFile)
+        Dim TARES As NExcel.Workbook = Nothing
         Try
+            TARES = NExcel.Workbook.getWorkbook(pathFile)
             ' The import replaces the data rather than adding to it. All four tables are emptied
             ' before any row is read, and ENT_TARSUTipiEsenzione is rebuilt from the declarations
             ' at the end.
@@ -330,7 +331,11 @@ Public Class TARSUGestionaleImport2
             Dichiarazioni.DB.ExecQry(sql, cn)
             errw.Close()
         Catch ex As Exception
+            errw.Close()
             Throw ex
+        Finally
+            If TARES IsNot Nothing Then TARES.close()
+            cn.Close()
         End Try
     End Sub
 
