@@ -158,7 +158,7 @@ Public Class Redditi
             where &= " AND " & tblFlussi & ".Anno=" & Dichiarazioni.DBRedditi.fStr(anno)
         End If
 
-        where &= " ORDER BY 4,9,2," & Dichiarazioni.DB.fPad(tblDichiarazioneQuadri & ".ValoreContabile", 12, False)
+        where &= " ORDER BY 4,5,2,9," & Dichiarazioni.DB.fPad(tblDichiarazioneQuadri & ".ValoreContabile", 12, False)
         ' CodiceQuadroDB carries the full code, while CodiceQuadro is cut to its last 8
         ' characters.
         Dichiarazioni.DBRedditi.ExecQry(where, rtn)
@@ -257,7 +257,7 @@ Public Class Redditi
                             , "PL001001" _
                             , "PL003001" _
                             , "PL004001" _
-                            , "PL0014001" _
+                            , "PL014001" _
                             , "DB001001" _
                             , "RA011009" _
                             , "RA011010" _
@@ -280,7 +280,7 @@ Public Class Redditi
                             , "PL001001" _
                             , "PL003001" _
                             , "PL004001" _
-                            , "PL0014001" _
+                            , "PL014001" _
                             , "DB001001" _
                             , "RA011010" _
                             , "RA011011" _
