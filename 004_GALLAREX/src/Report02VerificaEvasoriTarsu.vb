@@ -124,11 +124,12 @@ Public Class Report02VerificaEvasoriTarsu
         elencoAE = New List(Of String)
         If fileName.Trim <> "" Then
             'leggere il file contenente l'elenco delle AE da elaborare
-            Dim tr As New System.IO.StreamReader(fileName)
-            Do While Not tr.EndOfStream
-                Dim riga As String = tr.ReadLine()
-                elencoAE.Add(riga)
-            Loop
+            Using tr As New System.IO.StreamReader(fileName)
+                Do While Not tr.EndOfStream
+                    Dim riga As String = tr.ReadLine()
+                    elencoAE.Add(riga)
+                Loop
+            End Using
         End If
     End Sub
 #End Region
@@ -171,27 +172,35 @@ Public Class Report02VerificaEvasoriTarsu
         Dim CFPIVALocazione As List(Of String)
         Dim printIncludLocaz As Boolean
 
-        Dim swAcc As System.IO.StreamWriter 'stream writer accertamento
-        Dim swNoAng As System.IO.StreamWriter 'stream writer possibili accertamenti
-        Dim swLog As System.IO.StreamWriter 'stream writer file di log
+        Dim swAcc As System.IO.StreamWriter = Nothing 'stream writer accertamento
+        Dim swNoAng As System.IO.StreamWriter = Nothing 'stream writer possibili accertamenti
+        Dim swLog As System.IO.StreamWriter = Nothing 'stream writer file di log
 
         ' Insert at Length - 4 expects a four-character extension such as ".csv", so "out.csv"
         ' becomes "out_ACCERTARE.csv". A name shorter than four characters throws
         ' ArgumentOutOfRangeException before any file is opened.
         Dim strNomeFile As String = fileOutput.Insert(fileOutput.Length - 4, "_ACCERTARE") 'nome file accertamento
-        swAcc = Fn.CreateStreamWriter(strNomeFile)
-        strNomeFile = fileOutput.Insert(fileOutput.Length - 4, "_VERIFICARE") 'nome file accertamento leggero
-        swNoAng = Fn.CreateStreamWriter(strNomeFile)
+        Try
+            swAcc = Fn.CreateStreamWriter(strNomeFile)
+            strNomeFile = fileOutput.Insert(fileOutput.Length - 4, "_VERIFICARE") 'nome file accertamento leggero
+            swNoAng = Fn.CreateStreamWriter(strNomeFile)
 
-        ' The log path is relative to the current directory, and only the bare name of fileOutput
-        ' is kept. For example, "C:\dati\out.csv" gives "LOG\out.log".
-        strNomeFile = "LOG\" & IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log"       'nome file di log
-        swLog = Fn.CreateStreamWriter(strNomeFile)
+            ' The log path is relative to the current directory, and only the bare name of fileOutput
+            ' is kept. For example, "C:\dati\out.csv" gives "LOG\out.log".
+            strNomeFile = "LOG\" & IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log"       'nome file di log
+            swLog = Fn.CreateStreamWriter(strNomeFile)
 
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
-        'inizializzo elenco nuclei da includere nell'elaborazione
-        InizializzaNucleiFamiliariIncludereElaborazione(fileElencoNucleiIncludere, elencoAEInclude)
-        tblDenunce = RicercaAnagraficheDaAnalizzareAccertare(anno, letteraDa, letteraA, codFiscale)
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
+            'inizializzo elenco nuclei da includere nell'elaborazione
+            InizializzaNucleiFamiliariIncludereElaborazione(fileElencoNucleiIncludere, elencoAEInclude)
+            tblDenunce = RicercaAnagraficheDaAnalizzareAccertare(anno, letteraDa, letteraA, codFiscale)
+        Catch
+            If swAcc IsNot Nothing Then swAcc.Close()
+            If swNoAng IsNot Nothing Then swNoAng.Close()
+            If swLog IsNot Nothing Then swLog.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
         ' Resetting the flag here discards any Annulla call made before the run started.
         mElaborazioneAnnullata = False
         ProgressoCorrente = 0
@@ -323,6 +332,7 @@ Public Class Report02VerificaEvasoriTarsu
                     swLog.Close()
                     swAcc.Close()
                     swNoAng.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
             Catch ex As Exception
@@ -333,6 +343,7 @@ Public Class Report02VerificaEvasoriTarsu
         swLog.Close()
         swAcc.Close()
         swNoAng.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
@@ -595,9 +606,11 @@ Public Class Report02VerificaEvasoriTarsu
             If tblDatiMetrici.Rows.Count = 0 Then
                 tblCatasto.DefaultView.RowFilter = "CodiceFiscale='" & tblNucleoFamiliare.Rows(i)("ANA_COD_FIS").ToString & "'"
                 For Each rigaLoc As DataRow In tblLocazioniSoggetto.Rows
-                    If rigaLoc("CFPIVAProprietario").ToString <> "" Then
-                        tblCatasto.DefaultView.RowFilter &= " OR CodiceFiscale='" & rigaLoc("CFPIVAProprietario").ToString & "'"
-                    End If
+                    For Each cfProprietario As String In rigaLoc("CFPIVAProprietario").ToString.Split(","c)
+                        If cfProprietario <> "" Then
+                            tblCatasto.DefaultView.RowFilter &= " OR CodiceFiscale='" & cfProprietario & "'"
+                        End If
+                    Next
                 Next
                 tblCatastoSoggetto = tblCatasto.DefaultView.ToTable
             End If
@@ -620,7 +633,7 @@ Public Class Report02VerificaEvasoriTarsu
                                Select New Immobile With {.Sez = x.Field(Of String)("SezioneUrbana"), .Fog = x.Field(Of String)("Foglio"), .Num = x.Field(Of String)("Numero"), .Den = x.Field(Of String)("Denominatore"), .Subalt = x.Field(Of String)("Subalterno"), .Ind = x.Field(Of String)("Indirizzo"), .Cat = x.Field(Of String)("Categoria")}).Distinct.ToList
                 numImmRilevati = lstImmobili.Count.ToString
                 tmpTipoImmRilevati = "CAT"
-            ElseIf tblDichiarazioniICIOggetti IsNot Nothing AndAlso tblDichiarazioniICIOggetti.Rows.Count > 0 Then
+            ElseIf tblICIOggettiSoggetto IsNot Nothing AndAlso tblICIOggettiSoggetto.Rows.Count > 0 Then
                 lstImmobili = (From x In tblICIOggettiSoggetto
                                Select New Immobile With {.Sez = x.Field(Of String)("SezioneCatastale"), .Fog = x.Field(Of String)("FoglioCatastale"), .Num = x.Field(Of String)("Mappale"), .Subalt = x.Field(Of String)("Subalterno"), .Ind = x.Field(Of String)("DenominazioneVia"), .Cat = x.Field(Of String)("CodiceCategoriaCatastale")}).Distinct.ToList
                 numImmRilevati = lstImmobili.Count.ToString
@@ -935,9 +948,11 @@ ByVal annoInput As String, ByVal casAccVer As Integer, ByVal ricercaImmobiliPerP
                         If tblDatiMetrici.Rows.Count = 0 Then
                             tblCatasto.DefaultView.RowFilter = "CodiceFiscale='" & tblNucleoFamiliare.Rows(i)("ANA_COD_FIS").ToString & "'"
                             For Each rigaLoc As DataRow In tblLocazioniSoggetto.Rows
-                                If rigaLoc("CFPIVAProprietario").ToString <> "" Then
-                                    tblCatasto.DefaultView.RowFilter &= " OR CodiceFiscale='" & rigaLoc("CFPIVAProprietario").ToString & "'"
-                                End If
+                                For Each cfProprietario As String In rigaLoc("CFPIVAProprietario").ToString.Split(","c)
+                                    If cfProprietario <> "" Then
+                                        tblCatasto.DefaultView.RowFilter &= " OR CodiceFiscale='" & cfProprietario & "'"
+                                    End If
+                                Next
                             Next
                             tblCatastoSoggetto = tblCatasto.DefaultView.ToTable
                         End If
@@ -962,7 +977,7 @@ ByVal annoInput As String, ByVal casAccVer As Integer, ByVal ricercaImmobiliPerP
                                            Select New Immobile With {.Sez = x.Field(Of String)("SezioneUrbana"), .Fog = x.Field(Of String)("Foglio"), .Num = x.Field(Of String)("Numero"), .Den = x.Field(Of String)("Denominatore"), .Subalt = x.Field(Of String)("Subalterno"), .Ind = x.Field(Of String)("Indirizzo"), .Cat = x.Field(Of String)("Categoria")}).Distinct.ToList
                             numImmRilevati = lstImmobili.Count.ToString
                             tmpTipoImmRilevati = "CAT"
-                        ElseIf tblDichiarazioniICIOggetti IsNot Nothing AndAlso tblDichiarazioniICIOggetti.Rows.Count > 0 Then
+                        ElseIf tblICIOggettiSoggetto IsNot Nothing AndAlso tblICIOggettiSoggetto.Rows.Count > 0 Then
                             lstImmobili = (From x In tblICIOggettiSoggetto
                                            Select New Immobile With {.Sez = x.Field(Of String)("SezioneCatastale"), .Fog = x.Field(Of String)("FoglioCatastale"), .Num = x.Field(Of String)("Mappale"), .Subalt = x.Field(Of String)("Subalterno"), .Ind = x.Field(Of String)("DenominazioneVia"), .Cat = x.Field(Of String)("CodiceCategoriaCatastale")}).Distinct.ToList
                             numImmRilevati = lstImmobili.Count.ToString
