@@ -102,7 +102,7 @@ Public Class Report03AnalisiImmobiliCatasto
         elencoAE = New List(Of String)
         ' A blank file name leaves the list empty, so no property is excluded.
         If fileName.Trim() <> "" Then
-            Dim sr As New System.IO.StreamReader(fileName)
+            Using sr As New System.IO.StreamReader(fileName)
             Do While Not sr.EndOfStream
                 Dim l As String = sr.ReadLine()
                 If l.Trim() <> "" Then
@@ -114,6 +114,7 @@ Public Class Report03AnalisiImmobiliCatasto
                     elencoAE.Add(l)
                 End If
             Loop
+            End Using
         End If
     End Sub
 
@@ -151,14 +152,22 @@ Public Class Report03AnalisiImmobiliCatasto
         Dim nomeFileLog As String = $"report3Err_{DateTime.Now.ToString("yyyyMMddHHmmss")}.log"
         Dim sr As New System.IO.StreamWriter(nomeFileLog)
 
-        ' Every query here uses this connection unless another is passed, so it must be set before
-        ' any lookup.
-        ConnessionUtilizzare = DB.GetNewConnection()
+        Dim tblCatastoImmoiliDaAnalizzare As DataTable = Nothing
+        Try
+            ' Every query here uses this connection unless another is passed, so it must be set before
+            ' any lookup.
+            ConnessionUtilizzare = DB.GetNewConnection()
 
-        'ricerca catasto immobili da analizzare
-        Dim tblCatastoImmoiliDaAnalizzare As DataTable = RicercaCatastoImmobili(filtroCatastoIDImportFabbricati, filtroSezione, filtroFoglio, filtroNumero, filtroSubalterno, filtroCategoria)
-        'inizializza soggetti da non analizzare
-        InizializzaElencoSoggettiEscludereElaborazione(fileElencoSoggettiEscludere, elencoAE)
+            'ricerca catasto immobili da analizzare
+            tblCatastoImmoiliDaAnalizzare = RicercaCatastoImmobili(filtroCatastoIDImportFabbricati, filtroSezione, filtroFoglio, filtroNumero, filtroSubalterno, filtroCategoria)
+            'inizializza soggetti da non analizzare
+            InizializzaElencoSoggettiEscludereElaborazione(fileElencoSoggettiEscludere, elencoAE)
+        Catch
+            sr.Close()
+            sw.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
 
         ' Counters are reset after the property query, so NumeroRecordElaborare equals the number
         ' of rows found.
@@ -230,6 +239,7 @@ Public Class Report03AnalisiImmobiliCatasto
                 If ElaborazioneAnnullata Then
                     sr.Close()
                     sw.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -244,6 +254,7 @@ FINECICLO:
         Next
         sr.Close()
         sw.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     Public Sub CatastoAssociaIndirizzoAnagrafico(ByRef tblCatastoIntestatari As DataTable, tblAnagrafeResidenti As DataTable)
@@ -568,7 +579,7 @@ FINECICLO:
 
         qry += " UNION "
 
-        qry += " SELECT " & nomeTabUtenzeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & nomeTabUtenzeGas & ".AnnoRiferimento, " & nomeTabUtenzeGas & ".CodiceFiscaleTitolare," & nomeTabUtenzeGas & ".Denominazione, " & nomeTabUtenzeGas & ".IndirizzoSede, " & nomeTabUtenzeGas & ".NumeroMesiFatturazione, " & nomeTabUtenzeGas & ".SpesaConsumo,0 AS KWhFatturati , " & nomeTabTipologieUtenzeGas & ".Descrizione, " & nomeTabUtenzeGas & ".CodiceIdentificativo, " & nomeTabUtenzeGas & ".CodiceFiscaleErogante," & DB.fDateR(nomeTabUtenzeGas & ".DataNascita") & " AS DataNascita, " & nomeTabUtenzeGas & ".ComuneNascita, " & nomeTabUtenzeGas & ".ProvinciaNascita  " &
+        qry += " SELECT " & nomeTabUtenzeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & nomeTabUtenzeGas & ".AnnoRiferimento, " & nomeTabUtenzeGas & ".CodiceFiscaleTitolare," & nomeTabUtenzeGas & ".Denominazione, " & nomeTabUtenzeGas & ".IndirizzoSede, " & nomeTabUtenzeGas & ".NumeroMesiFatturazione, " & nomeTabUtenzeGas & ".SpesaConsumo,0 AS KWhFatturati , " & nomeTabTipologieUtenzeGas & ".Descrizione, " & nomeTabUtenzeGas & ".CodiceFiscaleErogante, " & nomeTabUtenzeGas & ".CodiceIdentificativo," & DB.fDateR(nomeTabUtenzeGas & ".DataNascita") & " AS DataNascita, " & nomeTabUtenzeGas & ".ComuneNascita, " & nomeTabUtenzeGas & ".ProvinciaNascita  " &
                 " FROM " & nomeTabUtenzeGas & " LEFT JOIN " & nomeTabTipologieUtenzeGas & " ON " & nomeTabUtenzeGas & ".TipoUtenza = " & nomeTabTipologieUtenzeGas & ".IDTipo  " &
                 " WHERE " & PreparaFiltroCF(lisCF, nomeTabUtenzeGas & ".CodiceFiscaleTitolare")
 
@@ -676,8 +687,8 @@ FINECICLO:
             For i As Integer = 0 To lstCfPiva.Count - 1
                 If lstCfPiva(i).Trim <> "" Then
                     OttieniNucleoFamiliare(lstCfPiva(i).Trim, annoAnagrafe, tbl, lstCFContr)
+                    lstRet.AddRange(lstCFContr)
                 End If
-                lstRet.AddRange(lstCFContr)
             Next
         Else
             lstRet = lstCfPiva

@@ -78,7 +78,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
     Public Overloads Sub InizializzaElencoSoggettiEscludereElaborazione(ByVal fileName As String, ByRef elencoAE As List(Of String))
         elencoAE = New List(Of String)
         If fileName.Trim = "" Then Exit Sub
-        Dim objReader As New System.IO.StreamReader(fileName)
+        Using objReader As New System.IO.StreamReader(fileName)
         Do While Not objReader.EndOfStream
             Dim x As String
             x = objReader.ReadLine
@@ -90,6 +90,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
                 elencoAE.Add(x)
             End If
         Loop
+        End Using
 
     End Sub
 

@@ -33,7 +33,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         elencoAE = New List(Of String)
 
         If Not fileName.Trim = "" Then
-            Dim sr As New System.IO.StreamReader(fileName)
+            Using sr As New System.IO.StreamReader(fileName)
             While Not sr.EndOfStream
                 Dim app As String = sr.ReadLine
                 If Not app.Trim = "" Then
@@ -44,6 +44,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
                     elencoAE.Add(app)
                 End If
             End While
+            End Using
         End If
 
     End Sub
