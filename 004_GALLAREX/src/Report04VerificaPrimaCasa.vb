@@ -121,15 +121,21 @@ Public Class Report04VerificaPrimaCasa
 
 
         'Inizializzazioni
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
         ' Runs once, before any OttieniDatiAnagrafica call looks up a registry year.
         AnagrafeResidentiFilesAnnuali.InizializzaAnniAnagrafica()
+        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
 
 
         Dim tblTotali As DataTable
 
         '   1)Ricerca immobili e dichiarazioni da verificare
-        tblTotali = RicercaImmobiliDichiarazioniVerificare(filtroAbitazionePrinciapale, filtroAgevolazioni, filtroSezione, filtroFoglio, filtroNumero, filtroSubalterno, filtroIndirizzo)
+        Try
+            tblTotali = RicercaImmobiliDichiarazioniVerificare(filtroAbitazionePrinciapale, filtroAgevolazioni, filtroSezione, filtroFoglio, filtroNumero, filtroSubalterno, filtroIndirizzo)
+        Catch
+            textWR_LOG.Close()
+            ConnessionUtilizzare.Close()
+            Throw
+        End Try
 
         'Configurazione dell'avanzamento in base al numero di record 
         '  da elaborare
@@ -215,6 +221,7 @@ Public Class Report04VerificaPrimaCasa
                     ' The writer is open here, because the first call to
                     ' ControllaSeGenerareNuovoReport created it.
                     textWR_OUTPUT_CORRENTE.Close()
+                    ConnessionUtilizzare.Close()
                     Return
                 End If
 
@@ -234,6 +241,7 @@ Public Class Report04VerificaPrimaCasa
         textWR_LOG.Close()
         ' The writer is Nothing when tblTotali has no rows and no file was opened.
         If textWR_OUTPUT_CORRENTE IsNot Nothing Then textWR_OUTPUT_CORRENTE.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
     ''' <summary>
@@ -385,13 +393,13 @@ Public Class Report04VerificaPrimaCasa
 
             End If
 
-            If tblAltriImmobiliICI.Rows.Count > 0 Then
+            If dtvImmobili.Rows.Count > 0 Then
                 'Preparazione intestazione
                 sw.WriteLine(FormattaValoreCsv(ProgressivoVerifica.ToString) & ";" & FormattaValoreCsv("T") & ";" & FormattaValoreCsv("GD") & ";" & FormattaValoreCsv(rigaImmobileDichiarazione("AbitazionePrincipale").ToString) & ";" & FormattaValoreCsv(If(dtvAnagrafica.Rows.Count > 0, "S", "N")) & ";" & FormattaValoreCsv("Anno.Dich.") & ";" & FormattaValoreCsv("Num.Dich.") & ";" & FormattaValoreCsv("Indirizzo") & ";" & FormattaValoreCsv("Cod.Ogg.") & ";" & FormattaValoreCsv("Sezione") & ";" & FormattaValoreCsv("Foglio") & ";" & FormattaValoreCsv("Numero") & ";" & FormattaValoreCsv("Sub.") & ";" & FormattaValoreCsv("Cat.Catas.") & ";" & FormattaValoreCsv("Tipo ogg.") & ";" & FormattaValoreCsv("Abit.Princip.") & ";")
                 CurrentFileRecordNumber += 1
 
                 'Preparazione dettaglio 
-                For Each row As DataRow In tblAltriImmobiliICI.Rows
+                For Each row As DataRow In dtvImmobili.Rows
                     sw.WriteLine(FormattaValoreCsv(ProgressivoVerifica.ToString) & ";" & FormattaValoreCsv("D") & ";" & FormattaValoreCsv("GD") & ";" & FormattaValoreCsv(rigaImmobileDichiarazione("AbitazionePrincipale").ToString) & ";" & FormattaValoreCsv(If(dtvAnagrafica.Rows.Count > 0, "S", "N")) & ";" & FormattaValoreCsv(row("AnnoDichiarazione").ToString) & ";" & FormattaValoreCsv(row("NumeroDichiarazione").ToString) & ";" & FormattaValoreCsv(row("DenominazioneVia").ToString) & ";" & FormattaValoreCsv(row("CodiceOggetto").ToString) & ";" & FormattaValoreCsv(row("SezioneCatastale").ToString) & ";" & FormattaValoreCsv(row("FoglioCatastale").ToString) & ";" & FormattaValoreCsv(row("Mappale").ToString) & ";" & FormattaValoreCsv(row("Subalterno").ToString) & ";" & FormattaValoreCsv(row("CodiceCategoriaCatastale").ToString) & ";" & FormattaValoreCsv(row("TipoOggetto").ToString) & ";" & FormattaValoreCsv(row("AbitazionePrincipale").ToString) & ";")
                     CurrentFileRecordNumber += 1
                 Next
@@ -476,7 +484,7 @@ Public Class Report04VerificaPrimaCasa
         sqlQuery &= " UNION "
         ' KWhFatturati is a constant 0 for gas so that the column count equals the electricity
         ' SELECT.
-        sqlQuery = sqlQuery & " SELECT " & TABELLA_UTENZE_GAS & ".IDUtenzaGas AS IDUtenza,'G' AS T," & TABELLA_UTENZE_GAS & ".AnnoRiferimento, " & TABELLA_UTENZE_GAS & ".CodiceFiscaleTitolare," & TABELLA_UTENZE_GAS & ".Denominazione, " & TABELLA_UTENZE_GAS & ".IndirizzoSede, " & TABELLA_UTENZE_GAS & ".NumeroMesiFatturazione, " & TABELLA_UTENZE_GAS & ".SpesaConsumo,0 AS KWhFatturati , " & TABELLA_UTENZE_GAS_TIPI & ".Descrizione, " & TABELLA_UTENZE_GAS & ".CodiceIdentificativo, " & TABELLA_UTENZE_GAS & ".CodiceFiscaleErogante," & Dichiarazioni.DB.fDateR(TABELLA_UTENZE_GAS & ".DataNascita") & " AS DataNascita, " & TABELLA_UTENZE_GAS & ".ComuneNascita, " & TABELLA_UTENZE_GAS & ".ProvinciaNascita   FROM " & TABELLA_UTENZE_GAS & " LEFT JOIN " & TABELLA_UTENZE_GAS_TIPI & " ON " & TABELLA_UTENZE_GAS & ".TipoUtenza = " & TABELLA_UTENZE_GAS_TIPI & ".IDTipo   WHERE " & PreparaFiltroCF(lisCF, TABELLA_UTENZE_GAS & ".CodiceFiscaleTitolare")
+        sqlQuery = sqlQuery & " SELECT " & TABELLA_UTENZE_GAS & ".IDUtenzaGas AS IDUtenza,'G' AS T," & TABELLA_UTENZE_GAS & ".AnnoRiferimento, " & TABELLA_UTENZE_GAS & ".CodiceFiscaleTitolare," & TABELLA_UTENZE_GAS & ".Denominazione, " & TABELLA_UTENZE_GAS & ".IndirizzoSede, " & TABELLA_UTENZE_GAS & ".NumeroMesiFatturazione, " & TABELLA_UTENZE_GAS & ".SpesaConsumo,0 AS KWhFatturati , " & TABELLA_UTENZE_GAS_TIPI & ".Descrizione, " & TABELLA_UTENZE_GAS & ".CodiceFiscaleErogante, " & TABELLA_UTENZE_GAS & ".CodiceIdentificativo," & Dichiarazioni.DB.fDateR(TABELLA_UTENZE_GAS & ".DataNascita") & " AS DataNascita, " & TABELLA_UTENZE_GAS & ".ComuneNascita, " & TABELLA_UTENZE_GAS & ".ProvinciaNascita   FROM " & TABELLA_UTENZE_GAS & " LEFT JOIN " & TABELLA_UTENZE_GAS_TIPI & " ON " & TABELLA_UTENZE_GAS & ".TipoUtenza = " & TABELLA_UTENZE_GAS_TIPI & ".IDTipo   WHERE " & PreparaFiltroCF(lisCF, TABELLA_UTENZE_GAS & ".CodiceFiscaleTitolare")
 
         ' Column 3 is AnnoRiferimento, counted in the first SELECT of the UNION. Utilities
         ' therefore come newest year first, and the 10 kept per owner by LimitateRows are the most

@@ -798,7 +798,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
             T_G & ".CodiceFiscaleTitolare," & T_G & ".Denominazione, " & _
             T_G & ".IndirizzoSede, " & T_G & ".NumeroMesiFatturazione, " & _
             T_G & ".SpesaConsumo,0 AS KWhFatturati , " & _
-            TT_G & ".Descrizione, " & T_G & ".CodiceIdentificativo, " & T_G & ".CodiceFiscaleErogante," & DB.fDateR(T_G & ".DataNascita") & " AS DataNascita, " & T_G & ".ComuneNascita, " & T_G & ".ProvinciaNascita  " & _
+            TT_G & ".Descrizione, " & T_G & ".CodiceFiscaleErogante, " & T_G & ".CodiceIdentificativo," & DB.fDateR(T_G & ".DataNascita") & " AS DataNascita, " & T_G & ".ComuneNascita, " & T_G & ".ProvinciaNascita  " & _
             " FROM " & T_G & " LEFT JOIN " & TT_G & " ON " & T_G & ".TipoUtenza = " & TT_G & ".IDTipo  " & _
             " WHERE " & DB.OrFilter(lisCF, T_G & ".CodiceFiscaleTitolare")
 
