@@ -78,13 +78,20 @@ Public Class Report01VerificaEsenzione
         ' runs started in the same second would use the same name.
         Dim swLogErroriForm As System.IO.StreamWriter = New System.IO.StreamWriter(String.Format("report1Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss")))
 
-        ConnessionUtilizzare = DB.GetNewConnection()
+        mElaborazioneAnnullata = False
+        Try
+            ConnessionUtilizzare = DB.GetNewConnection()
 
-        tbl = RicercaDenunceAccertare(tipoEsenzione, annoDenuncia, letteraDa, letteraA, codFiscale, dataDenuncia, dataFineDenuncia)
+            tbl = RicercaDenunceAccertare(tipoEsenzione, annoDenuncia, letteraDa, letteraA, codFiscale, dataDenuncia, dataFineDenuncia)
+        Catch
+            sw.Close()
+            swVerificare.Close()
+            swLogErroriForm.Close()
+            Throw
+        End Try
 
 
         'Avvio dell'elaborazione
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         ' Set before the loop so progress handlers can compute ProgressoCorrente against this
@@ -386,18 +393,17 @@ Public Class Report01VerificaEsenzione
         End If
         If letteraDa.Trim <> "" Then
             For i As Integer = 0 To letteraDa.Length - 1
-                ' Each typed character constrains the surname character at the same position, not
-                ' the surname as a whole. Example: letteraDa "BE" adds "first letter >= B" and
-                ' "second letter >= E". "BARBIERI" is then excluded even though it sorts after
-                ' "BE". The comparison is on character codes after UPPER.
-                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
+                ' Each leading part of the bound is compared as text with the surname's leading
+                ' part of the same length, after UPPER. Example: letteraDa "BE" lets "BIANCHI" and
+                ' "CARLI" pass and excludes "BARBIERI".
+                sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, i + 1) & ")>=" & DB.fStr(letteraDa.ToUpper().Substring(0, i + 1))
             Next
         End If
         If letteraA.Trim <> "" Then
             For i As Integer = 0 To letteraA.Length - 1
-                ' The upper bound works the same way: each character of letteraA caps the surname
-                ' character at that position.
-                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
+                ' The upper bound works the same way: each leading part of letteraA caps the
+                ' surname's leading part of the same length.
+                sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, i + 1) & ")<=" & DB.fStr(letteraA.ToUpper().Substring(0, i + 1))
             Next
         End If
         If codFiscale.Trim <> "" Then

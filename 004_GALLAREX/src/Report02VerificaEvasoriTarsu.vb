@@ -190,6 +190,8 @@ Public Class Report02VerificaEvasoriTarsu
             strNomeFile = "LOG\" & IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log"       'nome file di log
             swLog = Fn.CreateStreamWriter(strNomeFile)
 
+            ' Resetting the flag here discards any Annulla call made before the run started.
+            mElaborazioneAnnullata = False
             ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
             'inizializzo elenco nuclei da includere nell'elaborazione
             InizializzaNucleiFamiliariIncludereElaborazione(fileElencoNucleiIncludere, elencoAEInclude)
@@ -201,8 +203,6 @@ Public Class Report02VerificaEvasoriTarsu
             If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
-        ' Resetting the flag here discards any Annulla call made before the run started.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         ' This total includes households that the include list will skip, which keeps it
@@ -1785,17 +1785,16 @@ ByVal annoInput As String, ByVal casAccVer As Integer, ByVal ricercaImmobiliPerP
         strQry += " FROM ENT_AnagrafeResidenti "
         strQry += " WHERE ANA_ANNO_ANAGRAFICA= " & Dichiarazioni.DB.fNum(anno)
         If letteraDa.Trim <> "" Then
-            ' Each character of the bound limits the surname character in the same position on its
-            ' own, which is not an alphabetical range. With letteraDa "BC", "BRUNO" passes (B >=
-            ' B, R >= C) but "CA" does not (A < C). A one-letter bound limits only the first
-            ' letter.
+            ' Each leading part of the bound is compared as text with the surname's leading part of
+            ' the same length, so with letteraDa "BC" both "BRUNO" and "CA" pass. A one-letter
+            ' bound limits only the first letter.
             For idx As Integer = 0 To letteraDa.Length - 1
-                strQry += " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", idx + 1, 1) & "))>=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraDa.ToUpper.Chars(idx)))
+                strQry += " AND UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", 1, idx + 1) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper.Substring(0, idx + 1))
             Next
         End If
         If letteraA.Trim <> "" Then
             For idx As Integer = 0 To letteraA.Length - 1
-                strQry += " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", idx + 1, 1) & "))<=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraA.ToUpper.Chars(idx)))
+                strQry += " AND UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", 1, idx + 1) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper.Substring(0, idx + 1))
             Next
         End If
         If codFiscale.Trim <> "" Then

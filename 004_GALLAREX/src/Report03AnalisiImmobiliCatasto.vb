@@ -154,6 +154,7 @@ Public Class Report03AnalisiImmobiliCatasto
 
         Dim tblCatastoImmoiliDaAnalizzare As DataTable = Nothing
         Try
+            mElaborazioneAnnullata = False
             ' Every query here uses this connection unless another is passed, so it must be set before
             ' any lookup.
             ConnessionUtilizzare = DB.GetNewConnection()
@@ -171,7 +172,6 @@ Public Class Report03AnalisiImmobiliCatasto
 
         ' Counters are reset after the property query, so NumeroRecordElaborare equals the number
         ' of rows found.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblCatastoImmoiliDaAnalizzare.Rows.Count

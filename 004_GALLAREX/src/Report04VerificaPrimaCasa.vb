@@ -120,6 +120,7 @@ Public Class Report04VerificaPrimaCasa
         textWR_LOG = CreateStreamWriter(textWR_LOG_PATH)
 
 
+        mElaborazioneAnnullata = False
         'Inizializzazioni
         ' Runs once, before any OttieniDatiAnagrafica call looks up a registry year.
         AnagrafeResidentiFilesAnnuali.InizializzaAnniAnagrafica()
@@ -139,7 +140,6 @@ Public Class Report04VerificaPrimaCasa
 
         'Configurazione dell'avanzamento in base al numero di record 
         '  da elaborare
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         ' Set before the loop so the progress handler has the total. ProgressoCorrente counts

@@ -93,6 +93,7 @@ Public Class Report05ControlloComodatoUso
         ' path is relative, so the file lands in the process's current directory.
         Dim fileErrori As String = String.Format("report5Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         Dim swErr As New StreamWriter(fileErrori)
+        Try
 
         Dim tblImmobiliComodato As Data.DataTable
         Dim codiceFiscaleComodante As String
@@ -102,6 +103,8 @@ Public Class Report05ControlloComodatoUso
         Dim tblAnagrafica As Data.DataTable
         Dim tblUtenze As Data.DataTable
 
+
+        mElaborazioneAnnullata = False
 
         'Apertura delle connessioni
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
@@ -113,9 +116,8 @@ Public Class Report05ControlloComodatoUso
         'Ottiene l'elenco degli immobili con agevolazione comodato
         tblImmobiliComodato = RicercaAgevolazioniComodato(filtroAnnoVerifica, filtroLetteraDa, filtroLetteraA, filtroCodFiscale, filtroCodFiscaleComodatarioSettato)
 
-        ' These counters are reset only after the search query has run, so a cancel requested
-        ' before or during the query is cleared here.
-        mElaborazioneAnnullata = False
+        ' These counters are reset only after the search query has run. The cancel flag is reset
+        ' before the query, so a cancel requested during the query is kept.
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblImmobiliComodato.Rows.Count
@@ -180,8 +182,11 @@ Public Class Report05ControlloComodatoUso
             End Try
         Next
 
-        swErr.Close()
-        sw.Close()
+        Finally
+            swErr.Close()
+            sw.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+        End Try
     End Sub
 
 
@@ -204,8 +209,9 @@ Public Class Report05ControlloComodatoUso
 
         'Ottiene il nome del comodante tra i titolari
         For Each rt As DataRow In tblTitolariContitolari.Rows
-            ' Owners are keyed by VAT number when present, otherwise by tax code.
-            If cfComodante = IIf(rt("PartitaIVA").ToString().Trim() <> "", rt("PartitaIVA").ToString().Trim(), rt("CodiceFiscale").ToString().Trim()) Then
+            ' Owners match on the VAT number when present, otherwise on the tax code; the tax code
+            ' also matches on its own.
+            If cfComodante = IIf(rt("PartitaIVA").ToString().Trim() <> "", rt("PartitaIVA").ToString().Trim(), rt("CodiceFiscale").ToString().Trim()) OrElse cfComodante = rt("CodiceFiscale").ToString().Trim().ToUpper() Then
                 padreComodante = IIf(rt("RagioneSociale").ToString().Trim() <> "", rt("RagioneSociale").ToString().Trim(), rt("Cognome").ToString().Trim() & " " & rt("Nome").ToString().Trim())
             End If
         Next
@@ -219,10 +225,10 @@ Public Class Report05ControlloComodatoUso
 
         'Verifica parentela
         For Each rc As DataRow In tblAnagrafica.Rows
-            If rc("Padre").ToString().Trim().ToUpper() = padreComodatario.Trim.ToUpper() Or _
-               rc("Madre").ToString().Trim().ToUpper() = padreComodatario.Trim.ToUpper() Or _
-               rc("Padre").ToString().Trim().ToUpper() = padreComodante.Trim.ToUpper() Or _
-               rc("Madre").ToString().Trim().ToUpper() = padreComodante.Trim.ToUpper() Then
+            If (padreComodatario.Trim() <> "" AndAlso (rc("Padre").ToString().Trim().ToUpper() = padreComodatario.Trim.ToUpper() Or _
+               rc("Madre").ToString().Trim().ToUpper() = padreComodatario.Trim.ToUpper())) Or _
+               (padreComodante.Trim() <> "" AndAlso (rc("Padre").ToString().Trim().ToUpper() = padreComodante.Trim.ToUpper() Or _
+               rc("Madre").ToString().Trim().ToUpper() = padreComodante.Trim.ToUpper())) Then
                 Return True
             End If
         Next
@@ -422,7 +428,7 @@ Public Class Report05ControlloComodatoUso
                 Dim ruoloComodatario As String = ""
                 ' The lender is tested first, so a code equal to both parties is labelled
                 ' Comodante.
-                If cfTitolareContitolare.Trim.ToUpper() = cfComodante.Trim.ToUpper() Then
+                If cfTitolareContitolare.Trim.ToUpper() = cfComodante.Trim.ToUpper() OrElse rt("CodiceFiscale").ToString().Trim().ToUpper() = cfComodante.Trim.ToUpper() Then
                     ruoloComodatario = "Comodante"
                 ElseIf cfTitolareContitolare.Trim.ToUpper() = cfComodatario.Trim.ToUpper() Then
                     ruoloComodatario = "Comodatario"
@@ -538,7 +544,7 @@ Public Class Report05ControlloComodatoUso
 
         strSQL += " SELECT " & Tabella_ENT_UtenzeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & Tabella_ENT_UtenzeGas & ".AnnoRiferimento, " & Tabella_ENT_UtenzeGas & ".CodiceFiscaleTitolare," & Tabella_ENT_UtenzeGas & ".Denominazione," & _
             " " & Tabella_ENT_UtenzeGas & ".IndirizzoSede, " & Tabella_ENT_UtenzeGas & ".NumeroMesiFatturazione, " & Tabella_ENT_UtenzeGas & ".SpesaConsumo,0 AS KWhFatturati ," & _
-            " " & Tabella_ENT_UtenzeGasTipi & ".Descrizione, " & Tabella_ENT_UtenzeGas & ".CodiceIdentificativo, " & Tabella_ENT_UtenzeGas & ".CodiceFiscaleErogante," & DB.fDateR(Tabella_ENT_UtenzeGas & ".DataNascita") & " AS DataNascita, " & Tabella_ENT_UtenzeGas & ".ComuneNascita, " & Tabella_ENT_UtenzeGas & ".ProvinciaNascita  " & _
+            " " & Tabella_ENT_UtenzeGasTipi & ".Descrizione, " & Tabella_ENT_UtenzeGas & ".CodiceFiscaleErogante, " & Tabella_ENT_UtenzeGas & ".CodiceIdentificativo," & DB.fDateR(Tabella_ENT_UtenzeGas & ".DataNascita") & " AS DataNascita, " & Tabella_ENT_UtenzeGas & ".ComuneNascita, " & Tabella_ENT_UtenzeGas & ".ProvinciaNascita  " & _
                 " FROM " & Tabella_ENT_UtenzeGas & " LEFT JOIN " & Tabella_ENT_UtenzeGasTipi & " ON " & Tabella_ENT_UtenzeGas & ".TipoUtenza = " & Tabella_ENT_UtenzeGasTipi & ".IDTipo  " & _
                 " WHERE " & Tabella_ENT_UtenzeGas & ".CodiceFiscaleTitolare=" & DB.fStr(cfpiva)
 
@@ -682,14 +688,14 @@ Public Class Report05ControlloComodatoUso
             strSQL += " AND (YEAR(DataFine)>=" & DB.fNum(filtroAnnoVerifica) & " OR DataFine IS NULL )"
         End If
 
-        ' Each character position is tested on its own against the bound's character code, not
-        ' compared as a whole word. With "BE", a surname starting "CA" fails because A < E. The
+        ' Each leading part of the bound is compared as text with the name's leading part of the
+        ' same length, so with "BE" a surname starting "CA" passes. The
         ' company name counts as an alternative only when it is not blank.
         If letteraDa.Trim <> "" Then
             For c As Integer = 0 To letteraDa.Length - 1
                 strSQL += " AND ( "
-                strSQL += "  ASCII(UPPER(" & DB.Mid("Cognome", c + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper.Chars(c)))
-                strSQL += "     OR (ASCII(UPPER(" & DB.Mid("RagioneSociale", c + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper.Chars(c))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+                strSQL += "  UPPER(" & DB.Mid("Cognome", 1, c + 1) & ")>=" & DB.fStr(letteraDa.ToUpper.Substring(0, c + 1))
+                strSQL += "     OR (UPPER(" & DB.Mid("RagioneSociale", 1, c + 1) & ")>=" & DB.fStr(letteraDa.ToUpper.Substring(0, c + 1)) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
                 strSQL += "     ) "
             Next
         End If
@@ -697,8 +703,8 @@ Public Class Report05ControlloComodatoUso
         If letteraA.Trim <> "" Then
             For c As Integer = 0 To letteraA.Length - 1
                 strSQL += " AND ( "
-                strSQL += "  ASCII(UPPER(" & DB.Mid("Cognome", c + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper.Chars(c)))
-                strSQL += "     OR (ASCII(UPPER(" & DB.Mid("RagioneSociale", c + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper.Chars(c))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+                strSQL += "  UPPER(" & DB.Mid("Cognome", 1, c + 1) & ")<=" & DB.fStr(letteraA.ToUpper.Substring(0, c + 1))
+                strSQL += "     OR (UPPER(" & DB.Mid("RagioneSociale", 1, c + 1) & ")<=" & DB.fStr(letteraA.ToUpper.Substring(0, c + 1)) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
                 strSQL += "     ) "
             Next
         End If

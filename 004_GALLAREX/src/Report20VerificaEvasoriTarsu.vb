@@ -127,7 +127,8 @@ Public Class Report20VerificaEvasoriTarsu
         Dim verificaAnagrafe As Boolean
 
         ' StreamWriter(path) replaces any existing file at fileOutput and writes UTF-8. Both
-        ' writers are closed only at the cancellation return and at the end of the method.
+        ' writers are closed when the first query fails, at the cancellation return and at the end
+        ' of the method.
         sw = New StreamWriter(fileOutput)
 
         ' The name has one-second resolution and no folder, so the file is created in the current
@@ -136,15 +137,20 @@ Public Class Report20VerificaEvasoriTarsu
         nomeFileRepairLog = String.Format("report20Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         swRepairLog = New StreamWriter(nomeFileRepairLog)
 
-        ' Must be set before the first query, because every method here that calls DB.ExecQry runs
-        ' its SQL on ConnessionUtilizzare.
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
-        Utenze = RicercaUtenzeDaAnalizzareAccertare(anno, tipoSoggetto, tipoUtenza, tipoFornitura, CFEscludere)
-
-        ' These resets run after the query, so an Annulla call made before or during
-        ' RicercaUtenzeDaAnalizzareAccertare is cleared here. NumeroRecordElaborare counts supply
-        ' rows, not holders, and ProgressoCorrente equals it after the last row.
         mElaborazioneAnnullata = False
+        Try
+            ' Must be set before the first query, because every method here that calls DB.ExecQry runs
+            ' its SQL on ConnessionUtilizzare.
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
+            Utenze = RicercaUtenzeDaAnalizzareAccertare(anno, tipoSoggetto, tipoUtenza, tipoFornitura, CFEscludere)
+        Catch
+            sw.Close()
+            swRepairLog.Close()
+            Throw
+        End Try
+
+        ' These resets run after the query. NumeroRecordElaborare counts supply rows, not holders,
+        ' and ProgressoCorrente equals it after the last row.
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = Utenze.Rows.Count

@@ -79,15 +79,22 @@ Public Class Report22VerificaContrattiLocazioneGestionaleICI
         '' LOG
         Dim swLog As New System.IO.StreamWriter(String.Format("report22Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss")), False, System.Text.Encoding.Default)
 
-        ' The cancel flag and the counters are reset only after this connection is opened and the
-        ' holdings query has run, so a call to Annulla made before then is discarded.
-        Me.ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
+        mElaborazioneAnnullata = False
+        Dim tbl As System.Data.DataTable = Nothing
+        Try
+            ' The counters are reset only after this connection is opened and the holdings query has
+            ' run.
+            Me.ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
 
-        '### Seleziono tutti i contribuenti da controllare                    ##
-        Dim tbl As System.Data.DataTable = OttieniImmobiliSoggetti()
+            '### Seleziono tutti i contribuenti da controllare                    ##
+            tbl = OttieniImmobiliSoggetti()
+        Catch
+            swOutput.Close()
+            swLog.Close()
+            Throw
+        End Try
         '#########################################################################
 
-        mElaborazioneAnnullata = False
         Me.ProgressoCorrente = 0
         Me.NumeroErrori = 0
         Me.NumeroRecordElaborare = tbl.Rows.Count

@@ -109,15 +109,21 @@ Public Class Report23VerificaContrattiLocazioneUtenze
     Dim tblDichiarazioniLoc As DataTable
     Dim tblDichiarazioniTarsu As DataTable
 
-    ' Stored in the property because every query method below reads ConnessionUtilizzare. It must
-    ' be set before the supplies are loaded.
-    ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
+    mElaborazioneAnnullata = False
+    Try
+      ' Stored in the property because every query method below reads ConnessionUtilizzare. It must
+      ' be set before the supplies are loaded.
+      ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
 
-    ' Ricerchiamo gli oggetti da accertare scremandoli per le sole abitazioni principali
-    tblUtenzeDaAccertare = RicercaUtenzeDaAnalizzareAccertare(anno, tipoSoggetto, tipoUtenza)
+      ' Ricerchiamo gli oggetti da accertare scremandoli per le sole abitazioni principali
+      tblUtenzeDaAccertare = RicercaUtenzeDaAnalizzareAccertare(anno, tipoSoggetto, tipoUtenza)
+    Catch
+      sw.Close()
+      swLogErrori.Close()
+      Throw
+    End Try
     ' Counters are reset after the supplies are loaded so that NumeroRecordElaborare holds this
     ' run's row count.
-    mElaborazioneAnnullata = False
     ProgressoCorrente = 0
     NumeroErrori = 0
     NumeroRecordElaborare = tblUtenzeDaAccertare.Rows.Count

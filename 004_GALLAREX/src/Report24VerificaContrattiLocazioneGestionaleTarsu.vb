@@ -88,7 +88,7 @@ Public Class Report24VerificaContrattiLocazioneGestionaleTarsu
         Dim denunceGestionaleTarsu As DataTable
         Dim contrattiLocazione As DataTable
         ' The report file is opened before any query runs and is overwritten if it already exists;
-        ' it is closed on both the normal and the cancelled exit.
+        ' it is closed on the normal and the cancelled exit and when the first query fails.
         Dim swMancantiAccertamento As New StreamWriter(fileOutput)
         ' The error log goes in the current directory, named to the second, so two runs started in
         ' the same second write the same file.
@@ -96,15 +96,18 @@ Public Class Report24VerificaContrattiLocazioneGestionaleTarsu
         Dim swErrori As New StreamWriter(sw)
 
 
-        ' The connection has to be in place before any query, because all three lookups read
-        ' ConnessionUtilizzare.
-        ConnessionUtilizzare = DB.GetNewConnection
-
-        denunceGestionaleTarsu = RicercaDenunceTarsuDaAnalizzareAccertare(soloDenunceAttive, tipoSoggetto)
-
-        ' The flag is cleared only after the declarations have been loaded, so an Annulla call
-        ' that arrives before this point is lost.
         mElaborazioneAnnullata = False
+        Try
+            ' The connection has to be in place before any query, because all three lookups read
+            ' ConnessionUtilizzare.
+            ConnessionUtilizzare = DB.GetNewConnection
+
+            denunceGestionaleTarsu = RicercaDenunceTarsuDaAnalizzareAccertare(soloDenunceAttive, tipoSoggetto)
+        Catch
+            swMancantiAccertamento.Close()
+            swErrori.Close()
+            Throw
+        End Try
 
         ProgressoCorrente = 0 'Contatore elementi da elaborare
         NumeroErrori = 0 'Contatore errori

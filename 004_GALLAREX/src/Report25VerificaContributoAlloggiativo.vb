@@ -121,15 +121,20 @@ Public Class Report25VerificaContributoAlloggiativo
         fileOutLogErrori = String.Format("report25Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         outFileCsvLogErrori = New IO.StreamWriter(fileOutLogErrori)
 
-        ' Queries that pass ConnessionUtilizzare run on this connection, and those that pass
-        ' Nothing do not.
-        ConnessionUtilizzare = DB.GetNewConnection()
-
-        tblDomandeAnalizzare = RicercaDomandeAnalizzareAccertare(filtroFascia)
-
-        ' Counters and the cancel flag are reset here, so a previous run's state never carries
-        ' over.
         mElaborazioneAnnullata = False
+        Try
+            ' Queries that pass ConnessionUtilizzare run on this connection, and those that pass
+            ' Nothing do not.
+            ConnessionUtilizzare = DB.GetNewConnection()
+
+            tblDomandeAnalizzare = RicercaDomandeAnalizzareAccertare(filtroFascia)
+        Catch
+            outFileCsv.Close()
+            outFileCsvLogErrori.Close()
+            Throw
+        End Try
+
+        ' Counters are reset here, so a previous run's state never carries over.
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblDomandeAnalizzare.Rows.Count

@@ -112,14 +112,18 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
         ' within the same second overwrites it.
         Dim fileOutputErrori As String = String.Format("report26Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim swE As New System.IO.StreamWriter(fileOutputErrori)
-        ' Residence and family queries run on this connection. The other queries use DB.ExecQry
-        ' without one.
-        ConnessionUtilizzare = DB.GetNewConnection
-
-        tblSoggCatasto = RicercaCatastoSoggetti(filtroCatastoIDImportFabbricati, filtroCodiceFiscale)
-        ' The flag is reset only after the subject query has run, so a call to Annulla made before
-        ' this point is discarded and the run goes ahead.
         mElaborazioneAnnullata = False
+        Try
+            ' Residence and family queries run on this connection. The other queries use DB.ExecQry
+            ' without one.
+            ConnessionUtilizzare = DB.GetNewConnection
+
+            tblSoggCatasto = RicercaCatastoSoggetti(filtroCatastoIDImportFabbricati, filtroCodiceFiscale)
+        Catch
+            swS.Close()
+            swE.Close()
+            Throw
+        End Try
 
 
         ProgressoCorrente = 0

@@ -59,13 +59,20 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         Dim ficErrori As String = String.Format("report27Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim errWriter As New System.IO.StreamWriter(ficErrori)
 
-        ' Stored on the instance because RicercaAnagrafeResidenti runs its queries on this
-        ' connection. NotaRicerca passes Nothing and does not use it.
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
-
-        Dim tblNoteVarPrinc As System.Data.DataTable = NotaRicerca(filtroDataNotaDal, filtroDataNotaAL)
-
         mElaborazioneAnnullata = False
+        Dim tblNoteVarPrinc As System.Data.DataTable = Nothing
+        Try
+            ' Stored on the instance because RicercaAnagrafeResidenti runs its queries on this
+            ' connection. NotaRicerca passes Nothing and does not use it.
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
+
+            tblNoteVarPrinc = NotaRicerca(filtroDataNotaDal, filtroDataNotaAL)
+        Catch
+            outSW.Close()
+            errWriter.Close()
+            Throw
+        End Try
+
         ProgressoCorrente = 0
         NumeroErrori = 0
 

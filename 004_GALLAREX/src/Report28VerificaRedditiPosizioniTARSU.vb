@@ -77,14 +77,21 @@ Public Class Report28VerificaRedditiPosizioniTARSU
         Dim nomeFileErrore As String = String.Format("report28Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         Dim swe As New StreamWriter(nomeFileErrore)
 
-        ' Every query of the run uses this connection, and a new one is set on each call.
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
-
-        dtDenunce = RicercaDenunceAccertare(anno, letteraDa, letteraA, codFiscale, filtroCodiceTributo)
-
         ' The flag is reset here, so an Annulla call made before AvviaVerifica starts has no
         ' effect.
         mElaborazioneAnnullata = False
+        Try
+            ' Every query of the run uses this connection, and a new one is set on each call.
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
+
+            dtDenunce = RicercaDenunceAccertare(anno, letteraDa, letteraA, codFiscale, filtroCodiceTributo)
+        Catch
+            sw.Close()
+            sw_inferioriImposizione.Close()
+            swe.Close()
+            Throw
+        End Try
+
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = dtDenunce.Rows.Count
@@ -258,16 +265,16 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             strSQL &= "        AND (" & DB.fNum(anno) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
         End If
         If letteraDa.Trim <> "" Then
-            ' Bounds apply letter by letter, not as an alphabetical range. "BR" needs the first
-            ' surname letter to be at least B and the second at least R, so a surname starting
-            ' "BA" is excluded. The comparison is on character codes of upper-cased letters.
+            ' Each leading part of the bound is compared as text with the upper-cased surname's
+            ' leading part of the same length, so with "BR" a surname starting "BA" is excluded
+            ' and one starting "CA" passes.
             For i As Integer = 0 To letteraDa.Length - 1
-                strSQL &= " AND ASCII(UPPER(" & DB.Mid("Cognome", i + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
+                strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, i + 1) & ")>=" & DB.fStr(letteraDa.ToUpper().Substring(0, i + 1))
             Next
         End If
         If letteraA.Trim <> "" Then
             For i As Integer = 0 To letteraA.Length - 1
-                strSQL &= " AND ASCII(UPPER(" & DB.Mid("Cognome", i + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
+                strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, i + 1) & ")<=" & DB.fStr(letteraA.ToUpper().Substring(0, i + 1))
             Next
         End If
         If codFiscale.Trim <> "" Then

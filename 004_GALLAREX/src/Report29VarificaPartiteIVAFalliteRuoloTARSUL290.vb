@@ -167,21 +167,27 @@ Public Class Report29VarificaPartiteIVAFalliteRuoloTARSUL290
         Dim nomeFileErr As String = String.Format("report29Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim errSW As New IO.StreamWriter(nomeFileErr)
 
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
-
-        tbl = RicercaPartiteIvaFallite(filtroFlusso)
-
-        If filtroAnniRuolo.Trim = "" Then
-            listaAnniRuolo = OttieniAnniRuolo()
-        Else
-            ' Entries are kept exactly as given and in the given order. Each one becomes both
-            ' a header label and a row filter value.
-            listaAnniRuolo = New List(Of String)(filtroAnniRuolo.Split(","c))
-        End If
-
         ' The cancel flag is reset here, so calling Annulla before a run starts has no effect
         ' on it.
         mElaborazioneAnnullata = False
+        Try
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
+
+            tbl = RicercaPartiteIvaFallite(filtroFlusso)
+
+            If filtroAnniRuolo.Trim = "" Then
+                listaAnniRuolo = OttieniAnniRuolo()
+            Else
+                ' Entries are kept exactly as given and in the given order. Each one becomes both
+                ' a header label and a row filter value.
+                listaAnniRuolo = New List(Of String)(filtroAnniRuolo.Split(","c))
+            End If
+        Catch
+            sw.Close()
+            errSW.Close()
+            Throw
+        End Try
+
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tbl.Rows.Count

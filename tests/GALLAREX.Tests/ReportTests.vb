@@ -324,6 +324,22 @@ Public Class ReportTests
         VerificaRiga(esito, "report5.csv", """A"";""" & CF & """;""100""", "Comodante")
     End Sub
 
+    ''' <summary>ROSSI lies between PR and SA; the borrower is not in the registry, so no kinship is found.</summary>
+    <Fact>
+    Public Sub Report05_ComodatoUsoTraDueLettere()
+        DichiarazioneICI()
+        AgevolazioneICI(5, "2008-01-01")
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport05)(Menu.Report5VerificaAgevolazioniComodatoUsoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoVerifica.Text = "2009"
+                                                                  f.txtPVLetteraDa.Text = "PR"
+                                                                  f.txtPVLetteraA.Text = "SA"
+                                                              End Sub, "report5.csv")
+        VerificaRiga(esito, "report5.csv", """GA"";""1"";""7"";""5""", "VRDLGU80A01H501X")
+        Assert.EndsWith("""N"";", Righe("report5.csv").First(Function(r) r.Contains("""GA""")))
+    End Sub
+
     <Fact>
     Public Sub Report06_LocazioneConcordata()
         DichiarazioneICI()
