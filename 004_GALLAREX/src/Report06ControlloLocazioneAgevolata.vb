@@ -94,15 +94,22 @@ Public Class Report06ControlloLocazioneAgevolata
         Dim swe As New StreamWriter(errorFileName)
         Dim dttUtenze As DataTable
         Dim dttLocazioni As DataTable
+        mElaborazioneAnnullata = False
         ' Every run opens its own connection, so any connection assigned through
         ' ConnessionUtilizzare beforehand is replaced here.
-        ConnessionUtilizzare = DB.GetNewConnection
-        'Identifica gli anni delle anagrafiche
-        AnagrafeResidentiFilesAnnuali.InizializzaAnniAnagrafica()
-        dttAgevolazioniLocazione = RicercaAgevolazioniLocazione(filtroAnnoVerifica, filtroLetteraDa, filtroLetteraA, filtroCodFiscale, filtroCodFiscaleComodatarioSettato)
+        Try
+            ConnessionUtilizzare = DB.GetNewConnection
+            'Identifica gli anni delle anagrafiche
+            AnagrafeResidentiFilesAnnuali.InizializzaAnniAnagrafica()
+            dttAgevolazioniLocazione = RicercaAgevolazioniLocazione(filtroAnnoVerifica, filtroLetteraDa, filtroLetteraA, filtroCodFiscale, filtroCodFiscaleComodatarioSettato)
+        Catch
+            swe.Close()
+            sw.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
         ' The counters are reset after the search, so an instance that is used again starts clean.
         ' NumeroRecordElaborare is the total that ProgressoCorrente is measured against.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = dttAgevolazioniLocazione.Rows.Count
@@ -159,6 +166,7 @@ Public Class Report06ControlloLocazioneAgevolata
                 If ElaborazioneAnnullata Then
                     swe.Close()
                     sw.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
             Catch Ex As Exception
@@ -169,6 +177,7 @@ Public Class Report06ControlloLocazioneAgevolata
         Next
         swe.Close()
         sw.Close()
+        ConnessionUtilizzare.Close()
     End Sub
     ''' <summary>
     ''' Writes the groups GA (summary flags), GD (object details), GS (owners), A (registry), U
@@ -224,10 +233,10 @@ Public Class Report06ControlloLocazioneAgevolata
         End If
 
         For Each dtrAnagrafica As DataRow In tblAnagrafica.Rows
-            ' Only the registry side is uppercased, so this match needs cfLocatario in upper case
-            ' already. A row matching both codes is treated only as the lessee. When a person has
+            ' Both codes are uppercased for the lessee match.
+            ' A row matching both codes is treated only as the lessee. When a person has
             ' several rows, the last one sets the flags.
-            If dtrAnagrafica.Item("ANA_COD_FIS").ToString.Trim.ToUpper = cfLocatario Then
+            If dtrAnagrafica.Item("ANA_COD_FIS").ToString.Trim.ToUpper = cfLocatario.Trim.ToUpper Then
                 'verifica dell'anagrafica , titolare agevolazione comodatario anagraficizzato ?
                 locatarioRisAltroComune = "S"
 
@@ -302,8 +311,8 @@ Public Class Report06ControlloLocazioneAgevolata
                 roleContrib = ""
 
                 ' The lessor is checked first, so the same code for both roles is shown as
-                ' "Locante". This comparison ignores case, unlike the flag matching above.
-                If cfNumeroPIVA.Trim.ToUpper = cfLocante.Trim.ToUpper Then
+                ' "Locante". This comparison ignores case, unlike the lessor flag matching above.
+                If cfNumeroPIVA.Trim.ToUpper = cfLocante.Trim.ToUpper OrElse dtrTitContr.Item("CodiceFiscale").ToString.Trim.ToUpper = cfLocante.Trim.ToUpper Then
                     roleContrib = "Locante"
                 ElseIf cfNumeroPIVA.Trim.ToUpper = cfLocatario.Trim.ToUpper Then
                     roleContrib = "Locatario"
@@ -339,7 +348,7 @@ Public Class Report06ControlloLocazioneAgevolata
             sw.WriteLine(FormattaValoreCsv(ProgressivoVerifica.ToString) & ";" & FormattaValoreCsv("T") & ";" & FormattaValoreCsv("U") & ";" & FormattaValoreCsv("Cod.Fisc.") & ";" & FormattaValoreCsv("Denominazione") & ";" & FormattaValoreCsv("Tipo utenza.") & ";" & FormattaValoreCsv("Anno") & ";" & FormattaValoreCsv("Indirizzo Sede") & ";" & FormattaValoreCsv("Numero Mesi Fatt.") & ";" & FormattaValoreCsv("Spesa ") & ";")
 
             For Each dtrUtnz As DataRow In tblUtenze.Rows
-                sw.WriteLine(FormattaValoreCsv(ProgressivoVerifica.ToString) & ";" & FormattaValoreCsv("D") & ";" & FormattaValoreCsv("U") & ";" & FormattaValoreCsv(dtrUtnz.Item("T").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("CodiceFiscaleTitolare").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("Denominazione").ToString) &
+                sw.WriteLine(FormattaValoreCsv(ProgressivoVerifica.ToString) & ";" & FormattaValoreCsv("D") & ";" & FormattaValoreCsv("U") & ";" & FormattaValoreCsv(dtrUtnz.Item("CodiceFiscaleTitolare").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("Denominazione").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("T").ToString) &
                              ";" & FormattaValoreCsv(dtrUtnz.Item("AnnoRiferimento").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("IndirizzoSede").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("NumeroMesiFatturazione").ToString) & ";" & FormattaValoreCsv(dtrUtnz.Item("SpesaConsumo").ToString) & ";")
             Next
         End If
@@ -385,7 +394,7 @@ Public Class Report06ControlloLocazioneAgevolata
                                          tblUGAS & ".CodiceFiscaleTitolare," & tblUGAS & ".Denominazione, " & _
                                          tblUGAS & ".IndirizzoSede, " & tblUGAS & ".NumeroMesiFatturazione, " & _
                                          tblUGAS & ".SpesaConsumo,0 AS KWhFatturati , " & tblUGASTIPI & ".Descrizione, " & _
-                                         tblUGAS & ".CodiceIdentificativo, " & tblUGAS & ".CodiceFiscaleErogante," & DB.fDateR(tblUGAS & ".DataNascita") & " AS DataNascita, " & tblUGAS & ".ComuneNascita, " & tblUGAS & ".ProvinciaNascita  " & _
+                                         tblUGAS & ".CodiceFiscaleErogante, " & tblUGAS & ".CodiceIdentificativo," & DB.fDateR(tblUGAS & ".DataNascita") & " AS DataNascita, " & tblUGAS & ".ComuneNascita, " & tblUGAS & ".ProvinciaNascita  " & _
                               " FROM " & tblUGAS & " LEFT JOIN " & tblUGASTIPI & " ON " & tblUGAS & ".TipoUtenza = " & tblUGASTIPI & ".IDTipo  " & _
                               " WHERE " & PreparaFiltroCF(lisCF, tblUGAS & ".CodiceFiscaleTitolare")
 
@@ -618,25 +627,21 @@ Public Class Report06ControlloLocazioneAgevolata
             query = query & " AND (YEAR(DataFine)>=" & DB.fNum(filtroAnnoVerifica) & " OR DataFine IS NULL )"
         End If
 
-        ' Each position is compared on its own, not as a whole string. With "BB", the surname "CA"
-        ' fails because A < B in the second position. A company name counts only when it is not
-        ' blank.
+        ' The leading letters, as many as the bound has, are compared with the whole bound. With
+        ' "BB", the surname "CA" is kept because CA comes after BB. A company name counts only when
+        ' it is not blank.
         If letteraDa.Trim <> "" Then
-            For xj As Integer = 0 To letteraDa.Length - 1
-                query = query & " AND ( "
-                query = query & "  ASCII(UPPER(" & DB.Mid("Cognome", xj + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(xj)))
-                query = query & "     OR (ASCII(UPPER(" & DB.Mid("RagioneSociale", xj + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(xj))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
-                query = query & "     ) "
-            Next
+            query = query & " AND ( "
+            query = query & "  UPPER(" & DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & DB.fStr(letteraDa.ToUpper())
+            query = query & "     OR (UPPER(" & DB.Mid("RagioneSociale", 1, letteraDa.Length) & ")>=" & DB.fStr(letteraDa.ToUpper()) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+            query = query & "     ) "
         End If
 
         If letteraA.Trim <> "" Then
-            For xj As Integer = 0 To letteraA.Length - 1
-                query = query & " AND ( "
-                query = query & "  ASCII(UPPER(" & DB.Mid("Cognome", xj + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(xj)))
-                query = query & "     OR (ASCII(UPPER(" & DB.Mid("RagioneSociale", xj + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(xj))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
-                query = query & "     ) "
-            Next
+            query = query & " AND ( "
+            query = query & "  UPPER(" & DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & DB.fStr(letteraA.ToUpper())
+            query = query & "     OR (UPPER(" & DB.Mid("RagioneSociale", 1, letteraA.Length) & ")<=" & DB.fStr(letteraA.ToUpper()) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+            query = query & "     ) "
         End If
 
         ' Substring match on the fiscal code or the VAT number.

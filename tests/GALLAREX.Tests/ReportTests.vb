@@ -350,6 +350,17 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report06_UtenzaDelLocanteSottoLeSueColonne()
+        DichiarazioneICI()
+        AgevolazioneICI(1, "2008-01-01")
+        Anagrafe(2009)
+        UtenzaElettrica()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport06)(Menu.Repor6VerificaAgevolazioniLocazioneCanaliConvenzionaliToolStripMenuItem, Sub(f) f.txtPVAnnoVerifica.Text = "2009", "report6.csv")
+        ' Under the U header: Cod.Fisc., Denominazione, Tipo utenza.
+        VerificaRiga(esito, "report6.csv", """U"";""" & CF & """;""ROSSI MARIO"";""E"";""2009""")
+    End Sub
+
+    <Fact>
     Public Sub Report07_LocazioneAStudenti()
         DichiarazioneICI()
         AgevolazioneICI(2, "2008-01-01")
