@@ -392,19 +392,14 @@ Public Class Report01VerificaEsenzione
             sql = sql & "        AND (" & DB.fNum(filtroAnnoDenuncia) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
         End If
         If letteraDa.Trim <> "" Then
-            For i As Integer = 0 To letteraDa.Length - 1
-                ' Each leading part of the bound is compared as text with the surname's leading
-                ' part of the same length, after UPPER. Example: letteraDa "BE" lets "BIANCHI" and
-                ' "CARLI" pass and excludes "BARBIERI".
-                sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, i + 1) & ")>=" & DB.fStr(letteraDa.ToUpper().Substring(0, i + 1))
-            Next
+            ' The surname's leading letters, as many as typed, are compared with the bound as a
+            ' word. Example: letteraDa "BE" keeps "CARLI", which sorts after "BE", and drops
+            ' "BARBIERI". The comparison is after UPPER.
+            sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & DB.fStr(letteraDa.ToUpper())
         End If
         If letteraA.Trim <> "" Then
-            For i As Integer = 0 To letteraA.Length - 1
-                ' The upper bound works the same way: each leading part of letteraA caps the
-                ' surname's leading part of the same length.
-                sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, i + 1) & ")<=" & DB.fStr(letteraA.ToUpper().Substring(0, i + 1))
-            Next
+            ' The upper bound works the same way on as many leading letters as letteraA has.
+            sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & DB.fStr(letteraA.ToUpper())
         End If
         If codFiscale.Trim <> "" Then
             ' Matches the typed text anywhere in the CF.

@@ -93,6 +93,8 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
         Dim fileLog As String = String.Format("report7Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim swLog As New StreamWriter(fileLog)
 
+        Try
+        mElaborazioneAnnullata = False
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
         AnagrafeResidentiFilesAnnuali.InizializzaAnniAnagrafica()
         ' Runs outside the per-record Try, so a failure here reaches the caller before any counter
@@ -101,7 +103,6 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
 
         ' Counters are reset before the first progress event, so handlers can compute
         ' ProgressoCorrente against NumeroRecordElaborare from the start.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblAgevolazioni.Rows.Count
@@ -168,8 +169,11 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
             End Try
         Next
 
+        Finally
         swLog.Close()
         swOutput.Close()
+        If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+        End Try
     End Sub
     Public Sub StampaVerifica(sw As System.IO.StreamWriter, rigaAgevolazione As Data.DataRow, cfLocante As String, cfLocatario As String, tblDettaglioOggetto As Data.DataTable, tblTitolariContitolari As Data.DataTable, tblAnagrafica As Data.DataTable, tblUtenze As Data.DataTable, tblLocazioni As Data.DataTable, filtroAnnoVerifica As String)
         ' Every line starts with the sequence number, then T for a heading or D for data, then the
@@ -217,7 +221,7 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
         ' address used below. When none matches, locanteCancellato stays empty and
         ' locanteResidente stays N.
         For Each rigaAnagrafica As Data.DataRow In tblAnagrafica.Rows
-            If rigaAnagrafica("ANA_COD_FIS").ToString.Trim().ToUpper() = cfLocante Then
+            If rigaAnagrafica("ANA_COD_FIS").ToString.Trim().ToUpper() = cfLocante.Trim().ToUpper() Then
                 locanteResidente = "S"
                 'verifico la cancellazione
                 If filtroAnnoVerifica = "" And rigaAnagrafica("DataCancellazione").ToString.Trim() <> "" Or (Fn.isLong(filtroAnnoVerifica, False) And Fn.IsDate(rigaAnagrafica("DataCancellazione").ToString(), Fn.FormatoData.Completo) AndAlso Fn.cnDate(rigaAnagrafica("DataCancellazione").ToString()).Year < Fn.cnInt(filtroAnnoVerifica)) Then
@@ -307,7 +311,7 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
                 Dim ruolo As String = ""
                 ' Locante is tested first, so a code matching both lender and borrower is shown as
                 ' Locante.
-                If cfpivaTitolare.Trim().ToUpper() = cfLocante.Trim().ToUpper() Then
+                If cfpivaTitolare.Trim().ToUpper() = cfLocante.Trim().ToUpper() OrElse rigaTitolare("CodiceFiscale").ToString.Trim().ToUpper() = cfLocante.Trim().ToUpper() Then
                     ruolo = "Locante"
                 ElseIf cfpivaTitolare.Trim().ToUpper() = cfLocatario.Trim().ToUpper() Then
                     ruolo = "Locatario"
@@ -420,7 +424,7 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
         Qry += " FROM " + TabellaUtenzeElettriche + " LEFT JOIN " + TabellaUtenzeElettricheTipi + " ON " + TabellaUtenzeElettriche + ".TipoUtenza = " + TabellaUtenzeElettricheTipi + ".IDTipo  "
         Qry += " WHERE " & PreparaFiltroCF(lisCF, TabellaUtenzeElettriche & ".CodiceFiscaleTitolare")
         Qry += " UNION "
-        Qry += " SELECT " + TabellaUtenzeGas + ".IDUtenzaGas AS IDUtenza,'G' AS T," + TabellaUtenzeGas + ".AnnoRiferimento, " + TabellaUtenzeGas + ".CodiceFiscaleTitolare," + TabellaUtenzeGas + ".Denominazione, " + TabellaUtenzeGas + ".IndirizzoSede, " + TabellaUtenzeGas + ".NumeroMesiFatturazione, " + TabellaUtenzeGas + ".SpesaConsumo,0 AS KWhFatturati , " + TabellaUtenzeGasTipi + ".Descrizione, " + TabellaUtenzeGas + ".CodiceIdentificativo, " + TabellaUtenzeGas + ".CodiceFiscaleErogante," + Dichiarazioni.DB.fDateR($"{TabellaUtenzeGas}.DataNascita") & " AS DataNascita, " + TabellaUtenzeGas + ".ComuneNascita, " + TabellaUtenzeGas + ".ProvinciaNascita  "
+        Qry += " SELECT " + TabellaUtenzeGas + ".IDUtenzaGas AS IDUtenza,'G' AS T," + TabellaUtenzeGas + ".AnnoRiferimento, " + TabellaUtenzeGas + ".CodiceFiscaleTitolare," + TabellaUtenzeGas + ".Denominazione, " + TabellaUtenzeGas + ".IndirizzoSede, " + TabellaUtenzeGas + ".NumeroMesiFatturazione, " + TabellaUtenzeGas + ".SpesaConsumo,0 AS KWhFatturati , " + TabellaUtenzeGasTipi + ".Descrizione, " + TabellaUtenzeGas + ".CodiceFiscaleErogante, " + TabellaUtenzeGas + ".CodiceIdentificativo," + Dichiarazioni.DB.fDateR($"{TabellaUtenzeGas}.DataNascita") & " AS DataNascita, " + TabellaUtenzeGas + ".ComuneNascita, " + TabellaUtenzeGas + ".ProvinciaNascita  "
         Qry += " FROM " + TabellaUtenzeGas + " LEFT JOIN " + TabellaUtenzeGasTipi + " ON " + TabellaUtenzeGas + ".TipoUtenza = " + TabellaUtenzeGasTipi + ".IDTipo  "
         Qry += " WHERE " & PreparaFiltroCF(lisCF, TabellaUtenzeGas & ".CodiceFiscaleTitolare")
 
@@ -617,23 +621,19 @@ Public Class Report07ControlloAliquoteAgevolateStudenti
         End If
 
         If letteraDa.Trim() <> "" Then
-            For i As Integer = 0 To letteraDa.Length - 1
-                Qry += " AND ( "
-                ' Each position of the bound is tested on its own and all tests are joined with
-                ' AND, so this is not an alphabetical range. From "BE" rejects "CARLI", because
-                ' its second letter A is below E even though C is above B.
-                Qry += "  ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))>=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
-                Qry += "     OR (ASCII(UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", i + 1, 1) & "))>=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
-                Qry += "     ) "
-            Next
+            Qry += " AND ( "
+            ' The leading letters of the name, as many as the bound has, are compared with the
+            ' whole bound, so this is an alphabetical range. From "BE" keeps "CARLI", because
+            ' CA comes after BE.
+            Qry += "  UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper())
+            Qry += "     OR (UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", 1, letteraDa.Length) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper()) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+            Qry += "     ) "
         End If
         If letteraA.Trim() <> "" Then
-            For i As Integer = 0 To letteraA.Length - 1
-                Qry += " AND ( "
-                Qry += "  ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))<=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
-                Qry += "     OR (ASCII(UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", i + 1, 1) & "))<=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
-                Qry += "     ) "
-            Next
+            Qry += " AND ( "
+            Qry += "  UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper())
+            Qry += "     OR (UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", 1, letteraA.Length) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper()) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+            Qry += "     ) "
         End If
 
         If codFiscale.Trim() <> "" Then

@@ -265,17 +265,13 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             strSQL &= "        AND (" & DB.fNum(anno) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
         End If
         If letteraDa.Trim <> "" Then
-            ' Each leading part of the bound is compared as text with the upper-cased surname's
-            ' leading part of the same length, so with "BR" a surname starting "BA" is excluded
-            ' and one starting "CA" passes.
-            For i As Integer = 0 To letteraDa.Length - 1
-                strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, i + 1) & ")>=" & DB.fStr(letteraDa.ToUpper().Substring(0, i + 1))
-            Next
+            ' Bounds apply as an alphabetical range on as many leading letters as the bound has.
+            ' From "BR", a surname starting "CA" is kept and one starting "BA" is excluded. The
+            ' comparison is on upper-cased letters.
+            strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & DB.fStr(letteraDa.ToUpper())
         End If
         If letteraA.Trim <> "" Then
-            For i As Integer = 0 To letteraA.Length - 1
-                strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, i + 1) & ")<=" & DB.fStr(letteraA.ToUpper().Substring(0, i + 1))
-            Next
+            strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & DB.fStr(letteraA.ToUpper())
         End If
         If codFiscale.Trim <> "" Then
             ' Substring match anywhere in the tax code.

@@ -370,6 +370,20 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report07_LocazioneAStudentiFinoAllaLetteraSA()
+        DichiarazioneICI()
+        AgevolazioneICI(2, "2008-01-01")
+        Anagrafe(2009)
+        ' ROSSI comes before SA.
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport07)(Menu.Report7VerificaAgevolazioniStudentiUniversitariToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoVerifica.Text = "2009"
+                                                                  f.txtPVLetteraA.Text = "SA"
+                                                              End Sub, "report7.csv")
+        VerificaRiga(esito, "report7.csv", """GA"";""1"";""7"";""2""")
+    End Sub
+
+    <Fact>
     Public Sub Report08_UltraottantenniConIRedditiDellAnnoPrima()
         DichiarazioneICI(anno:=2006)
         AgevolazioneICI(18, "2006-01-01")
