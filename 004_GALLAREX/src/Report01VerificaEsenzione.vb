@@ -500,7 +500,7 @@ Public Class Report01VerificaEsenzione
         For Each rigga As System.Data.DataRow In tbl.Rows
             Dim esisteSoggetto As Boolean = False
             For i As Integer = 0 To lstDatiUltimaDichiarazione.Count - 1
-                If lstDatiUltimaDichiarazione(i).CFSoggetto.ToUpper = rigga("CodiceFiscaleDichiarante").ToString.ToUpper And lstDatiUltimaDichiarazione(i).CFSostitutoImposta.ToUpper = rigga("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lstDatiUltimaDichiarazione(i).CFSoggetto.ToUpper = rigga("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And lstDatiUltimaDichiarazione(i).CFSostitutoImposta.ToUpper = rigga("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
 
                     ' Each later row of the same pair overwrites the stored identifier, so the
                     ' value left at the end is the last one in table order.

@@ -89,6 +89,7 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
         ' timestamp has a resolution of one second.
         Dim nomeFileLogErrori As String = String.Format("report8Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim swErr As New IO.StreamWriter(nomeFileLogErrori)
+        Try
 
         Dim tblDettaglioOggetto As DataTable
         Dim tblDettaglioContribuente As DataTable
@@ -100,6 +101,8 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
         Dim somma, valoreOltreEsenzione As Integer
 
 
+        ' The flag is reset before the search query, so an Annulla made during the query is kept.
+        mElaborazioneAnnullata = False
         ' A new connection is opened for each run, and every query in this class uses it through
         ' ConnessionUtilizzare.
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
@@ -111,9 +114,6 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
 
         tbl = RicercaAgevolazioniUltraottantenni(filtroAnnoVerifica, filtroLetteraDa, filtroLetteraA, filtroCodFiscale)
 
-        ' The flag is reset after the search query, so an Annulla made before this point has no
-        ' effect.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tbl.Rows.Count
@@ -147,9 +147,9 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
                 ' year the benefit started.
                 OttieniNucleoFamiliare(CFPIVA, IIf(filtroAnnoVerifica <> "", filtroAnnoVerifica, tbl.Rows(i)("AnnoInizioAgevolazione").ToString), tblNucleoFamiliare, lstCF, nucleoFamiliarePresente)
 
-                tblRedditiImponibiliNucleiFamiliari = OttieniRedditiPersone(lstCF, filtroAnnoVerifica, rimosseDichiarazioni, rimossi770)
+                tblRedditiImponibiliNucleiFamiliari = OttieniRedditiPersone(lstCF, IIf(filtroAnnoVerifica <> "", filtroAnnoVerifica, tbl.Rows(i)("AnnoInizioAgevolazione").ToString), rimosseDichiarazioni, rimossi770)
 
-                tblRedditiImponibiliTotali = FiltraRedditiImponibili(tblRedditiImponibiliNucleiFamiliari, filtroAnnoVerifica, somma)
+                tblRedditiImponibiliTotali = FiltraRedditiImponibili(tblRedditiImponibiliNucleiFamiliari, IIf(filtroAnnoVerifica <> "", filtroAnnoVerifica, tbl.Rows(i)("AnnoInizioAgevolazione").ToString), somma)
 
                 ' This is the amount above the ceiling, never negative. With a total of 18000 and
                 ' a ceiling of 15000 it is 3000; with a total of 12000 it is 0.
@@ -183,8 +183,11 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
 
         Next
 
-        swErr.Close()
-        swOutputVerifica.Close()
+        Finally
+            swErr.Close()
+            swOutputVerifica.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -253,7 +256,7 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
             For y As Integer = 0 To vet.Count - 1
                 ' Pairs are compared case-insensitively. A later row with the same pair overwrites
                 ' the identifier, so the last one in table order is kept.
-                If vet(y).CFSoggetto.ToUpper = rTemp("CodiceFiscaleDichiarante").ToString.ToUpper And vet(y).CFSostitutoImposta.ToUpper = rTemp("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If vet(y).CFSoggetto.ToUpper = rTemp("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And vet(y).CFSostitutoImposta.ToUpper = rTemp("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                     vet(y).IdentificativoTelematico = rTemp("IdentificativoTelematico").ToString.ToUpper
                     trovato = True
                 End If
@@ -412,7 +415,7 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
             ' ByRef.
             lstCF = DatatableToList(Of String)(tblNucleoFamiliare, "ANA_COD_FIS")
         End If
-        nucleoFamiliareValido = True
+        nucleoFamiliareValido = Not (tbl.Rows.Count = 0 OrElse tbl.Rows(0)("ANA_NUM_FAM").ToString.Trim = "")
 
     End Sub
 
@@ -760,27 +763,22 @@ Public Class Report08ControlloAliquoteAgevolateUltraottantenni
 
 
         If letteraDa.Trim <> "" Then
-            For index As Integer = 0 To letteraDa.Length - 1 '(DESC)
-                strSQL &= " AND ( "
-                ' Each position of letteraDa is compared on its own, not as a word. With "AZ", a
-                ' surname "BA" passes the first letter (B >= A) but fails the second (A < Z) and
-                ' is excluded. Rows with a non-empty RagioneSociale can pass on its letters
-                ' instead of the surname's.
-                strSQL &= "  ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", index + 1, 1) & "))>=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraDa.ToUpper.Chars(index)))
-                strSQL &= "     OR (ASCII(UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", index + 1, 1) & "))>=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraDa.ToUpper.Chars(index))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
-                strSQL &= "     ) "
-            Next
+            strSQL &= " AND ( "
+            ' The leading letters, as many as letteraDa has, are compared with it as a word. With
+            ' "AZ", a surname "BA" is kept, because BA comes after AZ. Rows with a non-empty
+            ' RagioneSociale can pass on its letters instead of the surname's.
+            strSQL &= "  UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper)
+            strSQL &= "     OR (UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", 1, letteraDa.Length) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+            strSQL &= "     ) "
         End If
 
         If letteraA.Trim <> "" Then
-            For index As Integer = 0 To letteraA.Length - 1 '(ASC)
-                strSQL &= " AND ( "
-                ' This is the same per-position rule used as an upper bound. With "C", only the
-                ' first letter is limited, so surnames starting "CZ" are kept.
-                strSQL &= "  ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", index + 1, 1) & "))<=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraA.ToUpper.Chars(index)))
-                strSQL &= "     OR (ASCII(UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", index + 1, 1) & "))<=" & Dichiarazioni.DB.fNum(Convert.ToInt32(letteraA.ToUpper.Chars(index))) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
-                strSQL &= "     ) "
-            Next
+            strSQL &= " AND ( "
+            ' The same comparison as an upper bound. With "C", only the first letter is compared,
+            ' so surnames starting "CZ" are kept.
+            strSQL &= "  UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper)
+            strSQL &= "     OR (UPPER(" & Dichiarazioni.DB.Mid("RagioneSociale", 1, letteraA.Length) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper) & " AND RagioneSociale IS NOT NULL AND LTRIM(RTRIM(RagioneSociale))<>'') "
+            strSQL &= "     ) "
         End If
 
         If codFiscale.Trim <> "" Then

@@ -884,8 +884,8 @@ Public Class Report25VerificaContributoAlloggiativo
         For Each rigaReddito As Data.DataRow In tbl.Rows
             trovato = False
             For i As Integer = 0 To lstDatiDic.Count - 1
-                If lstDatiDic(i).CFSoggetto.ToUpper = rigaReddito("CodiceFiscaleDichiarante").ToString.ToUpper And
-                    lstDatiDic(i).CFSostitutoImposta.ToUpper = rigaReddito("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lstDatiDic(i).CFSoggetto.ToUpper = rigaReddito("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And
+                    lstDatiDic(i).CFSostitutoImposta.ToUpper = rigaReddito("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
 
 
                     ' This overwrites rather than keeps the first match, so the identifier stored

@@ -378,8 +378,8 @@ Public Class Report28VerificaRedditiPosizioniTARSU
 
             Dim presente As Boolean = False
             For i As Integer = 0 To lstDatiUltimaDich.Count - 1
-                    If lstDatiUltimaDich(i).CFSoggetto.ToUpper = myRow("CodiceFiscaleDichiarante").ToString.ToUpper And _
-                        lstDatiUltimaDich(i).CFSostitutoImposta.ToUpper = myRow("CodiceFiscaleSostituto").ToString.ToUpper Then
+                    If lstDatiUltimaDich(i).CFSoggetto.ToUpper = myRow("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And _
+                        lstDatiUltimaDich(i).CFSostitutoImposta.ToUpper = myRow("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                         ' Every later matching row overwrites this, so the last one wins. With the
                         ' query ordered by filer and then IdentificativoTelematico, that is the
                         ' highest identifier. Example: rows of one pair with identifiers "A1" then
