@@ -96,7 +96,7 @@ Public Class Report09AnalisiSoggettiPIVA
     Public Sub InizializzaAziendeEscludereIncludereElaborazione(ByVal fileName As String, ByRef elencoAE As System.Collections.Generic.List(Of String))
         elencoAE = New System.Collections.Generic.List(Of String)
         If fileName.Trim <> "" Then
-            Dim readerAziende As New StreamReader(fileName)
+            Using readerAziende As New StreamReader(fileName)
             Do Until readerAziende.EndOfStream
 
 
@@ -109,6 +109,7 @@ Public Class Report09AnalisiSoggettiPIVA
                     elencoAE.Add(nuovoRecord)
                 End If
             Loop
+            End Using
         End If
     End Sub
     ''' <summary>
@@ -144,14 +145,22 @@ Public Class Report09AnalisiSoggettiPIVA
         swLogDettaglioCancellazioni = Fn.CreateStreamWriter("LOG\" & System.IO.Path.GetFileNameWithoutExtension(fileOutput) & ".log")
 
 
-        ConnessionUtilizzare = DB.GetNewConnection
-        ' filtroIDImport carries the flow type in its first character and the import ID after it.
-        ' For example, "P42" selects flow "P" with import "42". The string must hold at least one
-        ' character.
-        Dim tblPartiteIVA As DataTable = RicercaPIVAOperanti(filtroDitteIndividuali, filtroEscludiDenominazioneLike, filtroCodFiscalePiva, filtroIDImport.Substring(1), filtroIDImport.Substring(0, 1))
-        InizializzaAziendeEscludereIncludereElaborazione(fileElencoAziendeEscludere, elencoAz)
-        InizializzaAziendeEscludereIncludereElaborazione(fileElencoAziendeIncludere, elencoAzIncludere)
+        Dim tblPartiteIVA As DataTable = Nothing
         mElaborazioneAnnullata = False
+        Try
+            ConnessionUtilizzare = DB.GetNewConnection
+            ' filtroIDImport carries the flow type in its first character and the import ID after it.
+            ' For example, "P42" selects flow "P" with import "42". The string must hold at least one
+            ' character.
+            tblPartiteIVA = RicercaPIVAOperanti(filtroDitteIndividuali, filtroEscludiDenominazioneLike, filtroCodFiscalePiva, filtroIDImport.Substring(1), filtroIDImport.Substring(0, 1))
+            InizializzaAziendeEscludereIncludereElaborazione(fileElencoAziendeEscludere, elencoAz)
+            InizializzaAziendeEscludereIncludereElaborazione(fileElencoAziendeIncludere, elencoAzIncludere)
+        Catch
+            swLogDettaglioCancellazioni.Close()
+            swLog.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblPartiteIVA.Rows.Count
@@ -254,6 +263,7 @@ Public Class Report09AnalisiSoggettiPIVA
                 If ElaborazioneAnnullata Then
                     swLogDettaglioCancellazioni.Close()
                     swLog.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
             Catch ex As Exception
@@ -265,6 +275,7 @@ Public Class Report09AnalisiSoggettiPIVA
         Next
         swLogDettaglioCancellazioni.Close()
         swLog.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
     ''' <summary>
@@ -365,7 +376,7 @@ Public Class Report09AnalisiSoggettiPIVA
         ' TARSU objects whose AttivitaEconomica is "S", in either case, go to DEN.COMM. and the
         ' rest to DEN.DOM. For example, 5 objects with 2 marked "S" print N°DT 5, DEN.COMM. 2 and
         ' DEN.DOM. 3.
-        Dim tarsuOggettiAttivitaIsola As Integer = tblOggettiTarsu.AsEnumerable.Where(Function(x) x.Field(Of String)("AttivitaEconomica").ToLower = "s").Count
+        Dim tarsuOggettiAttivitaIsola As Integer = tblOggettiTarsu.AsEnumerable.Where(Function(x) x("AttivitaEconomica").ToString.ToLower = "s").Count
         Dim tarsuOggettiAttivitaNonIsola As Integer = tblOggettiTarsu.Rows.Count - tarsuOggettiAttivitaIsola
         ' Every company block starts with this "T" header line and its "D" data line. The two must
         ' keep the same fields in the same order.
@@ -810,7 +821,7 @@ Public Class Report09AnalisiSoggettiPIVA
                " WHERE " & tabUeElettriche & ".CodiceFiscaleTitolare IN (" & cfpiva & ")"
         qry &= " UNION "
 
-        qry &= " SELECT " & tabUeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & tabUeGas & ".AnnoRiferimento, " & tabUeGas & ".CodiceFiscaleTitolare," & tabUeGas & ".Denominazione, " & tabUeGas & ".IndirizzoSede, " & tabUeGas & ".NumeroMesiFatturazione, " & tabUeGas & ".SpesaConsumo,0 AS KWhFatturati , " & tabUeGasTipi & ".Descrizione, " & tabUeGas & ".CodiceIdentificativo, " & tabUeGas & ".CodiceFiscaleErogante," & DB.fDateR(tabUeGas & ".DataNascita") & " AS DataNascita, " & tabUeGas & ".ComuneNascita, " & tabUeGas & ".ProvinciaNascita  " & _
+        qry &= " SELECT " & tabUeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & tabUeGas & ".AnnoRiferimento, " & tabUeGas & ".CodiceFiscaleTitolare," & tabUeGas & ".Denominazione, " & tabUeGas & ".IndirizzoSede, " & tabUeGas & ".NumeroMesiFatturazione, " & tabUeGas & ".SpesaConsumo,0 AS KWhFatturati , " & tabUeGasTipi & ".Descrizione, " & tabUeGas & ".CodiceFiscaleErogante, " & tabUeGas & ".CodiceIdentificativo," & DB.fDateR(tabUeGas & ".DataNascita") & " AS DataNascita, " & tabUeGas & ".ComuneNascita, " & tabUeGas & ".ProvinciaNascita  " & _
                " FROM " & tabUeGas & " LEFT JOIN " & tabUeGasTipi & " ON " & tabUeGas & ".TipoUtenza = " & tabUeGasTipi & ".IDTipo  " & _
                " WHERE " & tabUeGas & ".CodiceFiscaleTitolare  IN (" & cfpiva & ")"
 

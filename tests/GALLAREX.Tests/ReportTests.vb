@@ -412,6 +412,19 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report09_PartitaIVAConDenunciaTarsuSenzaAttivitaEconomica()
+        PartitaIVA()
+        DenunciaTARSU()
+        CatastoFabbricati()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport09)(Menu.Report9SoggettiConPartiteIVA,
+                                                              Sub(f)
+                                                                  f.cmbFiltroFlusso.SelectedIndex = f.cmbFiltroFlusso.FindString("P.IVA: piva.txt")
+                                                                  f.cmbPVFlussoCatastoFabbricati.SelectedIndex = 0
+                                                              End Sub, "report9.csv")
+        VerificaRiga(esito, "report9.csv", """PIVA""", """01234567890"";""ROSSI MARIO""")
+    End Sub
+
+    <Fact>
     Public Sub Report10_ProprietarioConRedditiEImmobili()
         DichiarazioneICI()
         Anagrafe(2009)
