@@ -130,14 +130,15 @@ Public Class Report10EstrazioneIMU
       ' within the same second would use the same name.
       Dim fileLogErrori As String = String.Format("report10Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
       Dim sw As New StreamWriter(fileLogErrori)
+      Try
+      ' The flag is reset at start, so Annulla called before this line has no effect on the run.
+      mElaborazioneAnnullata = False
       ' Household and income queries run on this connection; the property and relief queries pass
       ' Nothing instead.
       ConnessionUtilizzare = DB.GetNewConnection
 
       ' "100" restricts the extraction to wholly owned properties.
       tblSoggettiImmobili = OttieniSoggettiImmobili("100", filtroTipoPersona, filtroCategorie)
-      ' The flag is reset at start, so Annulla called before this line has no effect on the run.
-      mElaborazioneAnnullata = False
       ProgressoCorrente = 0
       NumeroErrori = 0
       NumeroRecordElaborare = tblSoggettiImmobili.Rows.Count
@@ -186,14 +187,14 @@ Public Class Report10EstrazioneIMU
             tblRedditi = OttieniRedditiPersone(lstCFRiferimentiCorrentiPerCercareRedditi, anno, rimosseDich, rimosse770)
             tblRedditiImponibili = FiltraRedditiImponibili(tblRedditi, anno, totRedd)
 
-            ' Groups consecutive rows with the same fiscal code; this relies on
+            ' Groups consecutive rows with the same fiscal code, or VAT number when the code is blank; this relies on
             ' OttieniSoggettiImmobili ordering by CodiceFiscale. The loop runs at least once, so a
             ' group always has one row. Example: rows 4, 5 and 6 share a code and row 7 differs,
             ' giving nCorrImmobili = 7 and numERecord = 3.
             Do
                'conta immobili
                nCorrImmobili = nCorrImmobili + 1
-            Loop While nCorrImmobili <> tblSoggettiImmobili.Rows.Count AndAlso tblSoggettiImmobili.Rows(nCorrImmobili).Item("CodiceFiscale").ToString = codFiscaleCorrente
+            Loop While nCorrImmobili <> tblSoggettiImmobili.Rows.Count AndAlso ChiaveSoggetto(tblSoggettiImmobili.Rows(nCorrImmobili)) = codFiscaleCorrente
             numERecord = nCorrImmobili - i
 
             ' True when there is no VAT number and the fiscal code is not 11 characters long.
@@ -264,8 +265,8 @@ Public Class Report10EstrazioneIMU
 
 
             ' The For statement then adds one, so the next pass starts at nCorrImmobili and skips
-            ' the rest of the group. If an exception escapes before this line, the loop resumes at
-            ' i + 1, which may still belong to the same owner.
+            ' the rest of the group. If an exception escapes before this line, the handler below
+            ' skips the rest of the same owner's rows.
             i = nCorrImmobili - 1
             ' Cancellation is checked only after a whole owner group, and rows already written
             ' stay in the output.
@@ -276,14 +277,27 @@ Public Class Report10EstrazioneIMU
             End If
          Catch ex As Exception
             NumeroErrori = NumeroErrori + 1
-            ' Both files stay open after an error, and processing continues with the next row.
+            ' Both files stay open after an error, and processing continues with the next owner.
             sw.WriteLine("Errore durante l'elaborazione della riga " & i.ToString & " Anno:" & tblSoggettiImmobili.Rows(i).Item("AnnoDichiarazione").ToString & ", N°: " & tblSoggettiImmobili.Rows(i).Item("NumeroDichiarazione").ToString & ", Cod.Dichiarante " & tblSoggettiImmobili.Rows(i).Item("CodiceDichiaranteICI").ToString & ", Err:" & ex.Message)
+            Do While codFiscaleCorrente <> "" AndAlso i + 1 < tblSoggettiImmobili.Rows.Count AndAlso ChiaveSoggetto(tblSoggettiImmobili.Rows(i + 1)) = codFiscaleCorrente
+               i = i + 1
+            Loop
          End Try
       Next
+      Finally
       sw.Close()
       fileScrittura.Close()
+      If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+      End Try
 
    End Sub
+
+   Private Function ChiaveSoggetto(ByVal riga As DataRow) As String
+      If riga.Item("CodiceFiscale").ToString.Trim <> "" Then
+         Return riga.Item("CodiceFiscale").ToString.Trim
+      End If
+      Return riga.Item("PartitaIVA").ToString.Trim
+   End Function
 
 #Region "Stampe e Estrazione"
    ''' <summary>
@@ -605,7 +619,7 @@ Public Class Report10EstrazioneIMU
       For Each row As DataRow In tbl.Rows
          Dim trovatoXPrec As Boolean = False
          For t As Integer = 0 To tblUltimaDichiarazione.Count - 1
-            If tblUltimaDichiarazione(t).CFSoggetto.ToUpper = row.Item("CodiceFiscaleDichiarante").ToString.ToUpper And tblUltimaDichiarazione(t).CFSostitutoImposta.ToUpper = row.Item("CodiceFiscaleSostituto").ToString.ToUpper Then
+            If tblUltimaDichiarazione(t).CFSoggetto.ToUpper = row.Item("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And tblUltimaDichiarazione(t).CFSostitutoImposta.ToUpper = row.Item("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                tblUltimaDichiarazione(t).IdentificativoTelematico = row.Item("IdentificativoTelematico").ToString.ToUpper
                trovatoXPrec = True
             End If

@@ -434,6 +434,24 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report10_SocietaConDueImmobili()
+        ' A company (VAT number, no fiscal code) owning two buildings in its declaration 2008/6.
+        Inserisci("INSERT INTO ENT_ICIAnagraficheContribuenti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuenteICI,Cognome,Nome,RagioneSociale,TitolareContitolare,CodiceFiscale,PartitaIVA) " &
+                  "VALUES (2008,6,8,'','','ROSSI SRL','T','','01234567890')",
+                  "INSERT INTO ENT_ICIDichiarazioni (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuenteICI,CodiceDichiaranteICI) VALUES (2008,6,'2008-06-30',8,8)",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,DenominazioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,CodiceCategoriaCatastale,PercentualeDiPossesso,MesiDiPossesso,RenditaCatastale,AbitazionePrincipale) " &
+                  "VALUES (2008,6,2,'F','VIA ROMA',2,'','10','21','1','C01',100,12,800,'N')",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,DenominazioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,CodiceCategoriaCatastale,PercentualeDiPossesso,MesiDiPossesso,RenditaCatastale,AbitazionePrincipale) " &
+                  "VALUES (2008,6,3,'F','VIA ROMA',4,'','10','22','1','C01',100,12,800,'N')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport10)(Menu.ReportEstrazionePerIMUToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVImmobiliDA.Text = "2"
+                                                                  f.cmbPVTipoPersona.SelectedIndex = 2
+                                                              End Sub, "report10.csv")
+        VerificaRiga(esito, "report10.csv", """01234567890"";""ROSSI SRL""", """22"";""1""", """0"";""2"";""100""")
+    End Sub
+
+    <Fact>
     Public Sub Report11_MorosoMaiPagatoNelPrimoAnno()
         Inserisci("INSERT INTO ENT_TARSU_MorosiDettagli ([Anno],[Progr Anagr],[Fascicolo],[C.Fiscale],[Cognome],[Nome],[Dt.Nas],[Sesso],[Ind. Res],[Residenza],[Id.Contr.],[Da Pagare],[Pagato],[Differenza],[Plus Pagato],[Cod. Iscr.],[IDMorosiDati],[fIDImportMorosi]) " &
                   "VALUES (2007,1,'F1','" & CF & "','ROSSI','MARIO','1960-01-01','M','VIA ROMA 1','ROMA',1,15000,0,15000,0,'',1,1)")
