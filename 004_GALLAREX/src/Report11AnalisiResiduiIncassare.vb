@@ -137,6 +137,9 @@ Public Class Report11AnalisiResiduiIncassare
         ' "LOG\report.log".
         Dim swLOG As StreamWriter = Fn.CreateStreamWriter(nomeFileLog)
 
+        Try
+
+        Me.mElaborazioneAnnullata = False
         ' A new connection for each run, used by the queries that pass ConnessionUtilizzare.
         Me.ConnessionUtilizzare = DB.GetNewConnection
 
@@ -144,7 +147,6 @@ Public Class Report11AnalisiResiduiIncassare
         Dim tblPersone As DataTable = OttieniPersone(cnInt(annoPartenza))
 
         'Resetto le variabili per l'avanzamento elaborazione
-        Me.mElaborazioneAnnullata = False
         Me.ProgressoCorrente = 0
         Me.NumeroErrori = 0
         Me.NumeroRecordElaborare = tblPersone.Rows.Count
@@ -263,8 +265,11 @@ Public Class Report11AnalisiResiduiIncassare
 
         Next
 
-        swLOG.Close()
-        swOut.Close()
+        Finally
+            swLOG.Close()
+            swOut.Close()
+            If Not Me.ConnessionUtilizzare Is Nothing Then Me.ConnessionUtilizzare.Close()
+        End Try
 
     End Sub
 
@@ -876,7 +881,7 @@ Public Class Report11AnalisiResiduiIncassare
 
         'Gas
         sql &= " UNION "
-        sql &= " SELECT " & utenzegas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & utenzegas & ".AnnoRiferimento, " & utenzegas & ".CodiceFiscaleTitolare," & utenzegas & ".Denominazione, " & utenzegas & ".IndirizzoSede, " & utenzegas & ".NumeroMesiFatturazione, " & utenzegas & ".SpesaConsumo,0 AS KWhFatturati , " & utenzegastipi & ".Descrizione, " & utenzegas & ".CodiceIdentificativo, " & utenzegas & ".CodiceFiscaleErogante," & DB.fDateR(utenzegas & ".DataNascita") & " AS DataNascita, " & utenzegas & ".ComuneNascita, " & utenzegas & ".ProvinciaNascita  " &
+        sql &= " SELECT " & utenzegas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & utenzegas & ".AnnoRiferimento, " & utenzegas & ".CodiceFiscaleTitolare," & utenzegas & ".Denominazione, " & utenzegas & ".IndirizzoSede, " & utenzegas & ".NumeroMesiFatturazione, " & utenzegas & ".SpesaConsumo,0 AS KWhFatturati , " & utenzegastipi & ".Descrizione, " & utenzegas & ".CodiceFiscaleErogante, " & utenzegas & ".CodiceIdentificativo," & DB.fDateR(utenzegas & ".DataNascita") & " AS DataNascita, " & utenzegas & ".ComuneNascita, " & utenzegas & ".ProvinciaNascita  " &
          " FROM " & utenzegas & " LEFT JOIN " & utenzegastipi & " ON " & utenzegas & ".TipoUtenza = " & utenzegastipi & ".IDTipo  " &
          " WHERE 1=1 "
 
@@ -898,7 +903,7 @@ Public Class Report11AnalisiResiduiIncassare
     ''' <summary>
     ''' Calls ICI.RicercaCodiceFiscale for every non-blank code of each year's family with that
     ''' year, merging the results. A lookup that throws contributes nothing and does not stop the
-    ''' others. If nothing is merged, the table has no rows and no columns.
+    ''' others. If nothing is merged, the table has no rows and only an Anno column.
     ''' </summary>
     Public Function OttieniDatiVariazioniIci(ByVal lstCF() As List(Of String), ByVal annoPartenza As Integer) As DataTable
 
@@ -919,6 +924,10 @@ Public Class Report11AnalisiResiduiIncassare
                 End If
             Next
         Next
+
+        If Not tmpTbl.Columns.Contains("Anno") Then
+            tmpTbl.Columns.Add("Anno", GetType(Integer))
+        End If
 
         Return tmpTbl
     End Function
