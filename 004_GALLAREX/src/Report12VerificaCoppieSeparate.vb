@@ -127,9 +127,18 @@ Public Class Report12VerificaCoppieSeparate
         Dim nomeFileErrori As String = String.Format("report12Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         Dim swError = New System.IO.StreamWriter(nomeFileErrori)
 
-        Me.ConnessionUtilizzare = DB.GetNewConnection
-        tblCoppieDaEsaminare = RicercaCoppieDaAnalizzareAccertare(anno)
         mElaborazioneAnnullata = False
+        Try
+            Me.ConnessionUtilizzare = DB.GetNewConnection
+            tblCoppieDaEsaminare = RicercaCoppieDaAnalizzareAccertare(anno)
+        Catch
+            swError.Close()
+            swResult.Close()
+            swResultDivorziato.Close()
+            swResultConiugeNonResidente.Close()
+            If Not Me.ConnessionUtilizzare Is Nothing Then Me.ConnessionUtilizzare.Close()
+            Throw
+        End Try
         ProgressoCorrente = 0
         NumeroErrori = 0
         Me.NumeroRecordElaborare = tblCoppieDaEsaminare.Rows.Count
@@ -138,6 +147,7 @@ Public Class Report12VerificaCoppieSeparate
         Me.NumeroCoppiaConiugeNonResidente = 0
 
         For cntReport = 0 To tblCoppieDaEsaminare.Rows.Count - 1
+            If ElaborazioneAnnullata Then Exit For
             Try
                 Me.ProgressoCorrente += 1
                 RaiseEvent AvanzamentoElaborazione()
@@ -198,6 +208,7 @@ Public Class Report12VerificaCoppieSeparate
                     swResult.Close()
                     swResultDivorziato.Close()
                     swResultConiugeNonResidente.Close()
+                    Me.ConnessionUtilizzare.Close()
                     Return
                 End If
 
@@ -210,6 +221,7 @@ Public Class Report12VerificaCoppieSeparate
         swResult.Close()
         swResultDivorziato.Close()
         swResultConiugeNonResidente.Close()
+        Me.ConnessionUtilizzare.Close()
     End Sub
 
     Public Sub OttieniAnagraficaCoppia(ByVal rigaCoppia As DataRow, ByVal anno As String, ByRef tblAnagrafeCoppia As DataTable, ByRef lstCF As List(Of String))
@@ -630,8 +642,8 @@ Public Class Report12VerificaCoppieSeparate
                  ugz + ".SpesaConsumo," + _
                  "0 AS KWhFatturati , " + _
                  ugt + ".Descrizione, " + _
-                 ugz + ".CodiceIdentificativo, " + _
                  ugz + ".CodiceFiscaleErogante," + _
+                 ugz + ".CodiceIdentificativo, " + _
                  DB.fDateR(ugz + ".DataNascita") + " AS DataNascita, " + _
                  ugz + ".ComuneNascita, " + _
                  ugz + ".ProvinciaNascita" + _
