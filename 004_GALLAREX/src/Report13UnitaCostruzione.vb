@@ -60,6 +60,7 @@ Public Class Report13UnitaCostruzione
 
 
     Public Sub AvviaAnalisiImmobiliCatasto(ByVal filtroCatastoIDImportFabbricati As String, ByVal filtroCategorie As String, ByVal filtroSezione As String, ByVal filtroFoglio As String, ByVal filtroNumero As String, ByVal filtroConcatenaCivico As Boolean, ByVal fileOutput As String)
+        mElaborazioneAnnullata = False
         ' The StreamWriter(path) constructor creates or overwrites the output file and writes
         ' UTF-8.
         Dim swOutput As New IO.StreamWriter(fileOutput)
@@ -73,7 +74,14 @@ Public Class Report13UnitaCostruzione
         ConnessionUtilizzare = DB.GetNewConnection
 
         Dim tblCatastoImmobili As DataTable
-        tblCatastoImmobili = RicercaCatastoImmobili(filtroCatastoIDImportFabbricati, filtroCategorie, filtroSezione, filtroFoglio, filtroNumero)
+        Try
+            tblCatastoImmobili = RicercaCatastoImmobili(filtroCatastoIDImportFabbricati, filtroCategorie, filtroSezione, filtroFoglio, filtroNumero)
+        Catch
+            swErrori.Close()
+            swOutput.Close()
+            ConnessionUtilizzare.Close()
+            Throw
+        End Try
         Dim tblCatastoIntestatari As DataTable
 
         Dim listaCF As List(Of String)
@@ -85,7 +93,6 @@ Public Class Report13UnitaCostruzione
 
         ' Counters are reset before the loop so that an instance can be reused for another
         ' run.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblCatastoImmobili.Rows.Count
@@ -144,6 +151,7 @@ Public Class Report13UnitaCostruzione
                 If mElaborazioneAnnullata Then
                     swErrori.Close()
                     swOutput.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
             Catch ex As Exception
@@ -157,6 +165,7 @@ Public Class Report13UnitaCostruzione
         swErrori.Close()
 
         swOutput.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
     ''' <summary>
@@ -503,8 +512,8 @@ Public Class Report13UnitaCostruzione
         strSql = strSql & " SELECT " & tblUtenzeGas & ".IDUtenzaGas AS IDUtenza,'G' AS T," & tblUtenzeGas & ".AnnoRiferimento, " _
                  & tblUtenzeGas & ".CodiceFiscaleTitolare," & tblUtenzeGas & ".Denominazione, " _
                  & tblUtenzeGas & ".IndirizzoSede, " & tblUtenzeGas & ".NumeroMesiFatturazione, " & tblUtenzeGas & ".SpesaConsumo,0 AS KWhFatturati , " _
-                 & tblUtenzeGasTipi & ".Descrizione, " & tblUtenzeGas & ".CodiceIdentificativo, " _
-                 & tblUtenzeGas & ".CodiceFiscaleErogante," & DB.fDateR(tblUtenzeGas & ".DataNascita") & " AS DataNascita, " _
+                 & tblUtenzeGasTipi & ".Descrizione, " & tblUtenzeGas & ".CodiceFiscaleErogante, " _
+                 & tblUtenzeGas & ".CodiceIdentificativo," & DB.fDateR(tblUtenzeGas & ".DataNascita") & " AS DataNascita, " _
                  & tblUtenzeGas & ".ComuneNascita, " & tblUtenzeGas & ".ProvinciaNascita   " _
                  & "FROM " & tblUtenzeGas & " " _
                  & "LEFT JOIN " & tblUtenzeGasTipi & " ON " & tblUtenzeGas & ".TipoUtenza = " & tblUtenzeGasTipi & ".IDTipo   " _
