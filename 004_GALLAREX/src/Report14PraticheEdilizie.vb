@@ -118,7 +118,9 @@ Public Class Report14PraticheEdilizie
         Dim sw As New IO.StreamWriter(fileOutput)
         Dim fileErr As String = String.Format("report14Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         Dim swLog As New IO.StreamWriter(fileErr)
+        Try
 
+        mElaborazioneAnnullata = False
         ' Replaces any connection the caller set beforehand. Every query here except
         ' OttieniDatiCatasto runs on it.
         Me.ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
@@ -127,7 +129,6 @@ Public Class Report14PraticheEdilizie
 
         ' The counters are reset only after the search has returned. NumeroRecordElaborare is the
         ' number of rows in that result.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = rs.Rows.Count
@@ -210,8 +211,11 @@ Public Class Report14PraticheEdilizie
             End Try
         Next
 
-        swLog.Close()
-        sw.Close()
+        Finally
+            swLog.Close()
+            sw.Close()
+            If Me.ConnessionUtilizzare IsNot Nothing Then Me.ConnessionUtilizzare.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -305,7 +309,7 @@ Public Class Report14PraticheEdilizie
         If tblCatasto IsNot Nothing AndAlso tblCatasto.Rows.Count > 0 Then
             ' Unlike the other blocks, this header is written as a literal rather than through
             ' FormattaValoreCsv.
-            sw.WriteLine(Fn.FormattaValoreCsv(Me.NumeroVerifiche.ToString) & ";T;C;Cod.Fiscale;Denominazione;N.Nota;N.Nota;DataReg.Atti;Quota;;Indirizzo;Sez.;Fog.;Num.;Sub.;Sup.;Cat.;")
+            sw.WriteLine(Fn.FormattaValoreCsv(Me.NumeroVerifiche.ToString) & ";T;C;Cod.Fiscale;Denominazione;N.Nota;DataReg.Atti;Quota;;Indirizzo;Sez.;Fog.;Num.;Sub.;Sup.;Cat.;")
             For Each rwCatasto As DataRow In tblCatasto.Rows
                 ' Street and Civico1 are joined with a space into a single field.
                 sw.WriteLine(Fn.FormattaValoreCsv(Me.NumeroVerifiche.ToString) & ";D;C;" & _
@@ -467,8 +471,8 @@ Public Class Report14PraticheEdilizie
         For Each rw As DataRow In tbl.Rows
             trov = False
             For i As Integer = 0 To lstCfIdent.Count - 1
-                If lstCfIdent(i).CFSoggetto.ToUpper = rw("CodiceFiscaleDichiarante").ToString.ToUpper And _
-                    lstCfIdent(i).CFSostitutoImposta.ToUpper = rw("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lstCfIdent(i).CFSoggetto.ToUpper = rw("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And _
+                    lstCfIdent(i).CFSostitutoImposta.ToUpper = rw("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                     ' Overwriting means the last identifier seen wins, not the first.
                     lstCfIdent(i).IdentificativoTelematico = rw("IdentificativoTelematico").ToString.ToUpper
                     trov = True
@@ -834,8 +838,8 @@ Public Class Report14PraticheEdilizie
         TabGas & ".SpesaConsumo," & _
         "0 AS KWhFatturati , " & _
         TabGasT & ".Descrizione, " & _
-        TabGas & ".CodiceIdentificativo, " & _
         TabGas & ".CodiceFiscaleErogante," & _
+        TabGas & ".CodiceIdentificativo, " & _
         Dichiarazioni.DB.fDateR(TabGas & ".DataNascita") & " AS DataNascita, " & _
         TabGas & ".ComuneNascita, " & _
         TabGas & ".ProvinciaNascita " & _
