@@ -62,6 +62,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
             ' Land-registry units are also looked up through the taxpayer codes in cfpiva, within
             ' the import fIDCatastoSister.
             tblCatasto = Elaborazione2OttieniImmobiliCatastoSISTER(fIDCatastoSister, "", "", "", "", False, cfpiva)
+            If Not tblCatasto Is Nothing Then dday = tblCatasto.Rows.Count.ToString
         End If
 
         Dim CFContribuente As String = String.Empty

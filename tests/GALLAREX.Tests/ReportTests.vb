@@ -512,6 +512,23 @@ Public Class ReportTests
         VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF)
     End Sub
 
+    <Fact>
+    Public Sub Report15_ImmobiliCatastoContatiNelRiepilogo()
+        DenunciaTARSU()
+        Inserisci("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,SuperficieDichiarata,NumeroOccupanti) VALUES (2009,2,1,'2009-02-10','2009-02-10',2,30,1)",
+                  "INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuente,CodiceOggetto,DescrizioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale,CodiceCategoriaCatastale) " &
+                  "VALUES (2009,2,'2009-02-10',1,2,'VIA ROMA',1,'','10','20','','C06')")
+        CatastoFabbricati()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport15)(Menu.Report15BonificaBancaDatiDenunceTARSUToolStripMenuItem,
+                                                          Sub(f)
+                                                              f.tabSelezionaElaborazione.SelectedIndex = 1
+                                                              f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                                                              f.txtElaborazione2NomeFile.Text = Path.Combine(Avvio.Cartella, "report15.csv")
+                                                          End Sub, Nothing, "btnElaborazione2Avvia")
+        ' The summary row: found in the cadastre (S), with its one building.
+        VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, ";S;""1"";")
+    End Sub
+
     ''' <summary>A row of the tax notices' workbook report 16 reads (headers in the first row).</summary>
     Public Class Avviso
         <DataExporter.Engine.ExportDefinition(1, "NUMERO")> Public Property Numero As String
