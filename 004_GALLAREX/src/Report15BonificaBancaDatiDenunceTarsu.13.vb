@@ -133,9 +133,11 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         If idstrada.Trim <> "" AndAlso Fn.isLong(idstrada, False) Then
             DB.ExecQry(sSQL, tbl, ConnessionUtilizzare, Nothing)
 
-            codstradinterno = tbl.Rows(0)("CodStradaEnte").ToString.Trim.ToUpper
-            toponim = tbl.Rows(0)("Specifica").ToString.Trim.ToUpper
-            denomi = tbl.Rows(0)("Denominazione").ToString.Trim.ToUpper
+            If tbl IsNot Nothing AndAlso tbl.Rows.Count > 0 Then
+                codstradinterno = tbl.Rows(0)("CodStradaEnte").ToString.Trim.ToUpper
+                toponim = tbl.Rows(0)("Specifica").ToString.Trim.ToUpper
+                denomi = tbl.Rows(0)("Denominazione").ToString.Trim.ToUpper
+            End If
         End If
 
     End Sub
