@@ -367,10 +367,12 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         Dim tipoSoggetto As String = IIf(cf.Trim.Length = 11 Or piva.Trim.Length = 11, _
                 "Persona Giuridica", _
                 "Persona Fisica")
-        ' Unlike cf and piva above, this read has no count check. Report3 therefore requires
-        ' at least one tax owner row, and the first row's contributor code labels every row of
-        ' the block.
-        codContribuente = tblIntestatariDenunceTarsu.Rows(0).Item("CodiceContribuente").ToString()
+        ' Like cf and piva above, this read is guarded by a count check. The first row's
+        ' contributor code labels every row of the block, and stays empty when there are no
+        ' owners.
+        If tblIntestatariDenunceTarsu.Rows.Count > 0 Then
+            codContribuente = tblIntestatariDenunceTarsu.Rows(0).Item("CodiceContribuente").ToString()
+        End If
         ' intestazione report immobili
         riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport3) & ";" & _
                "T;" & _
