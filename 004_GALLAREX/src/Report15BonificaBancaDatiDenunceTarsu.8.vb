@@ -50,9 +50,16 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' before the first lookup below.
         ConnessionUtilizzare = DB.GetNewConnection()
 
-        tblSoggettiDenunceTarsu = Elaborazione2OttieniSoggettiAnalizzareDenunceTarsu(filtroSoloAttive, filtroCategoria, escludiIdentificativiSoloFoglioNumero)
-
         mElaborazione2Annullata = False
+        Try
+            tblSoggettiDenunceTarsu = Elaborazione2OttieniSoggettiAnalizzareDenunceTarsu(filtroSoloAttive, filtroCategoria, escludiIdentificativiSoloFoglioNumero)
+        Catch
+            SWLOG.Close()
+            swRep1.Close()
+            swRep2.Close()
+            swRep3.Close()
+            Throw
+        End Try
 
         'inizializziamo i valori della barra di stato
         Elaborazione2ProgressoCorrente = 0
@@ -167,6 +174,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                     swRep1.Close()
                     swRep2.Close()
                     swRep3.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -180,6 +188,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         swRep1.Close()
         swRep2.Close()
         swRep3.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
