@@ -308,6 +308,13 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         Dim tblSuccessioni As DataTable
         Dim tblLocazione As DataTable
 
+        mElaborazione1Annullata = False
+        'Apro la connessione e la assegno a tutti gli oggetti
+        Me.ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
+
+        'Estraiamo gli identificativi da analizzare
+        tblImmobiliDaAnalizzare = Elaborazione1OttieniIdentificativiImmobiliAnalizzare(filtroSezione, filtroFoglio, filtroNumero, "", filtroCategoria, filtroSoloAttive, includiIdentificativiSoloFoglioNumero)
+
         'Per l'elaborazione
         Dim sWriterReport1 As IO.StreamWriter = New IO.StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep1_DatiMetriciSup0"), False, Text.Encoding.Default)
         Dim sWriterReport2 As IO.StreamWriter = New IO.StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep2_DenunceSupDatiMetrici"), False, Text.Encoding.Default)
@@ -319,14 +326,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         Dim fileName As String = String.Format("report15Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim eccezioneWriter As IO.StreamWriter = New IO.StreamWriter(fileName)
 
-        'Apro la connessione e la assegno a tutti gli oggetti
-        Me.ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
-
-        'Estraiamo gli identificativi da analizzare
-        tblImmobiliDaAnalizzare = Elaborazione1OttieniIdentificativiImmobiliAnalizzare(filtroSezione, filtroFoglio, filtroNumero, "", filtroCategoria, filtroSoloAttive, includiIdentificativiSoloFoglioNumero)
-
-        'Inizliazzo l'annullamento e reimposto gli avanzamenti
-        mElaborazione1Annullata = False
+        'Reimposto gli avanzamenti
         Elaborazione1ProgressoCorrente = 0
         Elaborazione1NumeroErrori = 0
         ' The total is fixed once, before the loop. Progress goes from 1 to this value, one step
@@ -382,7 +382,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 End If
 
                 'Se il contribuente esiste allora prendo il codice fiscale e lo inserisco nella lista dei codici fiscali
-                If tblIntestatariDenunceTarsu.Rows.Count > 0 Then
+                If tblIntestatariDenunceTarsu IsNot Nothing AndAlso tblIntestatariDenunceTarsu.Rows.Count > 0 Then
                     'Aggiungo il codice fiscale e la partita iva dell'intestatario alla lista, li elimino solo se sono vuoti
                     If tblIntestatariDenunceTarsu.Rows(0)("CodiceFiscale").ToString.Trim <> "" Then listCodiciFiscali.Add(tblIntestatariDenunceTarsu.Rows(0)("CodiceFiscale").ToString)
                     ' The VAT number goes into the same list, after the tax code. Every later "by
@@ -392,7 +392,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 End If
 
                 'Riempio la lista di codici fiscali se c'e l'anno per cui vado a renderlo cercare nel nucleo familiare
-                If filtroAnnoVerificaNucleoFamiliare.Trim <> "" Then
+                If filtroAnnoVerificaNucleoFamiliare.Trim <> "" AndAlso tblIntestatariDenunceTarsu IsNot Nothing AndAlso tblIntestatariDenunceTarsu.Rows.Count > 0 Then
                     ' The family lookup runs only when a verification year is given. Without a
                     ' year, listCodiceFiscaleDenunciantiNonDichiaranti stays empty and every
                     ' fallback that uses it finds nothing.
@@ -528,6 +528,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                     sWriterReport3.Close()
                     sWriterReport4.Close()
                     sWriterReport5.Close()
+                    Me.ConnessionUtilizzare.Close()
 
                     ' All writers are closed before leaving, so the reports keep every row
                     ' completed before the cancel.
@@ -558,6 +559,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         sWriterReport3.Close()
         sWriterReport4.Close()
         sWriterReport5.Close()
+        Me.ConnessionUtilizzare.Close()
 
     End Sub
 
