@@ -98,6 +98,7 @@ Public Class Report16IncrociaAvvisiConCodiceStradario
             End If
             elencoAE.Add(lr)
         Loop
+        elenco.Close()
 
     End Sub
 
@@ -150,7 +151,14 @@ Public Class Report16IncrociaAvvisiConCodiceStradario
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
         Dim wb As NExcel.Workbook
 
-        wb = NExcel.Workbook.getWorkbook(fileElencoInput)
+        Try
+            wb = NExcel.Workbook.getWorkbook(fileElencoInput)
+        Catch
+            swLog.Close()
+            swResult.Close()
+            ConnessionUtilizzare.Close()
+            Throw
+        End Try
 
         mElaborazioneAnnullata = False
         ProgressoCorrente = 0
@@ -211,6 +219,8 @@ Public Class Report16IncrociaAvvisiConCodiceStradario
                 If ElaborazioneAnnullata Then
                     swLog.Close()
                     swResult.Close()
+                    wb.close()
+                    ConnessionUtilizzare.Close()
 
                     Exit Sub
                 End If
@@ -221,6 +231,8 @@ Public Class Report16IncrociaAvvisiConCodiceStradario
         Next
         swLog.Close()
         swResult.Close()
+        wb.close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
@@ -300,7 +312,7 @@ Public Class Report16IncrociaAvvisiConCodiceStradario
 
 
         For c = 0 To sheet.Columns - 1
-            rigaIntestazione &= sheet.getCell(c, 0).Contents.Trim & ";"
+            rigaIntestazione &= If(sheet.getCell(c, 0).Contents, "").Trim & ";"
             If sheet.getCell(c, rigaCorrente).Contents Is Nothing Then
                 rigaInformazione &= ";"
             Else
