@@ -87,6 +87,7 @@ Public Class Report01VerificaEsenzione
             sw.Close()
             swVerificare.Close()
             swLogErroriForm.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -111,6 +112,7 @@ Public Class Report01VerificaEsenzione
                     swLogErroriForm.Close()
                     sw.Close()
                     swVerificare.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -220,6 +222,7 @@ Public Class Report01VerificaEsenzione
         swLogErroriForm.Close()
         sw.Close()
         swVerificare.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>

@@ -84,6 +84,8 @@ Public Class Report17GestionaleICICatastoDovutoVersatoFabbricati
         Dim nomeFileErrori As String = String.Format("report17Err_{0}.log", Now.ToString("yyyyMMddHHmmss"))
         Dim swErr As New IO.StreamWriter(nomeFileErrori, False, System.Text.Encoding.Default)
 
+        Try
+        mElaborazioneAnnullata = False
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
 
         ' "100" is the ownership percentage filter: only buildings held at 100 percent are
@@ -92,7 +94,6 @@ Public Class Report17GestionaleICICatastoDovutoVersatoFabbricati
 
         'Inizializzo il Controllo che verifica 
         'l'avanzamento della verifica
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblImmobili.Rows.Count
@@ -204,8 +205,11 @@ Public Class Report17GestionaleICICatastoDovutoVersatoFabbricati
                 swErr.WriteLine("Errore durante l'elaborazione del Err:" & ex.Message)
             End Try
         Next
-        swErr.Close()
-        sw.Close()
+        Finally
+            swErr.Close()
+            sw.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+        End Try
     End Sub
 
     'Funzione che verifica se l'immobile è una pertinenza,

@@ -146,6 +146,7 @@ Public Class Report20VerificaEvasoriTarsu
         Catch
             sw.Close()
             swRepairLog.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -235,6 +236,7 @@ Public Class Report20VerificaEvasoriTarsu
                     If ElaborazioneAnnullata Then
                         swRepairLog.Close()
                         sw.Close()
+                        ConnessionUtilizzare.Close()
                         Return
                     End If
 
@@ -285,6 +287,7 @@ Public Class Report20VerificaEvasoriTarsu
 
         swRepairLog.Close()
         sw.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
 

@@ -91,6 +91,7 @@ Public Class Report22VerificaContrattiLocazioneGestionaleICI
         Catch
             swOutput.Close()
             swLog.Close()
+            If Not Me.ConnessionUtilizzare Is Nothing Then Me.ConnessionUtilizzare.Close()
             Throw
         End Try
         '#########################################################################
@@ -159,6 +160,7 @@ Public Class Report22VerificaContrattiLocazioneGestionaleICI
                 If ElaborazioneAnnullata Then
                     swLog.Close()
                     swOutput.Close()
+                    Me.ConnessionUtilizzare.Close()
                     Return
                 End If
 
@@ -172,6 +174,7 @@ Public Class Report22VerificaContrattiLocazioneGestionaleICI
 
         swLog.Close()
         swOutput.Close()
+        Me.ConnessionUtilizzare.Close()
     End Sub
 
     Public Function DatiPresentiInContrattiLocazione(ByVal tblImmobiliSoggetti As DataTable, _

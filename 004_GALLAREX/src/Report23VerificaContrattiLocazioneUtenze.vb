@@ -120,6 +120,7 @@ Public Class Report23VerificaContrattiLocazioneUtenze
     Catch
       sw.Close()
       swLogErrori.Close()
+      If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
       Throw
     End Try
     ' Counters are reset after the supplies are loaded so that NumeroRecordElaborare holds this
@@ -168,6 +169,7 @@ Public Class Report23VerificaContrattiLocazioneUtenze
         If ElaborazioneAnnullata = True Then
           swLogErrori.Close()
           sw.Close()
+          ConnessionUtilizzare.Close()
           Exit Sub
         End If
       Catch ex As Exception
@@ -180,6 +182,7 @@ Public Class Report23VerificaContrattiLocazioneUtenze
 
     swLogErrori.Close()
     sw.Close()
+    ConnessionUtilizzare.Close()
   End Sub
 
   Public Function OttieniDatiIci(lisCF As List(Of String)) As DataTable

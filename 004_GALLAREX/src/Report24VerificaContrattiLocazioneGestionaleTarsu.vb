@@ -106,6 +106,7 @@ Public Class Report24VerificaContrattiLocazioneGestionaleTarsu
         Catch
             swMancantiAccertamento.Close()
             swErrori.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -156,6 +157,7 @@ Public Class Report24VerificaContrattiLocazioneGestionaleTarsu
                     'Chiudo gli streamwriter
                     swErrori.Close()
                     swMancantiAccertamento.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
             Catch ex As Exception
@@ -170,6 +172,7 @@ Public Class Report24VerificaContrattiLocazioneGestionaleTarsu
         'Chiudo gli streamwriter
         swErrori.Close()
         swMancantiAccertamento.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     Public Function OttieniDatiIci(ByVal lisCF As List(Of String)) As DataTable

@@ -131,6 +131,7 @@ Public Class Report25VerificaContributoAlloggiativo
         Catch
             outFileCsv.Close()
             outFileCsvLogErrori.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -201,6 +202,7 @@ Public Class Report25VerificaContributoAlloggiativo
                 If ElaborazioneAnnullata Then
                     outFileCsvLogErrori.Close()
                     outFileCsv.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -213,6 +215,7 @@ Public Class Report25VerificaContributoAlloggiativo
 
         outFileCsvLogErrori.Close()
         outFileCsv.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>

@@ -122,6 +122,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
         Catch
             swS.Close()
             swE.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -141,6 +142,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
             ' A start outside the rows throws before the loop, so nothing has been written to
             ' either file yet.
             If indexPartiRiga < 0 Or indexPartiRiga > (tblSoggCatasto.Rows.Count - 1) Then
+                ConnessionUtilizzare.Close()
                 Throw New Exception("Riga di partenza esterna al numero di righe da elaborare ")
             End If
         End If
@@ -156,6 +158,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
 
                     swE.Close()
                     swS.Close()
+                    ConnessionUtilizzare.Close()
 
                     Exit Sub
                 End If
@@ -206,6 +209,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
 
         swE.Close()
         swS.Close()
+        ConnessionUtilizzare.Close()
 
 
     End Sub

@@ -70,6 +70,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         Catch
             outSW.Close()
             errWriter.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -92,6 +93,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
                 If ElaborazioneAnnullata Then
                     errWriter.Close()
                     outSW.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -161,6 +163,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         errWriter.Close()
 
         outSW.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
 

@@ -89,6 +89,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             sw.Close()
             sw_inferioriImposizione.Close()
             swe.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -178,6 +179,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
                     swe.Close()
                     sw.Close()
                     sw_inferioriImposizione.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -194,6 +196,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
         swe.Close()
         sw.Close()
         sw_inferioriImposizione.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>

@@ -185,6 +185,7 @@ Public Class Report29VarificaPartiteIVAFalliteRuoloTARSUL290
         Catch
             sw.Close()
             errSW.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
 
@@ -219,6 +220,7 @@ Public Class Report29VarificaPartiteIVAFalliteRuoloTARSUL290
                 If ElaborazioneAnnullata = True Then
                     errSW.Close()
                     sw.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -232,6 +234,7 @@ Public Class Report29VarificaPartiteIVAFalliteRuoloTARSUL290
 
         errSW.Close()
         sw.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
