@@ -76,6 +76,7 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
         Dim swErr As New System.IO.StreamWriter(nomeFileErrLog, False, System.Text.Encoding.Default)
         ' The queries below run on this connection, so it must be set before the first one.
         ConnessionUtilizzare = DB.GetNewConnection()
+        Try
 
         Dim tblImmobiliCatasto As DataTable
         Dim tblImmobiliCatastoICI As DataTable
@@ -86,9 +87,9 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
         Dim aliquotaSISTER As String
         Dim identificativoOk As Boolean
 
+        ElaborazioneAnnullata = False
         tblImmobiliCatasto = OttieniImmobiliCatastoVerificaDovuto(IDFlussoCatasto)
 
-        ElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         ' The total covers every owner row, including those that will be skipped, so progress
@@ -179,9 +180,11 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
 
         Next
 
-        swErr.Close()
-        sw.Close()
-
+        Finally
+            swErr.Close()
+            sw.Close()
+            ConnessionUtilizzare.Dispose()
+        End Try
     End Sub
 
 
@@ -276,7 +279,7 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
         sql = "  SELECT AnnoImposta,SUM(ImportoVersam) AS SImporto,SUM(NumFabbr) AS SNumFabb "
         sql &= "               FROM ENT_ICIVersamenti "
         sql &= "               WHERE CodiceContribuenteICI IN ("
-        sql &= "                            SELECT CodiceContribuenteICI FROM ENT_ICIAnagraficheContribuenti WHERE ENT_ICIAnagraficheContribuenti.CodiceFiscale =" & DB.fStr(cf) & " OR ENT_ICIAnagraficheContribuenti.PartitaIVA=" & DB.fStr(If(cf.Trim() = "", "-1", cf))
+        sql &= "                            SELECT CodiceContribuenteICI FROM ENT_ICIAnagraficheContribuenti WHERE ENT_ICIAnagraficheContribuenti.CodiceFiscale =" & DB.fStr(If(cf.Trim() = "", "-1", cf)) & " OR ENT_ICIAnagraficheContribuenti.PartitaIVA=" & DB.fStr(If(cf.Trim() = "", "-1", cf))
         sql &= "                                              )"
         sql &= "               GROUP BY AnnoImposta"
 
@@ -406,7 +409,8 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
         Dim nmesi As Integer
         Dim quota As Double
         ' Months held: a blank DataReg or a date before the tax year counts as the full 12 months.
-        ' Any other date gives 12 minus its month, so March gives 9 and December gives 0.
+        ' A date after the tax year gives 0. A date within it gives 12 minus its month, so March
+        ' gives 9 and December gives 0.
         If rigaImmobileCatasto("DataReg").ToString().Trim() = "" Then
             nmesi = 12
         Else
@@ -416,6 +420,8 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
             ' conversion throws and the row is logged as an error.
             If dataR.Year < annoImposta Then
                 nmesi = 12
+            ElseIf dataR.Year > annoImposta Then
+                nmesi = 0
             Else
                 nmesi = 12 - dataR.Month
             End If
@@ -528,7 +534,7 @@ Public Class Report18CatastoGestionaleICIDovutoFabbricati
 
         ' Ordering by section, sheet, number and subaltern keeps the rows of the same building
         ' together in the report.
-        sql &= " ORDER BY CAT_FabbricatiIdentificativi.SezioneUrbana , CAT_FabbricatiIdentificativi.Foglio , CAT_FabbricatiIdentificativi.Numero , CAT_FabbricatiIdentificativi.Subalterno "
+        sql &= " ORDER BY SezioneCatastale , FoglioCatastale , Mappale , Subalterno "
         DB.ExecQry(sql, tblImmobiliCatasto, ConnessionUtilizzare, Nothing)
         Return tblImmobiliCatasto
     End Function

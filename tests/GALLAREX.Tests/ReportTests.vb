@@ -586,6 +586,22 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report18_FabbricatoRegistratoDopoLAnnoDImposta()
+        CatastoFabbricati()
+        ' Bought in March 2010: no month of 2009 is owned.
+        Db.ExecQry("UPDATE CAT_Titolarita SET DataRegistrazioneAtti1='2010-03-01'")
+        DovutoICI()
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport18)(Menu.Report18IncrociaCatastoGestionaleICITerreniDovutoVersatoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.cmbPVFlussoCatastoFabbricati.SelectedIndex = 0
+                                                                  f.txtPVAnniVersamenti.Text = "2009"
+                                                              End Sub, "report18.csv")
+        VerificaRiga(esito, "report18.csv", """DOVUTO""", """A02"";""500"";""0,00""")
+    End Sub
+
+    <Fact>
     Public Sub Report19_TerrenoCatastoConInformazioniDelPRG()
         Inserisci("INSERT INTO CAT_ImportParametri (IDImport,ComuneRichiesta,DataRichiesta,DataElaborazione,TipologiaEstrazione,NumeroRecord) VALUES (2,'H501','2010-01-01','2010-01-02','terreni',1)",
                   "INSERT INTO CAT_QualitaTerreni VALUES (1,'SEMINATIVO')",
