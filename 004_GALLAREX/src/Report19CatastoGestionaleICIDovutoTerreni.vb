@@ -85,18 +85,19 @@ Public Class Report19CatastoGestionaleICIDovutoTerreni
         nomeFileErrore = String.Format("report19Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
 
         Dim swErr As New StreamWriter(nomeFileErrore, False, System.Text.Encoding.Default)
+        Try
 
         Dim tblImmobili As DataTable
         Dim tblICIImmobili As DataTable
         Dim tblAltreInfoImmobile As DataTable
 
+        ' Reset on every run, so a cancellation left over from an earlier run does not stop this
+        ' one.
+        mElaborazioneAnnullata = False
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
 
         tblImmobili = OttieniImmobiliCatastoVerificaDovuto(IDFlussoCatasto)
 
-        ' Reset on every run, so a cancellation left over from an earlier run does not stop this
-        ' one.
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         ' The total includes parcels that are later skipped or fail. ProgressoCorrente counts them
@@ -131,7 +132,7 @@ Public Class Report19CatastoGestionaleICIDovutoTerreni
                 End If
 
                 tblAltreInfoImmobile = OttieniAltreInfoImmobili(tblImmobili.Rows(i)("Sezione").ToString.Trim, tblImmobili.Rows(i)("Foglio").ToString.Trim, tblImmobili.Rows(i)("Numero").ToString.Trim)
-                If Not CInt(tblImmobili.Rows(i)("Quota").ToString = "" OrElse CBool(tblImmobili.Rows(i)("Quota").ToString)) = 100 And (Not tblICIImmobili Is Nothing AndAlso tblICIImmobili.Rows.Count > 1) Then
+                If Not (tblImmobili.Rows(i)("Quota").ToString.Trim <> "" AndAlso Fn.cnDouble(tblImmobili.Rows(i)("Quota").ToString.Trim) = 100) And (Not tblICIImmobili Is Nothing AndAlso tblICIImmobili.Rows.Count > 1) Then
                     Continue For
                 End If
 
@@ -172,8 +173,11 @@ Public Class Report19CatastoGestionaleICIDovutoTerreni
             End Try
 
         Next
-        swErr.Close()
-        writer.Close()
+        Finally
+            swErr.Close()
+            writer.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+        End Try
 
     End Sub
     ''' <summary>
@@ -463,9 +467,11 @@ Public Class Report19CatastoGestionaleICIDovutoTerreni
             ' registration in any earlier year counts as a full year.
             If dtRegCat.Year < annoImposta Then
                 mesiPossesso = 12
+            ElseIf dtRegCat.Year > annoImposta Then
+                mesiPossesso = 0
             Else
-                ' A registration in the tax year or later counts the months after the registration
-                ' month. March gives 9 and December gives 0, which makes the computed tax 0.
+                ' A registration in the tax year counts the months after the registration month.
+                ' March gives 9 and December gives 0, which makes the computed tax 0.
                 mesiPossesso = 12 - dtRegCat.Month
             End If
 

@@ -620,6 +620,28 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report19_TerrenoPossedutoPerInteroConDueOggettiICI()
+        ' The parcel A/5/7, ROSSI MARIO's for the whole, declared as two objects of the declaration 2008/5.
+        Inserisci("INSERT INTO CAT_ImportParametri (IDImport,ComuneRichiesta,DataRichiesta,DataElaborazione,TipologiaEstrazione,NumeroRecord) VALUES (2,'H501','2010-01-01','2010-01-02','terreni',1)",
+                  "INSERT INTO CAT_TerrenoDati (IDTerrenoDati,fIDImport,CodiceAmministrativo,Sezione,IdentificativoImmobile,TipoImmobile,Progressivo,Foglio,Numero,Subalterno,Qualita,Classe,Ettari,Are,Centiare,RedditoDominicaleEuro,RedditoAgrarioEuro) " &
+                  "VALUES (1,2,'H501','A',2001,'T',1,'5','7','',1,'1',1,0,0,100,80)",
+                  "INSERT INTO CAT_SoggettiPF (IDSoggettoPF,fIDImport,CodiceAmministrativo,IdentificativoSoggetto,TipoSoggetto,Cognome,Nome,CodiceFiscale) VALUES (2,2,'H501',5001,'P','ROSSI','MARIO','" & CF & "')",
+                  "INSERT INTO CAT_Titolarita (IDTitolarita,fIDImport,CodiceAmministrativo,IdentificativoSoggetto,TipoSoggetto,IdentificativoImmobile,TipoImmobile,QuotaNumeratore,QuotaDenominatore) VALUES (2,2,'H501',5001,'P',2001,'T',1,1)",
+                  "INSERT INTO ENT_ICIAnagraficheContribuenti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuenteICI,Cognome,Nome,CodiceFiscale) VALUES (2008,5,7,'ROSSI','MARIO','" & CF & "')",
+                  "INSERT INTO ENT_ICIDichiarazioni (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuenteICI) VALUES (2008,5,'2008-06-30',7)",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,PercentualeDiPossesso) VALUES (2008,5,1,'T','A','5','7','',50)",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,PercentualeDiPossesso) VALUES (2008,5,2,'T','A','5','7','',50)",
+                  "INSERT INTO ENT_ICIDovuto (CodiceContribuenteICI,AnnoImposta,CodiceOggetto,Acconto,Saldo) VALUES (7,2009,2,10,10)")
+        DovutoICI()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport19)(Menu.Report19IncrociaCatastoGestionaleICITerreniDovutoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtAnnoVerifica.Text = "2009"
+                                                                  f.grdFiltroFlussoTerreni.Rows(0).Cells(0).Value = True
+                                                              End Sub, "report19.csv")
+        VerificaRiga(esito, "report19.csv", """DOVUTO""", """A"";""5"";""7""")
+    End Sub
+
+    <Fact>
     Public Sub Report20_UtenzaElettricaConResidenteEImmobileICI()
         UtenzaElettrica()
         Anagrafe(2009)
