@@ -86,10 +86,18 @@ Public Class Report21VerificaEvasoriTarsuGestionaleICI
         Dim swrErr As New System.IO.StreamWriter(fileLog, False, System.Text.Encoding.Default)
 
         Me.ConnessionUtilizzare = DB.GetNewConnection
-        Dim tblImmobiliSoggetti As Data.DataTable = OttieniImmobiliSoggetti()
-        ' The cancel flag is cleared only after the source query has finished, so an Annulla call
-        ' made while loading is lost.
+        ' The cancel flag is cleared before the source query, so an Annulla call made while
+        ' loading is kept.
         Me.mElaborazioneAnnullata = False
+        Dim tblImmobiliSoggetti As Data.DataTable = Nothing
+        Try
+            tblImmobiliSoggetti = OttieniImmobiliSoggetti()
+        Catch
+            swrErr.Close()
+            swr.Close()
+            Me.ConnessionUtilizzare.Close()
+            Throw
+        End Try
         Me.ProgressoCorrente = 0
         Me.NumeroErrori = 0
         Me.NumeroRecordElaborare = tblImmobiliSoggetti.Rows.Count
@@ -130,20 +138,23 @@ Public Class Report21VerificaEvasoriTarsuGestionaleICI
                     ' waste-tax records only for groups that pass the main-residence filter. A
                     ' group is written only when neither its property nor any owner or household
                     ' member is found.
-                    If (AbitazionePrincipale(tblImmobiliSoggetti, rotturaChiaveDa, i) Or Not soloAbitazioniPrincipali) AndAlso Not DatiPresentiInGestionaleTarsu(tblImmobiliSoggetti, rotturaChiaveDa, i, annoAnagrafe) Then
-                        Me.ProgressivoVerifica += 1
-                        StampaVerifica(swr, tblImmobiliSoggetti, rotturaChiaveDa, i)
-                    End If
-                    ' The next group starts after the closing row. If an exception is raised
-                    ' before this line, the failed group's rows stay at the head of the following
-                    ' group.
-                    rotturaChiaveDa = i + 1
+                    Try
+                        If (AbitazionePrincipale(tblImmobiliSoggetti, rotturaChiaveDa, i) Or Not soloAbitazioniPrincipali) AndAlso Not DatiPresentiInGestionaleTarsu(tblImmobiliSoggetti, rotturaChiaveDa, i, annoAnagrafe) Then
+                            Me.ProgressivoVerifica += 1
+                            StampaVerifica(swr, tblImmobiliSoggetti, rotturaChiaveDa, i)
+                        End If
+                    Finally
+                        ' The next group starts after the closing row, even when the check of
+                        ' this group raised an exception.
+                        rotturaChiaveDa = i + 1
+                    End Try
                 End If
                 ' Cancelling is checked after each row. Both files are closed with whatever was
                 ' already written.
                 If Me.ElaborazioneAnnullata Then
                     swrErr.Close()
                     swr.Close()
+                    Me.ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
             Catch ex As Exception
@@ -153,6 +164,7 @@ Public Class Report21VerificaEvasoriTarsuGestionaleICI
         Next
         swrErr.Close()
         swr.Close()
+        Me.ConnessionUtilizzare.Close()
     End Sub
 
     Public Function AbitazionePrincipale(tblImmobiliSoggetti As Data.DataTable, rotturaChiaveDa As String, rotturaChiaveA As String)
@@ -193,10 +205,12 @@ Public Class Report21VerificaEvasoriTarsuGestionaleICI
             'Ricerca nucleo familiare
             Dim tblNucleoFamiliare As Data.DataTable = Nothing
             Dim listCf As New List(Of String)
-            OttieniNucleoFamiliare(tblImmobiliSoggetti.Rows(i).Item("CodiceFiscale").ToString(), annoAnagrafe, tblNucleoFamiliare, listCf)
-            ' Household codes go before the row's own codes. The list can hold duplicates. The
-            ' whole list is matched against both the tax code and the VAT number columns.
-            lstCF.InsertRange(0, listCf)
+            If tblImmobiliSoggetti.Rows(i).Item("CodiceFiscale").ToString.Trim <> "" Then
+                OttieniNucleoFamiliare(tblImmobiliSoggetti.Rows(i).Item("CodiceFiscale").ToString(), annoAnagrafe, tblNucleoFamiliare, listCf)
+                ' Household codes go before the row's own codes. The list can hold duplicates. The
+                ' whole list is matched against both the tax code and the VAT number columns.
+                lstCF.InsertRange(0, listCf)
+            End If
 
         Next
         sSql = "  SELECT * FROM ENT_TARSUAnagraficheContribuenti "
