@@ -78,13 +78,21 @@ Public Class Report01VerificaEsenzione
         ' runs started in the same second would use the same name.
         Dim swLogErroriForm As System.IO.StreamWriter = New System.IO.StreamWriter(String.Format("report1Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss")))
 
-        ConnessionUtilizzare = DB.GetNewConnection()
+        mElaborazioneAnnullata = False
+        Try
+            ConnessionUtilizzare = DB.GetNewConnection()
 
-        tbl = RicercaDenunceAccertare(tipoEsenzione, annoDenuncia, letteraDa, letteraA, codFiscale, dataDenuncia, dataFineDenuncia)
+            tbl = RicercaDenunceAccertare(tipoEsenzione, annoDenuncia, letteraDa, letteraA, codFiscale, dataDenuncia, dataFineDenuncia)
+        Catch
+            sw.Close()
+            swVerificare.Close()
+            swLogErroriForm.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
 
 
         'Avvio dell'elaborazione
-        mElaborazioneAnnullata = False
         ProgressoCorrente = 0
         NumeroErrori = 0
         ' Set before the loop so progress handlers can compute ProgressoCorrente against this
@@ -104,6 +112,7 @@ Public Class Report01VerificaEsenzione
                     swLogErroriForm.Close()
                     sw.Close()
                     swVerificare.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -213,6 +222,7 @@ Public Class Report01VerificaEsenzione
         swLogErroriForm.Close()
         sw.Close()
         swVerificare.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
@@ -306,11 +316,11 @@ Public Class Report01VerificaEsenzione
 
         Dim annoNascita As Integer
         ' The declarant's age is taken from the fiscal code: characters 7-8 are read as a year in
-        ' the 1900s. Example: "45" with annoVerifica "2009" gives 2009 - 1945 = 64, so the value
-        ' is an age, not a birth year. It is computed on every call, before the household branch.
+        ' the 1900s when after the current two-digit year, otherwise in the 2000s. Example: "45"
+        ' with annoVerifica "2009" gives 2009 - 1945 = 64, so the value is an age, not a birth year. It is computed on every call, before the household branch.
         ' A trimmed CF shorter than 8 characters therefore raises ArgumentOutOfRangeException even
         ' when the household table would be used, and the denuncia ends in the error log.
-        annoNascita = cnInt(annoVerifica) - cnInt("19" & cf.Trim.Substring(6, 2))
+        annoNascita = cnInt(annoVerifica) - cnInt(If(cnInt(cf.Trim.Substring(6, 2)) > Date.Today.Year Mod 100, "19", "20") & cf.Trim.Substring(6, 2))
         If tblNucleoFamiliare Is Nothing OrElse tblNucleoFamiliare.Rows.Count = 0 Then
             ' Without household data only the declarant is considered, so the result is either
             ' UNICO or NESSUN.
@@ -385,20 +395,14 @@ Public Class Report01VerificaEsenzione
             sql = sql & "        AND (" & DB.fNum(filtroAnnoDenuncia) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
         End If
         If letteraDa.Trim <> "" Then
-            For i As Integer = 0 To letteraDa.Length - 1
-                ' Each typed character constrains the surname character at the same position, not
-                ' the surname as a whole. Example: letteraDa "BE" adds "first letter >= B" and
-                ' "second letter >= E". "BARBIERI" is then excluded even though it sorts after
-                ' "BE". The comparison is on character codes after UPPER.
-                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
-            Next
+            ' The surname's leading letters, as many as typed, are compared with the bound as a
+            ' word. Example: letteraDa "BE" keeps "CARLI", which sorts after "BE", and drops
+            ' "BARBIERI". The comparison is after UPPER.
+            sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & DB.fStr(letteraDa.ToUpper())
         End If
         If letteraA.Trim <> "" Then
-            For i As Integer = 0 To letteraA.Length - 1
-                ' The upper bound works the same way: each character of letteraA caps the surname
-                ' character at that position.
-                sql = sql & " AND ASCII(UPPER(" & Dichiarazioni.DB.Mid("Cognome", i + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
-            Next
+            ' The upper bound works the same way on as many leading letters as letteraA has.
+            sql = sql & " AND UPPER(" & Dichiarazioni.DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & DB.fStr(letteraA.ToUpper())
         End If
         If codFiscale.Trim <> "" Then
             ' Matches the typed text anywhere in the CF.
@@ -499,7 +503,7 @@ Public Class Report01VerificaEsenzione
         For Each rigga As System.Data.DataRow In tbl.Rows
             Dim esisteSoggetto As Boolean = False
             For i As Integer = 0 To lstDatiUltimaDichiarazione.Count - 1
-                If lstDatiUltimaDichiarazione(i).CFSoggetto.ToUpper = rigga("CodiceFiscaleDichiarante").ToString.ToUpper And lstDatiUltimaDichiarazione(i).CFSostitutoImposta.ToUpper = rigga("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lstDatiUltimaDichiarazione(i).CFSoggetto.ToUpper = rigga("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And lstDatiUltimaDichiarazione(i).CFSostitutoImposta.ToUpper = rigga("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
 
                     ' Each later row of the same pair overwrites the stored identifier, so the
                     ' value left at the end is the last one in table order.

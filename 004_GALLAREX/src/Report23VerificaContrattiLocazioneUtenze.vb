@@ -109,15 +109,22 @@ Public Class Report23VerificaContrattiLocazioneUtenze
     Dim tblDichiarazioniLoc As DataTable
     Dim tblDichiarazioniTarsu As DataTable
 
-    ' Stored in the property because every query method below reads ConnessionUtilizzare. It must
-    ' be set before the supplies are loaded.
-    ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
+    mElaborazioneAnnullata = False
+    Try
+      ' Stored in the property because every query method below reads ConnessionUtilizzare. It must
+      ' be set before the supplies are loaded.
+      ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
 
-    ' Ricerchiamo gli oggetti da accertare scremandoli per le sole abitazioni principali
-    tblUtenzeDaAccertare = RicercaUtenzeDaAnalizzareAccertare(anno, tipoSoggetto, tipoUtenza)
+      ' Ricerchiamo gli oggetti da accertare scremandoli per le sole abitazioni principali
+      tblUtenzeDaAccertare = RicercaUtenzeDaAnalizzareAccertare(anno, tipoSoggetto, tipoUtenza)
+    Catch
+      sw.Close()
+      swLogErrori.Close()
+      If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+      Throw
+    End Try
     ' Counters are reset after the supplies are loaded so that NumeroRecordElaborare holds this
     ' run's row count.
-    mElaborazioneAnnullata = False
     ProgressoCorrente = 0
     NumeroErrori = 0
     NumeroRecordElaborare = tblUtenzeDaAccertare.Rows.Count
@@ -162,6 +169,7 @@ Public Class Report23VerificaContrattiLocazioneUtenze
         If ElaborazioneAnnullata = True Then
           swLogErrori.Close()
           sw.Close()
+          ConnessionUtilizzare.Close()
           Exit Sub
         End If
       Catch ex As Exception
@@ -174,6 +182,7 @@ Public Class Report23VerificaContrattiLocazioneUtenze
 
     swLogErrori.Close()
     sw.Close()
+    ConnessionUtilizzare.Close()
   End Sub
 
   Public Function OttieniDatiIci(lisCF As List(Of String)) As DataTable

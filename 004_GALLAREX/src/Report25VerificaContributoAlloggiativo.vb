@@ -121,15 +121,21 @@ Public Class Report25VerificaContributoAlloggiativo
         fileOutLogErrori = String.Format("report25Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         outFileCsvLogErrori = New IO.StreamWriter(fileOutLogErrori)
 
-        ' Queries that pass ConnessionUtilizzare run on this connection, and those that pass
-        ' Nothing do not.
-        ConnessionUtilizzare = DB.GetNewConnection()
-
-        tblDomandeAnalizzare = RicercaDomandeAnalizzareAccertare(filtroFascia)
-
-        ' Counters and the cancel flag are reset here, so a previous run's state never carries
-        ' over.
         mElaborazioneAnnullata = False
+        Try
+            ' Queries that pass ConnessionUtilizzare run on this connection, and those that pass
+            ' Nothing do not.
+            ConnessionUtilizzare = DB.GetNewConnection()
+
+            tblDomandeAnalizzare = RicercaDomandeAnalizzareAccertare(filtroFascia)
+        Catch
+            outFileCsv.Close()
+            outFileCsvLogErrori.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
+
+        ' Counters are reset here, so a previous run's state never carries over.
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = tblDomandeAnalizzare.Rows.Count
@@ -196,6 +202,7 @@ Public Class Report25VerificaContributoAlloggiativo
                 If ElaborazioneAnnullata Then
                     outFileCsvLogErrori.Close()
                     outFileCsv.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -208,6 +215,7 @@ Public Class Report25VerificaContributoAlloggiativo
 
         outFileCsvLogErrori.Close()
         outFileCsv.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
@@ -879,8 +887,8 @@ Public Class Report25VerificaContributoAlloggiativo
         For Each rigaReddito As Data.DataRow In tbl.Rows
             trovato = False
             For i As Integer = 0 To lstDatiDic.Count - 1
-                If lstDatiDic(i).CFSoggetto.ToUpper = rigaReddito("CodiceFiscaleDichiarante").ToString.ToUpper And
-                    lstDatiDic(i).CFSostitutoImposta.ToUpper = rigaReddito("CodiceFiscaleSostituto").ToString.ToUpper Then
+                If lstDatiDic(i).CFSoggetto.ToUpper = rigaReddito("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And
+                    lstDatiDic(i).CFSostitutoImposta.ToUpper = rigaReddito("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
 
 
                     ' This overwrites rather than keeps the first match, so the identifier stored

@@ -78,7 +78,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
     Public Overloads Sub InizializzaElencoSoggettiEscludereElaborazione(ByVal fileName As String, ByRef elencoAE As List(Of String))
         elencoAE = New List(Of String)
         If fileName.Trim = "" Then Exit Sub
-        Dim objReader As New System.IO.StreamReader(fileName)
+        Using objReader As New System.IO.StreamReader(fileName)
         Do While Not objReader.EndOfStream
             Dim x As String
             x = objReader.ReadLine
@@ -90,6 +90,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
                 elencoAE.Add(x)
             End If
         Loop
+        End Using
 
     End Sub
 
@@ -111,14 +112,19 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
         ' within the same second overwrites it.
         Dim fileOutputErrori As String = String.Format("report26Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim swE As New System.IO.StreamWriter(fileOutputErrori)
-        ' Residence and family queries run on this connection. The other queries use DB.ExecQry
-        ' without one.
-        ConnessionUtilizzare = DB.GetNewConnection
-
-        tblSoggCatasto = RicercaCatastoSoggetti(filtroCatastoIDImportFabbricati, filtroCodiceFiscale)
-        ' The flag is reset only after the subject query has run, so a call to Annulla made before
-        ' this point is discarded and the run goes ahead.
         mElaborazioneAnnullata = False
+        Try
+            ' Residence and family queries run on this connection. The other queries use DB.ExecQry
+            ' without one.
+            ConnessionUtilizzare = DB.GetNewConnection
+
+            tblSoggCatasto = RicercaCatastoSoggetti(filtroCatastoIDImportFabbricati, filtroCodiceFiscale)
+        Catch
+            swS.Close()
+            swE.Close()
+            If ConnessionUtilizzare IsNot Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
 
 
         ProgressoCorrente = 0
@@ -136,6 +142,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
             ' A start outside the rows throws before the loop, so nothing has been written to
             ' either file yet.
             If indexPartiRiga < 0 Or indexPartiRiga > (tblSoggCatasto.Rows.Count - 1) Then
+                ConnessionUtilizzare.Close()
                 Throw New Exception("Riga di partenza esterna al numero di righe da elaborare ")
             End If
         End If
@@ -151,6 +158,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
 
                     swE.Close()
                     swS.Close()
+                    ConnessionUtilizzare.Close()
 
                     Exit Sub
                 End If
@@ -201,6 +209,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
 
         swE.Close()
         swS.Close()
+        ConnessionUtilizzare.Close()
 
 
     End Sub
@@ -797,7 +806,7 @@ Public Class Report26VerificaImmobiliCatastoDichiarazioniAnalitiche
             T_G & ".CodiceFiscaleTitolare," & T_G & ".Denominazione, " & _
             T_G & ".IndirizzoSede, " & T_G & ".NumeroMesiFatturazione, " & _
             T_G & ".SpesaConsumo,0 AS KWhFatturati , " & _
-            TT_G & ".Descrizione, " & T_G & ".CodiceIdentificativo, " & T_G & ".CodiceFiscaleErogante," & DB.fDateR(T_G & ".DataNascita") & " AS DataNascita, " & T_G & ".ComuneNascita, " & T_G & ".ProvinciaNascita  " & _
+            TT_G & ".Descrizione, " & T_G & ".CodiceFiscaleErogante, " & T_G & ".CodiceIdentificativo," & DB.fDateR(T_G & ".DataNascita") & " AS DataNascita, " & T_G & ".ComuneNascita, " & T_G & ".ProvinciaNascita  " & _
             " FROM " & T_G & " LEFT JOIN " & TT_G & " ON " & T_G & ".TipoUtenza = " & TT_G & ".IDTipo  " & _
             " WHERE " & DB.OrFilter(lisCF, T_G & ".CodiceFiscaleTitolare")
 

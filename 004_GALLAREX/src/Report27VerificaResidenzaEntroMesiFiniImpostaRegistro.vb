@@ -33,7 +33,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         elencoAE = New List(Of String)
 
         If Not fileName.Trim = "" Then
-            Dim sr As New System.IO.StreamReader(fileName)
+            Using sr As New System.IO.StreamReader(fileName)
             While Not sr.EndOfStream
                 Dim app As String = sr.ReadLine
                 If Not app.Trim = "" Then
@@ -44,6 +44,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
                     elencoAE.Add(app)
                 End If
             End While
+            End Using
         End If
 
     End Sub
@@ -58,13 +59,21 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         Dim ficErrori As String = String.Format("report27Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
         Dim errWriter As New System.IO.StreamWriter(ficErrori)
 
-        ' Stored on the instance because RicercaAnagrafeResidenti runs its queries on this
-        ' connection. NotaRicerca passes Nothing and does not use it.
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
-
-        Dim tblNoteVarPrinc As System.Data.DataTable = NotaRicerca(filtroDataNotaDal, filtroDataNotaAL)
-
         mElaborazioneAnnullata = False
+        Dim tblNoteVarPrinc As System.Data.DataTable = Nothing
+        Try
+            ' Stored on the instance because RicercaAnagrafeResidenti runs its queries on this
+            ' connection. NotaRicerca passes Nothing and does not use it.
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
+
+            tblNoteVarPrinc = NotaRicerca(filtroDataNotaDal, filtroDataNotaAL)
+        Catch
+            outSW.Close()
+            errWriter.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
+
         ProgressoCorrente = 0
         NumeroErrori = 0
 
@@ -84,6 +93,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
                 If ElaborazioneAnnullata Then
                     errWriter.Close()
                     outSW.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -153,6 +163,7 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
         errWriter.Close()
 
         outSW.Close()
+        ConnessionUtilizzare.Close()
 
     End Sub
 

@@ -77,14 +77,22 @@ Public Class Report28VerificaRedditiPosizioniTARSU
         Dim nomeFileErrore As String = String.Format("report28Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
         Dim swe As New StreamWriter(nomeFileErrore)
 
-        ' Every query of the run uses this connection, and a new one is set on each call.
-        ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
-
-        dtDenunce = RicercaDenunceAccertare(anno, letteraDa, letteraA, codFiscale, filtroCodiceTributo)
-
         ' The flag is reset here, so an Annulla call made before AvviaVerifica starts has no
         ' effect.
         mElaborazioneAnnullata = False
+        Try
+            ' Every query of the run uses this connection, and a new one is set on each call.
+            ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection
+
+            dtDenunce = RicercaDenunceAccertare(anno, letteraDa, letteraA, codFiscale, filtroCodiceTributo)
+        Catch
+            sw.Close()
+            sw_inferioriImposizione.Close()
+            swe.Close()
+            If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
+            Throw
+        End Try
+
         ProgressoCorrente = 0
         NumeroErrori = 0
         NumeroRecordElaborare = dtDenunce.Rows.Count
@@ -171,6 +179,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
                     swe.Close()
                     sw.Close()
                     sw_inferioriImposizione.Close()
+                    ConnessionUtilizzare.Close()
                     Exit Sub
                 End If
 
@@ -187,6 +196,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
         swe.Close()
         sw.Close()
         sw_inferioriImposizione.Close()
+        ConnessionUtilizzare.Close()
     End Sub
 
     ''' <summary>
@@ -258,17 +268,13 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             strSQL &= "        AND (" & DB.fNum(anno) & " <=YEAR(DataFineDenuncia) OR DataFineDenuncia IS NULL )"
         End If
         If letteraDa.Trim <> "" Then
-            ' Bounds apply letter by letter, not as an alphabetical range. "BR" needs the first
-            ' surname letter to be at least B and the second at least R, so a surname starting
-            ' "BA" is excluded. The comparison is on character codes of upper-cased letters.
-            For i As Integer = 0 To letteraDa.Length - 1
-                strSQL &= " AND ASCII(UPPER(" & DB.Mid("Cognome", i + 1, 1) & "))>=" & DB.fNum(Convert.ToInt32(letteraDa.ToUpper()(i)))
-            Next
+            ' Bounds apply as an alphabetical range on as many leading letters as the bound has.
+            ' From "BR", a surname starting "CA" is kept and one starting "BA" is excluded. The
+            ' comparison is on upper-cased letters.
+            strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, letteraDa.Length) & ")>=" & DB.fStr(letteraDa.ToUpper())
         End If
         If letteraA.Trim <> "" Then
-            For i As Integer = 0 To letteraA.Length - 1
-                strSQL &= " AND ASCII(UPPER(" & DB.Mid("Cognome", i + 1, 1) & "))<=" & DB.fNum(Convert.ToInt32(letteraA.ToUpper()(i)))
-            Next
+            strSQL &= " AND UPPER(" & DB.Mid("Cognome", 1, letteraA.Length) & ")<=" & DB.fStr(letteraA.ToUpper())
         End If
         If codFiscale.Trim <> "" Then
             ' Substring match anywhere in the tax code.
@@ -375,8 +381,8 @@ Public Class Report28VerificaRedditiPosizioniTARSU
 
             Dim presente As Boolean = False
             For i As Integer = 0 To lstDatiUltimaDich.Count - 1
-                    If lstDatiUltimaDich(i).CFSoggetto.ToUpper = myRow("CodiceFiscaleDichiarante").ToString.ToUpper And _
-                        lstDatiUltimaDich(i).CFSostitutoImposta.ToUpper = myRow("CodiceFiscaleSostituto").ToString.ToUpper Then
+                    If lstDatiUltimaDich(i).CFSoggetto.ToUpper = myRow("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And _
+                        lstDatiUltimaDich(i).CFSostitutoImposta.ToUpper = myRow("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                         ' Every later matching row overwrites this, so the last one wins. With the
                         ' query ordered by filer and then IdentificativoTelematico, that is the
                         ' highest identifier. Example: rows of one pair with identifiers "A1" then

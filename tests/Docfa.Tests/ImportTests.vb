@@ -62,6 +62,17 @@ Public Class ImportTests
         Assert.Equal("Non sono presenti file importabili in lista", Ambiente.Messaggi.Single())
     End Sub
 
+    ''' <summary>The gross and covered areas of an N record (six digits each, from 201 and 207) go into their columns.</summary>
+    <Fact>
+    Public Sub AreeDelRecordNImportate()
+        Dim zip = Ambiente.FornituraDocfa(Path.Combine(Cartella, "Fornitura"), 201, "012345", 207, "000800")
+        Dim docfa_ As New Docfa.DocfaImport
+        docfa_.EseguiImport(Path.GetDirectoryName(zip), "A123P000001", Docfa.DocfaImport.TipoImport.File)
+        Dim dt As DataTable = Nothing
+        Docfa.Dichiarazioni.DB.ExecQry("SELECT AreaTotaleLorda, AreaCoperta FROM RecordN", dt)
+        Assert.Equal("12345|800", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
+    End Sub
+
     <Fact>
     Public Sub FornituraFMDImportataConIMessaggi()
         Dim riepilogo = Ambiente.FornituraFMD(Path.Combine(Cartella, "FMD"))
@@ -109,6 +120,19 @@ Public Class ImportTests
         Assert.Equal("A02", dt.Rows(0)(0))
         Docfa.Dichiarazioni.DB.ExecQry("SELECT Ambiente FROM ImportCartelleIdentificativi", dt)
         Assert.Equal("Cucina", dt.Rows(0)(0))
+    End Sub
+
+    ''' <summary>A .DAT of the old layout that ends with an empty line imports its record.</summary>
+    <Fact>
+    Public Sub CartellaVecchioTracciatoConRigaVuotaFinale()
+        Dim vecchio = Path.Combine(Cartella, "Vecchio")
+        Directory.CreateDirectory(vecchio)
+        File.WriteAllText(Path.Combine(vecchio, "IMMOBILI.DAT"), Ambiente.Campi(10, 0, "A123", 2, "5", 4, "12", 5, "345", 7, "3") & vbCrLf & vbCrLf)
+        Dim docfa_ As New Docfa.DocfaImport
+        docfa_.EseguiImport(vecchio, "", Docfa.DocfaImport.TipoImport.Cartella)
+        Dim dt As DataTable = Nothing
+        Docfa.Dichiarazioni.DB.ExecQry("SELECT Foglio, Numero, Subalterno FROM ImportCartelleImmobili", dt)
+        Assert.Equal("12|345|3", String.Join("|", dt.Rows.Cast(Of DataRow).Single().ItemArray))
     End Sub
 
     ''' <summary>The summary lists both supplies; a deleted one leaves its tables and its archive folder.</summary>

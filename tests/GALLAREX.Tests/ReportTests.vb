@@ -324,6 +324,22 @@ Public Class ReportTests
         VerificaRiga(esito, "report5.csv", """A"";""" & CF & """;""100""", "Comodante")
     End Sub
 
+    ''' <summary>ROSSI lies between PR and SA; the borrower is not in the registry, so no kinship is found.</summary>
+    <Fact>
+    Public Sub Report05_ComodatoUsoTraDueLettere()
+        DichiarazioneICI()
+        AgevolazioneICI(5, "2008-01-01")
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport05)(Menu.Report5VerificaAgevolazioniComodatoUsoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoVerifica.Text = "2009"
+                                                                  f.txtPVLetteraDa.Text = "PR"
+                                                                  f.txtPVLetteraA.Text = "SA"
+                                                              End Sub, "report5.csv")
+        VerificaRiga(esito, "report5.csv", """GA"";""1"";""7"";""5""", "VRDLGU80A01H501X")
+        Assert.EndsWith("""N"";", Righe("report5.csv").First(Function(r) r.Contains("""GA""")))
+    End Sub
+
     <Fact>
     Public Sub Report06_LocazioneConcordata()
         DichiarazioneICI()
@@ -334,11 +350,36 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report06_UtenzaDelLocanteSottoLeSueColonne()
+        DichiarazioneICI()
+        AgevolazioneICI(1, "2008-01-01")
+        Anagrafe(2009)
+        UtenzaElettrica()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport06)(Menu.Repor6VerificaAgevolazioniLocazioneCanaliConvenzionaliToolStripMenuItem, Sub(f) f.txtPVAnnoVerifica.Text = "2009", "report6.csv")
+        ' Under the U header: Cod.Fisc., Denominazione, Tipo utenza.
+        VerificaRiga(esito, "report6.csv", """U"";""" & CF & """;""ROSSI MARIO"";""E"";""2009""")
+    End Sub
+
+    <Fact>
     Public Sub Report07_LocazioneAStudenti()
         DichiarazioneICI()
         AgevolazioneICI(2, "2008-01-01")
         Anagrafe(2009)
         Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport07)(Menu.Report7VerificaAgevolazioniStudentiUniversitariToolStripMenuItem, Sub(f) f.txtPVAnnoVerifica.Text = "2009", "report7.csv")
+        VerificaRiga(esito, "report7.csv", """GA"";""1"";""7"";""2""")
+    End Sub
+
+    <Fact>
+    Public Sub Report07_LocazioneAStudentiFinoAllaLetteraSA()
+        DichiarazioneICI()
+        AgevolazioneICI(2, "2008-01-01")
+        Anagrafe(2009)
+        ' ROSSI comes before SA.
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport07)(Menu.Report7VerificaAgevolazioniStudentiUniversitariToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoVerifica.Text = "2009"
+                                                                  f.txtPVLetteraA.Text = "SA"
+                                                              End Sub, "report7.csv")
         VerificaRiga(esito, "report7.csv", """GA"";""1"";""7"";""2""")
     End Sub
 
@@ -371,12 +412,43 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report09_PartitaIVAConDenunciaTarsuSenzaAttivitaEconomica()
+        PartitaIVA()
+        DenunciaTARSU()
+        CatastoFabbricati()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport09)(Menu.Report9SoggettiConPartiteIVA,
+                                                              Sub(f)
+                                                                  f.cmbFiltroFlusso.SelectedIndex = f.cmbFiltroFlusso.FindString("P.IVA: piva.txt")
+                                                                  f.cmbPVFlussoCatastoFabbricati.SelectedIndex = 0
+                                                              End Sub, "report9.csv")
+        VerificaRiga(esito, "report9.csv", """PIVA""", """01234567890"";""ROSSI MARIO""")
+    End Sub
+
+    <Fact>
     Public Sub Report10_ProprietarioConRedditiEImmobili()
         DichiarazioneICI()
         Anagrafe(2009)
         Redditi(2009, "3", "PL011001", 30000)
         Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport10)(Menu.ReportEstrazionePerIMUToolStripMenuItem, Sub(f) f.txtPVImmobiliDA.Text = "1", "report10.csv")
         VerificaRiga(esito, "report10.csv", """" & CF & """;""ROSSI"";""MARIO"";""S"";""A02""", """30000"";""1""")
+    End Sub
+
+    <Fact>
+    Public Sub Report10_SocietaConDueImmobili()
+        ' A company (VAT number, no fiscal code) owning two buildings in its declaration 2008/6.
+        Inserisci("INSERT INTO ENT_ICIAnagraficheContribuenti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuenteICI,Cognome,Nome,RagioneSociale,TitolareContitolare,CodiceFiscale,PartitaIVA) " &
+                  "VALUES (2008,6,8,'','','ROSSI SRL','T','','01234567890')",
+                  "INSERT INTO ENT_ICIDichiarazioni (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuenteICI,CodiceDichiaranteICI) VALUES (2008,6,'2008-06-30',8,8)",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,DenominazioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,CodiceCategoriaCatastale,PercentualeDiPossesso,MesiDiPossesso,RenditaCatastale,AbitazionePrincipale) " &
+                  "VALUES (2008,6,2,'F','VIA ROMA',2,'','10','21','1','C01',100,12,800,'N')",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,DenominazioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,CodiceCategoriaCatastale,PercentualeDiPossesso,MesiDiPossesso,RenditaCatastale,AbitazionePrincipale) " &
+                  "VALUES (2008,6,3,'F','VIA ROMA',4,'','10','22','1','C01',100,12,800,'N')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport10)(Menu.ReportEstrazionePerIMUToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVImmobiliDA.Text = "2"
+                                                                  f.cmbPVTipoPersona.SelectedIndex = 2
+                                                              End Sub, "report10.csv")
+        VerificaRiga(esito, "report10.csv", """01234567890"";""ROSSI SRL""", """22"";""1""", """0"";""2"";""100""")
     End Sub
 
     <Fact>
@@ -440,6 +512,23 @@ Public Class ReportTests
         VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF)
     End Sub
 
+    <Fact>
+    Public Sub Report15_ImmobiliCatastoContatiNelRiepilogo()
+        DenunciaTARSU()
+        Inserisci("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,SuperficieDichiarata,NumeroOccupanti) VALUES (2009,2,1,'2009-02-10','2009-02-10',2,30,1)",
+                  "INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuente,CodiceOggetto,DescrizioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale,CodiceCategoriaCatastale) " &
+                  "VALUES (2009,2,'2009-02-10',1,2,'VIA ROMA',1,'','10','20','','C06')")
+        CatastoFabbricati()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport15)(Menu.Report15BonificaBancaDatiDenunceTARSUToolStripMenuItem,
+                                                          Sub(f)
+                                                              f.tabSelezionaElaborazione.SelectedIndex = 1
+                                                              f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                                                              f.txtElaborazione2NomeFile.Text = Path.Combine(Avvio.Cartella, "report15.csv")
+                                                          End Sub, Nothing, "btnElaborazione2Avvia")
+        ' The summary row: found in the cadastre (S), with its one building.
+        VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, ";S;""1"";")
+    End Sub
+
     ''' <summary>A row of the tax notices' workbook report 16 reads (headers in the first row).</summary>
     Public Class Avviso
         <DataExporter.Engine.ExportDefinition(1, "NUMERO")> Public Property Numero As String
@@ -497,6 +586,22 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report18_FabbricatoRegistratoDopoLAnnoDImposta()
+        CatastoFabbricati()
+        ' Bought in March 2010: no month of 2009 is owned.
+        Db.ExecQry("UPDATE CAT_Titolarita SET DataRegistrazioneAtti1='2010-03-01'")
+        DovutoICI()
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport18)(Menu.Report18IncrociaCatastoGestionaleICITerreniDovutoVersatoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.cmbPVFlussoCatastoFabbricati.SelectedIndex = 0
+                                                                  f.txtPVAnniVersamenti.Text = "2009"
+                                                              End Sub, "report18.csv")
+        VerificaRiga(esito, "report18.csv", """DOVUTO""", """A02"";""500"";""0,00""")
+    End Sub
+
+    <Fact>
     Public Sub Report19_TerrenoCatastoConInformazioniDelPRG()
         Inserisci("INSERT INTO CAT_ImportParametri (IDImport,ComuneRichiesta,DataRichiesta,DataElaborazione,TipologiaEstrazione,NumeroRecord) VALUES (2,'H501','2010-01-01','2010-01-02','terreni',1)",
                   "INSERT INTO CAT_QualitaTerreni VALUES (1,'SEMINATIVO')",
@@ -512,6 +617,28 @@ Public Class ReportTests
                                                                   f.grdFiltroFlussoTerreni.Rows(0).Cells(0).Value = True
                                                               End Sub, "report19.csv")
         VerificaRiga(esito, "report19.csv", """DOVUTO""", """5"";""7""", "Immobile non presente in gestionale ICI", """ZONA AGRICOLA E1""")
+    End Sub
+
+    <Fact>
+    Public Sub Report19_TerrenoPossedutoPerInteroConDueOggettiICI()
+        ' The parcel A/5/7, ROSSI MARIO's for the whole, declared as two objects of the declaration 2008/5.
+        Inserisci("INSERT INTO CAT_ImportParametri (IDImport,ComuneRichiesta,DataRichiesta,DataElaborazione,TipologiaEstrazione,NumeroRecord) VALUES (2,'H501','2010-01-01','2010-01-02','terreni',1)",
+                  "INSERT INTO CAT_TerrenoDati (IDTerrenoDati,fIDImport,CodiceAmministrativo,Sezione,IdentificativoImmobile,TipoImmobile,Progressivo,Foglio,Numero,Subalterno,Qualita,Classe,Ettari,Are,Centiare,RedditoDominicaleEuro,RedditoAgrarioEuro) " &
+                  "VALUES (1,2,'H501','A',2001,'T',1,'5','7','',1,'1',1,0,0,100,80)",
+                  "INSERT INTO CAT_SoggettiPF (IDSoggettoPF,fIDImport,CodiceAmministrativo,IdentificativoSoggetto,TipoSoggetto,Cognome,Nome,CodiceFiscale) VALUES (2,2,'H501',5001,'P','ROSSI','MARIO','" & CF & "')",
+                  "INSERT INTO CAT_Titolarita (IDTitolarita,fIDImport,CodiceAmministrativo,IdentificativoSoggetto,TipoSoggetto,IdentificativoImmobile,TipoImmobile,QuotaNumeratore,QuotaDenominatore) VALUES (2,2,'H501',5001,'P',2001,'T',1,1)",
+                  "INSERT INTO ENT_ICIAnagraficheContribuenti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuenteICI,Cognome,Nome,CodiceFiscale) VALUES (2008,5,7,'ROSSI','MARIO','" & CF & "')",
+                  "INSERT INTO ENT_ICIDichiarazioni (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuenteICI) VALUES (2008,5,'2008-06-30',7)",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,PercentualeDiPossesso) VALUES (2008,5,1,'T','A','5','7','',50)",
+                  "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,PercentualeDiPossesso) VALUES (2008,5,2,'T','A','5','7','',50)",
+                  "INSERT INTO ENT_ICIDovuto (CodiceContribuenteICI,AnnoImposta,CodiceOggetto,Acconto,Saldo) VALUES (7,2009,2,10,10)")
+        DovutoICI()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport19)(Menu.Report19IncrociaCatastoGestionaleICITerreniDovutoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtAnnoVerifica.Text = "2009"
+                                                                  f.grdFiltroFlussoTerreni.Rows(0).Cells(0).Value = True
+                                                              End Sub, "report19.csv")
+        VerificaRiga(esito, "report19.csv", """DOVUTO""", """A"";""5"";""7""")
     End Sub
 
     <Fact>
@@ -673,6 +800,26 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report31_VenditoreSuDueDichiarazioniDelGestionale()
+        NotaVariazioneICI()
+        ' The seller declared the building 10/20/3 twice in 2008: the same owner, so the same owners.
+        For Each numero In {5, 6}
+            Inserisci("INSERT INTO ENT_ICIAnagraficheContribuenti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuenteICI,Cognome,Nome,RagioneSociale,TitolareContitolare,CodiceFiscale,PartitaIVA,DataDiNascita) " &
+                      "VALUES (2008," & numero & ",8,'VERDI','LUIGI','','T','VRDLGU50A01H501X','','1950-01-01')",
+                      "INSERT INTO ENT_ICIDichiarazioni (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuenteICI,CodiceDichiaranteICI) VALUES (2008," & numero & ",'2008-06-30',8,8)",
+                      "INSERT INTO ENT_ICIOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceOggetto,TipoImmobile,DenominazioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,Mappale,Subalterno,CodiceCategoriaCatastale,PercentualeDiPossesso,MesiDiPossesso,RenditaCatastale,AbitazionePrincipale) " &
+                      "VALUES (2008," & numero & ",1,'F','VIA ROMA',1,'','10','20','3','A02',100,12,500,'N')")
+        Next
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport31)(Menu.Report31ConfrontoGestionaleICI, Nothing, "report31.csv")
+        Assert.StartsWith("Elaborazione conclusa con successo", esito)
+        Dim ici As New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Access, .DatabaseName = Path.Combine(Avvio.Cartella, "Database", "ICI.db")}
+        Dim dt As DataTable = Nothing
+        ici.ExecQry("SELECT CodiceFiscale, fIDTipoDichiarazione FROM Report31Dichiarazioni", dt)
+        ' 0: complete identifier, owners matching.
+        Assert.Equal({"VRDLGU50A01H501X", "0"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
+    End Sub
+
+    <Fact>
     Public Sub Report32_CompratoreResidente()
         NotaVariazioneICI()
         Anagrafe(2009)
@@ -705,6 +852,17 @@ Public Class ReportTests
         Dim righe = Enumerable.Range(0, foglio.Rows).Select(Function(r) String.Join(";", Enumerable.Range(0, foglio.Columns).Select(Function(c) foglio.getCell(c, r).Contents))).ToList()
         Assert.Contains(righe, Function(r) r.StartsWith("1;D;A;Pers. Fis.;S;Persona fisica;" & CF & ";ROSSI MARIO"))
         Assert.Contains(righe, Function(r) r.StartsWith("1;D;GI;Pers. Fis.;S;2008;5;VIA ROMA;1;;10;20;3;A02"))
+    End Sub
+
+    <Fact>
+    Public Sub Report34_ProprietarioSenzaPartitaIVA()
+        DichiarazioneICI("N")
+        Db.ExecQry("UPDATE ENT_ICIAnagraficheContribuenti SET PartitaIVA=NULL")
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport34)(Menu.Report34VerificaProprietarioImmobileSemplificato, Sub(f) f.txtVerificaResidenzaAnno.Text = "2009", "report34.xlsx")
+        Assert.StartsWith("Elaborazione conclusa con successo", esito)
+        Dim foglio = NExcel.Workbook.getWorkbook(Path.Combine(Avvio.Cartella, "report34.xlsx")).Sheets(0)
+        Assert.Contains(Enumerable.Range(0, foglio.Rows).Select(Function(r) foglio.getCell(6, r).Contents), Function(c) c = CF)
     End Sub
 
     <Fact>
