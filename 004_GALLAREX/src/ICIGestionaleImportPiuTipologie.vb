@@ -228,15 +228,9 @@ Public Class ICIGestionaleImportPiuTipologie
         Dim trans As Data.Common.DbTransaction = conn.BeginTransaction
         ' StreamWriter on a path overwrites any existing log file.
         Dim logErrore As System.IO.StreamWriter = Nothing
-        Try
-            logErrore = New StreamWriter(fileLog)
-        Catch
-            trans.Rollback()
-            conn.Close()
-            Throw
-        End Try
 
         Try
+            logErrore = New StreamWriter(fileLog)
             ' A blank path skips that file. Whether its table is emptied first is left to the
             ' caller.
             If pathTabDovuto.Trim <> "" Then
@@ -255,7 +249,7 @@ Public Class ICIGestionaleImportPiuTipologie
         Catch ex As Exception
             trans.Rollback()
             conn.Close()
-            logErrore.Close()
+            If logErrore IsNot Nothing Then logErrore.Close()
 
             Throw ex
 
@@ -271,15 +265,9 @@ Public Class ICIGestionaleImportPiuTipologie
         Dim trans As Data.Common.DbTransaction = conn.BeginTransaction
         ' StreamWriter on a path overwrites any existing log file.
         Dim logErrore As System.IO.StreamWriter = Nothing
-        Try
-            logErrore = New StreamWriter(fileLog)
-        Catch
-            trans.Rollback()
-            conn.Close()
-            Throw
-        End Try
 
         Try
+            logErrore = New StreamWriter(fileLog)
             ' The four files are imported in this order, each replacing its whole table. Only
             ' dichiarazioni, oggetti and contribuenti get a generated key.
             ImportaTracciato(pathTabDichiarazioni, Tracciato_ICI_DICHIARAZIONI, Tracciato_ICI_DICHIARAZIONI_NOME_TABELLA, Tracciato_ICI_DICHIARAZIONI_CHIAVE, True, conn, trans, logErrore)
@@ -300,7 +288,7 @@ Public Class ICIGestionaleImportPiuTipologie
         Catch ex As Exception
             trans.Rollback()
             conn.Close()
-            logErrore.Close()
+            If logErrore IsNot Nothing Then logErrore.Close()
 
             Throw ex
 
