@@ -1785,17 +1785,13 @@ ByVal annoInput As String, ByVal casAccVer As Integer, ByVal ricercaImmobiliPerP
         strQry += " FROM ENT_AnagrafeResidenti "
         strQry += " WHERE ANA_ANNO_ANAGRAFICA= " & Dichiarazioni.DB.fNum(anno)
         If letteraDa.Trim <> "" Then
-            ' Each leading part of the bound is compared as text with the surname's leading part of
-            ' the same length, so with letteraDa "BC" both "BRUNO" and "CA" pass. A one-letter
-            ' bound limits only the first letter.
-            For idx As Integer = 0 To letteraDa.Length - 1
-                strQry += " AND UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", 1, idx + 1) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper.Substring(0, idx + 1))
-            Next
+            ' The surname's leading letters, as many as the bound has, are compared with the bound as
+            ' a word, so with letteraDa "BC" both "BRUNO" and "CA" pass. A one-letter bound limits
+            ' only the first letter.
+            strQry += " AND UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", 1, letteraDa.Length) & ")>=" & Dichiarazioni.DB.fStr(letteraDa.ToUpper)
         End If
         If letteraA.Trim <> "" Then
-            For idx As Integer = 0 To letteraA.Length - 1
-                strQry += " AND UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", 1, idx + 1) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper.Substring(0, idx + 1))
-            Next
+            strQry += " AND UPPER(" & Dichiarazioni.DB.Mid("ANA_COGNOME", 1, letteraA.Length) & ")<=" & Dichiarazioni.DB.fStr(letteraA.ToUpper)
         End If
         If codFiscale.Trim <> "" Then
             ' The tax code is matched as a fragment anywhere in ANA_COD_FIS, wrapped in "%" on
