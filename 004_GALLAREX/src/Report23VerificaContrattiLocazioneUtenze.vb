@@ -264,9 +264,9 @@ Public Class Report23VerificaContrattiLocazioneUtenze
       (rigaUtenzaCorrente("AnnoRiferimento").ToString() & ";" &
       rigaUtenzaCorrente("CodiceFiscaleTitolare").ToString() & ";" &
       rigaUtenzaCorrente("CodiceFiscaleErogante").ToString() & ";" &
-      rigaUtenzaCorrente("Denominazione").ToString() & ";" &
+      FormattaValoreCsv(rigaUtenzaCorrente("Denominazione").ToString()) & ";" &
       rigaUtenzaCorrente("DataNascita").ToString() & ";" &
-      rigaUtenzaCorrente("IndirizzoSede").ToString() & ";" &
+      FormattaValoreCsv(rigaUtenzaCorrente("IndirizzoSede").ToString()) & ";" &
       rigaUtenzaCorrente("CapSede").ToString() & ";" &
       rigaUtenzaCorrente("SpesaConsumo").ToString() & ";" &
       rigaUtenzaCorrente("NumeroMesiFatturazione").ToString() & ";" &
