@@ -106,7 +106,7 @@ Public Class Report25VerificaContributoAlloggiativo
         Dim intervalli(righeTabella.Length - 1)() As String
         Dim outFileCsv As IO.StreamWriter
         Dim fileOutLogErrori As String
-        Dim outFileCsvLogErrori As IO.StreamWriter
+        Dim outFileCsvLogErrori As IO.StreamWriter = Nothing
 
         ' Each interval row needs at least three parts; fewer fail only when an applicant owns
         ' property.
@@ -116,13 +116,14 @@ Public Class Report25VerificaContributoAlloggiativo
 
         'Apro file csv per scrittura
         outFileCsv = New IO.StreamWriter(fileOutput)
-        ' The log file name carries a timestamp to the second and a relative path. Two runs within
-        ' the same second share one log.
-        fileOutLogErrori = String.Format("report25Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
-        outFileCsvLogErrori = New IO.StreamWriter(fileOutLogErrori)
 
         mElaborazioneAnnullata = False
         Try
+            ' The log file name carries a timestamp to the second and a relative path. Two runs within
+            ' the same second share one log.
+            fileOutLogErrori = String.Format("report25Err_{0}.log", Date.Now.ToString("yyyyMMddHHmmss"))
+            outFileCsvLogErrori = New IO.StreamWriter(fileOutLogErrori)
+
             ' Queries that pass ConnessionUtilizzare run on this connection, and those that pass
             ' Nothing do not.
             ConnessionUtilizzare = DB.GetNewConnection()
@@ -130,7 +131,7 @@ Public Class Report25VerificaContributoAlloggiativo
             tblDomandeAnalizzare = RicercaDomandeAnalizzareAccertare(filtroFascia)
         Catch
             outFileCsv.Close()
-            outFileCsvLogErrori.Close()
+            If outFileCsvLogErrori IsNot Nothing Then outFileCsvLogErrori.Close()
             If Not ConnessionUtilizzare Is Nothing Then ConnessionUtilizzare.Close()
             Throw
         End Try
@@ -326,8 +327,7 @@ Public Class Report25VerificaContributoAlloggiativo
         reqF = "rF: N.V."
 
         ' With no property rows the surface check passes outright. Otherwise the household size
-        ' selects the threshold from the intervals, so tblAnagraficaNucleoFamiliare must be loaded
-        ' whenever tblCatasto has rows.
+        ' selects the threshold from the intervals; an applicant without a household counts 0.
         If tblCatasto.Rows.Count = 0 Then
             reqSup = "rSup: OK"
         Else
@@ -340,7 +340,7 @@ Public Class Report25VerificaContributoAlloggiativo
 
                 ' The string bounds are converted to numbers for these comparisons, so every
                 ' interval row needs at least three numeric parts.
-                If tblAnagraficaNucleoFamiliare.Rows.Count >= intervalliComponentiSuperfici(i)(0) And tblAnagraficaNucleoFamiliare.Rows.Count <= intervalliComponentiSuperfici(i)(1) Then
+                If numComponentiAnagrafeResidenti >= intervalliComponentiSuperfici(i)(0) And numComponentiAnagrafeResidenti <= intervalliComponentiSuperfici(i)(1) Then
                     supMax = intervalliComponentiSuperfici(i)(2)
                 End If
             Next
@@ -574,7 +574,7 @@ Public Class Report25VerificaContributoAlloggiativo
                                 If tblDettaglioImmobili.Rows.Count > 0 Then
                                     sw.WriteLine(Fn.FormattaValoreCsv(ProgressivoVerifica) & ";" & Fn.FormattaValoreCsv(reqA) & ";" & Fn.FormattaValoreCsv(reqB) & ";" & Fn.FormattaValoreCsv(reqC) & ";" & Fn.FormattaValoreCsv(reqD) & ";" & Fn.FormattaValoreCsv(reqE) & ";" & Fn.FormattaValoreCsv(reqF) & ";" & Fn.FormattaValoreCsv(reqSup) & ";" & Fn.FormattaValoreCsv(totaleRedditi) & ";" & Fn.FormattaValoreCsv(totaleRedditiMenoDetrazioni) & ";" & Fn.FormattaValoreCsv(totaleDetrazioni) & ";T;LOCTIMM;Sezione                                                              ;Foglio                                                    ;Particella                                                      ;Subalterno                                                  ;Indirizzo locazione                                          ;Indirizzo residenza;")
                                     For Each rowImmSogg As Data.DataRow In tblDettaglioImmobili.Rows
-                                        sw.WriteLine(Fn.FormattaValoreCsv(ProgressivoVerifica) & ";" & Fn.FormattaValoreCsv(reqA) & ";" & Fn.FormattaValoreCsv(reqB) & ";" & Fn.FormattaValoreCsv(reqC) & ";" & Fn.FormattaValoreCsv(reqD) & ";" & Fn.FormattaValoreCsv(reqE) & ";" & Fn.FormattaValoreCsv(reqF) & ";" & Fn.FormattaValoreCsv(reqSup) & ";" & Fn.FormattaValoreCsv(totaleRedditi) & ";" & Fn.FormattaValoreCsv(totaleRedditiMenoDetrazioni) & ";" & Fn.FormattaValoreCsv(totaleDetrazioni) & ";D;LOCTIMM;" & Fn.FormattaValoreCsv(rowImmSogg("SezioneUrbana").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Foglio").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Particella").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Subalterno").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Indirizzo").ToString()) & ";" & indirizzoSoggetto & ";")
+                                        sw.WriteLine(Fn.FormattaValoreCsv(ProgressivoVerifica) & ";" & Fn.FormattaValoreCsv(reqA) & ";" & Fn.FormattaValoreCsv(reqB) & ";" & Fn.FormattaValoreCsv(reqC) & ";" & Fn.FormattaValoreCsv(reqD) & ";" & Fn.FormattaValoreCsv(reqE) & ";" & Fn.FormattaValoreCsv(reqF) & ";" & Fn.FormattaValoreCsv(reqSup) & ";" & Fn.FormattaValoreCsv(totaleRedditi) & ";" & Fn.FormattaValoreCsv(totaleRedditiMenoDetrazioni) & ";" & Fn.FormattaValoreCsv(totaleDetrazioni) & ";D;LOCTIMM;" & Fn.FormattaValoreCsv(rowImmSogg("SezioneUrbana").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Foglio").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Particella").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Subalterno").ToString()) & ";" & Fn.FormattaValoreCsv(rowImmSogg("Indirizzo").ToString()) & ";" & Fn.FormattaValoreCsv(indirizzoSoggetto) & ";")
                                     Next
                                 End If
                             End If

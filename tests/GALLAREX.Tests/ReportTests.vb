@@ -713,6 +713,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report25_RichiedenteSenzaNucleoConImmobili()
+        ' The applicant is not in the registry of residents, so he has no household, and owns the building 10/20/3.
+        Inserisci("INSERT INTO GDT_contributoalloggiativodomande (Progressivo,Inserimento,CognomeNome,Indirizzo,TipoLavoratore,NumeroVani,SupComplessivaMQ,Numero,Data,FigliCarico,AltriComponenti,TotaleComponenti,RedditoImponibileComplessivo,CanoneAnnuo,MesiLocazione,FASCIA,IDDomanda,fIDImport) " &
+                  "VALUES (1,10,'ROSSI MARIO','VIA ROMA 1','DIPENDENTE',3,60,1,'2010-03-01',0,0,1,12000,4800,12,'A',1,1)",
+                  "INSERT INTO GDT_contributoalloggiativoliquidazioni (Progressivo,Inserimento,Fascia,CognomeNome,DataNascita,CodiceFiscale,Indirizzo,ContributoAttribuito,IDAgevolazione,fIDImport) VALUES (1,10,'A','ROSSI MARIO','1960-01-01','" & CF & "','VIA ROMA 1',1000,1,1)")
+        CatastoFabbricati()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport25)(Menu.Report25VerificaContributoAlloggiativoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtFiltroAnno.Text = "2010"
+                                                                  f.cmbPVFlussoCatastoFabbricati.SelectedIndex = 0
+                                                              End Sub, "report25.csv")
+        VerificaRiga(esito, "report25.csv", "D;CATASTO;""" & CF & """", """A02""")
+    End Sub
+
+    <Fact>
     Public Sub Report26_ImmobileCatastoNonNellaDichiarazioneAnalitica()
         CatastoFabbricati()
         Inserisci("INSERT INTO RDA_R0_Testa (IDTesta,CodiceFornitura,ProgressivoFornitura,TipoRecord,DataFornitura,AnnoImposta,fIDImport) VALUES (1,'UPF11',1,'0','2011-10-01',2010,1)",
