@@ -182,6 +182,8 @@ Public Class Report29VarificaPartiteIVAFalliteRuoloTARSUL290
                 ' a header label and a row filter value.
                 listaAnniRuolo = New List(Of String)(filtroAnniRuolo.Split(","c))
             End If
+
+            StampaTestata(sw, listaAnniRuolo)
         Catch
             sw.Close()
             errSW.Close()
@@ -193,8 +195,6 @@ Public Class Report29VarificaPartiteIVAFalliteRuoloTARSUL290
         NumeroErrori = 0
         NumeroRecordElaborare = tbl.Rows.Count
         ProgressivoVerifica = 0
-
-        StampaTestata(sw, listaAnniRuolo)
 
         For i As Integer = 0 To tbl.Rows.Count - 1
             Try
