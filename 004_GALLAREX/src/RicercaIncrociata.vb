@@ -115,7 +115,7 @@ Public Class RicercaIncrociata
                     str.WriteLine("<tr>")
                     For Each col As DataGridViewColumn In grigliaSorgente.Columns
                         If col.Visible Then
-                            str.WriteLine("<td>" & riga.Cells.Item(col.Name).Value.ToString & "</td>")
+                            str.WriteLine("<td>" & Convert.ToString(riga.Cells.Item(col.Name).Value) & "</td>")
                         End If
                     Next
                     str.WriteLine("</tr>")
@@ -139,6 +139,8 @@ Public Class RicercaIncrociata
                 str.WriteLine("</table>")
 
             Catch ex As Exception
+                str.WriteLine("</table>")
+                str.WriteLine("<table class='dettaglio' align='center'><tr><td><b>Sezione incompleta: " & System.Net.WebUtility.HtmlEncode(ex.Message) & "</b></td></tr></table>")
             End Try
 
 
