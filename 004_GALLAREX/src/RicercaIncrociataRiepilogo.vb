@@ -129,7 +129,7 @@ Public Class RicercaIncrociataRiepilogo
 
         ' Sorting puts rows for the same parcel, tax code and address next to each other. The
         ' single-pass grouping below relies on that order.
-        DTOrdinamento = (New DataView(DTOrdinamento) With {.Sort = "Sezione,Foglio,Numero,Subalterno,CFPIVA,IndirizzoIncrocio "}).ToTable
+        DTOrdinamento = (New DataView(DTOrdinamento) With {.Sort = "Sezione,Foglio,Numero,Denominatore,Subalterno,CFPIVA,IndirizzoIncrocio "}).ToTable
 
         ' The previous-key values start empty. DBNull.ToString also gives "", so a null field and
         ' an empty field count as the same key.
