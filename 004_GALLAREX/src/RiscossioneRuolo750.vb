@@ -62,6 +62,7 @@ Public Class RiscossioneRuolo750
                 strCoda = riga
             End If
         End While
+        sr.Close()
 
         qry = "  SELECT ENT_Riscossione_R3A_Testa.fIDImportRiscossione "
         qry &= " FROM ENT_Riscossione_R3A_Testa "
@@ -125,6 +126,8 @@ Public Class RiscossioneRuolo750
                 st.ReadLine()
             End While
 
+            st.Close()
+
             'apertura canale letture flusso
             st = New StreamReader(pathFile, System.Text.Encoding.ASCII)
 
@@ -163,9 +166,11 @@ Public Class RiscossioneRuolo750
             tr.Commit()
 
         Catch ex As Exception
-            st.Close()
+            If st IsNot Nothing Then st.Close()
             tr.Rollback()
             Throw New Exception("Riga " & counter & ": " & ex.Message)
+        Finally
+            cn.Close()
         End Try
 
     End Sub
@@ -480,10 +485,10 @@ Public Class RiscossioneRuolo750
         Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataInoltroRiscossioni1", InfoFieldV2.Tipo.DataAAAAMMGG, 693, 8))
         Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("NumeroRata2", InfoFieldV2.Tipo.Numerico, 701, 1))
         Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataInoltroRiscossioni2", InfoFieldV2.Tipo.DataAAAAMMGG, 702, 8))
-        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("NumeroRata3", InfoFieldV2.Tipo.Numerico, 709, 1))
-        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataInoltroRiscossioni3", InfoFieldV2.Tipo.DataAAAAMMGG, 710, 8))
-        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("NumeroRata4", InfoFieldV2.Tipo.Numerico, 718, 1))
-        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataInoltroRiscossioni4", InfoFieldV2.Tipo.DataAAAAMMGG, 719, 8))
+        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("NumeroRata3", InfoFieldV2.Tipo.Numerico, 710, 1))
+        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataInoltroRiscossioni3", InfoFieldV2.Tipo.DataAAAAMMGG, 711, 8))
+        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("NumeroRata4", InfoFieldV2.Tipo.Numerico, 719, 1))
+        Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataInoltroRiscossioni4", InfoFieldV2.Tipo.DataAAAAMMGG, 720, 8))
         Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("DataScadenzaPrimaRata", InfoFieldV2.Tipo.DataAAAAMMGG, 728, 8))
         Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("FlagEsclusioneAgosto", InfoFieldV2.Tipo.Numerico, 736, 1))
         Tracciato_RECORD_R5A_InizioRuolo.Add(New InfoFieldV2("CodiceAmbitoAvvisi", InfoFieldV2.Tipo.Numerico, 737, 3))
