@@ -91,6 +91,7 @@ Public Class RiscossioneStato
         While (Not sread.EndOfStream)
             contenutoRighe(1) = sread.ReadLine
         End While
+        sread.Close()
 
 
         qry = "  SELECT ENT_Riscossione_FR0_Testa.fIDImportRiscossione "
@@ -154,6 +155,7 @@ Public Class RiscossioneStato
 
                 sr.ReadLine()
             End While
+            sr.Close()
             sr = New StreamReader(pathFile, Encoding.ASCII)
 
             '' EventHandler MessaggioImport
@@ -202,11 +204,13 @@ Public Class RiscossioneStato
 
             sr.Close()
             trans.Commit()
+            conn.Close()
 
         Catch ex As Exception
 
             If sr IsNot Nothing Then sr.Close()
             trans.Rollback()
+            conn.Close()
 
             Throw New Exception("Riga " & cntRigaCorrente & ": " & ex.Message)
 
@@ -757,13 +761,13 @@ Public Class RiscossioneStato
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("ImportoCaricoRimborso", InfoFieldV2.Tipo.Numerico, 258, 15))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("ImportoInteressi", InfoFieldV2.Tipo.Numerico, 273, 15))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("ImportoInteressiMora", InfoFieldV2.Tipo.Numerico, 288, 15))
-        Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("SpeseProcedureEsecutiveTabella", InfoFieldV2.Tipo.Numerico, 317, 15))
-        Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("SpeseProcedureEsecutivePieLista", InfoFieldV2.Tipo.Numerico, 319, 15))
+        Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("SpeseProcedureEsecutiveTabella", InfoFieldV2.Tipo.Numerico, 303, 15))
+        Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("SpeseProcedureEsecutivePieLista", InfoFieldV2.Tipo.Numerico, 318, 15))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("ImportoPrimaRata", InfoFieldV2.Tipo.Numerico, 333, 15))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("ImportoRateSuccessive", InfoFieldV2.Tipo.Numerico, 348, 15))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("ImportoINPS", InfoFieldV2.Tipo.Numerico, 363, 15))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("CodiceDivisa", InfoFieldV2.Tipo.Alfanumerico, 378, 3))
-        Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("NumeroRate", InfoFieldV2.Tipo.Numerico, 382, 2))
+        Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("NumeroRate", InfoFieldV2.Tipo.Numerico, 381, 2))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("DataRegistrazioneInformazione", InfoFieldV2.Tipo.DataAAAAMMGG, 383, 8))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("TipoComunicazioneInesigibilita", InfoFieldV2.Tipo.Numerico, 391, 1))
         Tracciato_RECORD_FR2_Provvedimenti.Add(New InfoFieldV2("TipoSospensione", InfoFieldV2.Tipo.Numerico, 392, 1))
