@@ -166,7 +166,7 @@ Public Class Ruolo
         qry = qry & " GROUP BY " & TabellaIntestatario & ".CFIntestatarioRuolo, " & DBRuolo.IIf(TabellaIntestatario & ".NaturaGiuridica<>2", DBRuolo.Concat(New String() {TabellaIntestatario & ".Cognome", "' '", TabellaIntestatario & ".Nome"}), TabellaIntestatario & ".DenominazioneSocieta") & "," & DBRuolo.Concat(New String() {TabellaIntestatario & ".Indirizzo", "' '", DBRuolo.IIf(TabellaIntestatario & ".NumeroCivico IS NULL", "''", DBRuolo.fCnStr(TabellaIntestatario & ".NumeroCivico")), DBRuolo.IIf(TabellaIntestatario & ".LetteraCivico IS NULL OR " & TabellaIntestatario & ".LetteraCivico=''", "''", DBRuolo.Concat(New String() {"'\'", TabellaIntestatario & ".LetteraCivico"}))})
         ' The result column names come from the first SELECT, so CODFISC and NOME1 below come out
         ' as CFPIVA and Denominazione. The summary reads these columns by name.
-        qry = qry & " UNION "
+        qry = qry & " UNION ALL "
 
         ' Splits a postal address at its first comma to reach the same "street number" shape as
         ' the holder part. For "VIA ROMA, 12" (length 12, comma at 9) the left part takes 8
