@@ -16,9 +16,9 @@ Public Class StatisticheRicerca
                   & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.partitaiva,utenti.partitaiva) as partitaiva, " _
                   & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.cognome,utenti.cognome) as cognome, " _
                   & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.nome,utenti.nome) AS nome, " _
-                  & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.denominazione,utenti.denominazione) + ' ' + " _
-                  & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.cognome,utenti.cognome) + " _
-                  & "' '+ IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.nome,utenti.nome) AS descrizioneutente,"
+                  & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.denominazione,utenti.denominazione) & ' ' & " _
+                  & "IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.cognome,utenti.cognome) & " _
+                  & "' ' & IIf(attivita.fidutentereferente IS NOT NULL,utentiRefer.nome,utenti.nome) AS descrizioneutente,"
 
         If DataDal = "" And DataAl = "" Then
 
@@ -29,7 +29,7 @@ Public Class StatisticheRicerca
             If DataDal <> "" And DataAl <> "" Then
 
                 strSQL = strSQL _
-                     & " IIF(attivita.datascadenza<=" & DB.fDateCmp(DataAl) & " OR flagattivitamensile<>1," & "attivita.orepreviste,"
+                     & " IIF((attivita.datascadenza<=" & DB.fDateCmp(DataAl) & " AND attivita.dataassegnazione>=" & DB.fDateCmp(DataDal) & ") OR flagattivitamensile<>1," & "attivita.orepreviste,"
 
                 strSQL = strSQL _
                      & "attivita.oreprevistemediamensile  * DateDiff( 'm', " _
@@ -102,7 +102,7 @@ Public Class StatisticheRicerca
             If DataDal <> "" And DataAl <> "" Then
 
                 strSQL = strSQL _
-                    & " IIF(attivita.datascadenza<=" & DB.fDateCmp(DataAl) & " OR flagattivitamensile<>1," & "attivita.orepreviste,"
+                    & " IIF((attivita.datascadenza<=" & DB.fDateCmp(DataAl) & " AND attivita.dataassegnazione>=" & DB.fDateCmp(DataDal) & ") OR flagattivitamensile<>1," & "attivita.orepreviste,"
 
                 strSQL = strSQL _
                     & "attivita.oreprevistemediamensile  * DateDiff( 'm', " _
