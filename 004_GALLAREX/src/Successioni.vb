@@ -799,6 +799,7 @@ Public Class Successioni
         ' same fIDSuccessione, which is what EliminaFlusso deletes by.
         IDSuccessione = DB.ProssimoID("IDSuccessione", "successioniimport")
 
+        Try
         Do While Not sr.EndOfStream
             riga = sr.ReadLine
             If NumRiga = 0 Then
@@ -908,7 +909,9 @@ Public Class Successioni
             NumRiga += 1
             RaiseEvent NumeroRigaCambiato(NumRiga, Me.NomeFile)
         Loop
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
     End Sub
 
     ''' <summary>
@@ -1875,6 +1878,8 @@ Public Class Successioni
                                   "       AND " & tabImmobili & ".fIDSuccessione=" & tabEredi & ".fIDSuccessione " & _
                                   "       AND " & tabImmobili & ".fIDSuccessione=" & tabDevoluzioni & ".fIDSuccessione " & _
                                   "       AND " & tabEredi & ".fIDDefunto=" & tabImmobili & ".fIDDefunto " & _
+                                  "       AND " & tabEredi & ".ProgressivoErede=" & tabDevoluzioni & ".ProgressivoErede " & _
+                                  "       AND " & tabImmobili & ".ProgressivoImmobile=" & tabDevoluzioni & ".ProgressivoImmobile " & _
                                   "       AND " & tabImmobili & ".fIDDefunto=" & tabDevoluzioni & ".fIDDefunto "
 
         cmd &= " UNION "
