@@ -246,6 +246,10 @@ Public Class TARSUGestionaleImportImportL290Modificato
             If sr IsNot Nothing Then sr.Close()
             trans.Rollback()
             Throw New Exception("Riga " & rigaCorrente & ": " & ex.Message)
+        Finally
+            trans.Dispose()
+            conn.Close()
+            conn.Dispose()
         End Try
 
     End Sub
