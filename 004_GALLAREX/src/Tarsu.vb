@@ -165,7 +165,7 @@ Public Class Tarsu
 
         ' The year is compared as text, so anno must match those four characters exactly.
         If anno.Trim <> "" Then
-            Qry &= " AND RIGHT(" & DBTarsu.fCnStr(tDatiRic & ".DataIniziale") & ",4)=" & DBTarsu.fStr(anno)
+            Qry &= " AND RIGHT(" & DBTarsu.fDateR(tDatiRic & ".DataIniziale") & ",4)=" & DBTarsu.fStr(anno)
         End If
 
         Qry &= " UNION "
@@ -187,7 +187,7 @@ Public Class Tarsu
              " WHERE " & tPf & ".CF LIKE " & DB.fStr("%" & cf & "%")
 
         If anno.Trim <> "" Then
-            Qry &= " AND RIGHT(" & DBTarsu.fCnStr(tDatiRic & ".DataIniziale") & ",4)=" & DBTarsu.fStr(anno)
+            Qry &= " AND RIGHT(" & DBTarsu.fDateR(tDatiRic & ".DataIniziale") & ",4)=" & DBTarsu.fStr(anno)
         End If
 
         ' Sorts the whole union by column position: 2 is Uiu_Id, descending, then 3 is Anno.
