@@ -378,6 +378,7 @@ Public Class UtenzeAcqua
             End If
             NumeroRighe += 1
         End While
+        stream.Close()
 
         Me.NomeFile = fileName
 
@@ -432,6 +433,7 @@ Public Class UtenzeAcqua
             End If
             NumeroRighe += 1
         End While
+        stream.Close()
 
         Me.NomeFile = fileName
 
@@ -469,13 +471,13 @@ Public Class UtenzeAcqua
     ''' <remarks></remarks>
     Public Sub ControllaAggiornamentoUtenzeIdricheTipi2012(ByVal IDImport As String)
         Dim sql As String
-        sql = " UPDATE utenzeacqua SET TipoUtenza='0' WHERE LTRIM(RTRIM(TipoUtenza))='1' "
+        sql = " UPDATE utenzeacqua SET TipoUtenza='0' WHERE LTRIM(RTRIM(TipoUtenza))='1' AND fIDImport=" & DB.fNum(IDImport)
         DB.ExecQry(sql)
 
-        sql = " UPDATE utenzeacqua SET TipoUtenza='1' WHERE LTRIM(RTRIM(TipoUtenza))='2' "
+        sql = " UPDATE utenzeacqua SET TipoUtenza='1' WHERE LTRIM(RTRIM(TipoUtenza))='2' AND fIDImport=" & DB.fNum(IDImport)
         DB.ExecQry(sql)
 
-        sql = " UPDATE utenzeacqua SET TipoUtenza='2' WHERE LTRIM(RTRIM(TipoUtenza))='3' "
+        sql = " UPDATE utenzeacqua SET TipoUtenza='2' WHERE LTRIM(RTRIM(TipoUtenza))='3' AND fIDImport=" & DB.fNum(IDImport)
         DB.ExecQry(sql)
     End Sub
 
@@ -490,6 +492,7 @@ Public Class UtenzeAcqua
         ' through fIDImport.
         IDImport = DB.ProssimoID("IDImport", "utenzeacquaimport")
 
+        Try
         While Not stream.EndOfStream
             Dim riga As String
             riga = stream.ReadLine()
@@ -543,6 +546,9 @@ Public Class UtenzeAcqua
             ' a progress display.
             RaiseEvent NumeroRigaCambiato(contaRiga, NomeFile)
         End While
+        Finally
+            stream.Close()
+        End Try
     End Sub
 
     Public Sub ImportaDati2()
@@ -555,6 +561,7 @@ Public Class UtenzeAcqua
         IDImport = DB.ProssimoID("IDImport", "utenzeacquaimport")
         Dim sql As String
 
+        Try
         While Not stream.EndOfStream
             Dim riga As String
             riga = stream.ReadLine()
@@ -604,6 +611,9 @@ Public Class UtenzeAcqua
             contaRiga += 1
             RaiseEvent NumeroRigaCambiato(contaRiga, NomeFile)
         End While
+        Finally
+            stream.Close()
+        End Try
 
         Dim tb As DataTable = Nothing
 
