@@ -569,8 +569,8 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
     End Function
 
     ''' <summary>
-    ''' This shifts TipoUtenza codes down by one: 1 to 0, 2 to 1, 3 to 2. The WHERE clauses filter
-    ''' only on TipoUtenza, so every matching row of utenzeacqua is changed, whatever its fIDImport.
+    ''' This shifts TipoUtenza codes down by one: 1 to 0, 2 to 1, 3 to 2. The WHERE clauses also
+    ''' filter on fIDImport, so only rows of utenzeacqua that belong to IDImport are changed.
     ''' </summary>
     Sub ControllaAggiornamentoUtenzeIdricheTipi2012(ByVal IDImport As String)
 
@@ -578,11 +578,11 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
         ' Each UPDATE sees the result of the previous one. This order moves every code exactly
         ' once. Running 3 to 2 first would let the next statement carry those rows on to 1.
         ' LTRIM/RTRIM also matches values stored with padding.
-        qry = " UPDATE utenzeacqua SET TipoUtenza='0' WHERE LTRIM(RTRIM(TipoUtenza))='1' "
+        qry = " UPDATE utenzeacqua SET TipoUtenza='0' WHERE LTRIM(RTRIM(TipoUtenza))='1' AND fIDImport=" & DB.fNum(IDImport)
         DB.ExecQry(qry)
-        qry = " UPDATE utenzeacqua SET TipoUtenza='1' WHERE LTRIM(RTRIM(TipoUtenza))='2' "
+        qry = " UPDATE utenzeacqua SET TipoUtenza='1' WHERE LTRIM(RTRIM(TipoUtenza))='2' AND fIDImport=" & DB.fNum(IDImport)
         DB.ExecQry(qry)
-        qry = " UPDATE utenzeacqua SET TipoUtenza='2' WHERE LTRIM(RTRIM(TipoUtenza))='3' "
+        qry = " UPDATE utenzeacqua SET TipoUtenza='2' WHERE LTRIM(RTRIM(TipoUtenza))='3' AND fIDImport=" & DB.fNum(IDImport)
         DB.ExecQry(qry)
 
     End Sub
@@ -598,6 +598,7 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
         Dim campi As String
         Dim valori As String
         Dim row As String
+        Try
         While Not sr.EndOfStream
             row = sr.ReadLine()
             If i = 0 Then
@@ -643,7 +644,9 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
             ' The event carries the count of lines processed so far, from 1 up to NumeroRighe.
             RaiseEvent NumeroRigaCambiato(i, NomeFile)
         End While
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
 
     End Sub
 
@@ -659,6 +662,7 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
         Dim campi As String
         Dim valori As String
         Dim row As String
+        Try
         While Not sr.EndOfStream
             row = sr.ReadLine()
             If i = 0 Then
@@ -702,7 +706,9 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
             i += 1
             RaiseEvent NumeroRigaCambiato(i, NomeFile)
         End While
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
 
         'Aggiornamento anno fornitura
         Dim qry3 As String = "SELECT AnnoRiferimento FROM utenzeacquaimport WHERE IDImport=" & DB.fNum(IDImport)

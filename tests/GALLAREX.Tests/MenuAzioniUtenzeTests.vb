@@ -135,6 +135,26 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal("GIALLI PAOLA", utenza(1).ToString())
     End Sub
 
+    ''' <summary>35: a second file of the 2012 layout shifts the supply types of its own rows only, not those of the file imported before.</summary>
+    <Fact>
+    Public Sub UtenzeIdriche_SecondoFileTracciato2012()
+        Dim primo = Tracciati.Scrivi(Path.Combine(Cartella, "acqua2012a.txt"),
+            Tracciati.Record(243, 0, "0", 1, "ACQUA", 9, "00000000000000011", 239, "2012"),
+            Tracciati.Record(343, 0, "1", 1, "BNCGNN70A01D869X", 17, "BIANCHI", 41, "GIANNI", 61, "M", 62, "01011970", 215, "ACQ0011", 245, "2", 246, "1",
+                             255, "VIA VERDI 3", 295, "D869", 323, "12", 334, "000009000"),
+            Tracciati.Record(31, 0, "9", 22, "000000003"))
+        Assert.Equal("Import completato con successo", Tracciati.ImportaElenco(Of GALLAREX.frmUtenzeAcquaImport2)(P, P.Principale.ImportaDatiTracciatoMinisterialevar2012ToolStripMenuItem, primo))
+        Dim secondo = Tracciati.Scrivi(Path.Combine(Cartella, "acqua2012b.txt"),
+            Tracciati.Record(243, 0, "0", 1, "ACQUA", 9, "00000000000000012", 239, "2012"),
+            Tracciati.Record(343, 0, "1", 1, "VRDLCU72A01D869Y", 17, "VERDI", 41, "LUCA", 61, "M", 62, "01011972", 215, "ACQ0012", 245, "1", 246, "1",
+                             255, "VIA ROSSINI 8", 295, "D869", 323, "12", 334, "000009000"),
+            Tracciati.Record(31, 0, "9", 22, "000000003"))
+        Assert.Equal("Import completato con successo", Tracciati.ImportaElenco(Of GALLAREX.frmUtenzeAcquaImport2)(P, P.Principale.ImportaDatiTracciatoMinisterialevar2012ToolStripMenuItem, secondo))
+        ' Type 2 of the first file became 1 at its import, and stays 1.
+        Assert.Equal("1", Programma.Leggi("SELECT TipoUtenza FROM utenzeacqua WHERE CodiceFiscaleTitolare='BNCGNN70A01D869X'").Single()(0).ToString().Trim())
+        Assert.Equal("0", Programma.Leggi("SELECT TipoUtenza FROM utenzeacqua WHERE CodiceFiscaleTitolare='VRDLCU72A01D869Y'").Single()(0).ToString().Trim())
+    End Sub
+
     ''' <summary>36, 38: water supplies of the single Excel layout imported (the log file chosen), then listed among the imported files.</summary>
     <Fact>
     Public Sub UtenzeIdriche_ImportExcelERiepilogo()
