@@ -392,6 +392,7 @@ Public Class UtenzeElettriche
             End If
             NumeroRighe = NumeroRighe + 1
         End While
+        objReader.Close()
 
         NomeFile = fileName
         Dim strWhere As String = ""
@@ -546,6 +547,8 @@ Public Class UtenzeElettriche
                 Connessione.Close()
             End If
             Throw ex
+        Finally
+            objReader.Close()
         End Try
 
         'Ripulisce gli eventuali spese consumo NULL
