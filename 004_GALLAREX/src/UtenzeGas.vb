@@ -687,6 +687,7 @@ Public Class UtenzeGas
         NumeroRighe = 0
         ' NumeroRighe includes the header and the trailer. ImportaDati uses it to spot the
         ' trailer, so the file must not change between the two calls.
+        Try
         Do While Not sr.EndOfStream
             If (NumeroRighe = 0) Then
                 ' Only the first line is kept. For an empty file it stays empty, and the header
@@ -697,6 +698,9 @@ Public Class UtenzeGas
             End If
             NumeroRighe = NumeroRighe + 1
         Loop
+        Finally
+            sr.Close()
+        End Try
 
         NomeFile = fileName
 
@@ -745,6 +749,7 @@ Public Class UtenzeGas
         ' Reserved before reading. The same value keys the header row, every detail's fIDImport
         ' and the trailer update.
         Dim IDImport As String = DB.ProssimoID("IDImport", "utenzegasimport", Nothing, Nothing)
+        Try
         Do While Not sr.EndOfStream
             Dim sContent As String = sr.ReadLine()
             If (k = 0) Then
@@ -800,6 +805,9 @@ Public Class UtenzeGas
             ' k is now the count of lines done, running from 1 to NumeroRighe.
             RaiseEvent NumeroRigaCambiato(k, NomeFile)
         Loop
+        Finally
+            sr.Close()
+        End Try
 
         ' This is not limited to this import: every NULL SpesaConsumo in the table becomes 0. That
         ' covers the 2011–2013 layouts, which have no SpesaConsumo field.
