@@ -35,8 +35,9 @@ Public Class CrystalReportsChecker
             ' The install form is modal, but the method still returns False afterwards, so callers
             ' have to check again after installing.
             If proposeInstall AndAlso MessageBox.Show("Per poter proseguire con queste funzionalità di report/stampa sono necessarie librerie aggiuntive. Installarle adesso?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
-                Dim f As New frmCrystalReportInstall
-                f.ShowDialog()
+                Using f As New frmCrystalReportInstall
+                    f.ShowDialog()
+                End Using
             End If
             Return False
         End Try
