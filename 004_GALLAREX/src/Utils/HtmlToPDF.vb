@@ -23,7 +23,14 @@ Public Class HtmlToPDF
         p.StartInfo = psi
         p.Start()
         'Attende che il processo termini
-        p.WaitForExit(60000)
+        If Not p.WaitForExit(60000) Then
+            Try
+                p.Kill()
+            Catch ex As InvalidOperationException
+            End Try
+            p.Close()
+            Throw New System.Exception("Errore nella generazione della stampa")
+        End If
 
         Dim ExitCode As Integer = p.ExitCode
         p.Close()
