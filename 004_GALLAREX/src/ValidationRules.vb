@@ -63,7 +63,7 @@ Public Class ValidationRules
             Throw New Exception("Campo '" & valRules.Name & "' ha una lunghezza non valida, deve essere di " & valRules.MaxLenght & " caratteri")
         End If
 
-        If value = "" Then
+        If value.Trim = "" Then
             Exit Sub
         End If
 
