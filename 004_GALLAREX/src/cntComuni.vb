@@ -39,7 +39,7 @@ Public Class cntComuni
     End Sub
 
     Private Sub btnSfoglia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfoglia.Click
-        Dim fcom As New frmComuni
+        Using fcom As New frmComuni
         ' This is also reached from KeyPress with the text box as sender. Only then is e a
         ' KeyPressEventArgs, and the typed key seeds the dialog's search box.
         If CType(sender, Control).Name = "txtNomeComune" Then
@@ -51,6 +51,7 @@ Public Class cntComuni
             IDComuneSelezionato = fcom.IstatComuneSelezionato
             NomeComuneSelezionato = fcom.NomeComuneSelezionato
         End If
+        End Using
     End Sub
 
 
