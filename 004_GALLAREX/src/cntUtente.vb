@@ -44,12 +44,13 @@ Public Class cntUtente
     End Property
 
     Private Sub btnSfogliaResponsabileProcedimento_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSfogliaResponsabileProcedimento.Click
-        Dim frmSel As New frmUtenteSeleziona
-        ' Only an OK result replaces id and heading; cancelling keeps the previous selection.
-        If frmSel.ShowDialog(VisualizzaUtenti) = Windows.Forms.DialogResult.OK Then
-            IDUtenteSelezionato = frmSel.IDUtenteSelezionato
-            txtDescrizioneUtente.Text = frmSel.DescrizioneUtente
-        End If
+        Using frmSel As New frmUtenteSeleziona
+            ' Only an OK result replaces id and heading; cancelling keeps the previous selection.
+            If frmSel.ShowDialog(VisualizzaUtenti) = Windows.Forms.DialogResult.OK Then
+                IDUtenteSelezionato = frmSel.IDUtenteSelezionato
+                txtDescrizioneUtente.Text = frmSel.DescrizioneUtente
+            End If
+        End Using
     End Sub
 
     Private Sub btnCancella_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancella.Click
