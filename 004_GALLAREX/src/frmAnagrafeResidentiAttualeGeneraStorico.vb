@@ -24,22 +24,25 @@ Public Class frmAnagrafeResidentiAttualeGeneraStorico
         End If
 
 
-        ' Start and cancel share one spot, so only one shows; the year box stays disabled so
-        ' DoWork reads the validated year.
+        ' Start and cancel share one spot, so only one shows; the year box stays disabled while
+        ' DoWork uses the validated year passed to it.
         Me.btnCancel.Visible = True
         Me.btnAvviaGenerazione.Visible = False
         Me.txtAnnoGenerazione.Enabled = False
-        Me.bckSync.RunWorkerAsync()
+        Me.bckSync.RunWorkerAsync(Me.txtAnnoGenerazione.Text)
     End Sub
 
     Private Sub bckSync_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles bckSync.DoWork
         ' Runs on the worker thread; the outcome comes from service flags, not e.Result.
-        myGenServ.Start(cnInt(Me.txtAnnoGenerazione.Text))
+        myGenServ.Start(cnInt(CStr(e.Argument)))
     End Sub
 
     Private Sub bckSync_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bckSync.RunWorkerCompleted
-        ' Cancel is checked before the exception flag, so a canceled run reports only the cancel.
-        If myGenServ.OperationCanceled Then
+        ' An exception escaping the worker is shown first. Cancel is checked before the exception
+        ' flag, so a canceled run reports only the cancel.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(String.Format("Si è verificato un errore durante l'elaborazione: {0}", e.Error.Message), "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        ElseIf myGenServ.OperationCanceled Then
             MessageBox.Show("Operazione annullata", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         ElseIf myGenServ.OperationAbortedByException Then
             MessageBox.Show(String.Format("Si è verificato un errore durante l'elaborazione: {0}", myGenServ.OperationException.Message), "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
