@@ -44,7 +44,7 @@ Public Class frmAnagrafeResidentiImporta
 
         ' Avvio il thread secondario per la sincronizzazione
         lblMessaggioImport.Text = "Caricamento in corso..."
-        Me.bckImport.RunWorkerAsync()
+        Me.bckImport.RunWorkerAsync(New Object() {txtFileLog.Text, txtPathAnagrafeResidenti.Text, chkSvuotaDatiEsistenti.Checked})
 
         ' Mostro il pulsante di annullamento
         Me.btnAnnullaImport.Visible = True
@@ -66,7 +66,8 @@ Public Class frmAnagrafeResidentiImporta
     Private Sub bckImport_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckImport.DoWork
         Try
             ' Ottengo i dati dell'importazione
-            myAnagrafeResidenti.ImportaDati(txtFileLog.Text, txtPathAnagrafeResidenti.Text, chkSvuotaDatiEsistenti.Checked)
+            Dim args As Object() = DirectCast(e.Argument, Object())
+            myAnagrafeResidenti.ImportaDati(CStr(args(0)), CStr(args(1)), CBool(args(2)))
             ' The result is a two-element array: success flag, then error message.
             ' RunWorkerCompleted reads it by index.
             e.Result = {True, ""}
@@ -96,6 +97,7 @@ Public Class frmAnagrafeResidentiImporta
         ' Modifico le interfaccia per indicare che il caricamento è terminato
         Me.btnAnnullaImport.Visible = False
         Me.btnAvviaImport.Visible = True
+        Me.btnSfogliaAnagrafeResidenti.Enabled = True
         ' Maximum 1 and Value 1 show a full bar whatever the previous range was.
         Me.pbarImport.Maximum = 1
         Me.pbarImport.Value = 1

@@ -95,6 +95,26 @@ Public Class MenuAzioniAnagrafeTests
         Assert.Equal(77, CInt(persona(1)))
     End Sub
 
+    ''' <summary>58: after an import, a second file chosen with the browse button is imported in the same window.</summary>
+    <Fact>
+    Public Sub AnagrafeFilesAnnuali_SecondoFileNellaStessaFinestra()
+        Dim primo = Tracciati.Scrivi(Path.Combine(Cartella, "anagrafe2018.txt"), Residente("2018", "BNCLRA82C41F205P", "BIANCHI", "LAURA"))
+        Dim secondo = Tracciati.Scrivi(Path.Combine(Cartella, "anagrafe2019.txt"), Residente("2019", "GRGPLA77D12F205Q", "GRIGI", "PAOLO"))
+        P.Apri(Of GALLAREX.frmAnagrafeResidentiImporta)(P.Principale.AnagrafePiùFilesAnnoToolStripMenuItem,
+            Sub(f)
+                f.txtFileLog.Text = Path.Combine(Cartella, "annuali.log")
+                f.txtPathAnagrafeResidenti.Text = primo
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() P.Messaggi.Count = 2 AndAlso Not f.bckImport.IsBusy)
+                P.FileDaScegliere.Enqueue(secondo)
+                f.btnSfogliaAnagrafeResidenti.PerformClick()
+                f.btnAvviaImport.PerformClick()
+                Programma.Attendi(Function() P.Messaggi.Count = 4 AndAlso Not f.bckImport.IsBusy)
+            End Sub)
+        P.FileDaScegliere.Clear()
+        Assert.Equal("GRIGI", Programma.Leggi("SELECT ANA_COGNOME FROM ENT_AnagrafeResidenti WHERE ANA_ANNO_ANAGRAFICA=2019 AND ANA_COD_FIS='GRGPLA77D12F205Q'").Single()(0))
+    End Sub
+
     ''' <summary>59: the registry of the single Excel layout imported for a year (refused first without the log file).</summary>
     <Fact>
     Public Sub AnagrafeExcelUnico_Import()
