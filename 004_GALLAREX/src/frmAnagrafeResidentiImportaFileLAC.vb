@@ -78,12 +78,12 @@ Public Class frmAnagrafeResidentiImportaFileLAC
 
             'Attiva il background worker per l'importazione in un backgroud thread
             lblMessaggioImport.Text = "Caricamento in corso..."
-            bckImport.RunWorkerAsync()
+            bckImport.RunWorkerAsync(New Object() {txtFileLog.Text, txtPathAnagrafeResidenti.Text, txtAnnoImportazione.Text, chkSvuotaDatiEsistenti.Checked})
 
             'Blocca la form durante l'importazione
             btnAnnullaImport.Visible = True
             btnAvviaImport.Visible = False
-            ' The inputs stay locked while the worker runs because DoWork reads their values.
+            ' The inputs stay locked while the worker runs because DoWork uses the values they held at start.
             txtAnnoImportazione.Enabled = False
             btnSalvaIn.Enabled = False
             chkSvuotaDatiEsistenti.Enabled = False
@@ -108,7 +108,8 @@ Public Class frmAnagrafeResidentiImportaFileLAC
         Try
             ' An exception here is caught and put into e.Result. So e.Error stays Nothing, and
             ' failures show up only through Result(0) = False.
-            myAnagrafeResidenti.ImportaDati(txtFileLog.Text, txtPathAnagrafeResidenti.Text, txtAnnoImportazione.Text, chkSvuotaDatiEsistenti.Checked)
+            Dim argomenti As Object() = CType(e.Argument, Object())
+            myAnagrafeResidenti.ImportaDati(CStr(argomenti(0)), CStr(argomenti(1)), CStr(argomenti(2)), CBool(argomenti(3)))
             e.Result = New Object() {True, ""}
         Catch ex As Exception
             e.Result = New Object() {False, ex.Message}

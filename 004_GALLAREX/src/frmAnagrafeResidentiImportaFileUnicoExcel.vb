@@ -63,7 +63,7 @@ Public Class frmAnagrafeResidentiImportaFileUnicoExcel
         Me.lblMessaggioImport.Text = "Caricamento in corso..."
         ' RunWorkerAsync returns at once, and the inputs are then locked so they cannot change
         ' while the import runs.
-        Me.bckImport.RunWorkerAsync()
+        Me.bckImport.RunWorkerAsync(New Object() {txtFileLog.Text, txtPathAnagrafeResidenti.Text, txtAnnoImportazione.Text, chkSvuotaDatiEsistenti.Checked})
 
         ' Disabilito parecchie cose
         Me.btnAnnullaImport.Visible = True
@@ -92,7 +92,8 @@ Public Class frmAnagrafeResidentiImportaFileUnicoExcel
     Private Sub bckImport_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckImport.DoWork
         Try
 
-            myAnagrafeResidenti.ImportaDati(txtFileLog.Text, txtPathAnagrafeResidenti.Text, txtAnnoImportazione.Text, chkSvuotaDatiEsistenti.Checked)
+            Dim argomenti As Object() = CType(e.Argument, Object())
+            myAnagrafeResidenti.ImportaDati(CStr(argomenti(0)), CStr(argomenti(1)), CStr(argomenti(2)), CBool(argomenti(3)))
 
             ' Result is {success flag, message}. The completion handler reads it by index, so the
             ' order must not change.
