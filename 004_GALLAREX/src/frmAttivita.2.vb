@@ -227,6 +227,7 @@ Partial Public Class frmAttivita
         lblIDAttivita.Text = ""
 
         txtProtocolloGenerale.Clear()
+        txtDataPresaCarico.Text = ""
         txtProtocolloUfficioTributi.Clear()
 
         txtAnnoRiferimento.Clear()
@@ -244,9 +245,12 @@ Partial Public Class frmAttivita
         txtNote.Clear()
 
         Fn.ComboSelezionaValore(cmbTributo, "")
+        Fn.ComboSelezionaValore(cmbAttivita, "")
+        Fn.ComboSelezionaValore(cmbAtto, "")
 
         cntResponsabileProcedimento.Svuota()
         cntReferente.Svuota()
+        lblIDResponsabileProcedimento.Text = ""
 
         ' Clearing the main panel always clears the responsible-officer panel too.
         Me.SvuotaInterfacciaResponsabileProcedimento()
