@@ -10,6 +10,7 @@ Public Class frmAttivitaTipi
     ''' touch the detail fields.
     ''' </summary>
     Private eventoSelezionaGrd As Boolean = False
+    Private salvataggioRiuscito As Boolean = False
 
 #Region "Metodi di processo"
     Public Sub Cerca()
@@ -131,7 +132,9 @@ Public Class frmAttivitaTipi
                 .IDSettore = Fn.ComboOttieniValore(cmbSettore)
                 .Salva()
             End With
+            salvataggioRiuscito = True
         Catch ex As Exception
+            salvataggioRiuscito = False
             MessageBox.Show("Si è verificato un errore nel salvataggio della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -145,7 +148,9 @@ Public Class frmAttivitaTipi
                 .IDSettore = Fn.ComboOttieniValore(cmbSettore)
                 .Modifica()
             End With
+            salvataggioRiuscito = True
         Catch ex As Exception
+            salvataggioRiuscito = False
             MessageBox.Show("Si è verificato un errore nella modifica della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -256,12 +261,14 @@ Public Class frmAttivitaTipi
                 Modifica()
             End If
 
-            ' Salva and Modifica show their own error and return normally. This means the form
-            ' goes back to search mode and reloads even when the write failed.
-            SvuotaInterfaccia()
-            SettaInterfaccia(StatoForm.Ricerca)
-            Cerca()
-            SettaGriglia()
+            ' Salva and Modifica show their own error and return normally. The form goes back to
+            ' search mode and reloads only when the write succeeded.
+            If salvataggioRiuscito Then
+                SvuotaInterfaccia()
+                SettaInterfaccia(StatoForm.Ricerca)
+                Cerca()
+                SettaGriglia()
+            End If
         End If
     End Sub
     Private Sub btnElimina_Click(sender As System.Object, e As System.EventArgs) Handles btnElimina.Click
