@@ -243,6 +243,7 @@ Public Class frmBonificiBancariImport
                 End If
                 AggiornaImportato(infFile.Path, -1, "")
                 If impFlus.CaricaFile(infFile.Path) Then
+                    RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                     AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                     impFlus.ImportaDati()
                     AggiornaImportato(infFile.Path, 0, "")

@@ -188,6 +188,7 @@ Public Class frmUtenzeGasImport
                     AggiornaImportato(inf.Path, -1, "")
 
                     If impFlus.CaricaFile(inf.Path) Then
+                        RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
 
                         impFlus.ImportaDati()
