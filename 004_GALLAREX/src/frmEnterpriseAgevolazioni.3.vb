@@ -26,6 +26,11 @@ Partial Public Class frmEnterpriseAgevolazioni
         txtFiltroDataDomanda.Text = ""
         txtFiltroNumeroComponentiNucleo.Clear()
         cmbFiltroDatiDelCAF.SelectedIndex = 0
+        cmbFiltroProvenienza.Text = ""
+        chkFiltroDiversamenteAbili.Checked = False
+        chkFiltroDomPresentata.Checked = False
+        txtFiltroIdentifIMM.Text = String.Empty
+        txtFiltroCodUI.Text = String.Empty
     End Sub
 
     ''' <summary>
@@ -288,6 +293,7 @@ Partial Public Class frmEnterpriseAgevolazioni
         If CrudContainer1.OperazioneRichiesta <> OperazioneRichiestaForm.Ricerca Then
             MessageBox.Show("Impossibile uscire: terminare la modifica", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
             e.Cancel = True
+            Exit Sub
         End If
 
         ' Either thread field may still be Nothing, so it is tested before IsAlive is read. Abort

@@ -62,6 +62,21 @@ Public Class Plus2AgevolazioniTests
         Assert.Equal({"ROSSI 1", "VERDI 2"}, esiti.Select(Function(r) r(0) & " " & r(1)))
     End Sub
 
+    ''' <summary>119: the filters cleared with the button, the property and unit codes among them, no longer restrict the search.</summary>
+    <Fact>
+    Public Sub Richieste_SvuotaFiltri()
+        Dim righe = 0
+        P.Apri(Of GALLAREX.frmEnterpriseAgevolazioni)(P.Principale.mnuGallarexPlusAgevolazioni,
+            Sub(f)
+                f.txtFiltroIdentifIMM.Text = "123456"
+                f.txtFiltroCodUI.Text = "9999"
+                f.btnSvuotaFiltri.PerformClick()
+                CercaDomande(f)
+                righe = f.grdAgevolazioni.Rows.Count
+            End Sub)
+        Assert.Equal(2, righe)
+    End Sub
+
     ''' <summary>
     ''' 119: the four CSV exports of the requests found (refused first without the filters) and the
     ''' summary of the selected request written as a PDF.
