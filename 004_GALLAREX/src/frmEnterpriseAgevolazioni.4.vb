@@ -451,9 +451,9 @@ Partial Public Class frmEnterpriseAgevolazioni
     End Function
 
     Sub CalcolaISEE()
-        ' Or, not OrElse, is used so both CalcolaISR and CalcolaISP always run and both totals
-        ' refresh. ISE is computed if either succeeds.
-        If CalcolaISR() = True Or CalcolaISP() = True Then
+        ' And, not AndAlso, is used so both CalcolaISR and CalcolaISP always run and both totals
+        ' refresh. ISE is computed only if both succeed.
+        If CalcolaISR() = True And CalcolaISP() = True Then
             If CalcolaISE() = True Then
 
                 If isDouble(txtScalaEquivalenza.Text) Then
@@ -494,6 +494,7 @@ Partial Public Class frmEnterpriseAgevolazioni
         RicercaIncrociata.txtRDIFiltroCodiceFiscalePIVA.Enabled = False
 
         RicercaIncrociata.ShowDialog()
+        RicercaIncrociata.Dispose()
 
     End Sub
 
@@ -507,6 +508,7 @@ Partial Public Class frmEnterpriseAgevolazioni
         EnterpriseRicercaIncrociata.txtFiltroCodiceFiscale.Text = Me.txtCodiceFiscale.Text
         EnterpriseRicercaIncrociata.txtFiltroCodiceFiscale.Enabled = False
         EnterpriseRicercaIncrociata.ShowDialog()
+        EnterpriseRicercaIncrociata.Dispose()
 
     End Sub
 
