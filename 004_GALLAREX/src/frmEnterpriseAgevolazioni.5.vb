@@ -41,6 +41,10 @@ Partial Public Class frmEnterpriseAgevolazioni
     End Function
 
     Private Sub lnkVerifica_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkVerifica.LinkClicked
+        If grdAgevolazioni.SelectedRows.Count = 0 Then
+            MessageBox.Show("Selezionare una domanda", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Exit Sub
+        End If
         myRdiDaServire = OttieniRequisitoDatiInput()
     End Sub
 
@@ -141,6 +145,8 @@ Partial Public Class frmEnterpriseAgevolazioni
                                  End Sub)
         Catch ex As Exception
             EseguiThreadForm(Me, Sub()
+                                     lnkREQErrori.Tag = ex.Message
+                                     lnkREQErrori.Visible = True
                                  End Sub)
         End Try
 
@@ -200,6 +206,7 @@ Partial Public Class frmEnterpriseAgevolazioni
     ''' drains the queue until it is empty.
     ''' </summary>
     Public Sub CalcolaValoriISEE(myRdi As RequisitoDatiInput)
+        SyncLock codaCalcoloISEE
         codaCalcoloISEE.Enqueue(myRdi)
         If thCalcoloISEE Is Nothing OrElse Not thCalcoloISEE.IsAlive Then
             thCalcoloISEE = New Threading.Thread(Sub()
@@ -209,8 +216,16 @@ Partial Public Class frmEnterpriseAgevolazioni
                                                                               lnkCalcolaISEE.Enabled = False
                                                                           End Sub)
                                                      Try
-                                                         Do While codaCalcoloISEE.Count > 0
-                                                             Dim rdi As RequisitoDatiInput = codaCalcoloISEE.Dequeue()
+                                                         Do
+                                                             Dim rdi As RequisitoDatiInput = Nothing
+                                                             SyncLock codaCalcoloISEE
+                                                                 If codaCalcoloISEE.Count = 0 Then
+                                                                     thCalcoloISEE = Nothing
+                                                                     Exit Do
+                                                                 End If
+                                                                 rdi = codaCalcoloISEE.Dequeue()
+                                                             End SyncLock
+                                                             Try
                                                              Dim rpc As New RequisitoParametriControllo
                                                              rpc.Carica(rdi.AnnoRiferimento, rdi.IDMotivazione)
                                                              Dim rdc As New RequisitoDatiCalcolati
@@ -232,6 +247,12 @@ Partial Public Class frmEnterpriseAgevolazioni
                                                              DB.ExecQry(" UPDATE ENT_AgevolazioniRichieste SET  ConiugeAssociato = " & DB.fStr(coniugeAssociato) & " ,NucleiAnagrafici = " & DB.fNum(rdc.Dc.NumeroNucleiAnagrafici) & " WHERE IDRichiestaAgevolazione = " & DB.fNum(rdi.IDRichiesta))
                                                              EseguiThreadForm(Me, Sub()
                                                                                   End Sub)
+                                                             Catch ex As Exception When Not TypeOf ex Is Threading.ThreadAbortException
+                                                                 EseguiThreadForm(Me, Sub()
+                                                                                          lnkISEEErrori.Tag = ex.Message
+                                                                                          lnkISEEErrori.Visible = True
+                                                                                      End Sub)
+                                                             End Try
                                                          Loop
                                                      Catch ex As Threading.ThreadAbortException
                                                          EseguiThreadForm(Me, Sub()
@@ -249,6 +270,7 @@ Partial Public Class frmEnterpriseAgevolazioni
                                                  End Sub)
             thCalcoloISEE.Start()
         End If
+        End SyncLock
     End Sub
 
     ''' <summary>
@@ -256,6 +278,7 @@ Partial Public Class frmEnterpriseAgevolazioni
     ''' loaded on the worker thread, one per queued request.
     ''' </summary>
     Public Sub DettaglioBancheDati(myRdi As RequisitoDatiInput)
+        SyncLock codaDettaglioBancheDati
         codaDettaglioBancheDati.Enqueue(myRdi)
         If thDettaglioBancheDati Is Nothing OrElse Not thDettaglioBancheDati.IsAlive Then
             thDettaglioBancheDati = New Threading.Thread(Sub()
@@ -265,12 +288,26 @@ Partial Public Class frmEnterpriseAgevolazioni
                                                                                       lnkDettaglio.Enabled = False
                                                                                   End Sub)
                                                              Try
-                                                                 Do While codaDettaglioBancheDati.Count > 0
-                                                                     Dim rdi As RequisitoDatiInput = codaDettaglioBancheDati.Dequeue()
+                                                                 Do
+                                                                     Dim rdi As RequisitoDatiInput = Nothing
+                                                                     SyncLock codaDettaglioBancheDati
+                                                                         If codaDettaglioBancheDati.Count = 0 Then
+                                                                             thDettaglioBancheDati = Nothing
+                                                                             Exit Do
+                                                                         End If
+                                                                         rdi = codaDettaglioBancheDati.Dequeue()
+                                                                     End SyncLock
+                                                                     Try
                                                                      Dim frm As New frmEnterpriseAgevolazioniRequisitiDettaglio
                                                                      frm.CaricaDettagli(rdi)
                                                                      EseguiThreadForm(Me, Sub()
                                                                                           End Sub)
+                                                                     Catch ex As Exception When Not TypeOf ex Is Threading.ThreadAbortException
+                                                                         EseguiThreadForm(Me, Sub()
+                                                                                                  lnkREQErrori.Tag = ex.Message
+                                                                                                  lnkREQErrori.Visible = True
+                                                                                              End Sub)
+                                                                     End Try
                                                                  Loop
                                                              Catch ex As Threading.ThreadAbortException
                                                                  EseguiThreadForm(Me, Sub()
@@ -288,6 +325,7 @@ Partial Public Class frmEnterpriseAgevolazioni
                                                          End Sub)
             thDettaglioBancheDati.Start()
         End If
+        End SyncLock
     End Sub
 
     Private Sub lnkCalcolaISEE_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkCalcolaISEE.LinkClicked
@@ -373,10 +411,9 @@ Partial Public Class frmEnterpriseAgevolazioni
 
     Public Sub CalcolaCsISEE()
 
-        ' And, not AndAlso, so both ISR and ISP are always recomputed. The calculation stops only
-        ' when both fail. If just one fails, its box keeps its previous value and CalcolaCsISE
-        ' uses that old value.
-        If CalcolaCsISR() = False And CalcolaCsISP() = False Then Exit Sub
+        ' Or, not OrElse, so both ISR and ISP are always recomputed. The calculation stops
+        ' when either fails, so CalcolaCsISE never uses an old value.
+        If CalcolaCsISR() = False Or CalcolaCsISP() = False Then Exit Sub
         If CalcolaCsISE() = False Then Exit Sub
 
         If isDouble(txtCSScalaEquivalenza.Text) = False Then Exit Sub
