@@ -56,6 +56,7 @@ Partial Public Class frmEnterpriseAgevolazioni
             ' Cancelling the InputBox gives an empty string, which means a full export.
             formImport.NumeroRigPartenza = NumRigaPartenza
             formImport.ShowDialog()
+            formImport.Dispose()
         End If
     End Sub
 
@@ -98,6 +99,7 @@ Partial Public Class frmEnterpriseAgevolazioni
             formImport.DatiExport = Dati
             formImport.NumeroRigPartenza = NumRigaPartenza
             formImport.ShowDialog()
+            formImport.Dispose()
         End If
     End Sub
 
@@ -142,6 +144,7 @@ Partial Public Class frmEnterpriseAgevolazioni
             formImport.DatiExport = Dati
             formImport.NumeroRigPartenza = NumRigaPartenza
             formImport.ShowDialog()
+            formImport.Dispose()
         End If
     End Sub
 
@@ -162,6 +165,7 @@ Partial Public Class frmEnterpriseAgevolazioni
         ' Disabling the box stops the user changing the tax code inside the cross-check view.
         formIncrociata.txtFiltroCodiceFiscale.Enabled = False
         formIncrociata.ShowDialog()
+        formIncrociata.Dispose()
     End Sub
 
     ''' <summary>
@@ -357,7 +361,7 @@ Partial Public Class frmEnterpriseAgevolazioni
         ' Exactly one of the two ISEE boxes is visible at a time. The computed box shows when the
         ' CAF calculates the ISEE.
         txtISEE.Visible = Not chkCAFCalcolaISEE.Checked
-        txtISEECalcolato.Visible = Not txtISEE.Visible
+        txtISEECalcolato.Visible = chkCAFCalcolaISEE.Checked
     End Sub
 
     ''' <summary>
@@ -418,6 +422,7 @@ Partial Public Class frmEnterpriseAgevolazioni
             formImport.DatiExport = Dati
             formImport.NumeroRigPartenza = NumRigaPartenza
             formImport.ShowDialog()
+            formImport.Dispose()
         End If
     End Sub
 
