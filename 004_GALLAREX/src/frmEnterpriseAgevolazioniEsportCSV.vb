@@ -50,15 +50,15 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
             btnAnnullaExport.Visible = True
             btnAvviaExport.Visible = False
             pnlStep1.Enabled = False
+            ' Clears any cancel request left over from an earlier run, so a new export starts
+            ' uncancelled.
+            annullaExport = False
             bckExport.RunWorkerAsync()
         End If
 
     End Sub
 
     Private Sub bckExport_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bckExport.DoWork
-        ' Clears any cancel request left over from an earlier run, so a new export starts
-        ' uncancelled.
-        annullaExport = False
         EsportaDati()
     End Sub
 
@@ -74,6 +74,9 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
         lblStatoExport.Text = ""
         lblPercentuale.Text = ""
         pbxStatoExport.Value = 0
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         If annullaExport = True Then
             MessageBox.Show("Esportazione annullata", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             annullaExport = False
@@ -99,14 +102,17 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
         Dim daEsportare As New DataTable
         Dim totEsporta As String
         Dim totInseriti As Integer = 0
-        Dim streamFile As IO.StreamWriter = Fn.CreateStreamWriter(txtNomeFile.Text)
-        ' The log goes under a relative LOG folder, named after the CSV. For example,
-        ' "C:\out\domande.csv" gives "LOG\domande.log".
-        Dim streamErrori As IO.StreamWriter = Fn.CreateStreamWriter("LOG\" & IO.Path.GetFileNameWithoutExtension(txtNomeFile.Text) & ".log")
+        Dim streamFile As IO.StreamWriter = Nothing
+        Dim streamErrori As IO.StreamWriter = Nothing
         Dim rich As New GALLAREX.Enterprise.Agevolazioni.Richieste
         Dim req As List(Of Enterprise.Agevolazioni.IRequisito)
         Dim i As Integer
 
+        Try
+        streamFile = Fn.CreateStreamWriter(txtNomeFile.Text)
+        ' The log goes under a relative LOG folder, named after the CSV. For example,
+        ' "C:\out\domande.csv" gives "LOG\domande.log".
+        streamErrori = Fn.CreateStreamWriter("LOG\" & IO.Path.GetFileNameWithoutExtension(txtNomeFile.Text) & ".log")
         req = rich.OttieniRequisiti(Me.IDMotivazione, Me.AnnoRiferimento, True, False, False)
         ' The fixed columns must stay in the same order as the row values built below.
         totEsporta = "TIPO;ANNO;NUM.PROT;DATA PROT.;MOTIVAZIONE;COD.FISCALE;COGNOME;NOME;INDIRIZZO;DICHIARAZIONE;REDDITI;REND.PART.MOB.;DETRAZIONI;ISR;PATR.MOB;DETR.PATR.MOB;PATR.IMMOB;DETR.PATR.IMMOB;ISP;ISE;SC.EQ;ISEE;NOTE;ESITO STATO;ESITO NOTE;INVIATA RACCOM.;"
@@ -196,17 +202,17 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
                     ' A failure inside one requirement's check is written into that cell, so the
                     ' row is still exported.
                     Try
-                        totEsporta &= If(r.Verifica(reqDatiInput, reqParCon, reqDatiCalc), r.EsitoStringaOk, r.EsitoStringaErr) + ";"
+                        totEsporta &= FormattaValoreCsv(If(r.Verifica(reqDatiInput, reqParCon, reqDatiCalc), r.EsitoStringaOk, r.EsitoStringaErr)) + ";"
 
                     Catch ex As Exception
-                        totEsporta &= ex.Message + ";"
+                        totEsporta &= FormattaValoreCsv(ex.Message) + ";"
                     End Try
                     If r.RequisitoAltroDescrizioneAbilitato Then
-                        totEsporta &= r.Altro + ";"
+                        totEsporta &= FormattaValoreCsv(r.Altro) + ";"
                     End If
                     If r.AltriDati IsNot Nothing Then
                         For Each valore As KeyValuePair(Of String, Object) In r.AltriDati
-                            totEsporta &= valore.Value & ";"
+                            totEsporta &= FormattaValoreCsv(If(valore.Value Is Nothing, Nothing, valore.Value.ToString())) & ";"
                         Next
                     End If
                 Next
@@ -224,6 +230,10 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
         streamErrori.Close()
         streamFile.Close()
         MessageBox.Show("Esportazione domande completato", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        Finally
+            If streamErrori IsNot Nothing Then streamErrori.Close()
+            If streamFile IsNot Nothing Then streamFile.Close()
+        End Try
     End Sub
 
     ''' <summary>

@@ -45,12 +45,12 @@ Public Class frmEnterpriseAgevolazioniEsportCSVISEE
             btnAnnullaExport.Visible = True
             btnAvviaExport.Visible = False
             pnlStep1.Enabled = False
+            annullaExport = False
             bckExport.RunWorkerAsync()
         End If
     End Sub
 
     Private Sub bckExport_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bckExport.DoWork
-        annullaExport = False
         EsportaDati()
     End Sub
 
