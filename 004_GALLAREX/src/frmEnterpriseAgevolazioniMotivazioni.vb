@@ -22,6 +22,11 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
     ''' row by row while the grid is being refilled.
     ''' </summary>
     Dim eventoSelezioneGrd As Boolean = False
+    ''' <summary>
+    ''' Set by the save and edit routines when the database write fails, so the caller keeps the
+    ''' typed values and the edit state.
+    ''' </summary>
+    Dim erroreSalvataggio As Boolean = False
 
     'Gestione motivazioni
 
@@ -37,7 +42,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
             MessageBox.Show(ex.Message)
         End Try
         ' This runs outside the Try, so the columns are relabelled even when the search has
-        ' failed.
+        ' failed, provided the grid has them.
         SettaGrigliaMotivazione()
         eventoSelezioneGrd = True
     End Sub
@@ -47,6 +52,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
     ''' how the rest of the form reads Cells(0) and Cells(1).
     ''' </summary>
     Public Sub SettaGrigliaMotivazione()
+        If dgvMotivazione.Columns.Count < 2 Then Exit Sub
         With dgvMotivazione.Columns(0)
             .HeaderText = "ID"
             .Width = 80
@@ -108,8 +114,8 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
     End Sub
 
     ''' <summary>
-    ''' Errors are caught here and shown as a message, so the caller's follow-up steps run whether
-    ''' or not the save succeeded.
+    ''' Errors are caught here and shown as a message, and erroreSalvataggio is set so the caller
+    ''' can keep the typed values.
     ''' </summary>
     Public Sub SalvaMotivazione()
         Try
@@ -119,6 +125,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
             CercaMotivazione()
             SettaInterfacciaMotivazione(StatoForm.Ricerca)
         Catch ex As Exception
+            erroreSalvataggio = True
             MessageBox.Show("Si è verificato un errore nel salvataggio della tipologia di motivazione", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -134,6 +141,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
             CercaMotivazione()
             SettaInterfacciaMotivazione(StatoForm.Ricerca)
         Catch ex As Exception
+            erroreSalvataggio = True
             MessageBox.Show("Si è verificato un errore nella modifica della tipologia di motivazione", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -261,6 +269,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
             ManagerMotivazioneIA.Salva()
 
         Catch ex As Exception
+            erroreSalvataggio = True
             MessageBox.Show("Si è verificato un errore nel salvataggio della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -279,6 +288,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
             ManagerMotivazioneIA.Modifica()
 
         Catch ex As Exception
+            erroreSalvataggio = True
             MessageBox.Show("Si è verificato un errore nella modifica dell importo annuo", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -360,11 +370,13 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
     Private Sub btnSalvaMotivazioni_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalvaMotivazioni.Click
         ' If validation fails the form stays in Modifica state with the typed values kept.
         If ControllaDatiTributo() Then
+            erroreSalvataggio = False
             If tipoOperazioneMotivazione = OperazioneRichiestaForm.Nuovo Then
                 SalvaMotivazione()
             Else
                 ModificaMotivazione()
             End If
+            If erroreSalvataggio Then Exit Sub
             SvuotaInterfacciaMotivazione()
             SettaInterfacciaMotivazione(StatoForm.Ricerca)
             CercaMotivazione()
@@ -412,14 +424,16 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
     End Sub
 
     Private Sub btnSalvaImportoAnnuo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSalvaImportoAnnuo.Click
-        ' Salva and Modifica show their own errors, so the form goes back to Ricerca and reloads
-        ' even after a failed write.
+        ' Salva and Modifica show their own errors; after a failed write the form stays in
+        ' Modifica with the typed values kept.
         If ControllaDatiMotivazioneIA() Then
+            erroreSalvataggio = False
             If tipoOperazioneMotivazioneIA = OperazioneRichiestaForm.Nuovo Then
                 SalvaMotivazioneIA()
             Else
                 ModificaMotivazioneIA()
             End If
+            If erroreSalvataggio Then Exit Sub
             SvuotaInterfacciaMotivazioneIA()
             SettaInterfacciaMotivazioneIA(StatoForm.Ricerca)
             CercaMotivazioneIA()
@@ -430,7 +444,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
     Private Sub btnAnnullaImportoAnnuo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAnnullaImportoAnnuo.Click
         SettaInterfacciaMotivazioneIA(StatoForm.Ricerca)
         ' Only the boxes are restored from the selected row; nothing is written back.
-        ScaricaDatiMotivazioneIA()
+        If dgvMotivazioneIA.SelectedRows.Count > 0 Then ScaricaDatiMotivazioneIA() Else SvuotaInterfacciaMotivazioneIA()
     End Sub
 
     Private Sub btnEliminaImportoAnnuo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEliminaImportoAnnuo.Click
@@ -584,9 +598,11 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
 
     Private Sub btnMotivReqAnnSalva_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMotivReqAnnSalva.Click
         If ControllaDatiMotivazioneRA() Then
-            ' Save errors are shown inside SalvaModificaMotivazioneRA, so the form still returns
-            ' to Ricerca and reloads.
+            ' Save errors are shown inside SalvaModificaMotivazioneRA; after a failure the form
+            ' stays in Modifica with the edits kept.
+            erroreSalvataggio = False
             SalvaModificaMotivazioneRA()
+            If erroreSalvataggio Then Exit Sub
             SvuotaInterfacciaMotivazioneRA()
             SettaInterfacciaMotivazioneRA(StatoForm.Ricerca)
             CercaMotivazioneRA()
@@ -658,6 +674,7 @@ Public Class frmEnterpriseAgevolazioniMotivazioni
             ' grid are what get saved.
             ManagerMotivazioneRA.SalvaModifica(dgvMotivazione.SelectedRows(0).Cells("IDAgevolazioneMotivazione").Value.ToString, txtMotivazioneRAAnno.Text, grdMotivazioneRADettaglio.DataSource)
         Catch ex As Exception
+            erroreSalvataggio = True
             MessageBox.Show("Si è verificato un errore nel salvataggio dei requisiti associati alla motivazione" & ex.Message, "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
