@@ -29,6 +29,7 @@ Public Class frmEnterpriseAgevolazioniProfiliMotivazioni
         SettaGrigliaMotivazioni()
 
         InizializzaConnessioneDatabase(TipoConnessioneDatabase.Enterprise)
+        dgvElencoProfili_SelectionChanged(grdProfili, EventArgs.Empty)
 
     End Sub
 
