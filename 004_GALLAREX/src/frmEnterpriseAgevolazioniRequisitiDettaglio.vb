@@ -22,7 +22,7 @@ Public Class frmEnterpriseAgevolazioniRequisitiDettaglio
         Dim coniugeAssociato As Boolean = False
         ' Only the exact text "SI" in the first returned row sets the spouse flag; an empty result
         ' or any other value leaves it False.
-        If dt.Rows.Count > 0 AndAlso Not String.IsNullOrEmpty(dt.Rows(0)("ConiugeAssociato")) AndAlso dt.Rows(0)("ConiugeAssociato").ToString() = "SI" Then
+        If dt.Rows.Count > 0 AndAlso Not String.IsNullOrEmpty(dt.Rows(0)("ConiugeAssociato").ToString()) AndAlso dt.Rows(0)("ConiugeAssociato").ToString() = "SI" Then
             coniugeAssociato = True
         End If
 
@@ -272,6 +272,7 @@ Public Class frmEnterpriseAgevolazioniRequisitiDettaglio
         f.txtRDIFiltroCodiceFiscalePIVA.ReadOnly = True
         ' The dialog is modal, so this form waits until the search window is closed.
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub btnDichAnalitiche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDichAnalitiche.Click
@@ -286,6 +287,7 @@ Public Class frmEnterpriseAgevolazioniRequisitiDettaglio
         f.txtFiltroCodiceFiscale.Text = Me.grdNucleoFamiliare.SelectedRows(0).Cells("ANA_COD_FIS").Value.ToString()
         f.txtFiltroCodiceFiscale.ReadOnly = True
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
 End Class
