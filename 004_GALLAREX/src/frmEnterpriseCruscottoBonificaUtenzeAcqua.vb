@@ -122,7 +122,8 @@ Public Class frmEnterpriseCruscottoBonificaUtenzeAcqua
     End Sub
 
     Private Sub btnBonificaCodFiscDaAna_Click(sender As Object, e As EventArgs) Handles btnBonificaCodFiscDaAna.Click
-        Dim myBonifCodFisc As New frmEnterpriseBonificaCodiciFiscaliAcquaDaAnagrafe()
-        myBonifCodFisc.ShowDialog()
+        Using myBonifCodFisc As New frmEnterpriseBonificaCodiciFiscaliAcquaDaAnagrafe()
+            myBonifCodFisc.ShowDialog()
+        End Using
     End Sub
 End Class
