@@ -245,6 +245,10 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
         'UPF - QUADRO RB
         Me.grdUPFQuadroRB.DataSource = Nothing
         Me.lblNumeroUPFQuadroRB.Text = "Selezionare una riga"
+
+        'UPF - DETTAGLI CONTABILI NORMALIZZATI
+        Me.grdUPFDettagliContabiliRedditiNormalizzati.DataSource = Nothing
+        Me.lblNumeroUPFDettagliNormalizzati.Text = "Selezionare una riga"
     End Sub
 
     ''' <summary>
@@ -351,6 +355,10 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
         'MODELLO 730 - QUADRO RB
         Me.grd730QuadroRB.DataSource = Nothing
         Me.lblNumero730QuadroRB.Text = "Selezionare una riga"
+
+        'MODELLO 730 - DETTAGLI CONTABILI NORMALIZZATI
+        Me.grd730DettagliContabiliRedditiNormalizzati.DataSource = Nothing
+        Me.lblNumero730DettagliNormalizzati.Text = "Selezionare una riga"
     End Sub
 
     Private Sub grd730_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd730.CellDoubleClick
@@ -437,6 +445,8 @@ Public Class frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
         'PULIZIA TAB DI DETTAGLI CONTABILI
         Me.grd770SDettagliContabiliRedditi.DataSource = Nothing
         Me.lblNumero770SDettagliContabiliRedditi.Text = "Selezionare una riga"
+        Me.grd770DettagliContabiliRedditiNormalizzati.DataSource = Nothing
+        Me.lblNumero770DettagliNormalizzati.Text = "Selezionare una riga"
     End Sub
 
     Private Sub grd770S_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grd770S.CellDoubleClick
