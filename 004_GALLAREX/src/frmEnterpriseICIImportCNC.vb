@@ -49,7 +49,7 @@ Public Class frmEnterpriseICIImportCNC
                             it.SubItems(2).Font = New Drawing.Font(it.Font, FontStyle.Bold)
                         Case ICIGestionaleImportAnciCNC.StatoControllo.FileNonImportabile
                             Dim it As ListViewItem = Me.lstFileImport.Items.Add(New ListViewItem(New String() {System.IO.Path.GetFileName(p), _
-                                   System.IO.Path.GetDirectoryName(p), "File non importabile"}))
+                                   System.IO.Path.GetDirectoryName(p), "File non importabile", ""}))
                             it.UseItemStyleForSubItems = False
                             it.SubItems(2).ForeColor = System.Drawing.Color.Red
                             it.SubItems(0).Font = New Font(it.Font, FontStyle.Bold)
@@ -63,10 +63,10 @@ Public Class frmEnterpriseICIImportCNC
 
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each f As ListViewItem In Me.lstFileImport.Items
-            ' The full path is rebuilt as folder & "\" & name, e.g. "C:\dati" & "\" & "a.txt" =
+            ' The full path is rebuilt with Path.Combine(folder, name), e.g. "C:\dati" and "a.txt" give
             ' "C:\dati\a.txt". The same rebuild is used when collecting files and when updating
             ' status, so all three must stay alike.
-            If f.SubItems(1).Text & "\" & f.SubItems(0).Text = nome Then
+            If System.IO.Path.Combine(f.SubItems(1).Text, f.SubItems(0).Text) = nome Then
                 Return True
             End If
         Next
@@ -107,7 +107,7 @@ Public Class frmEnterpriseICIImportCNC
             Dim lFiles As New List(Of InformazioniFlusso)
             For Each it As ListViewItem In Me.lstFileImport.Items
                 Dim inf As New InformazioniFlusso
-                inf.Path = it.SubItems(1).Text & "\" & it.SubItems(0).Text
+                inf.Path = System.IO.Path.Combine(it.SubItems(1).Text, it.SubItems(0).Text)
                 If it.SubItems(3).Text <> "" Then
                     inf.IDImport = it.SubItems(3).Text
                 End If
@@ -133,7 +133,7 @@ Public Class frmEnterpriseICIImportCNC
         Else
             Dim it As ListViewItem = Nothing
             For Each i As ListViewItem In Me.lstFileImport.Items
-                If i.SubItems(1).Text & "\" & i.SubItems(0).Text = path Then
+                If System.IO.Path.Combine(i.SubItems(1).Text, i.SubItems(0).Text) = path Then
                     it = i
                     Exit For
                 End If
@@ -192,6 +192,7 @@ Public Class frmEnterpriseICIImportCNC
                 If inf.IDImport = "" Then
                     Me.AggiornaImportato(inf.Path, -1, "")
 
+                    RemoveHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport
                     AddHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport
                     impFlus.EseguiImport(inf.Path, _
                                          utilizzaValoreImmobileComeRendita, _
@@ -233,7 +234,11 @@ Public Class frmEnterpriseICIImportCNC
         Me.chkCalcolaRenditaValoreImmobile.Enabled = True
         Me.txtAnnoCalcoloRendita.Enabled = True
         Me.importInCorso = False
-        MessageBox.Show("Procedura di import terminata", "Import avvenuto", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show("Procedura di import terminata", "Import avvenuto", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
     Private Sub btnChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChiudi.Click
