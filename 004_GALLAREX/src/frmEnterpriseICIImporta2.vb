@@ -53,7 +53,7 @@ Public Class frmEnterpriseICIImporta2
                             lvItem.SubItems(2).Font = New Font(lvItem.Font, FontStyle.Bold)
 
                         Case ICIGestionaleImportFileUnicoExcel.StatoControllo.FileNonImportabile
-                            Dim lvItem As ListViewItem = lstFileImport.Items.Add(New ListViewItem(New String() {IO.Path.GetFileName(s), IO.Path.GetDirectoryName(s), "File non importabile"}))
+                            Dim lvItem As ListViewItem = lstFileImport.Items.Add(New ListViewItem(New String() {IO.Path.GetFileName(s), IO.Path.GetDirectoryName(s), "File non importabile", ""}))
                             lvItem.UseItemStyleForSubItems = False
                             lvItem.SubItems(2).ForeColor = Color.Red
                             lvItem.SubItems(0).Font = New Font(lvItem.Font, FontStyle.Bold)
@@ -202,6 +202,7 @@ Public Class frmEnterpriseICIImporta2
             Try
                 If i.IDImport = "" Then
                     AggiornaImportato(i.Path, -1, "")
+                    RemoveHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport
                     AddHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport
                     If i.Path.Trim.ToLower.EndsWith(".xls") Then impFlus.EseguiImport(i.Path, e.Argument(1), e.Argument(2), e.Argument(3), e.Argument(4))
 
