@@ -199,6 +199,7 @@ Public Class frmEnterprisePermessiCostruireRicerca
         frm.NomeFile = r
         frm.VisualizzaDocumento()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnRicercaIncrociata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRicercaIncrociata.Click
@@ -210,6 +211,7 @@ Public Class frmEnterprisePermessiCostruireRicerca
             frm.txtRCFFiltroCodiceFiscalePIVA.Text = grdPermessiCostruire.SelectedRows(0).Cells("M1_MAST_CODFIS").Value.ToString
             frm.txtRDIFiltroCodiceFiscalePIVA.Text = grdPermessiCostruire.SelectedRows(0).Cells("M1_MAST_CODFIS").Value.ToString
             frm.ShowDialog()
+            frm.Dispose()
         End If
     End Sub
 
