@@ -437,7 +437,7 @@ Partial Class frmEnterpriseReport04
         '
         Me.txtDividiOgni.Font = New System.Drawing.Font("Microsoft Sans Serif", 11.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtDividiOgni.Location = New System.Drawing.Point(197, 55)
-        Me.txtDividiOgni.MaxLength = 4
+        Me.txtDividiOgni.MaxLength = 5
         Me.txtDividiOgni.Name = "txtDividiOgni"
         Me.txtDividiOgni.Size = New System.Drawing.Size(79, 24)
         Me.txtDividiOgni.TabIndex = 32
