@@ -53,6 +53,7 @@ Public Class frmEnterpriseReport04
             btnSalvaNome.Enabled = False
 
             cmbFiltroAbitazionePrincipale.Enabled = False
+            cmbFiltroAgevolazioni.Enabled = False
             txtFiltroSezione.Enabled = False
             txtFiltroFoglio.Enabled = False
             txtFiltroNumero.Enabled = False
@@ -107,6 +108,7 @@ Public Class frmEnterpriseReport04
         btnSalvaNome.Enabled = True
 
         cmbFiltroAbitazionePrincipale.Enabled = True
+        cmbFiltroAgevolazioni.Enabled = True
         txtFiltroSezione.Enabled = True
         txtFiltroFoglio.Enabled = True
         txtFiltroNumero.Enabled = True
