@@ -90,7 +90,7 @@ Public Class frmEnterpriseReport22
         btnAnnullaElaborazione.Visible = False
         btnAvviaElaborazione.Visible = True
         btnSalvaNome.Enabled = True
-        chkAbitazioniNonPrincipali.Enabled = False
+        chkAbitazioniNonPrincipali.Enabled = True
         ' The path is cleared, so the next run requires choosing a file again.
         txtNomeFile.Clear()
 
