@@ -151,7 +151,7 @@ Partial Class frmEnterpriseReport27
         '
         Me.txtPVFiltroEscludiEccetto.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPVFiltroEscludiEccetto.Location = New System.Drawing.Point(652, 133)
-        Me.txtPVFiltroEscludiEccetto.MaxLength = 3
+        Me.txtPVFiltroEscludiEccetto.MaxLength = 32767
         Me.txtPVFiltroEscludiEccetto.Name = "txtPVFiltroEscludiEccetto"
         Me.txtPVFiltroEscludiEccetto.Size = New System.Drawing.Size(121, 26)
         Me.txtPVFiltroEscludiEccetto.TabIndex = 79
@@ -386,7 +386,7 @@ Partial Class frmEnterpriseReport27
         '
         Me.txtPVFiltroCategoriaEscludere.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.txtPVFiltroCategoriaEscludere.Location = New System.Drawing.Point(205, 131)
-        Me.txtPVFiltroCategoriaEscludere.MaxLength = 3
+        Me.txtPVFiltroCategoriaEscludere.MaxLength = 32767
         Me.txtPVFiltroCategoriaEscludere.Name = "txtPVFiltroCategoriaEscludere"
         Me.txtPVFiltroCategoriaEscludere.Size = New System.Drawing.Size(100, 26)
         Me.txtPVFiltroCategoriaEscludere.TabIndex = 83
