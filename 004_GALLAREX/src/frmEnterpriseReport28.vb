@@ -179,7 +179,7 @@ Public Class frmEnterpriseReport28
 			' ArgumentOutOfRangeException.
 			pbxStatoElaborazione.Maximum = myElab.NumeroRecordElaborare
 			pbxStatoElaborazione.Value = myElab.ProgressoCorrente
-            lblMessaggio.Text = "Analisi in corso della riga " & myElab.ProgressoCorrente.ToString & " di " & myElab.NumeroRecordElaborare.ToString & ", riscontrati " & myElab.NumeroDenunceRedditoSuperiore.ToString & " denunce che superano il reddito e " & myElab.NumeroDenunceRedditoInferiore.ToString & " verifiche con " & myElab.NumeroErrori.ToString & " denunce inferiori il reddito "
+            lblMessaggio.Text = "Analisi in corso della riga " & myElab.ProgressoCorrente.ToString & " di " & myElab.NumeroRecordElaborare.ToString & ", riscontrati " & myElab.NumeroDenunceRedditoSuperiore.ToString & " denunce che superano il reddito, " & myElab.NumeroDenunceRedditoInferiore.ToString & " denunce inferiori al reddito e " & myElab.NumeroErrori.ToString & " errori "
             ' For example, row 250 of 1000 shows "25.00%".
             lblPercentuale.Text = String.Format("{0:F2}%", Math.Round(myElab.ProgressoCorrente / myElab.NumeroRecordElaborare * 100, 2))
 		End If
