@@ -66,6 +66,7 @@ Public Class frmEnterpriseReport30
             txtDifferenziaImportiEntroSoglia.Focus()
             Return
         End If
+        If Not ControllaParametri() Then Return
 
         ' The inputs are locked while running. The cancel button takes the start button's place,
         ' so RunWorkerAsync cannot be called again while busy, which would throw

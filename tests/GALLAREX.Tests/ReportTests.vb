@@ -798,6 +798,13 @@ Public Class ReportTests
         Assert.Contains("1;D;R7A;300;NO;08/01/2010;1;" & CF & ";ROSSI;MARIO;2009;TABC;2009000123;0434;;VIA ROMA 1", righe)
     End Sub
 
+    ''' <summary>A run started before choosing the output file is refused.</summary>
+    <Fact>
+    Public Sub Report30_SenzaFileRifiutato()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport30)(Menu.Report30VerificaStatoDellaRiscossioneMenuItem, Nothing, Nothing)
+        Assert.Equal("Selezionare il percorso ed il nome del file", esito)
+    End Sub
+
     <Fact>
     Public Sub Report31_NotaConIntestatariDiversiDalGestionaleICI()
         NotaVariazioneICI()
