@@ -77,6 +77,11 @@ Public Class frmEnterpriseReport31
             Exit Sub
         End If
 
+        'Controllo del nome file
+        If Not ControllaParametri() Then
+            Exit Sub
+        End If
+
         'Disabilitazione pulsanti
         gpbxParametriVerifica.Enabled = False
         ' The cancel and start buttons share the same position, so they are swapped by visibility.

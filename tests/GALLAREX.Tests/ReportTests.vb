@@ -821,6 +821,13 @@ Public Class ReportTests
         Assert.Equal({"VRDLGU50A01H501X", "2009", "3"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
     End Sub
 
+    ''' <summary>A run started before choosing the output file is refused.</summary>
+    <Fact>
+    Public Sub Report31_SenzaFileRifiutato()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport31)(Menu.Report31ConfrontoGestionaleICI, Nothing, Nothing)
+        Assert.Equal("Selezionare il percorso ed il nome del file", esito)
+    End Sub
+
     <Fact>
     Public Sub Report31_VenditoreSuDueDichiarazioniDelGestionale()
         NotaVariazioneICI()
