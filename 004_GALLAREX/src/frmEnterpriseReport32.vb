@@ -52,6 +52,10 @@ Partial Public Class frmEnterpriseReport32
             Exit Sub
         End If
 
+        If Not ControllaParametri() Then
+            Exit Sub
+        End If
+
         gpbxParametriVerifica.Enabled = False
         btnAnnullaElaborazione.Visible = True
         btnAvviaElaborazione.Visible = False

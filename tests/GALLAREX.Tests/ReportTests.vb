@@ -857,6 +857,15 @@ Public Class ReportTests
         Assert.Contains("1;D;I;10/05/2009;;10;20;3;A02;VIA ROMA 1;VIA ROMA 1;" & CF & ";ROSSI MARIO;10,00%;N1", File.ReadAllLines(Path.Combine(Avvio.Cartella, "report32.csv")))
     End Sub
 
+    ''' <summary>Started without an output file, the report asks for one instead of running.</summary>
+    <Fact>
+    Public Sub Report32_SenzaFileDiUscitaChiedeIlFile()
+        NotaVariazioneICI()
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport32)(Menu.Report32VerificaVariazioniICIAnagrafeResidenti, Nothing, Nothing)
+        Assert.Equal("Selezionare il percorso ed il nome del file", esito)
+    End Sub
+
     <Fact>
     Public Sub Report33_RigheQuadroRMDellaDichiarazioneUPF()
         Inserisci("INSERT INTO RDA_R0_Testa (IDTesta,CodiceFornitura,ProgressivoFornitura,TipoRecord,DataFornitura,AnnoImposta,fIDImport) VALUES (1,'UPF13',1,'0','2013-10-01',2012,1)",
