@@ -44,6 +44,10 @@ Public Class frmEnterpriseReport33
             Return
         End If
 
+        If Not ControllaParametri() Then
+            Return
+        End If
+
         '----disabilitazione controlli pre elaborazione
         gpbxParametriVerifica.Enabled = False
         ' The cancel button sits at the same position as the start button, so they swap in place.
