@@ -453,11 +453,13 @@ Partial Public Class frmEnterpriseRicercaIncrociata
 #End Region
 
     Private Sub frmEnterpriseRicercaIncrociata_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Closing only hides the form, so the same instance and its last results survive for the
-        ' next time it is shown. Closing never disposes it, and closing it from code also only
+        ' A user close only hides the form, so the same instance and its last results survive for the
+        ' next time it is shown. A user close never disposes it, and closing it from code also only
         ' hides it.
-        e.Cancel = True
-        Me.Visible = False
+        If e.CloseReason = System.Windows.Forms.CloseReason.UserClosing Then
+            e.Cancel = True
+            Me.Visible = False
+        End If
     End Sub
 
 End Class
