@@ -44,7 +44,10 @@ Public Class frmEnterpriseSincronizzazione
                     lblMessaggioSincronizzazione.Text = "Caricamento in corso..."
                     ' RunWorkerAsync throws while the worker is busy. Hiding the start button
                     ' right after is what prevents a second start.
-                    bckSincronizzazione.RunWorkerAsync()
+                    bckSincronizzazione.RunWorkerAsync(New Object() {chkForzaSincronizzazione.Checked, chkUtenzeElettriche.Checked, chkUtenzeGas.Checked, chkUtenzeIdriche.Checked,
+                                                                     chkLocazioni.Checked, chkSuccessioni.Checked, chkPartiteIVA.Checked, chkRuolo.Checked,
+                                                                     chkDatiMetriciTarsu.Checked, chkDocfa.Checked, chkVariazioniICI.Checked, chkDichiarazioneRedditi.Checked,
+                                                                     chkBonifici.Checked, txtLogNomeFile.Text})
                     btnAnnullaSincronizzazione.Visible = True
                     btnAvviaSincronizzazione.Visible = False
                     ' The force flag and the log path are locked for the whole run and are
@@ -86,6 +89,7 @@ Public Class frmEnterpriseSincronizzazione
         ' while the task is started.
         Task.Factory.StartNew(
             Sub()
+              Try
 
                 'carico gli oggetti in maniera asincrona
 
@@ -403,6 +407,14 @@ Public Class frmEnterpriseSincronizzazione
 
                                      End Sub)
 
+              Catch ex As Exception
+                EseguiThreadForm(Me, Sub()
+
+                                         pnlCaricamentoInCorso.Visible = False
+                                         MessageBox.Show("Errore:" & ex.Message, "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+
+                                     End Sub)
+              End Try
             End Sub)
 
     End Sub
@@ -412,12 +424,13 @@ Public Class frmEnterpriseSincronizzazione
         Try
             'eseguo la sincronizzazione
             Dim ErroreSincronizzazione As Integer
-            ' The checkboxes, the force flag and the log path are read when DoWork starts.
+            ' The checkboxes, the force flag and the log path are read when the run is started.
             ' ErroreSincronizzazione stays 0 unless the call assigns it.
-            mySinc.AvviaSincronizzazione(chkForzaSincronizzazione.Checked, chkUtenzeElettriche.Checked, chkUtenzeGas.Checked, chkUtenzeIdriche.Checked,
-                                         chkLocazioni.Checked, chkSuccessioni.Checked, chkPartiteIVA.Checked, chkRuolo.Checked,
-                                         chkDatiMetriciTarsu.Checked, chkDocfa.Checked, chkVariazioniICI.Checked, chkDichiarazioneRedditi.Checked,
-                                         chkBonifici.Checked, txtLogNomeFile.Text, ErroreSincronizzazione)
+            Dim p As Object() = DirectCast(e.Argument, Object())
+            mySinc.AvviaSincronizzazione(CBool(p(0)), CBool(p(1)), CBool(p(2)), CBool(p(3)),
+                                         CBool(p(4)), CBool(p(5)), CBool(p(6)), CBool(p(7)),
+                                         CBool(p(8)), CBool(p(9)), CBool(p(10)), CBool(p(11)),
+                                         CBool(p(12)), CStr(p(13)), ErroreSincronizzazione)
             ' Result layout: index 0 holds the exception message, empty when none was thrown.
             ' Index 1 holds the error value from AvviaSincronizzazione. RunWorkerCompleted relies
             ' on both positions.
