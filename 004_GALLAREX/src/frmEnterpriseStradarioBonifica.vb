@@ -185,6 +185,7 @@ Public Class frmEnterpriseStradarioBonifica
         ' just ID, Specifica and Denominazione.
         frm.CodStrada = grdCatastoStradario.SelectedRows(0).Cells("CodStradaEnte").Value.ToString
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -207,6 +208,7 @@ Public Class frmEnterpriseStradarioBonifica
         frm.Denominazione = grdCatastoStradario.SelectedRows(0).Cells("Denominazione").Value.ToString
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -250,6 +252,7 @@ Public Class frmEnterpriseStradarioBonifica
 
         ' Avvio della maschera di esportazione
         FormEsportaCSV.ShowDialog()
+        FormEsportaCSV.Dispose()
 
     End Sub
 
@@ -388,6 +391,10 @@ Public Class frmEnterpriseStradarioBonifica
 
         ' RunWorkerAsync throws InvalidOperationException if the worker is still busy from an
         ' earlier start.
+        If bckICIGeneraStradario.IsBusy Then
+            MessageBox.Show("Generazione dello stradario già in corso", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
         bckICIGeneraStradario.RunWorkerAsync()
 
     End Sub
@@ -485,7 +492,7 @@ Public Class frmEnterpriseStradarioBonifica
         End If
 
         ' Indirizzo da bonificare
-        Dim sIndirizzo As String = Me.grdICIBonificaStradario.SelectedRows(0).Cells("Indirizzo").Value.ToString & " " & Me.grdICIBonificaStradario.SelectedRows(0).Cells("BON_Civico").Value.ToString
+        Dim sIndirizzo As String = Me.grdICIBonificaStradario.SelectedRows(0).Cells("Indirizzo").Value.ToString & " " & Me.grdICIBonificaStradario.SelectedRows(0).Cells("Civico").Value.ToString
 
         ' ICISeparaComponentiIndirizzo receives the Text properties of the boxes. When a property
         ' is passed to a ByRef parameter, VB copies the value back into the property after the
@@ -583,6 +590,10 @@ Public Class frmEnterpriseStradarioBonifica
     Private Sub bckICIGeneraStradario_RunWorkerCompleted(sender As System.Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bckICIGeneraStradario.RunWorkerCompleted
 
         ' RunWorkerCompleted is raised on the UI thread, so the message box can be shown directly.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Errore durante l'esecuzione: " & e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         MessageBox.Show("Operazione completata", "Completo", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
@@ -661,6 +672,7 @@ Public Class frmEnterpriseStradarioBonifica
 
         ' Avvio della maschera di esportazione
         FormEsportaCSV.ShowDialog()
+        FormEsportaCSV.Dispose()
 
     End Sub
 
@@ -726,6 +738,7 @@ Public Class frmEnterpriseStradarioBonifica
         frm.Denominazione = grdDatiMetriciStradario.SelectedRows(0).Cells("Denominazione").Value.ToString
         frm.CodStrada = grdDatiMetriciStradario.SelectedRows(0).Cells("CodStradaEnte").Value.ToString
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 
@@ -748,6 +761,7 @@ Public Class frmEnterpriseStradarioBonifica
         frm.Denominazione = grdDatiMetriciStradario.SelectedRows(0).Cells("Denominazione").Value.ToString
 
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

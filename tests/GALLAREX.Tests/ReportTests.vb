@@ -919,6 +919,22 @@ Public Class ReportTests
         Assert.Equal("1", strada("Civico").ToString())
     End Sub
 
+    ''' <summary>A street not yet corrected, chosen in the grid: the proposed split keeps its civic number.</summary>
+    <Fact>
+    Public Sub Stradario_BonificaProponeIlCivicoDellIndirizzo()
+        DichiarazioneICI()
+        Dim proposta As String() = Nothing
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseStradarioBonifica)(Menu.mnuGallarexPlusStradario, Sub(f) f.tabcStradario.SelectedIndex = 1, Nothing, "btnICIAvviaGenerazione",
+                                                                       Sub(f)
+                                                                           f.txtICICerca.PerformClick()
+                                                                           f.grdICIBonificaStradario.ClearSelection()
+                                                                           f.grdICIBonificaStradario.Rows(0).Selected = True
+                                                                           proposta = {f.txtICIBonSpecifica.Text, f.txtICIBonDenominazione.Text.Trim(), f.txtICIBonCivico.Text}
+                                                                       End Sub)
+        Assert.Equal("Operazione completata", esito)
+        Assert.Equal({"VIA", "ROMA", "1"}, proposta)
+    End Sub
+
     <Fact>
     Public Sub CruscottoUtenzeAcqua_AnalisiCodiciFiscali()
         Inserisci("INSERT INTO GDT_utenzeacqua (IDUtenzaAcqua,fIDImport,AnnoRiferimento,CodiceFiscaleTitolare,Denominazione,IndirizzoSede) VALUES (1,1,2009,'','ROSSI MARIO','VIA ROMA 1')",
