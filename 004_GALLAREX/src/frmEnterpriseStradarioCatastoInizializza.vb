@@ -83,6 +83,10 @@ Public Class frmEnterpriseStradarioCatastoInizializza
         gbxAvviaCreazioneStradario.Enabled = True
         gbxAssociazioneIdentificativi.Enabled = True
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Errore durante l'esecuzione: " & e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+
     End Sub
 
     Private Sub btnCatastoSisterStradarioAssociaIdentificativi_Click(sender As Object, e As EventArgs) Handles btnCatastoSisterStradarioAssociaIdentificativi.Click
