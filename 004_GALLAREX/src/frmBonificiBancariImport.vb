@@ -52,9 +52,9 @@ Public Class frmBonificiBancariImport
     ''' <remarks></remarks>
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each itm As ListViewItem In Me.lstFileImport.Items
-            ' A row's full path is rebuilt from the folder and name columns, so it matches the
-            ' dialog's FileNames only while those two columns keep that order and the "\" join.
-            If itm.SubItems(1).Text & "\" & itm.SubItems(0).Text = nome Then
+            ' A row's full path is rebuilt from the folder and name columns, combined as the
+            ' dialog's FileNames are, also for a file in a drive root.
+            If IO.Path.Combine(itm.SubItems(1).Text, itm.SubItems(0).Text) = nome Then
                 Return True
             End If
         Next

@@ -67,7 +67,7 @@ Public Class frmEnterpriseICIImporta2
 
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each i As ListViewItem In lstFileImport.Items
-            If i.SubItems(1).Text & "\" & i.SubItems(0).Text = nome Then
+            If IO.Path.Combine(i.SubItems(1).Text, i.SubItems(0).Text) = nome Then
                 Return True
             End If
         Next

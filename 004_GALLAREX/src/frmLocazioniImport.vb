@@ -47,12 +47,12 @@ Public Class frmLocazioniImport
     End Property
 
     ''' <summary>
-    ''' Compares directory &amp; "\" &amp; name with the full path from the dialog, e.g.
+    ''' Compares directory combined with name with the full path from the dialog, e.g.
     ''' "C:\dati\ACCLOC01.run", so a file already in the list is not added twice.
     ''' </summary>
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each itm As ListViewItem In lstFileImport.Items
-            If itm.SubItems(1).Text & "\" & itm.SubItems(0).Text = nome Then
+            If IO.Path.Combine(itm.SubItems(1).Text, itm.SubItems(0).Text) = nome Then
                 Return True
             End If
         Next
@@ -163,7 +163,7 @@ Public Class frmLocazioniImport
             For Each itm As ListViewItem In lstFileImport.Items
                 Dim infoFlus As New InformazioniFlusso
                 With infoFlus
-                    ' This path must be built exactly as in ControllaSeFilePresente and
+                    ' This path must be built exactly as in
                     ' AggiornaImportato, e.g. "C:\dati" & "\" & "ACCLOC01.run", because the status
                     ' updates find their row by this string.
                     .Path = itm.SubItems(1).Text & "\" & itm.SubItems(0).Text
@@ -253,6 +253,7 @@ Public Class frmLocazioniImport
                         ' were added.
                         AggiornaImportato(.Path, -1, "")
                         If impFlus.CaricaFile(flus.Path, ChiamanteTipoImport) Then
+                            RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                             AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                             impFlus.ImportaDati(ChiamanteTipoImport)
                             AggiornaImportato(flus.Path, 0, "")

@@ -24,12 +24,12 @@ Public Class frmUtenzeGasImport
     End Structure
 
     ''' <summary>
-    ''' The key is directory &amp; "\" &amp; name. It is compared as an exact, case-sensitive
+    ''' The key is directory combined with name. It is compared as an exact, case-sensitive
     ''' string.
     ''' </summary>
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each itm As ListViewItem In lstFileImport.Items
-            If itm.SubItems(1).Text & "\" & itm.SubItems(0).Text = nome Then Return True
+            If IO.Path.Combine(itm.SubItems(1).Text, itm.SubItems(0).Text) = nome Then Return True
         Next
 
         Return False
