@@ -407,6 +407,7 @@ Public Class frmLocazioniRicerca
             Dim esportCSV As New frmLocazioniEsportCSV
             esportCSV.DatiExport = dtLocazioniTelematiche
             esportCSV.ShowDialog()
+            esportCSV.Dispose()
         Else
             MessageBox.Show("Non sono state trovate locazioni telematiche da esportare in base ai filtri inseriti", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -420,6 +421,7 @@ Public Class frmLocazioniRicerca
         frm.NomeFile = Fn.EsportaGrigliaHtml(grdLocazioni, fileName, "Locazioni telematiche", 8)
         frm.VisualizzaDocumento()
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnVisualizzaDettaglio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnVisualizzaDettaglio.Click
@@ -463,6 +465,7 @@ Public Class frmLocazioniRicerca
         h.NomeFile = Locazioni.SoggettoStampaDettaglio(grdLocazioni.SelectedRows.Item(0).Cells("CodiceFiscale").Value.ToString)
         h.VisualizzaDocumento()
         h.ShowDialog()
+        h.Dispose()
     End Sub
 
     Private Sub btnRicercaIncrociata_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRicercaIncrociata.Click
@@ -476,6 +479,7 @@ Public Class frmLocazioniRicerca
         f.txtRCFFiltroCodiceFiscalePIVA.Text = grdLocazioni.SelectedRows.Item(0).Cells("CodiceFiscale").Value.ToString
         f.txtRDIFiltroCodiceFiscalePIVA.Text = grdLocazioni.SelectedRows.Item(0).Cells("CodiceFiscale").Value.ToString
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
 
@@ -513,6 +517,7 @@ Public Class frmLocazioniRicerca
         Dim f As New frmRicercaIncrociata
         f.txtRCFFiltroCodiceFiscalePIVA.Text = grdLTSoggetti.SelectedRows.Item(0).Cells("CodiceFiscale").Value.ToString
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub btnALChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnALChiudi.Click
@@ -530,5 +535,6 @@ Public Class frmLocazioniRicerca
         Dim f As New frmRicercaIncrociata
         f.txtRCFFiltroCodiceFiscalePIVA.Text = grdALSoggetti.SelectedRows.Item(0).Cells("CodiceFiscale").Value.ToString
         f.ShowDialog()
+        f.Dispose()
     End Sub
 End Class
