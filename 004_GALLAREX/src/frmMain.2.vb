@@ -344,6 +344,7 @@ Partial Public Class frmMain
             ' Failure to apply updates is treated as fatal.
             MessageBox.Show("La procedura di applicazione degli aggiornamenti non è riuscita, il software verrà chiuso, dettagli:" & ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Application.Exit()
+            Environment.Exit(1)
         End Try
 
         Me.Visible = True
