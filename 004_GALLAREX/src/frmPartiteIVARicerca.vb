@@ -217,7 +217,7 @@ Public Class frmPartiteIVARicerca
 
     Private Sub btnStampaGriglia_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampaGriglia.Click
         Dim NomeFile As String = "ele.html"
-        Dim VisualizzatoreHtml As New frmStampaHtml() With {.NomeFile = Fn.EsportaGrigliaHtml(grdPartiteIVA, NomeFile, "Utenza elettriche", 8)}
+        Dim VisualizzatoreHtml As New frmStampaHtml() With {.NomeFile = Fn.EsportaGrigliaHtml(grdPartiteIVA, NomeFile, "Partite IVA", 8)}
         VisualizzatoreHtml.VisualizzaDocumento()
         VisualizzatoreHtml.ShowDialog()
     End Sub
