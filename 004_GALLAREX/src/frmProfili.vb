@@ -10,6 +10,7 @@ Public Class frmProfili
     ''' load a profile.
     ''' </summary>
     Dim eventoSelezioneGrd As Boolean = False
+    Dim salvataggioRiuscito As Boolean = False
 
     Public Sub Cerca()
         ' Refilling the grid raises SelectionChanged, so the flag stays off until the refill ends
@@ -83,8 +84,10 @@ Public Class frmProfili
 
 
             ManagerProfilo.Inserisci()
+            salvataggioRiuscito = True
 
         Catch ex As Exception
+            salvataggioRiuscito = False
             MessageBox.Show("Si è verificato un errore nel salvataggio della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -105,8 +108,10 @@ Public Class frmProfili
             Next
 
             ManagerProfilo.Modfica()
+            salvataggioRiuscito = True
 
         Catch ex As Exception
+            salvataggioRiuscito = False
             MessageBox.Show("Si è verificato un errore nella modifica della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -245,6 +250,8 @@ Public Class frmProfili
             Else
                 Modifica()
             End If
+
+            If Not salvataggioRiuscito Then Exit Sub
 
             SvuotaInterfaccia()
             SettaInterfaccia(StatoForm.Ricerca)
