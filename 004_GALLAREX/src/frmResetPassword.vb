@@ -86,7 +86,9 @@ Public Class frmResetPassword
         Cerca()
         ' Must run after Cerca, because the columns come from the result table. It indexes columns
         ' 0 to 9, so the search must return at least ten columns in this order.
-        SettaGriglia()
+        If dgvAnagrafiche.Columns.Count >= 10 Then
+            SettaGriglia()
+        End If
     End Sub
 
     Private Sub btnResetPassword_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnResetPassword.Click
