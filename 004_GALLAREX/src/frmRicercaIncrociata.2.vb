@@ -469,8 +469,9 @@ Partial Public Class frmRicercaIncrociata
         Dim tblOrdinata As DataTable = dvOrdinata.ToTable()
 
         Dim nuovaChiave As Boolean = False
-        ' A row is new when any key column differs from the last kept key. Values are compared as
-        ' text, so DBNull and an empty string count as equal.
+        Dim primaRiga As Boolean = True
+        ' The first row is always new; after it, a row is new when any key column differs from the
+        ' last kept key. Values are compared as text, so DBNull and an empty string count as equal.
         For Each riga As DataRow In tblOrdinata.Rows
             For Each colonna As String In keyColumns
                 If dicUltimaChiave(colonna) <> riga(colonna).ToString Then
@@ -479,7 +480,8 @@ Partial Public Class frmRicercaIncrociata
                 End If
                 nuovaChiave = False
             Next
-            If nuovaChiave Then
+            If nuovaChiave OrElse primaRiga Then
+                primaRiga = False
                 For Each colonna As String In keyColumns
                     dicUltimaChiave(colonna) = riga(colonna).ToString
                 Next
