@@ -320,7 +320,7 @@ Partial Public Class frmRicercaIncrociata
             MessageBox.Show("Riempire un filtro a scelta tra:" & vbCrLf & "-Cod.Fiscale / P.Iva " & vbCrLf & "-Denominazione" & vbCrLf & "-Indirizzo" & vbCrLf & "-Dati catastali", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Return False
 
-        ElseIf Not (check1 Xor check2 Xor check3 Xor check4) Then
+        ElseIf (If(check1, 1, 0) + If(check2, 1, 0) + If(check3, 1, 0) + If(check4, 1, 0)) <> 1 Then
 
 
             MessageBox.Show("E' possibile riempire esclusivamente un filtro alla volta tra:" & vbCrLf & "-Cod.Fiscale / P.Iva " & vbCrLf & "-Denominazione" & vbCrLf & "-Indirizzo" & vbCrLf & "-Dati catastali", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -363,22 +363,37 @@ Partial Public Class frmRicercaIncrociata
         Dichiarazioni.InizializzaConnessioneDatabaseProdotti(TipoConnessioneDatabase.Automatica, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
         Dim RicercaIncrociataRiepilogo2 As New RicercaIncrociataRiepilogo
         Dim lstCF As New List(Of String)
+        Dim includiMembri As Boolean = False
+        Dim cfPiva As String = "", annoAnagrafe As String = "", filtroDenominazione As String = "", filtroIndirizzo As String = ""
+        Dim filtroSezione As String = "", filtroFoglio As String = "", filtroNumero As String = "", filtroDenominatore As String = "", filtroSubalterno As String = ""
+        Me.Invoke(New MethodInvoker(Sub()
+                                        includiMembri = chkRDIIncludiMembriNucleoFamiliare.Checked
+                                        cfPiva = txtRDIFiltroCodiceFiscalePIVA.Text
+                                        annoAnagrafe = txtRDIFiltroAnnoAnagrafe.Text
+                                        filtroDenominazione = txtRDIFiltroDenominazione.Text
+                                        filtroIndirizzo = txtRDIFiltroIndirizzo.Text
+                                        filtroSezione = txtRDIFiltroSezione.Text
+                                        filtroFoglio = txtRDIFiltroFoglio.Text
+                                        filtroNumero = txtRDIFiltroNumero.Text
+                                        filtroDenominatore = txtRDIFiltroDenominatore.Text
+                                        filtroSubalterno = txtRDIFiltroSubalterno.Text
+                                    End Sub))
         'aggiungo eventuali membri del nucleo familiare
-        If chkRDIIncludiMembriNucleoFamiliare.Checked Then
+        If includiMembri Then
             ' Only the codes in the ANA_COD_FIS column of the household search for the given
             ' registry year are collected. If the household search returns none, the fallback
             ' below still searches the entered code alone.
-            lstCF = Fn.DatatableToList(Of String)(AnagrafeResidentiFilesAnnuali.RicercaNucleoFamiliare("ANA_COD_FIS", "ANA_COD_FIS", "", txtRDIFiltroAnnoAnagrafe.Text, txtRDIFiltroCodiceFiscalePIVA.Text, False, False, Nothing), "ANA_COD_FIS")
+            lstCF = Fn.DatatableToList(Of String)(AnagrafeResidentiFilesAnnuali.RicercaNucleoFamiliare("ANA_COD_FIS", "ANA_COD_FIS", "", annoAnagrafe, cfPiva, False, False, Nothing), "ANA_COD_FIS")
         End If
 
         ' When the household box is unchecked, the list holds exactly one entry, possibly empty.
         ' That single call then carries the name, address or cadastral filter instead.
         If lstCF.Count = 0 Then
-            lstCF.Add(txtRDIFiltroCodiceFiscalePIVA.Text)
+            lstCF.Add(cfPiva)
         End If
         Dim dt As DataTable = Nothing
         For I = 0 To lstCF.Count - 1
-            Dim _dt As DataTable = RicercaIncrociataRiepilogo2.Ricerca(lstCF(I), txtRDIFiltroDenominazione.Text, txtRDIFiltroIndirizzo.Text, txtRDIFiltroSezione.Text, txtRDIFiltroFoglio.Text, txtRDIFiltroNumero.Text, txtRDIFiltroDenominatore.Text, txtRDIFiltroSubalterno.Text)
+            Dim _dt As DataTable = RicercaIncrociataRiepilogo2.Ricerca(lstCF(I), filtroDenominazione, filtroIndirizzo, filtroSezione, filtroFoglio, filtroNumero, filtroDenominatore, filtroSubalterno)
             ' The first table becomes the result and the others are merged into it, so its schema
             ' governs. With an empty list dt stays Nothing, which is why the list is never left
             ' empty above.
@@ -457,6 +472,10 @@ Partial Public Class frmRicercaIncrociata
         btnCercaIncrociata.Enabled = True
         btnStampaIncrociata.Enabled = True
         btnEsportaCSV.Enabled = True
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         ' The columns exist only after the data is bound, so SettaGriglia must run after
         ' GrigliaRiempi. e.Result is the DataTable returned by CercaDatiIncrociati, read
         ' late-bound.

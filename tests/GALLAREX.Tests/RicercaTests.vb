@@ -310,6 +310,31 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
+    ''' <summary>"Ricerca dati incrociati" with three filters filled (name, address, cadastral data): refused, as one filter at a time is allowed.</summary>
+    <Fact>
+    Public Sub RicercaIncrociata_TreFiltriDatiIncrociatiRifiutati()
+        Dim frm As New GALLAREX.frmRicercaIncrociata
+        frm.Show()
+        frm.tabcRicercaIncrociata.SelectedTab = frm.tabpRicercaDatiIncrociati
+        frm.txtRDIFiltroDenominazione.Text = "CONTI"
+        frm.txtRDIFiltroIndirizzo.Text = "APPIA"
+        frm.txtRDIFiltroFoglio.Text = "10"
+        Dim messaggi As New List(Of String)
+        Dim t As New Timer With {.Interval = 300}
+        AddHandler t.Tick, Sub()
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+                                   If f IsNot frm Then messaggi.Add(f.Text) : f.Close()
+                               Next
+                           End Sub
+        t.Start()
+        frm.btnCercaIncrociata.PerformClick()
+        Programma.Attendi(Function() frm.btnCercaIncrociata.Enabled)
+        t.Stop()
+        Assert.Equal({"Attenzione"}, messaggi)
+        Assert.Null(frm.grdRisultati.DataSource)
+        frm.Dispose()
+    End Sub
+
     ''' <summary>The income summary of the returns keeps the 730 total-income row (PL014001) with the other income codes.</summary>
     <Fact>
     Public Sub RedditiSintetiche_RiepilogoTieneIlRedditoComplessivo730()
