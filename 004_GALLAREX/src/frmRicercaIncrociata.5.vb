@@ -257,14 +257,17 @@ Partial Public Class frmRicercaIncrociata
                     ' dialog appears. ShowDialog blocks until that dialog closes.
                     f.txtFiltroCodiceFiscale.Text = ctxUtenzeSoggetto.Tag.Cells("CodiceFiscaleTitolare").Value.ToString
                     f.ShowDialog()
+                    f.Dispose()
                 Case Me.tlsmnuRicercaUtenzeGasCF.Name
                     Dim f As New frmUtenzeGasRicerca
                     f.txtFiltroCodiceFiscale.Text = ctxUtenzeSoggetto.Tag.Cells("CodiceFiscaleTitolare").Value.ToString
                     f.ShowDialog()
+                    f.Dispose()
                 Case Me.tlsmnuRicercaUtenzeIdricheCF.Name
                     Dim f As New frmUtenzeAcquaRicerca
                     f.txtFiltroCodiceFiscale.Text = ctxUtenzeSoggetto.Tag.Cells("CodiceFiscaleTitolare").Value.ToString
                     f.ShowDialog()
+                    f.Dispose()
             End Select
         Catch ex As Exception
             ctxUtenzeSoggetto.Hide()
@@ -348,6 +351,7 @@ Partial Public Class frmRicercaIncrociata
                 P.txtFiltroPIva.Text = CercaPIVAStringaRicerca
             End If
             P.ShowDialog()
+            P.Dispose()
         Else
             ' This is reached when nothing was found, so clicking the link or the image without a
             ' match only shows this message.
