@@ -18,17 +18,17 @@ Partial Public Class frmRicercaIncrociata
             If e.ClickedItem.Name = tlsmnuRicercaBonificiCF.Name Then
                 Dim CountMatchCodFisc As Integer
                 Dim frmBon As New frmBonificiBancariRicerca
-                ' Only the first grid row is compared, not the right-clicked row in the Tag. Cases
+                ' The right-clicked row stored in the Tag is compared. Cases
                 ' are tried in order, so a code present in several columns goes to the beneficiary
                 ' filter first.
                 Select Case txtRCFFiltroCodiceFiscalePIVA.Text.Trim.ToUpper
-                    Case Is = Convert.ToString(grdBonifici.Rows(0).Cells("Codice Beneficiario").Value).ToUpper
+                    Case Is = Convert.ToString(ctxBonificiSoggetto.Tag.Cells("Codice Beneficiario").Value).ToUpper
                         ' If no column matches, the variable keeps its default of 0, so the
                         ' beneficiary filter is also the fallback.
                         CountMatchCodFisc = 0
-                    Case Is = Convert.ToString(grdBonifici.Rows(0).Cells("Cod Fisc Ordinante").Value).ToUpper
+                    Case Is = Convert.ToString(ctxBonificiSoggetto.Tag.Cells("Cod Fisc Ordinante").Value).ToUpper
                         CountMatchCodFisc = 1
-                    Case Is = Convert.ToString(grdBonifici.Rows(0).Cells("Cod Fisc Amministratore").Value).ToUpper
+                    Case Is = Convert.ToString(ctxBonificiSoggetto.Tag.Cells("Cod Fisc Amministratore").Value).ToUpper
                         CountMatchCodFisc = 2
                 End Select
 
@@ -170,7 +170,7 @@ Partial Public Class frmRicercaIncrociata
             az.Parametri.Add(ctxCatastoSoggetto.Tag.Cells("CodiceFiscale").Value.ToString)
             ProductLink.SendAction(ProductInfo.ProductType.Catasto, az, Sicurezza.Username, Sicurezza.Password)
         Catch ex As Exception
-            ctxEncSoggetto.Hide()
+            ctxCatastoSoggetto.Hide()
             MessageBox.Show(ex.Message, "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try
 
@@ -184,7 +184,6 @@ Partial Public Class frmRicercaIncrociata
         ' the Index read below cannot fail.
         If grdRedditi.Columns("Visualizza") Is Nothing Or e.RowIndex = -1 Then Exit Sub
         If e.ColumnIndex = grdRedditi.Columns("Visualizza").Index Then
-            Me.Close()
             Dim ricercaAnaliticaRedditi As New frmEnterpriseDichiarazioniRedditiAnaliticheRicerca
             ' The taxpayer code comes from the search box, not from the clicked row.
             ricercaAnaliticaRedditi.CodFisSoggetto = txtRCFFiltroCodiceFiscalePIVA.Text
