@@ -151,7 +151,9 @@ Public Class frmStatiAvanzamento
 
         ' Runs after Cerca because the grid's columns only exist once DataSource is set, so
         ' Columns.Item(0) would fail on an unbound grid.
-        Me.SettaGriglia()
+        If Me.dgvStatiAvanzamento.Columns.Count >= 2 Then
+            Me.SettaGriglia()
+        End If
 
     End Sub
 
@@ -185,6 +187,8 @@ Public Class frmStatiAvanzamento
         Me.SettaInterfaccia(StatoForm.Ricerca)
         If Me.dgvStatiAvanzamento.SelectedRows.Count > 0 Then
             Me.ScaricaDati()
+        Else
+            Me.SvuotaInterfaccia()
         End If
     End Sub
 
