@@ -25,15 +25,19 @@ Public Class frmStatistiche
                 Case 0
                     Dim statTorta As New frmStatisticheAttivitaUtentiTorta
                     statTorta.ShowDialog()
+                    statTorta.Dispose()
                 Case 1
                     Dim istogr As New frmStatisticheDistribuzioneOraAttivitaIstogramma
                     istogr.ShowDialog()
+                    istogr.Dispose()
                 Case 2
                     Dim stat As New frmStatisticheVerificaAttivita
                     stat.ShowDialog()
+                    stat.Dispose()
                 Case 3
                     Dim stat As New frmStatisticheRiepilogoAttivitaAnnuali
                     stat.ShowDialog()
+                    stat.Dispose()
 
             End Select
 
