@@ -52,7 +52,11 @@ Public Class frmStatisticheAttivitaUtentiTorta
 
         rpt.SetParameterValue("filtri", comune)
 
+        Dim precedente As ReportDocument = TryCast(Me.crvVisualizzatore.ReportSource, ReportDocument)
         Me.crvVisualizzatore.ReportSource = rpt
+        If precedente IsNot Nothing Then
+            precedente.Dispose()
+        End If
 
         Log.Registra("Visualizzate statistiche di distribuzione attività", "", "")
 
