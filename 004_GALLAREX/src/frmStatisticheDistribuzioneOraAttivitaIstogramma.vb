@@ -55,7 +55,13 @@ Public Class frmStatisticheDistribuzioneOraAttivitaIstogramma
 
         report.SetParameterValue("filtri", filtri)
 
+        Dim precedente As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(crvVisualizzatore.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+
         crvVisualizzatore.ReportSource = report
+
+        If precedente IsNot Nothing AndAlso precedente IsNot report Then
+            precedente.Dispose()
+        End If
 
         Log.Registra("Visualizzate statistiche di distribuzione dei carichi di lavoro", "", "")
 
