@@ -20,10 +20,9 @@ Public Class frmSuccessioniImport
     
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each a As ListViewItem In lstFileImport.Items
-            ' Rows are keyed by directory plus "\" plus file name. AggiornaImportato and
-            ' btnAvviaImport_Click rebuild the path the same way, so all three must change
-            ' together.
-            If a.SubItems(1).Text & "\" & a.SubItems(0).Text = nome Then
+            ' The directory and file name are combined as the dialog's full path is, also for a
+            ' file in a drive root.
+            If IO.Path.Combine(a.SubItems(1).Text, a.SubItems(0).Text) = nome Then
                 Return True
             End If
         Next
@@ -194,6 +193,7 @@ Public Class frmSuccessioniImport
                 Me.AggiornaImportato(info.Path, -1, "")
                 If impFlus.CaricaFile(info.Path) Then
 
+                    RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                     AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                     impFlus.ImportaDati()
                     Me.AggiornaImportato(info.Path, 0, "")
