@@ -174,6 +174,7 @@ Public Class frmTrbutiAtti
             SvuotaInterfacciaTributo()
             SettaInterfacciaTributo(StatoForm.Ricerca)
             CercaTributo()
+            SettaGrigliaTributo()
         End If
     End Sub
 
