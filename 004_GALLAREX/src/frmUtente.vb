@@ -4,6 +4,7 @@ Public Class frmUtente
     Dim ManagerUtenti As New Utente
     Dim ManagerProfilo As New Profilo
     Dim eventoSelezionaGrd As Boolean = False
+    Dim esitoOperazione As Boolean = True
     Public Sub InizializzaPermessi()
         If Not Sicurezza.ProfiloInformazioni.FunzioneAbilitata(Funzione.Elenco.GestioneUtenti) Then
             crud.btnNuovo.Visible = False
@@ -212,6 +213,7 @@ Public Class frmUtente
             End With
         Catch ex As Exception
             MessageBox.Show("Si è verificato un errore nel salvataggio della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            esitoOperazione = False
         End Try
     End Sub
 
@@ -239,6 +241,7 @@ Public Class frmUtente
             End With
         Catch ex As Exception
             MessageBox.Show("Si è verificato un errore nella modifica della tipologia di attività", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            esitoOperazione = False
         End Try
     End Sub
 
@@ -271,9 +274,13 @@ Public Class frmUtente
     End Function
 
     Private Sub btnCerca_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCerca.Click
-        Cerca()
-        SettaGriglia()
-        SvuotaInterfaccia()
+        Try
+            Cerca()
+            SettaGriglia()
+            SvuotaInterfaccia()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End Try
     End Sub
 
     Private Sub frmUtenti_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -358,10 +365,15 @@ Public Class frmUtente
             result = False
             Exit Sub
         End If
+        esitoOperazione = True
         If crud.OldOperazioneRichiesta = OperazioneRichiestaForm.Nuovo Then
             Salva()
         Else
             Modifica()
+        End If
+        If Not esitoOperazione Then
+            result = False
+            Exit Sub
         End If
         Utente.SincronizzaCredenzialiProdotti()
         SvuotaInterfaccia()
