@@ -22,10 +22,9 @@ Public Class frmUtenzeAcquaImport
     ''' Controllo se un file è presente nella lista
     ''' </summary>
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
-        ' The path is rebuilt as directory + "\" + name and compared as an exact, case-sensitive
-        ' string with the dialog's full path. AggiornaImportato and btnAvviaImport_Click build it
-        ' the same way, so all three must stay in step.
-        Dim trovato = lstFileImport.Items.Cast(Of ListViewItem)().Any(Function(i) i.SubItems(1).Text + "\" + i.SubItems(0).Text = nome)
+        ' The path is rebuilt by combining directory and name, also for a file in a drive root,
+        ' and compared as an exact, case-sensitive string with the dialog's full path.
+        Dim trovato = lstFileImport.Items.Cast(Of ListViewItem)().Any(Function(i) IO.Path.Combine(i.SubItems(1).Text, i.SubItems(0).Text) = nome)
         If trovato = True Then
             Return True
         Else
@@ -189,6 +188,7 @@ Public Class frmUtenzeAcquaImport
                     'Nuovo import da eseguire
                     AggiornaImportato(flusso.Path, -1, "")
                     If (impFlus.CaricaFile(flusso.Path)) Then
+                        RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         impFlus.ImportaDati()
                         AggiornaImportato(flusso.Path, 0, "")
