@@ -26,9 +26,8 @@ Public Class frmUtenzeAcquaImport2
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
 
         For Each item As ListViewItem In lstFileImport.Items
-            ' Rows are matched on directory & "\" & name. AggiornaImportato and the import list
-            ' rebuild the path the same way, so a change here must be made in all three places.
-            If item.SubItems(1).Text & "\" & item.SubItems(0).Text = nome Then Return True
+            ' Rows are matched on directory combined with name, also for a file in a drive root.
+            If IO.Path.Combine(item.SubItems(1).Text, item.SubItems(0).Text) = nome Then Return True
         Next
         Return False
 
@@ -214,6 +213,7 @@ Public Class frmUtenzeAcquaImport2
                 Else
                     AggiornaImportato(inf.Path, -1, "")
                     If impFlus.CaricaFile2(inf.Path) Then
+                        RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         impFlus.ImportaDati2()
                         AggiornaImportato(inf.Path, 0, "")
