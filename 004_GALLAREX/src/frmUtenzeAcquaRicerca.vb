@@ -204,6 +204,7 @@ Public Class frmUtenzeAcquaRicerca
         txtDettaglioDenominazione.Clear()
         txtDettaglioIndirizzoSede.Clear()
         txtDettaglioNumMesiFatt.Clear()
+        txtMetriCubi.Clear()
         txtDettaglioProvinciaNascita.Clear()
         txtDettaglioProvinciaSede.Clear()
         txtDettaglioSesso.Clear()
