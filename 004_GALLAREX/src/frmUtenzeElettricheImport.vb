@@ -58,9 +58,9 @@ Public Class frmUtenzeElettricheImport
 
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each item As ListViewItem In lstFileImport.Items
-            ' The key is the directory column, then "\", then the name column. AggiornaImportato
-            ' and the import list build the same key, so all three must stay in step.
-            If item.SubItems(1).Text & "\" & item.SubItems(0).Text = nome Then
+            ' The key is the directory column combined with the name column, also for a file in
+            ' a drive root.
+            If IO.Path.Combine(item.SubItems(1).Text, item.SubItems(0).Text) = nome Then
                 ControllaSeFilePresente = True
                 Exit Function
             End If
@@ -247,6 +247,7 @@ Public Class frmUtenzeElettricheImport
                     AggiornaImportato(fi.Path, -1, "")
                     If impFlus.CaricaFile(fi.Path) Then
                         'Aggiungo delegate per aggiornare il controllo dicendo a che riga si è arrivati
+                        RemoveHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         AddHandler impFlus.NumeroRigaCambiato, AddressOf Import_NumeroRigaCambiato
                         impFlus.ImportaDati(fi.CodFiscDaEscludere, annullaOperazione)
                         ' The flag is read after ImportaDati returns, so a cancel during this file
@@ -255,9 +256,9 @@ Public Class frmUtenzeElettricheImport
                     Else
                         AggiornaImportato(fi.Path, 4, "")
                     End If
-                    ' e.Result is overwritten per file, so the closing message reflects only the
-                    ' last file processed.
-                    e.Result = New Object() {False, ""}
+                    ' A successful file does not replace an error result already set, so the
+                    ' closing message still reports an earlier failure.
+                    If e.Result Is Nothing Then e.Result = New Object() {False, ""}
                 End If
             Catch ex As Exception
                 AggiornaImportato(fi.Path, 2, ex.Message)
