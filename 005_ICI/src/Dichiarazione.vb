@@ -33,6 +33,7 @@ Public Class Dichiarazione
         Me.Contitolari = New List(Of Contitolare)
         Me.Immobili = New List(Of Immobile)
         Me.AnnoDichiarazione = anno
+        Me.DataAttoIniziale = ""
 
         ' "0" is a natural person, matched also by first name and birth date. Any other value
         ' is treated as a legal entity, matched with Nome IS NULL and no birth date.
@@ -96,8 +97,8 @@ Public Class Dichiarazione
         RimuoviNoteDoppioni(tblNote)
 
         For Each drNota As DataRow In tblNote.Rows()
-            ' Filled from the first note in tblNote order, and only while it is empty. This
-            ' method does not clear it, so a value left by an earlier load is kept.
+            ' Filled from the first note in tblNote order, and only while it is empty. It is
+            ' cleared at the start of this method, so each load takes its own first date.
             If DataAttoIniziale = "" Then
                 DataAttoIniziale = drNota.Item("DataAtto").ToString
             End If
@@ -797,7 +798,7 @@ Public Class Dichiarazione
             qry &= DB.fStr(contit.Sesso) & ","
             qry &= DB.fStr(contit.DomicilioFiscale) & ","
             qry &= DB.fStr(contit.CAP) & ","
-            qry &= DB.fStr(contit.ComuneNascita) & ","
+            qry &= DB.fStr(contit.Comune) & ","
             qry &= DB.fStr(contit.Provincia) & ","
             qry &= DB.fDbl(contit.Possesso) & ","
             qry &= DB.fNum(contit.MesiPossesso) & ","

@@ -129,6 +129,32 @@ Public Class DichiarazioneTests
     End Sub
 
     <Fact>
+    Public Sub ContitolareDellaDichiarazioneUtenteRilettoColSuoDomicilio()
+        ' BIANCHI MARIA's declaration with a co-owner born in Milan who lives in Rome, as SALVA stores it.
+        Dim d As New ICI.Dichiarazione With {.AnnoDichiarazione = "2012"}
+        With d.ContribuenteInfo
+            .CodiceFiscale = "BNCMRA80M52D612Q"
+            .Denominazione = "BIANCHI"
+            .Nome = "MARIA"
+            .PersonaFisica = True
+        End With
+        d.Contitolari.Add(New ICI.Contitolare With {.Lotto = "1", .CodiceFiscale = "VRDNNA65D50F205Y", .Cognome = "VERDI", .Nome = "ANNA", .Sesso = "F",
+                                                     .ComuneNascita = "MILANO", .ProvinciaNascita = "MI", .DataNascita = "10/04/1965",
+                                                     .DomicilioFiscale = "VIA APPIA 5", .CAP = "00100", .Comune = "ROMA", .Provincia = "RM", .Possesso = "50", .MesiPossesso = "12"})
+        d.InserisciDichiarazioneUtente()
+        Dichiarazioni(Sub(frm)
+                          Compila(frm, "BNCMRA80M52D612Q")
+                          frm.tabcWizard.SelectedIndex = 1
+                          Ambiente.Seleziona(frm.grdContitolare, 0)
+                          Ambiente.Apri(Of ICI.frmDichiarazioneContitolari)(Sub() frm.btnVisualizza.PerformClick(),
+                                                                            Sub(c)
+                                                                                Assert.Equal("ROMA", c.txtComuneDomicilio.Text)
+                                                                                Assert.Equal("MILANO", c.txtComuneNascita.Text)
+                                                                            End Sub)
+                      End Sub)
+    End Sub
+
+    <Fact>
     Public Sub EliminaLaDichiarazioneUtente()
         DichiarazioneUtente()
         Dichiarazioni(Sub(frm)
