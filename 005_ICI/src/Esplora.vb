@@ -944,7 +944,7 @@ Public Class Esplora
                 " AND Soggetto.IDImport IN " & elencoIDImport & _
                 " AND Rogante.IDImport IN " & elencoIDImport & _
                 " AND Soggetto.IDImport & '-' & Soggetto.soggetto_id IN " & elencoSoggetto
-        If anno <> "" Then query &= " AND Year(Nota.Anno)=" & DB.fStr(anno)
+        If anno <> "" Then query &= " AND Year(Nota.Anno)=" & DB.fNum(anno)
         DB.ExecQry(query, tbl)
         Return tbl
     End Function
@@ -1354,14 +1354,14 @@ Public Class Esplora
             Case 1
                 query &= " AND (Convalidata='S' OR Convalidata='1')"
             Case 2
-                query &= " AND (Convalidata='N' OR Convalidata='0')"
+                query &= " AND (Convalidata='N' OR Convalidata='0' OR Convalidata IS NULL)"
         End Select
 
         Select Case flagScartato
             Case 1
                 query &= " AND (Scartata='S' OR Scartata='1')"
             Case 2
-                query &= " AND (Scartata='N' OR Scartata='0')"
+                query &= " AND (Scartata='N' OR Scartata='0' OR Scartata IS NULL)"
         End Select
         If annoDichiarazione <> "" Then query &= " AND AnnoDichiarazione=" & DB.fNum(annoDichiarazione)
         If CodiceFiscale <> "" Then query &= " AND ContribuenteCF LIKE " & DB.fStr("%" & CodiceFiscale & "%")

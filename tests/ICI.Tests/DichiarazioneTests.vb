@@ -67,6 +67,20 @@ Public Class DichiarazioneTests
     End Sub
 
     <Fact>
+    Public Sub DichiarazioneUtenteSenzaFlagFraLeNonConvalidateENonScartate()
+        DichiarazioneUtente()
+        ' A declaration saved before its flags were filled in (a database of an earlier version): both are empty.
+        ICI.Dichiarazioni.DB.ExecQry("UPDATE DichiarazioniUtente SET Convalidata=NULL, Scartata=NULL")
+        Dichiarazioni(Sub(frm)
+                          frm.cmbFiltroConvalida.SelectedIndex = 2
+                          frm.cmbFiltroScartato.SelectedIndex = 2
+                          Ambiente.Clic(frm.btnCercaIntestatario)
+                          ' The three originals and the user's declaration: none validated or discarded.
+                          Assert.Equal(4, frm.grdIntestatario.Rows.Count)
+                      End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CompilaDallaNotaDelFlusso()
         Dichiarazioni(Sub(frm)
                           Compila(frm, "RSSMRA60C15H501X")
