@@ -18,7 +18,7 @@ Public Class Fn
 		Dim dt As New DataTable
 		' Reads the date from the database server rather than the local clock. The format starts
 		' with dd/mm/yyyy, which is exactly 10 characters, so Breve keeps only the date part.
-		DB.ExecQry("SELECT DATE_FORMAT(NOW(),'%d/%m/%Y %h:%i:%s')", dt)
+		DB.ExecQry("SELECT DATE_FORMAT(NOW(),'%d/%m/%Y %H:%i:%s')", dt)
 		Dim dataora As String = dt.Rows(0)(0).ToString
 		If tipo = TipoData.Breve Then
 			Return dataora.Substring(0, 10)
@@ -246,6 +246,7 @@ Public Class Fn
 			IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\")
 		End If
 		Dim mywriter As IO.StreamWriter = IO.File.CreateText(IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome)
+		Try
 		mywriter.WriteLine("<html>")
 		mywriter.WriteLine("<head>")
 		mywriter.WriteLine("</head>")
@@ -263,7 +264,7 @@ Public Class Fn
 			mywriter.WriteLine("<tr>")
 			For Each col As DataGridViewColumn In grd.Columns
 				If col.Visible Then
-					mywriter.WriteLine("<td>" & r.Cells(col.Name).Value.ToString & "</td>")
+					mywriter.WriteLine("<td>" & Convert.ToString(r.Cells(col.Name).Value) & "</td>")
 				End If
 			Next
 			mywriter.WriteLine("</tr>")
@@ -271,7 +272,9 @@ Public Class Fn
 		mywriter.WriteLine("</table>")
 		mywriter.WriteLine("</body>")
 		mywriter.WriteLine("</html>")
+		Finally
 		mywriter.Close()
+		End Try
 		Return IO.Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome
 	End Function
 
