@@ -67,11 +67,11 @@ Public Class ICIImport
 						End If
 					Next
 				Next
-			ElseIf tblGenerali.Rows.Count > 0 And ds.Tables("Contatori") Is Nothing Then
+			ElseIf tblGenerali.Rows.Count > 0 And ds.Tables("Contatori").Rows.Count = 0 Then
 				'Se esiste uno stesso ID import non occorre ricaricare il file
 				IDImport = tblGenerali.Rows(0)("IDImport")
 				Return StatoControllo.Importato
-			ElseIf tblContatori.Rows.Count > 0 And ds.Tables("DatiGenerali") Is Nothing Then
+			ElseIf tblContatori.Rows.Count > 0 And ds.Tables("DatiGenerali").Rows.Count = 0 Then
 				'Se esiste uno stesso ID import non occorre ricaricare il file
 				IDImport = tblContatori.Rows(0)("IDImport")
 				Return StatoControllo.Importato
@@ -103,6 +103,7 @@ Public Class ICIImport
 		' Each row runs as its own statement without a transaction. An exception stops the loop
 		' and keeps the rows already written.
 		Dim cn As Data.Common.DbConnection = DB.GetNewConnection()
+		Try
 		For Each tbl As DataTable In ds.Tables
 			sql = "INSERT INTO " & tbl.TableName & "(IDImport"
 			For Each col As DataColumn In tbl.Columns
@@ -141,7 +142,9 @@ Public Class ICIImport
 				DB.ExecQry(sql & dtV, cn)
 			Next
 		Next
+		Finally
 		cn.Close()
+		End Try
 	End Sub
 #End Region
 

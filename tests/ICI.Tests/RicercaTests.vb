@@ -63,6 +63,20 @@ Public Class RicercaTests
     End Sub
 
     <Fact>
+    Public Sub ImportFlussoSenzaContatoriGiaImportato()
+        ' The flow of the tests without its counters (they are optional): its general data are those of the flow imported first.
+        Dim flusso = Ambiente.FlussoDiProva(Cartella)
+        File.WriteAllText(flusso, Text.RegularExpressions.Regex.Replace(File.ReadAllText(flusso), "<Contatori>.*?</Contatori>", ""))
+        Ambiente.Apri(Of ICI.frmImport)(Sub() Principale.btnImportFlussi.PerformClick(),
+                                        Sub(frm)
+                                            frm.txtNomeFile.Text = flusso
+                                            frm.btnImporta.PerformClick()
+                                        End Sub)
+        Assert.Equal({"Il flusso è già stato importato (codice flusso 1)"}, Ambiente.Messaggi)
+        Assert.Equal(1, Ambiente.Righe("SELECT COUNT(*) FROM PersonaFisica WHERE CodiceFiscale='RSSMRA60C15H501X'").Rows(0)(0))
+    End Sub
+
+    <Fact>
     Public Sub RiepilogoFlussiEdEliminazione()
         Ambiente.Apri(Of ICI.frmRiepilogoFlussi)(Sub() Principale.btnRiepilogoFlussi.PerformClick(),
                                                  Sub(frm)
