@@ -432,6 +432,8 @@ Public Class Immobile
         imm.Valore = Me.Valore
         imm.Vani = Me.Vani
         imm.Diritto = Me.Diritto
+        imm.Report31CasisticaCodice = Me.Report31CasisticaCodice
+        imm.Report31CasisticaDescrizione = Me.Report31CasisticaDescrizione
 
         Return imm
     End Function
