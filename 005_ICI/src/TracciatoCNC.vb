@@ -7,7 +7,7 @@
 Public Class TracciatoCNC
 
     Private mVerificatoErrore As Boolean = False
-    Private mMessaggioErrore As String = False
+    Private mMessaggioErrore As String = ""
     Private mAnnullaEsportazione As Boolean = False
     Private mTotaliDichiarazioni As Integer
     Private mDichiarazioneCorrente As Integer
