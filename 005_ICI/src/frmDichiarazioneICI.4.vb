@@ -482,6 +482,9 @@ Partial Public Class frmDichiarazioneICI
             ' a flag that the loop checks.
             Dim t As New Thread(AddressOf ApriFormProgresso)
             t.Start()
+            Do While t.IsAlive AndAlso Not frmProgressoPDF.Visible
+                Thread.Sleep(10)
+            Loop
 
             Dim MyFileLog As New IO.StreamWriter(MyFileDialog.SelectedPath & "\ LOG_Esportazione_PDF_Errori.log")
 
@@ -496,15 +499,17 @@ Partial Public Class frmDichiarazioneICI
                     Call CaricaDichiarazione(grdIntestatario.Rows(MyIndex))
 
                     Dim MyfrmStampa As New frmStampaDichiarazione()
-                    MyfrmStampa.Denominazione = (txtCognome.Text & " " & txtNome.Text).Trim
-                    MyfrmStampa.CodiceFiscalePartitaPiva = txtCodiceFiscale.Text
-                    MyfrmStampa.DataSetDichiarazione = PreparaDataSet()
-                    MyfrmStampa.AnnoDichiarazione = Me.cmbAnnoDichiarazione.Text
-                    MyfrmStampa.CaricaStampa(0)
-                    MyfrmStampa.EsportaPdfContitolariImmobili(MyFileDialog.SelectedPath)
-
-                    MyfrmStampa.Dispose()
-                    MyfrmStampa = Nothing
+                    Try
+                        MyfrmStampa.Denominazione = (txtCognome.Text & " " & txtNome.Text).Trim
+                        MyfrmStampa.CodiceFiscalePartitaPiva = txtCodiceFiscale.Text
+                        MyfrmStampa.DataSetDichiarazione = PreparaDataSet()
+                        MyfrmStampa.AnnoDichiarazione = Me.cmbAnnoDichiarazione.Text
+                        MyfrmStampa.CaricaStampa(0)
+                        MyfrmStampa.EsportaPdfContitolariImmobili(MyFileDialog.SelectedPath)
+                    Finally
+                        MyfrmStampa.Dispose()
+                        MyfrmStampa = Nothing
+                    End Try
 
                     GC.Collect()
                 Catch ex As Exception
@@ -527,9 +532,13 @@ Partial Public Class frmDichiarazioneICI
 
             MyFileLog.Close()
 
-            frmProgressoPDF.Close()
-            esportazionePDFInCorso = False
-            tabcEsterno.Enabled = True
+            Try
+                If t.IsAlive Then frmProgressoPDF.BeginInvoke(New MethodInvoker(AddressOf frmProgressoPDF.Close))
+                t.Join()
+            Finally
+                esportazionePDFInCorso = False
+                tabcEsterno.Enabled = True
+            End Try
         End If
 
     End Sub
