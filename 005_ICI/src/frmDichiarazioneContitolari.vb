@@ -23,7 +23,7 @@ Public Class frmDichiarazioneContitolari
 
     Private Sub frmDichiarazioneContitolari_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        ' With no record set the fields stay blank, but Conferma still reads ContitolareAssociato.
+        ' With no record set the fields stay blank, and Conferma creates one.
         If Me.ContitolareAssociato IsNot Nothing Then
             ContitolareInterfaccia()
         End If
@@ -113,6 +113,9 @@ Public Class frmDichiarazioneContitolari
     Private Sub btnConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConferma.Click
         ' This writes straight into the caller's record, so it must run before DialogResult closes
         ' the dialog.
+        If ContitolareAssociato Is Nothing Then
+            ContitolareAssociato = New Contitolare()
+        End If
         InterfacciaContitolare()
         Me.DialogResult = Windows.Forms.DialogResult.OK
     End Sub

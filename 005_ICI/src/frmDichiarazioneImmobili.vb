@@ -130,6 +130,9 @@ Public Class frmDichiarazioneImmobili
 
     Private Sub btnConferma_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnConferma.Click
         ' Copy the values first, because setting DialogResult closes the modal dialog.
+        If ImmobileAssociato Is Nothing Then
+            ImmobileAssociato = New Immobile()
+        End If
         InterfacciaImmobile()
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
