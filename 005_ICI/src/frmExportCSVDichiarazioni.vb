@@ -91,6 +91,10 @@ Public Class frmExportCSVDichiarazioni
         lblStatoExport.Text = ""
         lblPercentuale.Text = ""
 
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+
         ' The completion message for a normal run comes from the worker. This message covers only
         ' the cancelled case.
         If annullaExport Then
@@ -135,10 +139,10 @@ Public Class frmExportCSVDichiarazioni
         Dim Dich As Dichiarazione
         Dim NumeroErrori As Integer = 0
         Dim StatoAccodamento As String
+        Dim tabDichiarazioni As DataTable = Esplora.DichiarazioneIntestatarioRicerca("", "", "", "", "", anno, filtroConvalida, filtroTipoDichiarazione, chkFiltroSoggettiAttivi.Checked, filtroScartato, filtroCasisticaReport31)
+
         ' False overwrites an existing file. Encoding.UTF8 writes a byte-order mark at the start.
         Dim stream As New IO.StreamWriter(nomeFile, False, Encoding.UTF8)
-
-        Dim tabDichiarazioni As DataTable = Esplora.DichiarazioneIntestatarioRicerca("", "", "", "", "", anno, filtroConvalida, filtroTipoDichiarazione, chkFiltroSoggettiAttivi.Checked, filtroScartato, filtroCasisticaReport31)
         ' With no matching declarations, the file is created empty and the completion message is
         ' still shown.
         For i As Integer = 0 To tabDichiarazioni.Rows.Count - 1

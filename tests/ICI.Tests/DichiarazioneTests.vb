@@ -269,6 +269,31 @@ Public Class DichiarazioneTests
     End Sub
 
     <Fact>
+    Public Sub EsportazioneCsvSuUnFileCheNonSiPuoScrivere()
+        ' The folder chosen for the file is no longer there when the export starts.
+        Dim cartellaCsv = Path.Combine(Cartella, "csv")
+        Directory.CreateDirectory(cartellaCsv)
+        Dim csv = Path.Combine(cartellaCsv, "dichiarazioni.csv")
+        Ambiente.Apri(Of ICI.frmExportCSVDichiarazioni)(Sub() Principale.btnEsporta.PerformClick(),
+                                                        Sub(frm)
+                                                            frm.cmbAnnoDichiarazione.Text = "2012"
+                                                            Dim t = Ambiente.RispondiAlDialogo(csv)
+                                                            frm.btnSalvaNome.PerformClick()
+                                                            t.Stop()
+                                                            Directory.Delete(cartellaCsv)
+                                                            Ambiente.Clic(frm.btnAvviaExport)
+                                                            Dim fine = Date.Now.AddSeconds(30)
+                                                            While (Ambiente.Messaggi.Count = 0 OrElse frm.bckExport.IsBusy) AndAlso Date.Now < fine
+                                                                Application.DoEvents()
+                                                                Threading.Thread.Sleep(50)
+                                                            End While
+                                                        End Sub)
+        ' The user is told that no file was written.
+        Assert.Contains(cartellaCsv, Ambiente.Messaggi.Single())
+        Assert.False(File.Exists(csv))
+    End Sub
+
+    <Fact>
     Public Sub TracciatoCncDelleDichiarazioni()
         Dim cnc = Path.Combine(Cartella, "cnc.txt")
         Ambiente.Apri(Of ICI.frmExportTracciatoCNC)(Sub() Principale.btnTracciatoCNC.PerformClick(),
