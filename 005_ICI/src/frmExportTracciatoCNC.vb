@@ -7,6 +7,10 @@ Public Class frmExportTracciatoCNC
     ''' </summary>
     Private myTracciatoCNC As TracciatoCNC
 
+    ' Checkbox filters read on the UI thread when the exporter is prepared.
+    Private myFiltroSoggettiAttivi As Boolean
+    Private myEscludiContitolari As Boolean
+
 #Region "Configurazioni parametri per export del tracciato"
 
     Public Sub CaricaParametri()
@@ -130,6 +134,9 @@ Public Class frmExportTracciatoCNC
         ' change mid-export.
         Me.pnlStep1.Enabled = False
 
+        'prepara l'esportatore sul thread della UI prima di avviare il worker
+        PreparaTracciato()
+
         ' The order of this array must match the parameter order of EsportaDichiarazioni. Each
         ' filter index follows its combo items, so 0 is the blank entry and -1 means nothing is
         ' selected.
@@ -141,12 +148,19 @@ Public Class frmExportTracciatoCNC
     End Sub
 
     Private Sub bckEsportaTracciato_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckEsportaTracciato.DoWork
-        Me.myTracciatoCNC = New TracciatoCNC
-
         EsportaDichiarazioni(e.Argument(0), e.Argument(1), e.Argument(2), e.Argument(3), e.Argument(4))
     End Sub
 
     Public Sub EsportaDichiarazioni(ByVal annoDichiarazione As String, ByVal filtroConvalida As Integer, ByVal filtroScartato As Integer, ByVal filtroTipoDichiarazione As Integer, ByVal nomeFile As String)
+        ' On the worker thread the exporter was already prepared on the UI thread.
+        If Me.InvokeRequired = False Then
+            PreparaTracciato()
+        End If
+
+        Me.myTracciatoCNC.EsportaTracciato(nomeFile, annoDichiarazione, filtroConvalida, filtroScartato, filtroTipoDichiarazione, Me.myFiltroSoggettiAttivi, Me.myEscludiContitolari)
+    End Sub
+
+    Private Sub PreparaTracciato()
         Me.myTracciatoCNC = New TracciatoCNC
         AddHandler Me.myTracciatoCNC.ProgressoEsportazione, AddressOf Me.myTracciatoCNC_ProgressoEsportazione
 
@@ -158,10 +172,11 @@ Public Class frmExportTracciatoCNC
             .SiglaProvincia = Me.txtSiglaProvincia.Text
             .CodiceISTATComune = txtCodiceISTATComune.Text
             .NumProtocolloPartenza = txtNumProtocolloPartenza.Text
-            ' The two checkbox filters are read here instead of being passed in the worker
-            ' argument.
-            .EsportaTracciato(nomeFile, annoDichiarazione, filtroConvalida, filtroScartato, filtroTipoDichiarazione, Me.chkFiltroSoggettiAttivi.Checked, chkEscludiContitolari.Checked)
         End With
+        ' The two checkbox filters are read here instead of being passed in the worker
+        ' argument.
+        Me.myFiltroSoggettiAttivi = Me.chkFiltroSoggettiAttivi.Checked
+        Me.myEscludiContitolari = chkEscludiContitolari.Checked
     End Sub
 
     Public Sub myTracciatoCNC_ProgressoEsportazione()
@@ -189,6 +204,9 @@ Public Class frmExportTracciatoCNC
         ElseIf Me.myTracciatoCNC.VerificatoErrore Then
             Me.AggiornaTestoProgress(0, 100, "-")
             System.Windows.Forms.MessageBox.Show("Esportazione interrotta:" & Me.myTracciatoCNC.MessaggioErrore, "Errore", System.Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
+        ElseIf e.Error IsNot Nothing Then
+            Me.AggiornaTestoProgress(0, 100, "-")
+            System.Windows.Forms.MessageBox.Show("Esportazione interrotta:" & e.Error.Message, "Errore", System.Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Error)
         Else
             System.Windows.Forms.MessageBox.Show("Esportazione completata", "Completato", System.Windows.Forms.MessageBoxButtons.OK, Windows.Forms.MessageBoxIcon.Information)
             Me.AggiornaTestoProgress(0, 100, "-")

@@ -322,4 +322,33 @@ Public Class DichiarazioneTests
         Assert.Equal("ROMA", Ambiente.Righe("SELECT NomeComune FROM TracciatoCNCParametri").Rows(0)(0))
     End Sub
 
+    <Fact>
+    Public Sub TracciatoCncSuUnFileCheNonSiPuoScrivere()
+        ' The folder chosen for the file is no longer there when the export starts.
+        Dim cartellaCnc = Path.Combine(Cartella, "invio")
+        Directory.CreateDirectory(cartellaCnc)
+        Dim cnc = Path.Combine(cartellaCnc, "cnc.txt")
+        Ambiente.Apri(Of ICI.frmExportTracciatoCNC)(Sub() Principale.btnTracciatoCNC.PerformClick(),
+                                                    Sub(frm)
+                                                        frm.txtDataInvio.Text = "15/01/2013"
+                                                        frm.txtNomeComune.Text = "ROMA"
+                                                        frm.txtSiglaProvincia.Text = "RM"
+                                                        frm.txtProgressivoInvio.Text = "1"
+                                                        frm.txtCodiceISTATComune.Text = "058091"
+                                                        frm.cmbAnnoDichiarazione.Text = "2012"
+                                                        Dim t = Ambiente.RispondiAlDialogo(cnc)
+                                                        frm.btnSalvaNome.PerformClick()
+                                                        t.Stop()
+                                                        Directory.Delete(cartellaCnc)
+                                                        Ambiente.Clic(frm.btnAvviaExport)
+                                                        Dim fine = Date.Now.AddSeconds(30)
+                                                        While (Ambiente.Messaggi.Count = 0 OrElse frm.bckEsportaTracciato.IsBusy) AndAlso Date.Now < fine
+                                                            Application.DoEvents()
+                                                            Threading.Thread.Sleep(50)
+                                                        End While
+                                                    End Sub)
+        Assert.StartsWith("Esportazione interrotta:", Ambiente.Messaggi.Single())
+        Assert.False(File.Exists(cnc))
+    End Sub
+
 End Class
