@@ -18,7 +18,7 @@ Partial Public Class frmRicerca
 
         own.Activate()
         own.BringToFront()
-        MyBase.ShowDialog(own)
+        Return MyBase.ShowDialog(own)
 
     End Function
 
