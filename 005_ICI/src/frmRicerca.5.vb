@@ -43,10 +43,11 @@ Partial Public Class frmRicerca
         End Try
     End Sub
     Private Sub btnEsportaCSVTerreni_Click(sender As Object, e As EventArgs) Handles btnEsportaCSVTerreni.Click
-        Dim FMR As New ICI.frmExportCSVTerreni
-        ' The grid must be bound directly to a DataTable. A DataView or BindingSource source makes
-        ' DirectCast throw.
-        FMR.DatiExport = DirectCast(Me.grdTerreni.DataSource, System.Data.DataTable)
-        FMR.ShowDialog()
+        Using FMR As New ICI.frmExportCSVTerreni
+            ' The grid must be bound directly to a DataTable. A DataView or BindingSource source makes
+            ' DirectCast throw.
+            FMR.DatiExport = DirectCast(Me.grdTerreni.DataSource, System.Data.DataTable)
+            FMR.ShowDialog()
+        End Using
     End Sub
 End Class
