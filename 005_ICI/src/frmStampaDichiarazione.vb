@@ -66,7 +66,9 @@ Public Class frmStampaDichiarazione
             Case 3
                 rptContitolari.SetParameterValue("TipoCopia", "COPIA PER IL CONTRIBUENTE")
         End Select
+        Dim vecchioContitolari As Object = rptvwContitolari.ReportSource
         rptvwContitolari.ReportSource = rptContitolari
+        ChiudiReport(vecchioContitolari)
 
         Dim rptImmobili As New rptImmobili
         rptImmobili.SetDataSource(DataSetDichiarazione)
@@ -81,7 +83,16 @@ Public Class frmStampaDichiarazione
             Case 3
                 rptImmobili.SetParameterValue("TipoCopia", "COPIA PER IL CONTRIBUENTE")
         End Select
+        Dim vecchioImmobili As Object = rptvwImmobili.ReportSource
         rptvwImmobili.ReportSource = rptImmobili
+        ChiudiReport(vecchioImmobili)
+    End Sub
+
+    Private Sub ChiudiReport(ByVal sorgente As Object)
+        Dim doc As CrystalDecisions.CrystalReports.Engine.ReportDocument = TryCast(sorgente, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+        If doc IsNot Nothing Then
+            doc.Dispose()
+        End If
     End Sub
 
     ''' <summary>
