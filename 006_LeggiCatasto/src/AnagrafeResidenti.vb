@@ -30,7 +30,7 @@ Public Class AnagrafeResidenti
 			   MappaTabella("ENT_AnagrafeResidenti", BancaDati.AnagrafeResidenti), MappaTabella("ENT_AnagrafeResidenti", BancaDati.AnagrafeResidenti),
 			   DBGallarex.fStr(sog), DBGallarex.fNum(anno))
 
-			DBGallarex.ExecQry(qryCons, dt, Nothing, Nothing)
+			DBGallarex.ExecQry(qryCons, dt, conn, Nothing)
 
 			result.AddRange(Fn.DatatableToList(dt, "ANA_COD_FIS"))
 		Next
