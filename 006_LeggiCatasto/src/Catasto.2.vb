@@ -45,7 +45,7 @@ Partial Public Class Catasto
         Tracciato_TerrenoDati.Add(New InfoField("RedditoDominicaleLire", InfoField.Tipo.Numerico, 19, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
         Tracciato_TerrenoDati.Add(New InfoField("RedditoAgrarioLire", InfoField.Tipo.Numerico, 20, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
         Tracciato_TerrenoDati.Add(New InfoField("RedditoDominicaleEuro", InfoField.Tipo.Numerico, 21, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
-        Tracciato_TerrenoDati.Add(New InfoField("RedditoAgrarioEuro", InfoField.Tipo.Numerico, 22, 0, True, New String() {"01010001"}, True, False, 1, 1, Nothing, "", True))
+        Tracciato_TerrenoDati.Add(New InfoField("RedditoAgrarioEuro", InfoField.Tipo.Numerico, 22, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
         ' The date entries in this list pass the same one-element string array as sixth argument,
         ' where the other types pass Nothing.
         Tracciato_TerrenoDati.Add(New InfoField("DataEfficacia1", InfoField.Tipo.DataGGMMAAAA, 23, 0, True, New String() {"01010001"}, True, False, 1, 1, Nothing, "", True))
@@ -253,7 +253,7 @@ Partial Public Class Catasto
         ' property lists' internal order.
         Tracciato_Titolarita.Add(New InfoField("DataRegistrazioneAtti1", InfoField.Tipo.DataGGMMAAAA, 17, 0, True, New String() {"01010001"}, True, False, 1, 1, Nothing, "", True))
         Tracciato_Titolarita.Add(New InfoField("Partita", InfoField.Tipo.Alfanumerico, 18, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
-        Tracciato_Titolarita.Add(New InfoField("DataValidita2", InfoField.Tipo.DataGGMMAAAA, 19, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
+        Tracciato_Titolarita.Add(New InfoField("DataValidita2", InfoField.Tipo.DataGGMMAAAA, 19, 0, True, New String() {"01010001"}, True, False, 1, 1, Nothing, "", True))
         Tracciato_Titolarita.Add(New InfoField("TipoNota2", InfoField.Tipo.Alfanumerico, 20, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
         Tracciato_Titolarita.Add(New InfoField("NumeroNota2", InfoField.Tipo.Alfanumerico, 21, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))
         Tracciato_Titolarita.Add(New InfoField("ProgressivoNota2", InfoField.Tipo.Alfanumerico, 22, 0, True, Nothing, True, False, 1, 1, Nothing, "", True))

@@ -59,6 +59,16 @@ Public Class ImportTests
     End Sub
 
     <Fact>
+    Public Sub FornituraConLaDataSegnapostoNellaSecondaValiditaDellaTitolarita()
+        ' The supply writes 01010001 where a date is missing, in the second validity date of an ownership too.
+        Dim fornitura = Ambiente.ScriviFornitura(Cartella)
+        File.WriteAllLines(Path.Combine(fornitura, "H501_T1.TIT"), {"H501||5001|P|1001|F|1||1|2|||01011990|||||15011990||01010001|||||||||1"})
+        LeggiCatasto.AggiornamentiVersione.Applica()
+        Call New LeggiCatasto.Catasto().EseguiImport(fornitura, "H501")
+        Assert.Equal("1", Valore("SELECT COUNT(*) FROM CAT_Titolarita WHERE DataValidita1 IS NOT NULL AND DataValidita2 IS NULL"))
+    End Sub
+
+    <Fact>
     Public Sub GestionaleICIQuattroFile()
         Dim dichiarazioni = Scrivi("dichiarazioni.txt", "2014;1;10/05/2014;123;123")
         Dim oggetti = Scrivi("oggetti.txt", "2014;1;100;F;U;VIA ROMA;12;;1234;;12;345;3;A02;3;;;;55;0;51646;0;51646;0;10000;12;0;0;S;S;N;N;S")
