@@ -109,7 +109,7 @@ Partial Public Class Catasto
         End If
 
         ' With no PRM file, fileInfo(0) throws. ControllaFile turns that into FileNonImportabile.
-        Dim sr As New StreamReader(fileInfo(0).FullName)
+        Using sr As New StreamReader(fileInfo(0).FullName)
         sql = "  SELECT IDImport FROM CAT_ImportParametri WHERE 1=1 "
         While Not sr.EndOfStream
             ' Only the text between the first and second colon is used. Lines whose key matches no
@@ -130,6 +130,7 @@ Partial Public Class Catasto
                     sql = sql & " AND NumeroRecord=" & DB.fNum(elem(1).Trim)
             End Select
         End While
+        End Using
 
         DB.ExecQry(sql, dt)
         If dt.Rows.Count > 0 Then
@@ -193,6 +194,8 @@ Partial Public Class Catasto
             ' error.
             EliminaFlusso(IDImport)
             Throw ex
+        Finally
+            conn.Dispose()
         End Try
 
     End Sub
@@ -244,6 +247,7 @@ Partial Public Class Catasto
             End While
             sqlIns = sqlIns & ")"
             sqlValues = sqlValues & ")"
+            sr.Close()
 
             DB.ExecQry(sqlIns & sqlValues, conn)
         Catch ex As Exception
