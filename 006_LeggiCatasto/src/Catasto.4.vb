@@ -192,11 +192,11 @@ Partial Public Class Catasto
             ' Formatted with the invariant culture so the SQL literal always uses a dot as decimal
             ' separator, whatever the machine locale.
             Dim tolleranzaSql As String = tolleranza.ToString(Globalization.CultureInfo.InvariantCulture)
-            SqlDiffRendita = "(100-(RenditaGestionale/RenditaCatasto * 100))"
+            SqlDiffRendita = DB.IIf("RenditaCatasto = 0", "0", "(100-(RenditaGestionale/RenditaCatasto * 100))")
             ' Rendita deviation is measured relative to RenditaCatasto, so 900 managed against
             ' 1000 cadastral gives 100-90 = 10; with tolerance 5 that row counts as different. A
             ' value present on only one side also counts as different.
-            SqlDiffRendita = "  (" & SqlDiffRendita & "< -" & tolleranzaSql & " OR " & SqlDiffRendita & " > " & tolleranzaSql & ") OR (RenditaGestionale IS NULL AND RenditaCatasto IS NOT NULL) OR (RenditaGestionale IS NOT NULL AND RenditaCatasto IS NULL)"
+            SqlDiffRendita = "  (" & SqlDiffRendita & "< -" & tolleranzaSql & " OR " & SqlDiffRendita & " > " & tolleranzaSql & ") OR (RenditaGestionale IS NULL AND RenditaCatasto IS NOT NULL) OR (RenditaGestionale IS NOT NULL AND RenditaCatasto IS NULL) OR (RenditaCatasto = 0 AND RenditaGestionale <> 0)"
             ' The tolerance comparison only applies to rows present in both sources; rows from one
             ' source alone never match the SI branch.
             SqlDiffRendita = "(" & SqlDiffRendita & ") AND Gestionale=" & DB.fStr("S") & " AND Catasto=" & DB.fStr("S")
@@ -241,12 +241,12 @@ Partial Public Class Catasto
                     sql &= " NOT "
                 End If
                 sql &= "    ("
-                sql &= "        ((Sezione='' OR Sezione IS NULL) AND Foglio<>''                    AND Numero<>''                    AND (Subalterno='' OR Subalterno IS NULL)) "
-                sql &= "     OR ((Sezione='' OR Sezione IS NULL) AND Foglio<>''                    AND Numero<>''                    AND Subalterno<>'') "
-                sql &= "     OR (Sezione<>''                     AND (Foglio='' OR Foglio IS NULL) AND Numero<>''                    AND Subalterno<>'') "
-                sql &= "     OR (Sezione<>''                     AND Foglio<>''                    AND (Numero='' OR Numero IS NULL) AND Subalterno<>'') "
-                sql &= "     OR (Sezione<>''                     AND Foglio<>''                    AND Numero<>''                    AND (Subalterno='' OR Subalterno IS NULL)) "
-                sql &= "     OR (Sezione<>''                     AND Foglio<>''                    AND Numero<>''                    AND Subalterno<>'') "
+                sql &= "        ((Sezione='' OR Sezione IS NULL) AND Foglio IS NOT NULL AND Foglio<>'' AND Numero IS NOT NULL AND Numero<>'' AND (Subalterno='' OR Subalterno IS NULL)) "
+                sql &= "     OR ((Sezione='' OR Sezione IS NULL) AND Foglio IS NOT NULL AND Foglio<>'' AND Numero IS NOT NULL AND Numero<>'' AND Subalterno IS NOT NULL AND Subalterno<>'') "
+                sql &= "     OR (Sezione IS NOT NULL AND Sezione<>'' AND (Foglio='' OR Foglio IS NULL) AND Numero IS NOT NULL AND Numero<>'' AND Subalterno IS NOT NULL AND Subalterno<>'') "
+                sql &= "     OR (Sezione IS NOT NULL AND Sezione<>'' AND Foglio IS NOT NULL AND Foglio<>'' AND (Numero='' OR Numero IS NULL) AND Subalterno IS NOT NULL AND Subalterno<>'') "
+                sql &= "     OR (Sezione IS NOT NULL AND Sezione<>'' AND Foglio IS NOT NULL AND Foglio<>'' AND Numero IS NOT NULL AND Numero<>'' AND (Subalterno='' OR Subalterno IS NULL)) "
+                sql &= "     OR (Sezione IS NOT NULL AND Sezione<>'' AND Foglio IS NOT NULL AND Foglio<>'' AND Numero IS NOT NULL AND Numero<>'' AND Subalterno IS NOT NULL AND Subalterno<>'') "
                 sql &= "     )"
         End Select
 
