@@ -453,7 +453,7 @@ Partial Public Class Catasto
 
         sw.WriteLine("</style>")
 
-        sw.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; iso-8859-1"" />")
+        sw.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; charset=" & sw.Encoding.WebName & """ />")
         sw.WriteLine("<meta http-equiv=""Content-Language"" content=""it""" & " />")
         sw.WriteLine("</head>")
 
