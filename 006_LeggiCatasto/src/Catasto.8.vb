@@ -20,10 +20,11 @@ Partial Public Class Catasto
         End If
         Dim PercorsoOutput As String
         PercorsoOutput = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & "riepterreno.html"
-        ' False means overwrite rather than append. Encoding.Default is the machine's ANSI code
-        ' page while the header below declares iso-8859-1, so keep the two in step if either
-        ' changes, or accented headers such as Qualità will print garbled.
+        ' False means overwrite rather than append. Encoding.Default is the machine's code page,
+        ' and the header below declares the writer's own encoding, so accented headers such as
+        ' Qualità print right.
         Dim swFile As StreamWriter = New StreamWriter(PercorsoOutput, False, System.Text.Encoding.Default)
+        Try
         swFile.WriteLine("<html>")
         swFile.WriteLine("<head>")
         swFile.WriteLine("<style>")
@@ -34,7 +35,7 @@ Partial Public Class Catasto
         swFile.WriteLine("}")
         swFile.WriteLine(".testo{font-size:13px;width:800px;}")
         swFile.WriteLine("</style>")
-        swFile.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; iso-8859-1"" />")
+        swFile.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; charset=" & swFile.Encoding.WebName & """ />")
         swFile.WriteLine("<meta http-equiv=""Content-Language"" content=""it"" />")
         swFile.WriteLine("</head>")
         swFile.WriteLine("<body>")
@@ -72,7 +73,9 @@ Partial Public Class Catasto
         swFile.WriteLine("</html>")
         ' Closing flushes the buffered writer. The returned path points at a complete file only
         ' after this line.
-        swFile.Close()
+        Finally
+            swFile.Close()
+        End Try
         Return PercorsoOutput
     End Function
 
@@ -88,6 +91,7 @@ Partial Public Class Catasto
         Dim PercorsoOutput As String
         PercorsoOutput = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & "riepintestatario.html"
         Dim swFile As StreamWriter = New StreamWriter(PercorsoOutput, False, System.Text.Encoding.Default)
+        Try
         Dim tblTitolaritaSoggetto As DataTable
         swFile.WriteLine("<html>")
         swFile.WriteLine("<head>")
@@ -99,7 +103,7 @@ Partial Public Class Catasto
         swFile.WriteLine("}")
         swFile.WriteLine(".testo{font-size:13px;width:800px;}")
         swFile.WriteLine("</style>")
-        swFile.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; iso-8859-1"" />")
+        swFile.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; charset=" & swFile.Encoding.WebName & """ />")
         swFile.WriteLine("<meta http-equiv=""Content-Language"" content=""it"" />")
         swFile.WriteLine("</head>")
         swFile.WriteLine("<body>")
@@ -177,7 +181,9 @@ Partial Public Class Catasto
 
         swFile.WriteLine("</body>")
         swFile.WriteLine("</html>")
-        swFile.Close()
+        Finally
+            swFile.Close()
+        End Try
         Return PercorsoOutput
     End Function
 

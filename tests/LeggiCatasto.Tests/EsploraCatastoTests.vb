@@ -166,6 +166,21 @@ Public Class EsploraCatastoTests
     End Sub
 
     <Fact>
+    Public Sub RiepilogoTitolaritaDelTerrenoNellaCodificaCheDichiara()
+        Esplora(Sub(f)
+                    f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
+                    f.btnRTCerca.PerformClick()
+                    f.grdRTTerreno.Rows(0).Selected = True
+                    Ambiente.Esegui(AddressOf f.btnRTRiepilogoTitolarita.PerformClick)
+                End Sub)
+        ' A browser reads the page in the encoding its header declares.
+        Dim byte_ = File.ReadAllBytes(Path.Combine(LeggiCatasto.Fn.ExePath(), "Temp", "riepterreno.html"))
+        Dim dichiarata = Text.RegularExpressions.Regex.Match(Text.Encoding.ASCII.GetString(byte_), "charset=([\w-]+)")
+        Assert.True(dichiarata.Success)
+        Assert.Contains("<b>Qualità</b>", Text.Encoding.GetEncoding(dichiarata.Groups(1).Value).GetString(byte_))
+    End Sub
+
+    <Fact>
     Public Sub VisuraCatastaleDelFabbricatoInPdf()
         Dim inizio = Date.Now.AddSeconds(-1)
         Dim errore As Exception = Nothing
