@@ -158,7 +158,7 @@ Public Class Fn
         ' characters, the dd/MM/yyyy part. The Else branch is reached only by a value outside
         ' TipoData.
         Dim dt = New DataTable()
-        Dichiarazioni.DB.ExecQry("SELECT DATE_FORMAT(NOW(),'%d/%m/%Y %h:%i:%s')", dt, Nothing, Nothing)
+        Dichiarazioni.DB.ExecQry("SELECT DATE_FORMAT(NOW(),'%d/%m/%Y %H:%i:%s')", dt, Nothing, Nothing)
         Dim DateDb As String = dt.Rows(0)(0).ToString
 
         If tipo = TipoData.Breve Then
@@ -252,6 +252,7 @@ Public Class Fn
         ' The file goes to Temp beside the executable and overwrites any file of the same name.
         ' The returned path points to it. Encoding.Default is the system ANSI code page.
         Dim sr As New StreamWriter(Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome, False, System.Text.Encoding.Default)
+        Try
         sr.WriteLine("<html>")
 
         sr.WriteLine("<head>")
@@ -262,7 +263,7 @@ Public Class Fn
         sr.WriteLine("padding: 0;")
         sr.WriteLine("}")
         sr.WriteLine("</style>")
-        sr.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; iso-8859-1"" />")
+        sr.WriteLine("<meta http-equiv=""Content-Type"" content=""text/html; charset=" & sr.Encoding.WebName & """ />")
         sr.WriteLine("<meta http-equiv=""Content-Language"" content=""it"" />")
         sr.WriteLine("</head>")
 
@@ -293,7 +294,9 @@ Public Class Fn
         sr.WriteLine("</table>")
         sr.WriteLine("</body>")
         sr.WriteLine("</html>")
-        sr.Close()
+        Finally
+            sr.Close()
+        End Try
         Return Path.GetDirectoryName(System.Reflection.Assembly.GetEntryAssembly.Location) & "\Temp\" & nome
     End Function
 
