@@ -376,6 +376,9 @@ Public Class ICIGestionaleAnciCNC
             If sr IsNot Nothing Then sr.Close()
             tx.Rollback()
             Throw New Exception("Riga " & numRecord & ": " & ex.Message)
+        Finally
+            tx.Dispose()
+            conn.Dispose()
         End Try
 
     End Sub
