@@ -67,15 +67,16 @@ Public Class ImmobiliFantasma
         Dim elencoValoriSql As String
         Dim isValorizzato As Boolean
         Dim QRY As String
-        Dim ReaderFile As System.IO.StreamReader
+        Dim ReaderFile As System.IO.StreamReader = Nothing
         Dim RigaLetta As String = ""
         Dim Totale As Integer
         Dim idImport As String
         Dim percorsoInserimentoFile As String
         Dim connection As DbConnection
-        Dim transaction As DbTransaction
+        Dim transaction As DbTransaction = Nothing
 
         connection = DB.GetNewConnection()
+        Try
         transaction = connection.BeginTransaction()
 
         ReaderFile = New System.IO.StreamReader(nomeFile)
@@ -152,6 +153,11 @@ Public Class ImmobiliFantasma
         ReaderFile.Close()
 
         transaction.Commit()
+        Finally
+            If ReaderFile IsNot Nothing Then ReaderFile.Dispose()
+            If transaction IsNot Nothing Then transaction.Dispose()
+            connection.Dispose()
+        End Try
 
     End Sub
 
