@@ -370,6 +370,9 @@ Public Class Locazioni
         q &= " AND " & Dichiarazioni.DBGallarex.InFilter(elencoSog, TLMS & ".CodiceFiscale", False, False)
         If filtroCFIn IsNot Nothing Then q &= " AND " & Dichiarazioni.DBGallarex.InFilter(filtroCFIn, TLMS & ".CodiceFiscale", False, False)
 
+        'filtro indirizzo
+        If indirizzo.Trim <> "" Then q &= " AND 1=0 "
+
         'numero contratto
         If numeroContratto.Trim <> "" Then q &= " AND " & TLMD & ".Numero = " & Dichiarazioni.DBGallarex.fNum(numeroContratto)
 
