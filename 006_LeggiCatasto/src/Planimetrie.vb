@@ -73,9 +73,12 @@ Public Class Planimetrie
     Public Sub EseguiImport(ByVal path As String, ByVal nomeFile As String)
 
         Dim connJob As DbConnection = DB.GetNewConnection
-        Dim trans As DbTransaction = connJob.BeginTransaction
+        Dim trans As DbTransaction = Nothing
+        Dim sr As IO.StreamReader = Nothing
+        Try
+        trans = connJob.BeginTransaction
 
-        Dim sr As New IO.StreamReader(nomeFile)
+        sr = New IO.StreamReader(nomeFile)
 
         Dim testoRiga As String = ""
 
@@ -164,6 +167,11 @@ Public Class Planimetrie
 
         sr.Close()
         trans.Commit()
+        Finally
+            If sr IsNot Nothing Then sr.Close()
+            If trans IsNot Nothing Then trans.Dispose()
+            connJob.Dispose()
+        End Try
 
     End Sub
 
@@ -214,6 +222,7 @@ Public Class Planimetrie
         ' PercorsoFile joins archive folder, import ID and file name, plus the suffix ".001". For
         ' import 12 and NomeFile X this gives <PathFile>\ArchivioPlanimetrie\12\X.001.
         qry = "  SELECT IDPlanimetria,fIDImport,Comune,Identificativo,NomeFile," & DB.Concat(DB.fStr(LicenseManager.ProductConfiguration.Current.PathFile & "\ArchivioPlanimetrie\"), "fIDImport", "'\'", "NomeFile", DB.fStr("." & "1".PadLeft(3, "0"c))) & " AS PercorsoFile FROM CAT_Planimetrie WHERE 1=1 "
+        If sezione <> "" Then qry &= " AND Sezione=" & DB.fStr(sezione)
         qry &= " AND Foglio=" & DB.fStr(foglio)
         qry &= " AND Numero=" & DB.fStr(numero)
         qry &= " AND Subalterno=" & DB.fStr(subalterno)
@@ -327,7 +336,7 @@ Public Class Planimetrie
             If Not IO.File.Exists(nomeFilePlanimetriaCOmpleto) Then
                 Throw New Exception("File planimetrico " & nomeFilePlanimetriaCOmpleto & " non trovato")
             End If
-            File.Copy(nomeFilePlanimetriaCOmpleto, nomeFileDestinazone)
+            File.Copy(nomeFilePlanimetriaCOmpleto, nomeFileDestinazone, True)
         End If
     End Sub
 End Class

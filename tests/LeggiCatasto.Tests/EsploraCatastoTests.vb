@@ -67,6 +67,25 @@ Public Class EsploraCatastoTests
     End Sub
 
     <Fact>
+    Public Sub PlanimetrieDelFabbricatoDiUnaSezione()
+        ' A plan of the same sheet, number and sub in urban section B.
+        Dim altre = Path.Combine(Cartella, "PlanimetrieSezioneB")
+        Directory.CreateDirectory(altre)
+        File.WriteAllLines(Path.Combine(altre, "indice.txt"), {"H501|X|12346|B|12|345||3|PLN0002"})
+        File.WriteAllBytes(Path.Combine(altre, "PLN0002.001"), {4, 5, 6})
+        Call New LeggiCatasto.Planimetrie().EseguiImport(altre, Path.Combine(altre, "indice.txt"))
+        Dim planimetrie As New LeggiCatasto.frmPlanimetrie
+        planimetrie.lblSezione.Text = "B"
+        planimetrie.lblFoglio.Text = "12"
+        planimetrie.lblNumero.Text = "345"
+        planimetrie.lblSubalterno.Text = "3"
+        Dim nomi As String() = Nothing
+        Ambiente.Esegui(Sub() planimetrie.ShowDialog(),
+                        Sub(f) nomi = CType(f, LeggiCatasto.frmPlanimetrie).grdPlanimetrie.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("NomeFile").Value.ToString).ToArray())
+        Assert.Equal({"PLN0002"}, nomi)
+    End Sub
+
+    <Fact>
     Public Sub TerrenoConLeTitolarita()
         Esplora(Sub(f)
                     f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
