@@ -98,11 +98,13 @@ Public Class ReportExportIncrociAltreBancheDati
                         report = reportSoloCatastoGestioneN 'prendo le proprieta dove esiste solo la parte gestionale e manca dato catastale
                     ElseIf DatiExport.Rows(i).Item("CATASTO").ToString.Trim = "S" And DatiExport.Rows(i).Item("GESTIONALE").ToString.Trim = "N" Then
                         report = reportSoloGestioneCatastoN 'prendo le proprieta dove esiste solo dato catastale e manca quello gestionale
+                    Else
+                        report = Nothing
                     End If
                 End If
 
                 'Non incrocio i dati se manca Foglio/Numero
-                If DatiExport.Rows(i).Item("Foglio").ToString.Length > 0 AndAlso DatiExport.Rows(i).Item("Numero").ToString.Length > 0 Then
+                If report IsNot Nothing AndAlso DatiExport.Rows(i).Item("Foglio").ToString.Length > 0 AndAlso DatiExport.Rows(i).Item("Numero").ToString.Length > 0 Then
                     Dim datiCatasto As DataTable = Nothing
                     'datiCatasto 
                     If DatiExport.Rows(i).Item("Catasto").ToString = "S" Then
@@ -312,10 +314,9 @@ Public Class ReportExportIncrociAltreBancheDati
 
                     If datiCatasto IsNot Nothing AndAlso datiCatasto.Rows.Count > 0 Then
                         ' Field(Of String) returns Nothing for a DBNull code, so a null
-                        ' CodiceFiscale makes Length throw and sends the whole property to the
-                        ' error log.
+                        ' CodiceFiscale counts as a missing code.
                         If (From x In datiCatasto Where x.Field(Of String)("CodiceFiscale").Length > 0) IsNot Nothing Then
-                            soggRedditoCatast = (From x In datiCatasto Where x.Field(Of String)("CodiceFiscale").Length > 0).Count > 0
+                            soggRedditoCatast = (From x In datiCatasto Where Not String.IsNullOrEmpty(x.Field(Of String)("CodiceFiscale"))).Count > 0
                         End If
                     End If
 
@@ -324,7 +325,7 @@ Public Class ReportExportIncrociAltreBancheDati
                     ' property.
                     If datiGestionale IsNot Nothing AndAlso datiGestionale.Rows.Count > 0 And soggRedditoCatast = False Then
                         If (From x In datiGestionale Where x.Field(Of String)("CodiceFiscale").Length > 0) IsNot Nothing Then
-                            soggRedditoCatast = (From x In datiGestionale Where x.Field(Of String)("CodiceFiscale").Length > 0).Count > 0
+                            soggRedditoCatast = (From x In datiGestionale Where Not String.IsNullOrEmpty(x.Field(Of String)("CodiceFiscale"))).Count > 0
                         End If
                     End If
 

@@ -78,6 +78,8 @@ Public Class ReportExportIncrociSemplice
                         reportFileCorrente = p
                     ElseIf DatiExport.Rows(rigaCorrenteIncrocio)("CATASTO").ToString.Trim = "S" And DatiExport.Rows(rigaCorrenteIncrocio)("GESTIONALE").ToString.Trim = "N" Then
                         reportFileCorrente = s
+                    Else
+                        Continue For
                     End If
 
                 End If
