@@ -55,6 +55,7 @@ Public Class ReportExportIncrociSemplice
             n = New ReportFile(nomeFile.Insert(nomeFile.Length - 4, "_NO_IDENTIFIC_*"), False, System.Text.Encoding.UTF8)
         End If
 
+        Try
         For rigaCorrenteIncrocio As Integer = 0 To DatiExport.Rows.Count - 1
 
             testoProgressCorrente = "Esportazione incrocio " & (rigaCorrenteIncrocio + 1).ToString & " di " & DatiExport.Rows.Count & " con " & contaRigheErrori & " errori"
@@ -188,6 +189,7 @@ Public Class ReportExportIncrociSemplice
             End If
         Next
 
+        Finally
         ' Also reached after cancellation, so files are closed with what was written so far.
         If fileMultiplo Then
             p.sw.Close()
@@ -200,6 +202,7 @@ Public Class ReportExportIncrociSemplice
                 reportFileCorrente.sw.Close()
             End If
         End If
+        End Try
     End Sub
 
 End Class
