@@ -805,14 +805,14 @@ Public Class Sincronizzazione
                 End If
                 ' Owners and differences are compared only once the merged row has both sources.
                 ' The check runs again each time another row with the same key is merged in. For
-                ' rendita, spaces and zeros are stripped from both ends before comparing: "516.40"
-                ' and "516.4" count as equal, and so do "100" and "1". A row found in only one
+                ' rendita, values that read as numbers are compared as numbers: "516.40"
+                ' and "516.4" count as equal, while "100" and "1" do not. A row found in only one
                 ' source gets every Differente flag set to "N".
                 If rigaConfrontoAggiunta("Gestionale").ToString = "S" And rigaConfrontoAggiunta("Catasto").ToString = "S" Then
                     'Verifico se la rendita è differente... in quel caso segnalo...
                     rigaConfrontoAggiunta("RenditaDifferente") =
-                        If(rigaConfrontoAggiunta("RenditaCatasto").ToString.Trim(New Char() {" "c, "0"c}) <>
-                           rigaConfrontoAggiunta("RenditaGestionale").ToString.Trim(New Char() {" "c, "0"c}), "S", "N")
+                        If(NormalizzaRendita(rigaConfrontoAggiunta("RenditaCatasto").ToString) <>
+                           NormalizzaRendita(rigaConfrontoAggiunta("RenditaGestionale").ToString), "S", "N")
 
                     'Verifico se la categoria è differente... in quel caso segnalo...
                     rigaConfrontoAggiunta("CategoriaDifferente") = If(
@@ -1009,9 +1009,10 @@ Public Class Sincronizzazione
                 Next
 
                 'segnalo la data sincronizzazione e la pesatura dei files importati di Catasto nei parametri di sincronizzazione
+                ' After a cancel the rows are only partly crossed, so the flag is written as "N".
                 sql = "UPDATE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) &
                       " SET IncCatGesCatastoDocfaSincronizzati=" &
-                      DB.fStr("S") &
+                      DB.fStr(If(AnnullaOperazione, "N", "S")) &
                       ",IncCatGesDocfaPesaturaDati=" & DB.fNum(Docfa.OttieniPesaturaFile)
                 DB.ExecQry(sql)
             End Using
@@ -1058,8 +1059,9 @@ Public Class Sincronizzazione
         Next
 
         'segnalo la data sincronizzazione e la pesatura dei files importati di Catasto nei parametri di sincronizzazione
+        ' After a cancel the rows are only partly crossed, so the flag is written as "N".
         sql = "UPDATE " & Enterprise.MappaTabella("Sincronizzazione", Enterprise.BancaDati.Catasto) & " SET IncCatGesCatastoPlanimetrieSincronizzati=" &
-              DB.fStr("S") & ",IncCatGesPlanimetriePesaturaDati=" & DB.fNum(Planimetrie.OttieniPesaturaFile)
+              DB.fStr(If(AnnullaOperazione, "N", "S")) & ",IncCatGesPlanimetriePesaturaDati=" & DB.fNum(Planimetrie.OttieniPesaturaFile)
         DB.ExecQry(sql)
     End Sub
 
@@ -1078,7 +1080,9 @@ Public Class Sincronizzazione
                    ", IncrociaUtenzeElettriche=" & DB.fStr("N") &
                    ",IncrociaUtenzeGas=" & DB.fStr("N") &
                    ",IncrociaLocazioni=" & DB.fStr("N") &
-                   ",IncrociaVersamentiICI=" & DB.fStr("N"), connCat)
+                   ",IncrociaVersamentiICI=" & DB.fStr("N") &
+                   ",IncrociaTarsu=" & DB.fStr("N") &
+                   ",IncrociaVersamentiTASI=" & DB.fStr("N"), connCat)
 
         Dim dt As DataTable = Nothing
 
@@ -1262,6 +1266,12 @@ SALTAIFINECICLO:
     End Sub
 
 
+    Private Shared Function NormalizzaRendita(valore As String) As String
+        Dim numero As Double
+        If Double.TryParse(valore.Trim, numero) Then Return numero.ToString
+        Return valore.Trim
+    End Function
+
     ''' <summary>
     ''' Fills the CFPIVA, quota and denominazione flags of a comparison row. The row is called only
     ''' for keys found in both catasto and gestionale.
@@ -1287,10 +1297,10 @@ SALTAIFINECICLO:
         ' column name. dtCAT must already expose a Quota column.
         dtGEST.Columns("Possesso").ColumnName = "Quota"
 
-        ' When both sides have the same number of owners, each field is sorted on its own and
-        ' compared position by position. The pairing is by rank, not by person. With catasto A=30,
-        ' B=70 and gestionale A=70, B=30, the sorted quotas are 30,70 on both sides, so no
-        ' difference is flagged. Two empty tables also count as equal, which leaves all three
+        ' When both sides have the same number of owners, codes and names are each sorted on their
+        ' own and compared position by position. Quotas are sorted by CodiceFiscale first, so they
+        ' are paired by person. With catasto A=30, B=70 and gestionale A=70, B=30, the difference
+        ' is flagged. Two empty tables also count as equal, which leaves all three
         ' flags "N".
         If dtCAT.Rows.Count = dtGEST.Rows.Count Then
 
@@ -1321,9 +1331,9 @@ SALTAIFINECICLO:
                 End If
             Next
 
-            dtCAT.DefaultView.Sort = "Quota"
+            dtCAT.DefaultView.Sort = "CodiceFiscale, Quota"
             dtCAT = dtCAT.DefaultView.ToTable
-            dtGEST.DefaultView.Sort = "Quota"
+            dtGEST.DefaultView.Sort = "CodiceFiscale, Quota"
             dtGEST = dtGEST.DefaultView.ToTable
 
             For i As Integer = 0 To dtCAT.Rows.Count - 1

@@ -135,6 +135,48 @@ Public Class IncrociTests
     End Sub
 
     <Fact>
+    Public Sub SincronizzazioneCatastoGestionaleSegnalaLaRenditaDifferente()
+        ' Rendita 100 in the cadastre, 1 in the management data.
+        LeggiCatasto.Dichiarazioni.DB.ExecQry("UPDATE CAT_FabbricatiDati SET RenditaLire=NULL, RenditaEuro=100")
+        LeggiCatasto.Dichiarazioni.DB.ExecQry("UPDATE ENT_ICIOggetti SET RenditaDichiarata=1")
+        Sincronizza()
+        Assert.Equal("S", Valore("SELECT RenditaDifferente FROM Incrocio WHERE Foglio='12' AND Numero='345'"))
+    End Sub
+
+    <Fact>
+    Public Sub SincronizzazioneCatastoGestionaleSegnalaLeQuoteScambiateTraIProprietari()
+        ' A second owner of the building, BIANCHI LUIGI: ROSSI 30% and BIANCHI 70% in the cadastre,
+        ' ROSSI 70% and BIANCHI 30% in the management data.
+        Dim db = LeggiCatasto.Dichiarazioni.DB
+        db.ExecQry("INSERT INTO CAT_SoggettiPF SELECT * FROM CAT_SoggettiPF")
+        db.ExecQry("UPDATE CAT_SoggettiPF SET IdentificativoSoggetto=5003, CodiceFiscale='BNCLGU70A01H501X', Cognome='BIANCHI', Nome='LUIGI' WHERE rowid=(SELECT MAX(rowid) FROM CAT_SoggettiPF)")
+        db.ExecQry("INSERT INTO CAT_Titolarita SELECT * FROM CAT_Titolarita WHERE IdentificativoSoggetto=5001")
+        db.ExecQry("UPDATE CAT_Titolarita SET IdentificativoSoggetto=5003 WHERE rowid=(SELECT MAX(rowid) FROM CAT_Titolarita)")
+        db.ExecQry("UPDATE CAT_Titolarita SET QuotaNumeratore=30, QuotaDenominatore=100 WHERE IdentificativoSoggetto=5001")
+        db.ExecQry("UPDATE CAT_Titolarita SET QuotaNumeratore=70, QuotaDenominatore=100 WHERE IdentificativoSoggetto=5003")
+        db.ExecQry("INSERT INTO ENT_ICIOggetti SELECT * FROM ENT_ICIOggetti")
+        db.ExecQry("UPDATE ENT_ICIOggetti SET NumeroDichiarazione=2, PercentualeDiPossesso=30 WHERE rowid=(SELECT MAX(rowid) FROM ENT_ICIOggetti)")
+        db.ExecQry("UPDATE ENT_ICIOggetti SET PercentualeDiPossesso=70 WHERE NumeroDichiarazione=1")
+        db.ExecQry("INSERT INTO ENT_ICIAnagraficheContribuenti SELECT * FROM ENT_ICIAnagraficheContribuenti")
+        db.ExecQry("UPDATE ENT_ICIAnagraficheContribuenti SET NumeroDichiarazione=2, CodiceFiscale='BNCLGU70A01H501X', Cognome='BIANCHI', Nome='LUIGI' WHERE rowid=(SELECT MAX(rowid) FROM ENT_ICIAnagraficheContribuenti)")
+        Sincronizza()
+        Assert.Equal("N N S", Valore("SELECT CFPIVADifferente & ' ' & DenominazioneDifferente & ' ' & PercPossessoDifferente FROM Incrocio WHERE Foglio='12' AND Numero='345'"))
+    End Sub
+
+    <Fact>
+    Public Sub SincronizzazioneCatastoGestionaleAnnullataNelleVecchiePlanimetrieNonRisultaSincronizzata()
+        Sincronizza()
+        Assert.Equal("S", Valore("SELECT IncCatGesCatastoPlanimetrieSincronizzati FROM Sincronizzazione"))
+        ' A second run of the floor-plan crossing, cancelled by the user while it runs.
+        Dim s As New LeggiCatasto.Sincronizzazione With {.IDImportFlussoFabbricatiIncrociare = "1", .AnnoAnagrafeResidentiIncrociare = "2014", .IncrociaPlanimetrie = True}
+        s.SettaProgresso = Sub(corrente As Integer, massimo As Integer, descrizione As String)
+                               If descrizione.StartsWith("Passaggio 4") Then s.AnnullaOperazione = True
+                           End Sub
+        s.SincronizzaIncrociCatastoGestionale()
+        Assert.Equal("N", Valore("SELECT IncCatGesCatastoPlanimetrieSincronizzati FROM Sincronizzazione"))
+    End Sub
+
+    <Fact>
     Public Sub IncrocioCercatoConIDettagliDiCatastoEGestionale()
         Sincronizza()
         Dim righe As Integer, catasto As String = Nothing, gestionale As String = Nothing
