@@ -184,9 +184,9 @@ Public Class TASIGestionaleImportPiuTipologie
         ' count adds up across every file of one call.
         mImportAnnullato = False
         mImportNumeroErrori = 0
+        Dim sw As New IO.StreamWriter(fileLog)
         Dim conn As Common.DbConnection = Dichiarazioni.DB.GetNewConnection
         Dim trans As Common.DbTransaction = conn.BeginTransaction
-        Dim sw As New IO.StreamWriter(fileLog)
         Try
             If pathTabDovuto.Trim <> "" Then
                 ImportaTracciato(pathTabDovuto, Tracciato_TASI_DOVUTO, Tracciato_TASI_DOVUTO_NOME_TABELLA, String.Empty, dovutoEliminaDati, conn, trans, sw)
@@ -217,10 +217,10 @@ Public Class TASIGestionaleImportPiuTipologie
         mImportAnnullato = False
         mImportNumeroErrori = 0
 
+        Dim sw As New IO.StreamWriter(fileLog)
+
         Dim conn As Common.DbConnection = Dichiarazioni.DB.GetNewConnection
         Dim trans As Common.DbTransaction = conn.BeginTransaction
-
-        Dim sw As New IO.StreamWriter(fileLog)
 
         Try
             'DICHIARAZIONI
@@ -293,6 +293,7 @@ Public Class TASIGestionaleImportPiuTipologie
                 rigaCorrente = rigaCorrente + 1
 
                 Try
+                    StrQry = String.Empty
                     linea = sr.ReadLine
 
                     insertQry = ",fIDImport"
