@@ -57,7 +57,7 @@ Public Class frmEnterpriseTASIImportaVersamenti
 
         If MessageBox.Show("Avviare l'import dei file?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
             lblMessaggioImport.Text = "Caricamento in corso..."
-            bckImport.RunWorkerAsync()
+            bckImport.RunWorkerAsync(New Object() {txtFileLog.Text, txtPathTASIDovuto.Text, chkDovutoEliminaDati.Checked, txtPathTASIVersamenti.Text, chkVersatoEliminaDati.Checked})
             ' Hiding Avvia stops a second RunWorkerAsync while the worker is busy, which would
             ' throw.
             BloccaForm(True)
@@ -74,7 +74,8 @@ Public Class frmEnterpriseTASIImportaVersamenti
 
     Private Sub bckImport_DoWork(ByVal sender As Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckImport.DoWork
         Try
-            myTASIGestionale.ImportaDatiDovutoVersato(txtFileLog.Text, txtPathTASIDovuto.Text, chkDovutoEliminaDati.Checked, txtPathTASIVersamenti.Text, chkVersatoEliminaDati.Checked)
+            Dim parametri As Object() = DirectCast(e.Argument, Object())
+            myTASIGestionale.ImportaDatiDovutoVersato(CStr(parametri(0)), CStr(parametri(1)), CBool(parametri(2)), CStr(parametri(3)), CBool(parametri(4)))
             ' Result is an array of {success, error message}; RunWorkerCompleted reads index 0 and
             ' 1.
             e.Result = {True, ""}
