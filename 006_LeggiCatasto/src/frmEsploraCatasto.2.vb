@@ -139,6 +139,7 @@ Partial Public Class frmEsploraCatasto
             CaricamentoNascondi()
 
         Catch ex As Exception
+            CaricamentoNascondi()
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -237,6 +238,7 @@ Partial Public Class frmEsploraCatasto
             CaricamentoNascondi()
 
         Catch ex As Exception
+            CaricamentoNascondi()
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
