@@ -11,6 +11,7 @@ Partial Public Class frmEsploraCatasto
             Me.TerrenoSettaGriglia()
             Me.CaricamentoNascondi()
         Catch ex As Exception
+            Me.CaricamentoNascondi()
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -571,6 +572,7 @@ Partial Public Class frmEsploraCatasto
         frm.Griglia = Me.grdRIIntestatari
         frm.Intestazione = "Elenco intestatari"
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnStampaGrigliaFabbricato_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampaGrigliaFabbricato.Click
@@ -578,6 +580,7 @@ Partial Public Class frmEsploraCatasto
         frm.Griglia = Me.grdRFFabbricati
         frm.Intestazione = "Elenco fabbricati"
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub btnStampaGrigliaTerreno_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStampaGrigliaTerreno.Click
@@ -585,6 +588,7 @@ Partial Public Class frmEsploraCatasto
         frm.Griglia = Me.grdRTTerreno
         frm.Intestazione = "Elenco terreni"
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     ''' <summary>
@@ -603,6 +607,7 @@ Partial Public Class frmEsploraCatasto
             frm.VisualizzaDocumento()
             Me.CaricamentoNascondi()
             frm.ShowDialog()
+            frm.Dispose()
         Else
             MessageBox.Show("Selezionare un intestatario", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -613,7 +618,7 @@ Partial Public Class frmEsploraCatasto
     ''' identifier.
     ''' </summary>
     Private Sub btnRFRiepilogoTitolarita_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRFRiepilogoTitolarita.Click
-        If Me.grdRFFabbricati.Rows.Count > 0 Then
+        If Me.grdRFFabbricati.SelectedRows.Count > 0 Then
             Dim pdfMaker As New AccertaTu.Data.Catasto.PrintVisuraCatastale()
             ' The cell values are passed as objects, not converted to strings as in the other
             ' lookups.
