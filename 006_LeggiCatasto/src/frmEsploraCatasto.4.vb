@@ -108,6 +108,7 @@ Partial Public Class frmEsploraCatasto
             stampa.VisualizzaDocumento()
             CaricamentoNascondi()
             stampa.ShowDialog()
+            stampa.Dispose()
         Else
             MessageBox.Show("Nessun terreno presente in griglia", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
