@@ -43,6 +43,11 @@ Partial Public Class frmEsploraIncrocio
         Me.cmbFiltroUtenzeElettriche.SelectedIndex = 0
         Me.cmbFiltroPlanimetrie.SelectedIndex = 0
         Me.cmbFiltroAnagrafeResidenti.SelectedIndex = 0
+        Me.cmbFiltroUtenzeGas.SelectedIndex = 0
+        Me.cmbFiltroLocazioni.SelectedIndex = 0
+        Me.cmbFiltroVersamentiICI.SelectedIndex = 0
+        Me.cmbFiltroGestionaleTarsu.SelectedIndex = 0
+        Me.cmbFiltroVersamentiTASI.SelectedIndex = 0
     End Sub
 
     Private Sub btnSvuotaFiltri_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSvuotaFiltri.Click

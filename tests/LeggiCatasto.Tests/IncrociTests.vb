@@ -192,6 +192,24 @@ Public Class IncrociTests
     End Sub
 
     <Fact>
+    Public Sub SvuotaFiltriTogliePureIlFiltroDelleUtenzeGas()
+        Sincronizza()
+        Dim righe As Integer() = Nothing
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnEsploraIncrocio.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiCatasto.frmEsploraIncrocio)
+                            ' Only buildings with gas supplies, which this one lacks.
+                            frm.cmbFiltroUtenzeGas.SelectedItem = "SI"
+                            frm.btnCerca.PerformClick()
+                            Dim filtrate = frm.grdIncroci.Rows.Count
+                            frm.btnSvuotaFiltri.PerformClick()
+                            frm.btnCerca.PerformClick()
+                            righe = {filtrate, frm.grdIncroci.Rows.Count}
+                        End Sub)
+        Assert.Equal({0, 1}, righe)
+    End Sub
+
+    <Fact>
     Public Sub VisualizzazioneStoricaDellIncrocio()
         Sincronizza()
         Dim storica As LeggiCatasto.frmVisualizzazioneStoricaCatastoGestionaleICI = Nothing
