@@ -68,7 +68,7 @@ Public Class frmGestionaleICIAnciCNCImport
 
     Public Function ControllaSeFilePresente(ByVal nome As String) As Boolean
         For Each itm1 As ListViewItem In Me.lstFileImport.Items
-            If itm1.SubItems(1).Text & "\" & itm1.SubItems(0).Text = nome Then
+            If System.IO.Path.Combine(itm1.SubItems(1).Text, itm1.SubItems(0).Text) = nome Then
                 Return True
             End If
         Next
@@ -111,7 +111,7 @@ Public Class frmGestionaleICIAnciCNCImport
 
             Dim listImport As New List(Of InformazioniFlusso)
             For Each itm As ListViewItem In Me.lstFileImport.Items
-                Dim info As New InformazioniFlusso With {.Path = itm.SubItems(1).Text & "\" & itm.SubItems(0).Text}
+                Dim info As New InformazioniFlusso With {.Path = System.IO.Path.Combine(itm.SubItems(1).Text, itm.SubItems(0).Text)}
 
                 If Not itm.SubItems(3).Text = "" Then
                     info.IDImport = itm.SubItems(3).Text
@@ -132,7 +132,7 @@ Public Class frmGestionaleICIAnciCNCImport
 
             Dim itmPres As ListViewItem = Nothing
             For Each itm As ListViewItem In Me.lstFileImport.Items
-                If itm.SubItems(1).Text & "\" & itm.SubItems(0).Text = path Then
+                If System.IO.Path.Combine(itm.SubItems(1).Text, itm.SubItems(0).Text) = path Then
                     itmPres = itm
                     Exit For
                 End If
@@ -191,6 +191,7 @@ Public Class frmGestionaleICIAnciCNCImport
                 ' imported.
                 If info.IDImport = "" Then
                     AggiornaImportato(info.Path, -1, "")
+                    RemoveHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport
                     AddHandler impFlus.MessaggioImport, AddressOf Import_MessaggioImport
                     impFlus.EseguiImport(info.Path, utilizzaValoreImmobileComeRendita, generaProtocollo, moltiplicaPercentualeDiPossessoPer100, consideraSoloPrimoImmobileDiUnParticellaSenzaPossesso, calcolaRenditaDaValoreImmobile)
                     AggiornaImportato(info.Path, 0, "")
@@ -221,7 +222,11 @@ Public Class frmGestionaleICIAnciCNCImport
         chkConsideraPrimoImmobileRecord4.Enabled = True
         chkCalcolaRenditaValoreImmobile.Enabled = True
         importInCorso = False
-        MessageBox.Show("Procedura di import terminata", "Import avvenuto", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show("Procedura di import terminata", "Import avvenuto", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
     Private Sub btnChiudi_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnChiudi.Click
