@@ -94,7 +94,7 @@ Public Class frmGestionaleICIImport
             Me.lblMessaggioImport.Text = "Caricamento in corso..."
             ' The worker starts before the buttons swap. Annulla and Avvia share the same position
             ' and size, so hiding Avvia stops a second RunWorkerAsync while the worker is busy.
-            Me.bckImport.RunWorkerAsync()
+            Me.bckImport.RunWorkerAsync(New Object() {txtFileLog.Text, txtPathICIDichiarazioni.Text, txtPathICIOggetti.Text, txtPathICIAgevolazioni.Text, txtPathICIContribuenti.Text})
             Me.btnAnnullaImport.Visible = True
             Me.btnAvviaImport.Visible = False
             Me.btnSfogliaICIAgevolazioni.Enabled = False
@@ -112,7 +112,8 @@ Public Class frmGestionaleICIImport
     End Sub
     Private Sub bckImport_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles bckImport.DoWork
         Try
-            myIciGestionale.ImportaDati(txtFileLog.Text, txtPathICIDichiarazioni.Text, txtPathICIOggetti.Text, txtPathICIAgevolazioni.Text, txtPathICIContribuenti.Text)
+            Dim args As Object() = DirectCast(e.Argument, Object())
+            myIciGestionale.ImportaDati(CStr(args(0)), CStr(args(1)), CStr(args(2)), CStr(args(3)), CStr(args(4)))
             ' The result is always a two-item array {success, message}, and RunWorkerCompleted
             ' reads it by index 0 and 1. Any exception is caught here, so failures reach the UI as
             ' a message rather than as e.Error.
@@ -141,6 +142,10 @@ Public Class frmGestionaleICIImport
     Private Sub bckImport_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bckImport.RunWorkerCompleted
         Me.btnAnnullaImport.Visible = False
         Me.btnAvviaImport.Visible = True
+        Me.btnSfogliaICIAgevolazioni.Enabled = True
+        Me.btnSfogliaICIContribuenti.Enabled = True
+        Me.btnSfogliaICIDichiarazioni.Enabled = True
+        Me.btnSfogliaICIOggetti.Enabled = True
 
         ' This forces a full bar whatever the outcome. Maximum comes first so that Value 1 is in
         ' range.
