@@ -59,7 +59,7 @@ Public Class frmGestionaleICIImportaDovutoVersato
         If MessageBox.Show("Avviare l'import dei file?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
         lblMessaggioImport.Text = "Caricamento in corso..."
-        bckImport.RunWorkerAsync()
+        bckImport.RunWorkerAsync(New Object() {Me.txtFileLog.Text, Me.txtPathICIDovuto.Text, Me.chkDovutoEliminaDati.Checked, Me.txtPathICIVersamenti.Text, chkVersatoEliminaDati.Checked})
         btnAnnullaImport.Visible = True
         ' The cancel button sits at the same position as the start button, so swapping visibility
         ' also stops a second RunWorkerAsync while busy.
@@ -80,7 +80,8 @@ Public Class frmGestionaleICIImportaDovutoVersato
         Try
 
 
-            myICIGestionale.ImportaDatiDovutoVersato(Me.txtFileLog.Text, Me.txtPathICIDovuto.Text, Me.chkDovutoEliminaDati.Checked, Me.txtPathICIVersamenti.Text, chkVersatoEliminaDati.Checked)
+            Dim args As Object() = DirectCast(e.Argument, Object())
+            myICIGestionale.ImportaDatiDovutoVersato(CStr(args(0)), CStr(args(1)), CBool(args(2)), CStr(args(3)), CBool(args(4)))
             ' Result is always a two-element array, {success, error message}, read by
             ' RunWorkerCompleted; exceptions are turned into it, so e.Error is not used.
             e.Result = New Object() {True, ""}
@@ -112,6 +113,8 @@ Public Class frmGestionaleICIImportaDovutoVersato
     Private Sub bckImport_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bckImport.RunWorkerCompleted
         btnAnnullaImport.Visible = False
         btnAvviaImport.Visible = True
+        btnSfogliaICIDovuto.Enabled = True
+        btnSfogliaICIVersamenti.Enabled = True
         ' The bar is forced to full (1 of 1) whatever progress was last reported.
         pbarImport.Maximum = 1
         pbarImport.Value = 1
