@@ -94,9 +94,9 @@ Public Class frmVisualizzazioneStoricaCatastoGestionaleICI
                 .Columns("CodiceAgevolazione").Width = 65
                 .Columns("DescrizioneAgevolazione").HeaderText = "Descr.Agev."
                 .Columns("DescrizioneAgevolazione").Width = 85
-                .Columns("FDataInizio").HeaderText = "Descr.Agev."
+                .Columns("FDataInizio").HeaderText = "Data Inizio"
                 .Columns("FDataInizio").Width = 85
-                .Columns("FDataFine").HeaderText = "Descr.Agev."
+                .Columns("FDataFine").HeaderText = "Data Fine"
                 .Columns("FDataFine").Width = 100
                 .Columns("CodiceFiscaleComodatario").HeaderText = "C.F.Comodatario"
                 .Columns("CodiceFiscaleComodatario").Width = 135
