@@ -142,15 +142,15 @@ Public Class RuoloImport
 
         Dim IDRiga As String
 
-
-        IDImport = DB.ProssimoID("IDImport", "PosteImport", conn, trans)
-
-        Dim WBook As Workbook = Workbook.getWorkbook(pathFile)
+        Dim WBook As Workbook = Nothing
 
         Dim rigaCorrente As Integer
 
 
         Try
+            IDImport = DB.ProssimoID("IDImport", "PosteImport", conn, trans)
+
+            WBook = Workbook.getWorkbook(pathFile)
 
             sql = "  INSERT INTO PosteImport(IDImport,NomeFile,DataImport) "
             sql += " VALUES (" & DB.fNum(IDImport) & "," & DB.fStr(Path.GetFileName(pathFile)) & "," & DB.fDate(Date.Now.ToShortDateString) & ")"
@@ -261,6 +261,11 @@ Public Class RuoloImport
         Catch ex As Exception
             trans.Rollback()
             Throw ex
+        Finally
+            If WBook IsNot Nothing Then
+                WBook.close()
+            End If
+            conn.Close()
         End Try
 
     End Sub
@@ -366,6 +371,8 @@ Public Class RuoloImport
             End If
             trans.Rollback()
             Throw New Exception("Riga " & RigaCorrente & ": " & ex.Message)
+        Finally
+            conn.Close()
         End Try
     End Sub
 
