@@ -22,7 +22,7 @@ Public Class frmEsplora
         own.Activate()
         own.BringToFront()
 
-        MyBase.ShowDialog(own)
+        Return MyBase.ShowDialog(own)
 
     End Function
 
@@ -105,6 +105,9 @@ Public Class frmEsplora
 
         Catch ex As Exception
 
+            Me.ricercaCorso = False
+            Me.eventoIndesideratoRicercaIntestatari = False
+            Me.CaricamentoNascondi()
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
@@ -189,7 +192,10 @@ Public Class frmEsplora
 
             ' A cancelled search discards its table without touching the grid. The error message
             ' above is still shown, even after a cancel.
-            If Me.ricercaAnnullata Then Exit Sub
+            If Me.ricercaAnnullata Then
+                Me.eventoIndesideratoRicercaIntestatari = False
+                Exit Sub
+            End If
 
             GrigliaRiempi(Me.grdIntestatari, Me.tblRicercaIntestatari)
             Me.lblNumeroIntestatari.Text = Me.tblRicercaIntestatari.Rows.Count.ToString & " intestatari visualizzati"
@@ -209,7 +215,7 @@ Public Class frmEsplora
 
         ' This flag is set before the search so that refilling the grid does not fire ScaricaDati
         ' once per selection change. ScaricaDati runs once, explicitly, after the fill. The
-        ' cancelled-search Exit Sub above returns before this line.
+        ' cancelled-search branch above clears it before returning.
         Me.eventoIndesideratoRicercaIntestatari = False
 
     End Sub
@@ -217,6 +223,14 @@ Public Class frmEsplora
     Public Function OttieniTipoRuolo() As String
 
         Return (ComboOttieniValore(Me.cmbFiltroRuolo)).ToString.Substring(0, 1)
+
+    End Function
+
+    Private Function TipoRuoloGriglia() As String
+
+        If Me.grdIntestatari.Columns.Contains("CodicePartita") Then Return "L"
+        If Me.grdIntestatari.Columns.Contains("IDRigaPoste") Then Return "P"
+        Return ""
 
     End Function
 
@@ -505,7 +519,7 @@ Public Class frmEsplora
 
         If Me.grdIntestatari.SelectedRows.Count > 0 Then
 
-            If OttieniTipoRuolo() = "L" Then
+            If TipoRuoloGriglia() = "L" Then
 
                 'Ricerca ruolo L290
 
@@ -526,7 +540,7 @@ Public Class frmEsplora
 
                 ScaricaDatiTarsu(Me.grdIntestatari.SelectedRows(0).Cells("CFIntestatarioRuolo").Value.ToString.Trim)
 
-            ElseIf OttieniTipoRuolo() = "P" Then
+            ElseIf TipoRuoloGriglia() = "P" Then
 
                 'Ricerca ruolo POSTEL
 
@@ -574,7 +588,7 @@ Public Class frmEsplora
 
     Public Sub SettaGrigliaDatiContabili()
 
-        If OttieniTipoRuolo() = "L" Then
+        If TipoRuoloGriglia() = "L" Then
 
             Me.grdDatiContabili.Columns("fIDImport").Visible = False
             Me.grdDatiContabili.Columns("IDDatiContabili").Visible = False
@@ -599,7 +613,7 @@ Public Class frmEsplora
             Me.grdDatiContabili.Columns("InformazioniCartella").HeaderText = "Info Cartella"
             Me.grdDatiContabili.Columns("InformazioniCartella").Width = 487
 
-        ElseIf OttieniTipoRuolo() = "P" Then
+        ElseIf TipoRuoloGriglia() = "P" Then
 
             Me.grdDatiContabili.Columns("fIDImport").Visible = False
             Me.grdDatiContabili.Columns("IDDettaglio").Visible = False
@@ -751,17 +765,18 @@ Public Class frmEsplora
         If Me.grdIntestatari.SelectedRows.Count > 0 Then
             Dim frmSt As New frmStampaGriglie
             Dim obj As New RuoloEsplora()
-            If Me.OttieniTipoRuolo() = "L" Then
+            If TipoRuoloGriglia() = "L" Then
                 frmSt.NomeFile = obj.SoggettoStampaDettaglioL290(Me.grdIntestatari.SelectedRows(0).Cells("CFIntestatarioRuolo").Value.ToString, _
                                                                  Me.grdIntestatari.SelectedRows(0).Cells("fIDImport").Value.ToString, _
                                                                  Me.grdIntestatari.SelectedRows(0).Cells("CodicePartita").Value.ToString)
-            ElseIf Me.OttieniTipoRuolo() = "P" Then
+            ElseIf TipoRuoloGriglia() = "P" Then
                 frmSt.NomeFile = obj.SoggettoStampaDettaglioPostel(Me.grdIntestatari.SelectedRows(0).Cells("CODFISC").Value.ToString, _
                                                                   Me.grdIntestatari.SelectedRows(0).Cells("fIDImport").Value.ToString, _
                                                                   Me.grdIntestatari.SelectedRows(0).Cells("IDRigaPoste").Value.ToString)
             End If
             frmSt.VisualizzaDocumento()
             frmSt.ShowDialog()
+            frmSt.Dispose()
         Else
             MessageBox.Show("Selezionare il soggetto per cui si desidera ottenere il riepilogo", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -820,7 +835,7 @@ Public Class frmEsplora
             If tsbItemName = Me.btnGALLAREXRicercaIncrociata.Name Then
 
                 azione.Comando = "RicercaIncrociata_CF"
-                If Me.OttieniTipoRuolo = "L" Then
+                If TipoRuoloGriglia() = "L" Then
                     ' Tag is read late-bound as a DataGridViewRow, so Cells resolves at run time.
                     azione.Parametri.Add(Me.ctxMenuIntestatari.Tag.Cells("CFIntestatarioRuolo").Value.ToString)
                 Else
@@ -844,7 +859,7 @@ Public Class frmEsplora
                 Dim parDenominazione As String = String.Empty
 
 
-                If Me.OttieniTipoRuolo = "L" Then
+                If TipoRuoloGriglia() = "L" Then
                     parCodiceFiscale = Me.ctxMenuIntestatari.Tag.Cells("CFIntestatarioRuolo").Value.ToString
                     parDenominazione = Me.ctxMenuIntestatari.Tag.Cells("Denominazione").Value.ToString
                 Else
@@ -926,7 +941,7 @@ Public Class frmEsplora
 
         ' SettaSincronizzazione checks the connection again and hides both sync labels when it is
         ' not valid, so an unconnected state shows neither.
-        Me.SettaSincronizzazione(CBool(e.Result))
+        Me.SettaSincronizzazione(e.Error Is Nothing AndAlso CBool(e.Result))
 
         ' The "checking" label stays visible until this check completes.
         Me.lblSincronizzazioneControlloInCorso.Visible = False

@@ -106,6 +106,37 @@ Public Class EsploraTests
         Assert.True(LeggiRuolo.RuoloEsplora.RuoloTarsuSincronizzati())
     End Sub
 
+    ''' <summary>A search cancelled while it runs leaves the grid as it was; a taxpayer chosen afterwards shows his co-owners.</summary>
+    <Fact>
+    Public Sub DopoUnaRicercaAnnullataIlSoggettoSceltoMostraISuoiDati()
+        ConnettiTarsu()
+        Dim cointestatari As String = Nothing
+        Esplora(Sub(frm)
+                    Cerca(frm, "L")
+                    frm.btnRicercaIntestatari.PerformClick()
+                    frm.btnAnnullaRicercaFabbricati.PerformClick()
+                    Ambiente.Attendi(Function() frm.btnRicercaIntestatari.Enabled)
+                    Seleziona(frm, "RSSMRA60C15H501X")
+                    cointestatari = frm.lblNumeroCointestatari.Text
+                End Sub)
+        Assert.Equal("1 cointestatari visualizzati", cointestatari)
+    End Sub
+
+    ''' <summary>The Postel roll chosen in the combo after an L290 search, without searching again: a taxpayer of the L290 grid still shows his data.</summary>
+    <Fact>
+    Public Sub RuoloCambiatoDopoLaRicercaIlSoggettoSceltoMostraISuoiDati()
+        ConnettiTarsu()
+        Dim cointestatari As String = Nothing
+        Esplora(Sub(frm)
+                    Cerca(frm, "L")
+                    ' The Postel roll is the last one in the combo.
+                    frm.cmbFiltroRuolo.SelectedIndex = frm.cmbFiltroRuolo.Items.Count - 1
+                    Seleziona(frm, "RSSMRA60C15H501X")
+                    cointestatari = frm.lblNumeroCointestatari.Text
+                End Sub)
+        Assert.Equal("1 cointestatari visualizzati", cointestatari)
+    End Sub
+
     <Fact>
     Public Sub RiepilogoDatiSoggettoConIDatiMetriciTarsu()
         ConnettiTarsu()
