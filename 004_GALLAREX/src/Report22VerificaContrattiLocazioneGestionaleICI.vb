@@ -131,6 +131,7 @@ Public Class Report22VerificaContrattiLocazioneGestionaleICI
                 ' filter below uses Or, not OrElse, so AbitazionePrincipale runs even when the
                 ' filter is off. With the filter off, every group goes to the lease check.
                 If RotturaDiChiave(sez, foglio, mappale, sub_, cf, piva, tbl, i) Then
+                    Try
 
                     '##################################################
                     '# Eseguo le Verifiche                            #
@@ -149,9 +150,11 @@ Public Class Report22VerificaContrattiLocazioneGestionaleICI
                         End If
                     End If
 
-                    ' This is skipped if the row throws, so the rows of that group are carried
+                    ' This runs even if the row throws, so the rows of that group are not carried
                     ' into the next group.
-                    rigaDa = i + 1
+                    Finally
+                        rigaDa = i + 1
+                    End Try
 
                 End If
 
