@@ -298,7 +298,7 @@ Public Class Report24VerificaContrattiLocazioneGestionaleTarsu
             Case 1 'Solo persone fisiche
                 ' An 11-character code in either field marks a legal entity. For example, a fiscal
                 ' code of 16 characters with an empty VAT number is kept as a natural person.
-                strSQL &= " AND NOT (LEN(RTRIM(RTRIM(CodiceFiscale)))=11 OR LEN(RTRIM(RTRIM(PartitaIVA)))=11) "
+                strSQL &= " AND NOT (LEN(RTRIM(RTRIM(COALESCE(CodiceFiscale,''))))=11 OR LEN(RTRIM(RTRIM(COALESCE(PartitaIVA,''))))=11) "
             Case 2 'Solo soggetti giuridici
                 strSQL &= " AND (LEN(RTRIM(RTRIM(CodiceFiscale)))=11 OR LEN(RTRIM(RTRIM(PartitaIVA)))=11) "
         End Select

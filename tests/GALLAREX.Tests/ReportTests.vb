@@ -695,6 +695,14 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report24_PersonaFisicaSenzaPartitaIVA()
+        ' The taxpayer's VAT number is NULL: the natural-persons filter keeps him.
+        DenunciaTARSU()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport24)(Menu.Report24VerificaContrattiLocazioneDaToolStripMenuItem, Sub(f) f.cmbTipoSoggetto.SelectedIndex = 1, "report24.csv")
+        VerificaRiga(esito, "report24.csv", """GESTAR"";""" & CF & """")
+    End Sub
+
+    <Fact>
     Public Sub Report25_ContributoAlloggiativoConRedditiENucleo()
         Inserisci("INSERT INTO GDT_contributoalloggiativodomande (Progressivo,Inserimento,CognomeNome,Indirizzo,TipoLavoratore,NumeroVani,SupComplessivaMQ,Numero,Data,FigliCarico,AltriComponenti,TotaleComponenti,RedditoImponibileComplessivo,CanoneAnnuo,MesiLocazione,FASCIA,IDDomanda,fIDImport) " &
                   "VALUES (1,10,'ROSSI MARIO','VIA ROMA 1','DIPENDENTE',3,60,1,'2010-03-01',0,0,1,12000,4800,12,'A',1,1)",
