@@ -134,7 +134,9 @@ Public Class Report27VerificaResidenzaEntroMesiFiniImpostaRegistro
                                                                                                    If filtroCategoriaEscludere.Trim() <> "" Then
                                                                                                        incluso = incluso And filtroCategoriaEscludere.Split(","c).All(Function(y) Not x.Field(Of String)("Categoria").ToUpper.Contains(y.ToUpper))
                                                                                                    End If
-                                                                                                   incluso = incluso Or filtroEscludiDettagliCatEccetto.Split(","c).Any(Function(y) x.Field(Of String)("Categoria").ToUpper.Contains(y.ToUpper))
+                                                                                                   If filtroEscludiDettagliCatEccetto.Trim() <> "" Then
+                                                                                                       incluso = incluso Or filtroEscludiDettagliCatEccetto.Split(","c).Any(Function(y) x.Field(Of String)("Categoria").ToUpper.Contains(y.ToUpper))
+                                                                                                   End If
                                                                                                    Return incluso
                                                                                                End Function).CopyToDataTable()
                 End If
