@@ -249,6 +249,7 @@ Public Class TARSUGestionaleImportPiuTipologie
                     strLetta = file.ReadLine()
                     sCampiInsert = ""
                     sValoriInsert = ""
+                    sql = String.Empty
                     Dim info As InfoFieldV2
                     For Each info In tracciato
                         sCampiInsert += "," & info.Nome
