@@ -35,10 +35,10 @@ Public Class TARSUMorosi
 
         Dim DBC As DbConnection = Dichiarazioni.DB.GetNewConnection
         Dim DBT As DbTransaction = DBC.BeginTransaction
-        Dim IDImportMorosi As String = Dichiarazioni.DB.ProssimoID("IDImportMorosi", "dbo.ENT_TARSU_MorosiImport", DBC, DBT)
         Dim wb As NExcel.Workbook = Nothing
 
         Try
+            Dim IDImportMorosi As String = Dichiarazioni.DB.ProssimoID("IDImportMorosi", "dbo.ENT_TARSU_MorosiImport", DBC, DBT)
             wb = NExcel.Workbook.getWorkbook(pathFile)
             Dim SQLComm As String = ""
             'Salvataggio nuova importazione e recupero ID
