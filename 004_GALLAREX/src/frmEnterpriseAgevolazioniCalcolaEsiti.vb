@@ -27,6 +27,8 @@ Public Class frmEnterpriseAgevolazioniCalcolaEsiti
             Else
                 '--- Annulliamo
                 bckCalcolaEsitiAutomatici.CancelAsync()
+                ' The form is closed by RunWorkerCompleted once the worker has stopped.
+                e.Cancel = True
             End If
         End If
 
@@ -53,6 +55,7 @@ Public Class frmEnterpriseAgevolazioniCalcolaEsiti
 
         '--- Apriamo il file di log degli errori
         Dim strErrore As System.IO.StreamWriter = Fn.CreateStreamWriter("LOG\agevolazioniesitocalcoloautomatico" & DateTime.Now.ToString("yyyyMMddHHmmss") & ".log")
+        Try
 
         '--- Imposta il già calcolato CSRedditi a Nothing per ricalcolarli
         Dim qry = "UPDATE ENT_AgevolazioniRichieste SET EsitoCalcolatoAutomatico=NULL,CSRedditi=NULL,CSRendimentoPatrimonioMobiliare=NULL,CSDetrazioni=NULL,CSPatrimonioImmobiliare=NULL,CSScalaEquiv=NULL,CSPatrimonioMobiliare=PatrimonioMobiliare,CSDetrazionePatrimonioImmobiliare=NULL " & _
@@ -166,8 +169,10 @@ Public Class frmEnterpriseAgevolazioniCalcolaEsiti
 
         Next
 
-        ' Also reached after a cancel, since Exit For only leaves the loop.
+        Finally
+        ' Also reached after a cancel, since Exit For only leaves the loop, and after an error.
         strErrore.Close()
+        End Try
     End Sub
 
     ''' <summary>
