@@ -275,6 +275,7 @@ Public Class ICIGestionaleImportPiuTipologie
             While (sr.EndOfStream = False)
 
                 currentrow = currentrow + 1
+                strqry = String.Empty
 
                 ' A failing row is logged and counted, then skipped. Reading continues with the
                 ' next line, so one bad row does not stop the file.
