@@ -695,6 +695,14 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report24_PersonaFisicaSenzaPartitaIVA()
+        ' The taxpayer's VAT number is NULL: the natural-persons filter keeps him.
+        DenunciaTARSU()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport24)(Menu.Report24VerificaContrattiLocazioneDaToolStripMenuItem, Sub(f) f.cmbTipoSoggetto.SelectedIndex = 1, "report24.csv")
+        VerificaRiga(esito, "report24.csv", """GESTAR"";""" & CF & """")
+    End Sub
+
+    <Fact>
     Public Sub Report25_ContributoAlloggiativoConRedditiENucleo()
         Inserisci("INSERT INTO GDT_contributoalloggiativodomande (Progressivo,Inserimento,CognomeNome,Indirizzo,TipoLavoratore,NumeroVani,SupComplessivaMQ,Numero,Data,FigliCarico,AltriComponenti,TotaleComponenti,RedditoImponibileComplessivo,CanoneAnnuo,MesiLocazione,FASCIA,IDDomanda,fIDImport) " &
                   "VALUES (1,10,'ROSSI MARIO','VIA ROMA 1','DIPENDENTE',3,60,1,'2010-03-01',0,0,1,12000,4800,12,'A',1,1)",
@@ -709,6 +717,21 @@ Public Class ReportTests
                                                               End Sub, "report25.csv")
         ' The 730 income of the household, 12000, as declared in the request.
         VerificaRiga(esito, "report25.csv", """12000"";""0"";""12000"";D;""CONALLOG"";""" & CF & """")
+        VerificaRiga(esito, "report25.csv", "D;CATASTO;""" & CF & """", """A02""")
+    End Sub
+
+    <Fact>
+    Public Sub Report25_RichiedenteSenzaNucleoConImmobili()
+        ' The applicant is not in the registry of residents, so he has no household, and owns the building 10/20/3.
+        Inserisci("INSERT INTO GDT_contributoalloggiativodomande (Progressivo,Inserimento,CognomeNome,Indirizzo,TipoLavoratore,NumeroVani,SupComplessivaMQ,Numero,Data,FigliCarico,AltriComponenti,TotaleComponenti,RedditoImponibileComplessivo,CanoneAnnuo,MesiLocazione,FASCIA,IDDomanda,fIDImport) " &
+                  "VALUES (1,10,'ROSSI MARIO','VIA ROMA 1','DIPENDENTE',3,60,1,'2010-03-01',0,0,1,12000,4800,12,'A',1,1)",
+                  "INSERT INTO GDT_contributoalloggiativoliquidazioni (Progressivo,Inserimento,Fascia,CognomeNome,DataNascita,CodiceFiscale,Indirizzo,ContributoAttribuito,IDAgevolazione,fIDImport) VALUES (1,10,'A','ROSSI MARIO','1960-01-01','" & CF & "','VIA ROMA 1',1000,1,1)")
+        CatastoFabbricati()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport25)(Menu.Report25VerificaContributoAlloggiativoToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtFiltroAnno.Text = "2010"
+                                                                  f.cmbPVFlussoCatastoFabbricati.SelectedIndex = 0
+                                                              End Sub, "report25.csv")
         VerificaRiga(esito, "report25.csv", "D;CATASTO;""" & CF & """", """A02""")
     End Sub
 
@@ -783,6 +806,13 @@ Public Class ReportTests
         Assert.Contains("1;D;R7A;300;NO;08/01/2010;1;" & CF & ";ROSSI;MARIO;2009;TABC;2009000123;0434;;VIA ROMA 1", righe)
     End Sub
 
+    ''' <summary>A run started before choosing the output file is refused.</summary>
+    <Fact>
+    Public Sub Report30_SenzaFileRifiutato()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport30)(Menu.Report30VerificaStatoDellaRiscossioneMenuItem, Nothing, Nothing)
+        Assert.Equal("Selezionare il percorso ed il nome del file", esito)
+    End Sub
+
     <Fact>
     Public Sub Report31_NotaConIntestatariDiversiDalGestionaleICI()
         NotaVariazioneICI()
@@ -797,6 +827,13 @@ Public Class ReportTests
         Dim dt As DataTable = Nothing
         ici.ExecQry("SELECT CodiceFiscale, AnnoDichiarazione, fIDTipoDichiarazione FROM Report31Dichiarazioni", dt)
         Assert.Equal({"VRDLGU50A01H501X", "2009", "3"}, dt.Rows.Cast(Of DataRow).Single().ItemArray.Select(Function(v) v.ToString()))
+    End Sub
+
+    ''' <summary>A run started before choosing the output file is refused.</summary>
+    <Fact>
+    Public Sub Report31_SenzaFileRifiutato()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport31)(Menu.Report31ConfrontoGestionaleICI, Nothing, Nothing)
+        Assert.Equal("Selezionare il percorso ed il nome del file", esito)
     End Sub
 
     <Fact>
@@ -826,6 +863,15 @@ Public Class ReportTests
         Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport32)(Menu.Report32VerificaVariazioniICIAnagrafeResidenti, Nothing, "report32.csv")
         Assert.StartsWith("Elaborazione conclusa con successo", esito)
         Assert.Contains("1;D;I;10/05/2009;;10;20;3;A02;VIA ROMA 1;VIA ROMA 1;" & CF & ";ROSSI MARIO;10,00%;N1", File.ReadAllLines(Path.Combine(Avvio.Cartella, "report32.csv")))
+    End Sub
+
+    ''' <summary>Started without an output file, the report asks for one instead of running.</summary>
+    <Fact>
+    Public Sub Report32_SenzaFileDiUscitaChiedeIlFile()
+        NotaVariazioneICI()
+        Anagrafe(2009)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport32)(Menu.Report32VerificaVariazioniICIAnagrafeResidenti, Nothing, Nothing)
+        Assert.Equal("Selezionare il percorso ed il nome del file", esito)
     End Sub
 
     <Fact>
@@ -879,6 +925,22 @@ Public Class ReportTests
         Dim strada = strade.Rows.Cast(Of DataRow).Single()
         Assert.Equal("VIA ROMA", strada("Indirizzo"))
         Assert.Equal("1", strada("Civico").ToString())
+    End Sub
+
+    ''' <summary>A street not yet corrected, chosen in the grid: the proposed split keeps its civic number.</summary>
+    <Fact>
+    Public Sub Stradario_BonificaProponeIlCivicoDellIndirizzo()
+        DichiarazioneICI()
+        Dim proposta As String() = Nothing
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseStradarioBonifica)(Menu.mnuGallarexPlusStradario, Sub(f) f.tabcStradario.SelectedIndex = 1, Nothing, "btnICIAvviaGenerazione",
+                                                                       Sub(f)
+                                                                           f.txtICICerca.PerformClick()
+                                                                           f.grdICIBonificaStradario.ClearSelection()
+                                                                           f.grdICIBonificaStradario.Rows(0).Selected = True
+                                                                           proposta = {f.txtICIBonSpecifica.Text, f.txtICIBonDenominazione.Text.Trim(), f.txtICIBonCivico.Text}
+                                                                       End Sub)
+        Assert.Equal("Operazione completata", esito)
+        Assert.Equal({"VIA", "ROMA", "1"}, proposta)
     End Sub
 
     <Fact>

@@ -67,6 +67,20 @@ Public Class DichiarazioneTests
     End Sub
 
     <Fact>
+    Public Sub DichiarazioneUtenteSenzaFlagFraLeNonConvalidateENonScartate()
+        DichiarazioneUtente()
+        ' A declaration saved before its flags were filled in (a database of an earlier version): both are empty.
+        ICI.Dichiarazioni.DB.ExecQry("UPDATE DichiarazioniUtente SET Convalidata=NULL, Scartata=NULL")
+        Dichiarazioni(Sub(frm)
+                          frm.cmbFiltroConvalida.SelectedIndex = 2
+                          frm.cmbFiltroScartato.SelectedIndex = 2
+                          Ambiente.Clic(frm.btnCercaIntestatario)
+                          ' The three originals and the user's declaration: none validated or discarded.
+                          Assert.Equal(4, frm.grdIntestatario.Rows.Count)
+                      End Sub)
+    End Sub
+
+    <Fact>
     Public Sub CompilaDallaNotaDelFlusso()
         Dichiarazioni(Sub(frm)
                           Compila(frm, "RSSMRA60C15H501X")
@@ -126,6 +140,32 @@ Public Class DichiarazioneTests
                           Assert.Equal("Favore", frm.grdImmobili.Rows.Cast(Of DataGridViewRow).Single().Cells("Titolarita").Value.ToString)
                       End Sub)
         Assert.Equal("12/08/1980", Ambiente.Righe("SELECT ContribuenteDataNascita FROM DichiarazioniUtente").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub ContitolareDellaDichiarazioneUtenteRilettoColSuoDomicilio()
+        ' BIANCHI MARIA's declaration with a co-owner born in Milan who lives in Rome, as SALVA stores it.
+        Dim d As New ICI.Dichiarazione With {.AnnoDichiarazione = "2012"}
+        With d.ContribuenteInfo
+            .CodiceFiscale = "BNCMRA80M52D612Q"
+            .Denominazione = "BIANCHI"
+            .Nome = "MARIA"
+            .PersonaFisica = True
+        End With
+        d.Contitolari.Add(New ICI.Contitolare With {.Lotto = "1", .CodiceFiscale = "VRDNNA65D50F205Y", .Cognome = "VERDI", .Nome = "ANNA", .Sesso = "F",
+                                                     .ComuneNascita = "MILANO", .ProvinciaNascita = "MI", .DataNascita = "10/04/1965",
+                                                     .DomicilioFiscale = "VIA APPIA 5", .CAP = "00100", .Comune = "ROMA", .Provincia = "RM", .Possesso = "50", .MesiPossesso = "12"})
+        d.InserisciDichiarazioneUtente()
+        Dichiarazioni(Sub(frm)
+                          Compila(frm, "BNCMRA80M52D612Q")
+                          frm.tabcWizard.SelectedIndex = 1
+                          Ambiente.Seleziona(frm.grdContitolare, 0)
+                          Ambiente.Apri(Of ICI.frmDichiarazioneContitolari)(Sub() frm.btnVisualizza.PerformClick(),
+                                                                            Sub(c)
+                                                                                Assert.Equal("ROMA", c.txtComuneDomicilio.Text)
+                                                                                Assert.Equal("MILANO", c.txtComuneNascita.Text)
+                                                                            End Sub)
+                      End Sub)
     End Sub
 
     <Fact>
@@ -229,6 +269,31 @@ Public Class DichiarazioneTests
     End Sub
 
     <Fact>
+    Public Sub EsportazioneCsvSuUnFileCheNonSiPuoScrivere()
+        ' The folder chosen for the file is no longer there when the export starts.
+        Dim cartellaCsv = Path.Combine(Cartella, "csv")
+        Directory.CreateDirectory(cartellaCsv)
+        Dim csv = Path.Combine(cartellaCsv, "dichiarazioni.csv")
+        Ambiente.Apri(Of ICI.frmExportCSVDichiarazioni)(Sub() Principale.btnEsporta.PerformClick(),
+                                                        Sub(frm)
+                                                            frm.cmbAnnoDichiarazione.Text = "2012"
+                                                            Dim t = Ambiente.RispondiAlDialogo(csv)
+                                                            frm.btnSalvaNome.PerformClick()
+                                                            t.Stop()
+                                                            Directory.Delete(cartellaCsv)
+                                                            Ambiente.Clic(frm.btnAvviaExport)
+                                                            Dim fine = Date.Now.AddSeconds(30)
+                                                            While (Ambiente.Messaggi.Count = 0 OrElse frm.bckExport.IsBusy) AndAlso Date.Now < fine
+                                                                Application.DoEvents()
+                                                                Threading.Thread.Sleep(50)
+                                                            End While
+                                                        End Sub)
+        ' The user is told that no file was written.
+        Assert.Contains(cartellaCsv, Ambiente.Messaggi.Single())
+        Assert.False(File.Exists(csv))
+    End Sub
+
+    <Fact>
     Public Sub TracciatoCncDelleDichiarazioni()
         Dim cnc = Path.Combine(Cartella, "cnc.txt")
         Ambiente.Apri(Of ICI.frmExportTracciatoCNC)(Sub() Principale.btnTracciatoCNC.PerformClick(),
@@ -255,6 +320,35 @@ Public Class DichiarazioneTests
         Assert.All(record, Sub(r) Assert.Equal(498, r.Length))
         ' The parameters stay for the next export.
         Assert.Equal("ROMA", Ambiente.Righe("SELECT NomeComune FROM TracciatoCNCParametri").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub TracciatoCncSuUnFileCheNonSiPuoScrivere()
+        ' The folder chosen for the file is no longer there when the export starts.
+        Dim cartellaCnc = Path.Combine(Cartella, "invio")
+        Directory.CreateDirectory(cartellaCnc)
+        Dim cnc = Path.Combine(cartellaCnc, "cnc.txt")
+        Ambiente.Apri(Of ICI.frmExportTracciatoCNC)(Sub() Principale.btnTracciatoCNC.PerformClick(),
+                                                    Sub(frm)
+                                                        frm.txtDataInvio.Text = "15/01/2013"
+                                                        frm.txtNomeComune.Text = "ROMA"
+                                                        frm.txtSiglaProvincia.Text = "RM"
+                                                        frm.txtProgressivoInvio.Text = "1"
+                                                        frm.txtCodiceISTATComune.Text = "058091"
+                                                        frm.cmbAnnoDichiarazione.Text = "2012"
+                                                        Dim t = Ambiente.RispondiAlDialogo(cnc)
+                                                        frm.btnSalvaNome.PerformClick()
+                                                        t.Stop()
+                                                        Directory.Delete(cartellaCnc)
+                                                        Ambiente.Clic(frm.btnAvviaExport)
+                                                        Dim fine = Date.Now.AddSeconds(30)
+                                                        While (Ambiente.Messaggi.Count = 0 OrElse frm.bckEsportaTracciato.IsBusy) AndAlso Date.Now < fine
+                                                            Application.DoEvents()
+                                                            Threading.Thread.Sleep(50)
+                                                        End While
+                                                    End Sub)
+        Assert.StartsWith("Esportazione interrotta:", Ambiente.Messaggi.Single())
+        Assert.False(File.Exists(cnc))
     End Sub
 
 End Class

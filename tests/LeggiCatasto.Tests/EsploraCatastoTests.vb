@@ -67,6 +67,25 @@ Public Class EsploraCatastoTests
     End Sub
 
     <Fact>
+    Public Sub PlanimetrieDelFabbricatoDiUnaSezione()
+        ' A plan of the same sheet, number and sub in urban section B.
+        Dim altre = Path.Combine(Cartella, "PlanimetrieSezioneB")
+        Directory.CreateDirectory(altre)
+        File.WriteAllLines(Path.Combine(altre, "indice.txt"), {"H501|X|12346|B|12|345||3|PLN0002"})
+        File.WriteAllBytes(Path.Combine(altre, "PLN0002.001"), {4, 5, 6})
+        Call New LeggiCatasto.Planimetrie().EseguiImport(altre, Path.Combine(altre, "indice.txt"))
+        Dim planimetrie As New LeggiCatasto.frmPlanimetrie
+        planimetrie.lblSezione.Text = "B"
+        planimetrie.lblFoglio.Text = "12"
+        planimetrie.lblNumero.Text = "345"
+        planimetrie.lblSubalterno.Text = "3"
+        Dim nomi As String() = Nothing
+        Ambiente.Esegui(Sub() planimetrie.ShowDialog(),
+                        Sub(f) nomi = CType(f, LeggiCatasto.frmPlanimetrie).grdPlanimetrie.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("NomeFile").Value.ToString).ToArray())
+        Assert.Equal({"PLN0002"}, nomi)
+    End Sub
+
+    <Fact>
     Public Sub TerrenoConLeTitolarita()
         Esplora(Sub(f)
                     f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
@@ -163,6 +182,21 @@ Public Class EsploraCatastoTests
         Dim pagina = File.ReadAllText(Path.Combine(LeggiCatasto.Fn.ExePath(), "Temp", "riepterreno.html"), Text.Encoding.GetEncoding("iso-8859-1"))
         Assert.Contains("ALFA SRL", pagina)
         Assert.Contains("88", pagina)
+    End Sub
+
+    <Fact>
+    Public Sub RiepilogoTitolaritaDelTerrenoNellaCodificaCheDichiara()
+        Esplora(Sub(f)
+                    f.tabcntEsploraDati.SelectedTab = f.tabpTerreno
+                    f.btnRTCerca.PerformClick()
+                    f.grdRTTerreno.Rows(0).Selected = True
+                    Ambiente.Esegui(AddressOf f.btnRTRiepilogoTitolarita.PerformClick)
+                End Sub)
+        ' A browser reads the page in the encoding its header declares.
+        Dim byte_ = File.ReadAllBytes(Path.Combine(LeggiCatasto.Fn.ExePath(), "Temp", "riepterreno.html"))
+        Dim dichiarata = Text.RegularExpressions.Regex.Match(Text.Encoding.ASCII.GetString(byte_), "charset=([\w-]+)")
+        Assert.True(dichiarata.Success)
+        Assert.Contains("<b>Qualità</b>", Text.Encoding.GetEncoding(dichiarata.Groups(1).Value).GetString(byte_))
     End Sub
 
     <Fact>
