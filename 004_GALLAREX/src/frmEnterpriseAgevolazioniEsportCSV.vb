@@ -227,13 +227,11 @@ Public Class frmEnterpriseAgevolazioniEsportCSV
             End Try
         Next
 
-        streamErrori.Close()
-        streamFile.Close()
-        MessageBox.Show("Esportazione domande completato", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Finally
             If streamErrori IsNot Nothing Then streamErrori.Close()
             If streamFile IsNot Nothing Then streamFile.Close()
         End Try
+        MessageBox.Show("Esportazione domande completato", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
 
     ''' <summary>

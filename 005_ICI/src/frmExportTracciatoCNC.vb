@@ -152,11 +152,7 @@ Public Class frmExportTracciatoCNC
     End Sub
 
     Public Sub EsportaDichiarazioni(ByVal annoDichiarazione As String, ByVal filtroConvalida As Integer, ByVal filtroScartato As Integer, ByVal filtroTipoDichiarazione As Integer, ByVal nomeFile As String)
-        ' On the worker thread the exporter was already prepared on the UI thread.
-        If Me.InvokeRequired = False Then
-            PreparaTracciato()
-        End If
-
+        ' The exporter was prepared on the UI thread before the worker started.
         Me.myTracciatoCNC.EsportaTracciato(nomeFile, annoDichiarazione, filtroConvalida, filtroScartato, filtroTipoDichiarazione, Me.myFiltroSoggettiAttivi, Me.myEscludiContitolari)
     End Sub
 
