@@ -117,8 +117,11 @@ Public Class frmReportConfronto
         lblPercentuale.Text = ""
         txtNomeFileCSV.Text = ""
         txtNomeFilePDF.Text = ""
-        ' Only a cancelled run gets a message here. CSV exports show their own completion message
+        ' Only a cancelled or failed run gets a message here. CSV exports show their own completion message
         ' from the worker, and PDF exports show none.
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Errore durante l'esportazione: " & e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
         If annullaExport Then
             MessageBox.Show("Esportazione annullata", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             annullaExport = False
@@ -173,7 +176,9 @@ Public Class frmReportConfronto
         myDocument.SetPageSize(PageSize.A4.Rotate)
         ' The writer must be attached before Open so it receives the content. FileMode.Create
         ' replaces an existing file.
-        PdfWriter.GetInstance(myDocument, New FileStream(nomeFile, FileMode.Create))
+        Dim fsPdf As New FileStream(nomeFile, FileMode.Create)
+        PdfWriter.GetInstance(myDocument, fsPdf)
+        Try
         myDocument.Open()
         Dim grigio As New iTextSharp.text.Color(System.Drawing.Color.LightGray)
 
@@ -374,6 +379,14 @@ Public Class frmReportConfronto
         Next
 
         myDocument.Close()
+        Catch
+            Try
+                myDocument.Close()
+            Catch
+            End Try
+            fsPdf.Close()
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
@@ -396,7 +409,9 @@ Public Class frmReportConfronto
         Dim myDocument As New Document()
         myDocument.SetMargins(10, 10, 10, 10)
         myDocument.SetPageSize(PageSize.A4.Rotate)
-        PdfWriter.GetInstance(myDocument, New FileStream(nomeFile, FileMode.Create))
+        Dim fsPdf As New FileStream(nomeFile, FileMode.Create)
+        PdfWriter.GetInstance(myDocument, fsPdf)
+        Try
         myDocument.Open()
         Dim grigio As New iTextSharp.text.Color(System.Drawing.Color.LightGray)
 
@@ -523,6 +538,14 @@ Public Class frmReportConfronto
         Next
 
         myDocument.Close()
+        Catch
+            Try
+                myDocument.Close()
+            Catch
+            End Try
+            fsPdf.Close()
+            Throw
+        End Try
 
     End Sub
 
@@ -548,7 +571,9 @@ Public Class frmReportConfronto
         Dim myDocument As New Document()
         myDocument.SetPageSize(PageSize.A4.Rotate)
         myDocument.SetMargins(10, 10, 10, 10)
-        PdfWriter.GetInstance(myDocument, New FileStream(nomeFile, FileMode.Create))
+        Dim fsPdf As New FileStream(nomeFile, FileMode.Create)
+        PdfWriter.GetInstance(myDocument, fsPdf)
+        Try
         myDocument.Open()
         Dim grigio As New iTextSharp.text.Color(System.Drawing.Color.LightGray)
 
@@ -725,6 +750,14 @@ Public Class frmReportConfronto
         Next
 
         myDocument.Close()
+        Catch
+            Try
+                myDocument.Close()
+            Catch
+            End Try
+            fsPdf.Close()
+            Throw
+        End Try
 
     End Sub
 
@@ -747,7 +780,9 @@ Public Class frmReportConfronto
         Dim myDocument As New Document()
         myDocument.SetMargins(10, 10, 10, 10)
         myDocument.SetPageSize(PageSize.A4.Rotate)
-        PdfWriter.GetInstance(myDocument, New FileStream(nomeFile, FileMode.Create))
+        Dim fsPdf As New FileStream(nomeFile, FileMode.Create)
+        PdfWriter.GetInstance(myDocument, fsPdf)
+        Try
         myDocument.Open()
         Dim grigio As New iTextSharp.text.Color(System.Drawing.Color.LightGray)
 
@@ -870,6 +905,14 @@ Public Class frmReportConfronto
         Next
 
         myDocument.Close()
+        Catch
+            Try
+                myDocument.Close()
+            Catch
+            End Try
+            fsPdf.Close()
+            Throw
+        End Try
     End Sub
 
     ''' <summary>
@@ -925,6 +968,7 @@ Public Class frmReportConfronto
         ' Encoding.UTF8 makes StreamWriter write a byte order mark at the start of the file, and
         ' the split files get one too. False truncates an existing file with the same name.
         Dim Writer As StreamWriter = New StreamWriter(nomeFile, False, System.Text.Encoding.UTF8)
+        Try
 
         Dim CF_PIVASoggettoTrovato As Boolean
         Dim i As Int32
@@ -991,7 +1035,7 @@ Public Class frmReportConfronto
                     testo = FormattaValoreCsv(fileCounter) & ";A;I;"
                     testo &= FormattaValoreCsv(interoneRiga1) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("CF").ToString) & ";"
-                    testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("Denominazione").ToString) & " " & FormattaValoreCsv(tb_anagrafica.Rows(i)("Nome").ToString) & ";"
+                    testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("Denominazione").ToString & " " & tb_anagrafica.Rows(i)("Nome").ToString) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("DataNascita").ToString) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("comune").ToString) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("Sesso").ToString) & ";"
@@ -1031,16 +1075,20 @@ Public Class frmReportConfronto
                 ' the chosen name. So "C:\out\report.csv" becomes "C:\out\report_2.csv", then "_3"
                 ' and so on, while the first file keeps the plain name. This needs a
                 ' four-character extension such as the ".csv" the dialog adds. The name comes from
-                ' the text box, not from nomeFile.
-                Writer = New StreamWriter(txtNomeFileCSV.Text.Insert(Me.txtNomeFileCSV.Text.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
+                ' nomeFile.
+                Writer = New StreamWriter(nomeFile.Insert(nomeFile.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
             End If
         Next
 
         Writer.Close()
+        Catch
+            Writer.Close()
+            Throw
+        End Try
 
         ' Reached only when the loop runs to the end, since a cancel leaves through Exit Sub
         ' above. The message is shown from the worker thread.
-        MessageBox.Show("Esportazione dati completata", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
     ''' <summary>
@@ -1050,6 +1098,7 @@ Public Class frmReportConfronto
     Public Sub CsvTarsuL290(ByVal filtroRuolo As String, ByVal filtroProgMinuta As String, ByVal filtroCatDMTarsu As String, ByVal nomeFile As String)
         Dim conta_errori As Integer = 0
         Dim Writer As StreamWriter = New StreamWriter(nomeFile, False, System.Text.Encoding.UTF8)
+        Try
         Dim CF_PIVASoggettoTrovato As Boolean
         Dim i As Int32
         Dim contaRecord As Integer
@@ -1100,7 +1149,7 @@ Public Class frmReportConfronto
                     testo = FormattaValoreCsv(fileCounter) & ";A;I;"
                     testo &= FormattaValoreCsv(interoneRiga1) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("CF").ToString) & ";"
-                    testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("Denominazione").ToString) & " " & FormattaValoreCsv(tb_anagrafica.Rows(i)("Nome").ToString) & ";"
+                    testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("Denominazione").ToString & " " & tb_anagrafica.Rows(i)("Nome").ToString) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("DataNascita").ToString) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("comune").ToString) & ";"
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("Sesso").ToString) & ";"
@@ -1131,13 +1180,17 @@ Public Class frmReportConfronto
                 contaRecord = 0
                 contaFile += 1
                 Writer.Close()
-                Writer = New StreamWriter(txtNomeFileCSV.Text.Insert(Me.txtNomeFileCSV.Text.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
+                Writer = New StreamWriter(nomeFile.Insert(nomeFile.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
             End If
         Next
 
         Writer.Close()
+        Catch
+            Writer.Close()
+            Throw
+        End Try
 
-        MessageBox.Show("Esportazione dati completata", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 
@@ -1150,6 +1203,7 @@ Public Class frmReportConfronto
         Dim conta_errori As Integer = 0
 
         Dim Writer As StreamWriter = New StreamWriter(nomeFile, False, System.Text.Encoding.UTF8)
+        Try
 
 
         Dim Ruolo As New RuoloEsplora
@@ -1239,7 +1293,7 @@ Public Class frmReportConfronto
                     testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("CAP").ToString) & ";"
                     ' PROV is appended in brackets only when it is not blank: DEST "X" with PROV
                     ' "AB" gives X(AB).
-                    testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("DEST").ToString) & IIf(tb_anagrafica.Rows(i)("PROV").ToString.Trim <> "", "(" & tb_anagrafica.Rows(i)("PROV").ToString.Trim & ")", "") & ";"
+                    testo &= FormattaValoreCsv(tb_anagrafica.Rows(i)("DEST").ToString & IIf(tb_anagrafica.Rows(i)("PROV").ToString.Trim <> "", "(" & tb_anagrafica.Rows(i)("PROV").ToString.Trim & ")", "").ToString) & ";"
 
                     Writer.WriteLine(testo)
                     contaRecord += 1
@@ -1322,8 +1376,8 @@ Public Class frmReportConfronto
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("TotB").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("TotC").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("TotH").ToString) & ";"
-                            testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("IndirizzoFabbricato").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Localita").ToString) & ";"
+                            testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("IndirizzoFabbricato").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Piano").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Interno").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Scala").ToString) & ";"
@@ -1345,13 +1399,17 @@ Public Class frmReportConfronto
                 contaRecord = 0
                 contaFile += 1
                 Writer.Close()
-                Writer = New StreamWriter(txtNomeFileCSV.Text.Insert(Me.txtNomeFileCSV.Text.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
+                Writer = New StreamWriter(nomeFile.Insert(nomeFile.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
             End If
         Next
 
         Writer.Close()
+        Catch
+            Writer.Close()
+            Throw
+        End Try
 
-        MessageBox.Show("Esportazione dati completata", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
 
     End Sub
 
@@ -1363,6 +1421,7 @@ Public Class frmReportConfronto
         Dim conta_errori As Integer = 0
 
         Dim Writer As StreamWriter = New StreamWriter(nomeFile, False, System.Text.Encoding.UTF8)
+        Try
 
 
         Dim Ruolo As New RuoloEsplora
@@ -1510,7 +1569,7 @@ Public Class frmReportConfronto
                             testo = FormattaValoreCsv(fileCounter) & ";C;I;"
                             testo &= FormattaValoreCsv(interoneRiga1) & ";"
                             testo &= FormattaValoreCsv(tb_cointestatari.Rows(ii)("CodiceFiscaleDebitore").ToString) & ";"
-                            testo &= FormattaValoreCsv(tb_cointestatari.Rows(ii)("Cognome").ToString) & " " & FormattaValoreCsv(tb_cointestatari.Rows(ii)("Nome").ToString) & ";"
+                            testo &= FormattaValoreCsv(tb_cointestatari.Rows(ii)("Cognome").ToString & " " & tb_cointestatari.Rows(ii)("Nome").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_cointestatari.Rows(ii)("DataNascita").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_cointestatari.Rows(ii)("ComuneNascita").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_cointestatari.Rows(ii)("Sesso").ToString) & ";;;;;;;;;;"
@@ -1573,8 +1632,8 @@ Public Class frmReportConfronto
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("TotB").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("TotC").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("TotH").ToString) & ";"
-                            testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("IndirizzoFabbricato").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Localita").ToString) & ";"
+                            testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("IndirizzoFabbricato").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Piano").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Interno").ToString) & ";"
                             testo &= FormattaValoreCsv(tb_fabbricati.Rows(ii)("Scala").ToString) & ";"
@@ -1595,13 +1654,17 @@ Public Class frmReportConfronto
                 contaRecord = 0
                 contaFile += 1
                 Writer.Close()
-                Writer = New StreamWriter(txtNomeFileCSV.Text.Insert(Me.txtNomeFileCSV.Text.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
+                Writer = New StreamWriter(nomeFile.Insert(nomeFile.Length - 4, "_" & contaFile), False, System.Text.Encoding.UTF8)
             End If
         Next
 
         Writer.Close()
+        Catch
+            Writer.Close()
+            Throw
+        End Try
 
-        MessageBox.Show("Esportazione dati completata", "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
     End Sub
     ''' <summary>
     ''' Every value is wrapped in double quotes and any quote inside is doubled, so semicolons and

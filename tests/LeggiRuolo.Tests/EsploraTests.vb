@@ -200,6 +200,65 @@ Public Class EsploraTests
         Assert.DoesNotContain(righe, Function(r) r.Contains("BIANCHI SRL"))
     End Sub
 
+    ''' <summary>The Leggi Tarsu subjects missing from the L290 roll in a CSV file: the name is one field.</summary>
+    <Fact>
+    Public Sub ReportConfrontoCSVDeiSoggettiSoloInTarsu()
+        ConnettiTarsu()
+        Dim csv = Path.Combine(Cartella, "confronto.csv")
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnReportConfronto.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiRuolo.frmReportConfronto)
+                            frm.cmbFiltroDati.SelectedIndex = 3
+                            Ambiente.Esegui(AddressOf frm.btnSalvaNomeCSV.PerformClick, files:={csv})
+                            Ambiente.Esegui(Sub()
+                                                frm.btnFileCSV.PerformClick()
+                                                Ambiente.Attendi(Function() Not frm.bckPreparaReport.IsBusy)
+                                            End Sub)
+                        End Sub)
+        Assert.Contains("""1"";A;I;""2"";""NRIPLA70A01H501Q"";""NERI PAOLO"";""01011970"";""ROMA"";""M"";", File.ReadAllLines(csv))
+    End Sub
+
+    ''' <summary>The Postel taxpayers found in Leggi Tarsu too, in a CSV file: each building value under its heading.</summary>
+    <Fact>
+    Public Sub ReportConfrontoCSVPostelIFabbricatiSottoLeLoroIntestazioni()
+        ConnettiTarsu()
+        Dim csv = Path.Combine(Cartella, "confronto.csv")
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnReportConfronto.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiRuolo.frmReportConfronto)
+                            ' The Postel roll is the last one in the combo.
+                            frm.cmbFiltroRuolo.SelectedIndex = frm.cmbFiltroRuolo.Items.Count - 1
+                            frm.cmbFiltroDati.SelectedIndex = 4
+                            Ambiente.Esegui(AddressOf frm.btnSalvaNomeCSV.PerformClick, files:={csv})
+                            Ambiente.Esegui(Sub()
+                                                frm.btnFileCSV.PerformClick()
+                                                Ambiente.Attendi(Function() Not frm.bckPreparaReport.IsBusy)
+                                            End Sub)
+                        End Sub)
+        Dim righe = File.ReadAllLines(csv)
+        Dim intestazione = righe.Single(Function(r) r.Contains(";D;D;")).Split(";"c)
+        Dim fabbricato = righe.First(Function(r) r.Contains(";D;I;")).Split(";"c)
+        Assert.Equal({"""ROMA""", """PIAZZA DANTE 1"""}, {fabbricato(Array.IndexOf(intestazione, "Località")), fabbricato(Array.IndexOf(intestazione, "Indirizzo"))})
+    End Sub
+
+    ''' <summary>A PDF of the taxpayers only in Leggi Ruolo asked before the Leggi Tarsu database is connected: the error is shown, the file left closed.</summary>
+    <Fact>
+    Public Sub ReportConfrontoPDFSenzaLeggiTarsuMostraLErrore()
+        Dim pdf = Path.Combine(Cartella, "confronto.pdf")
+        Ambiente.Esegui(AddressOf Ambiente.Principale().btnReportConfronto.PerformClick,
+                        Sub(f)
+                            Dim frm = CType(f, LeggiRuolo.frmReportConfronto)
+                            frm.cmbFiltroDati.SelectedIndex = 2
+                            Ambiente.Esegui(AddressOf frm.btnSalvaNomePDF.PerformClick, files:={pdf})
+                            Ambiente.Esegui(Sub()
+                                                frm.btnFilePDF.PerformClick()
+                                                Ambiente.Attendi(Function() Not frm.bckPreparaReport.IsBusy)
+                                            End Sub)
+                        End Sub)
+        Assert.StartsWith("Errore durante l'esportazione: ", Ambiente.Messaggi.Single())
+        File.WriteAllText(pdf, "")
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Ambiente.Termina()
     End Sub
