@@ -63,6 +63,7 @@ Public Class frmProductUpdater
         If fold.ShowDialog = DialogResult.OK Then
             txtPercorso.Text = fold.SelectedPath
         End If
+        fold.Dispose()
 
     End Sub
 
