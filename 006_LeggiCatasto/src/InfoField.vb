@@ -198,7 +198,7 @@ Public Class InfoField
                     rValore = Dichiarazioni.DB.fDate(valore)
                 End If
             Case InfoField.Tipo.DataAAAAMMGG
-                If valore = "000000" Then valore = ""
+                If valore = "00000000" Then valore = ""
                 If valore <> "" Then
                     ' Fields are read as yyyyMMdd, e.g. "19990315" gives "15/03/1999".
                     Dim MM As String = valore.Substring(4, 2)

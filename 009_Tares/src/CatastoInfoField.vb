@@ -374,7 +374,7 @@ Public Class CatastoInfoField
             ' NotImplementedException for it. The output is day/month/year. For example,
             ' 20240315 gives 15/03/2024.
             Case Tipo.DataAAAAMMGG
-                If valore = "000000" Then valore = ""
+                If valore = "00000000" Then valore = ""
 
                 If valore <> "" Then
                     Dim giorno As String = valore.Substring(4, 2)
