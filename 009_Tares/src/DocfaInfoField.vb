@@ -150,7 +150,8 @@ Public Class DocfaInfoField
             Case Tipo.NumericoIIIIIIIDD
                 If RimuoviZeroIniziali Then val = Fn.RimuoviZeroIniziale(val, RimuoviZeroLunghezzaMin)
                 ' The last two digits are decimals, so "12345" becomes "123.45". A one-character
-                ' value makes Substring throw, because Length - 2 is negative.
+                ' value is first padded with a leading zero, so "5" becomes ".05".
+                If val <> "" Then val = val.PadLeft(2, "0"c)
                 If val <> "" Then val = val.Substring(0, val.Length - 2) & "." & val.Substring(val.Length - 2, 2)
                 ris = DB.fNum(val)
 
@@ -234,6 +235,7 @@ Public Class DocfaInfoField
                 ris = DB.fNum(val)
             Case Tipo.NumericoIIIIIIIDD
                 If RimuoviZeroIniziali Then val = Fn.RimuoviZeroIniziale(val)
+                If val <> "" Then val = val.PadLeft(2, "0"c)
                 If val <> "" Then val = val.Substring(0, val.Length - 2) & "." & val.Substring(val.Length - 2, 2)
                 ris = DB.fNum(val)
 
