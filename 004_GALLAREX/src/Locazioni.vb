@@ -2688,7 +2688,7 @@ Public Class Locazioni
     Dim dt As New DataTable
     Dim tbDati As String = Sincronizzazione.MappaTabella("locazioniattimanualidati", Sincronizzazione.BancaDati.Locazioni)
     Dim tbImport As String = Sincronizzazione.MappaTabella("locazioniimport", Sincronizzazione.BancaDati.Locazioni)
-    Dim tbNegozi As String = Sincronizzazione.MappaTabella("locazionicontrattitelematicinegozi", Sincronizzazione.BancaDati.Locazioni)
+    Dim tbNegozi As String = Sincronizzazione.MappaTabella("locazioniattimanualinegozi", Sincronizzazione.BancaDati.Locazioni)
 
     'PREPARO LA QUERY
     MyQry = " SELECT " & tbDati & ".Ufficio, " & tbDati & ".Anno, " & tbDati & ".Serie, " & tbDati & ".Numero, " & tbDati & ".DataRegistrazione, " _

@@ -484,7 +484,7 @@ Public Class Locazioni
 
 
         tableD = "locazioniattimanualidati"
-        tableN = "locazionicontrattitelematicinegozi"
+        tableN = "locazioniattimanualinegozi"
 
         ' The stored rent is divided by 100.00 as in the telematic detail: 12050 gives 120.50.
         qry = " SELECT " & tableD & ".Ufficio, " & tableD & ".Anno, " & tableD & ".Serie, " & tableD & ".Numero, " & tableD & ".DataRegistrazione, " &
