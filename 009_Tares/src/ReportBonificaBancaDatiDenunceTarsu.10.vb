@@ -25,8 +25,8 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 , ByVal tblUiuImmobiliDatiMetriciSister As DataTable)
 
         Dim riga As String = ""
-        ' This is written to the "Catasto SISTER Num.Imm" column. Nothing in this method assigns
-        ' it again, so that column always receives "0", whatever dtCatastoSister holds.
+        ' This is written to the "Catasto SISTER Num.Imm" column. It takes the row count of
+        ' dtCatastoSister once that lookup runs, and stays "0" when the lookup returns Nothing.
         Dim DettaglioCatasto As String = "0"
         Dim dtDocfa As DataTable
         Dim dtCatastoSister As DataTable
@@ -50,6 +50,9 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' its section disagree.
         dtDocfa = Elaborazione2DocfaRicercaIntestatario(cfpiva)
         dtCatastoSister = Elaborazione2OttieniImmobiliCatastoSISTER(fIDCatastoSister, "", "", "", "", False, cfpiva)
+        If Not dtCatastoSister Is Nothing Then
+            DettaglioCatasto = dtCatastoSister.Rows.Count.ToString
+        End If
 
         Dim CodiceFiscale As String = String.Empty
         Dim PIVA As String = String.Empty

@@ -205,6 +205,33 @@ Public Class BancheDatiTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Elaborazione 2 of the clean-up reports, on a declared property without its cadastral identifier,
+    ''' with the cadastre supply and without the metric data: its taxpayer, not found in them, goes to
+    ''' report 3, whose summary row counts his cadastral unit.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportDiBonificaElaborazione2ContaGliImmobiliDelCatasto()
+        Dim catasto As New LeggiCatasto.Catasto
+        catasto.EseguiImport(Path.GetDirectoryName(FornituraCatasto()), "H501")
+        Call New Tares.TarsuImport().EliminaFlusso("1")
+        Tares.Dichiarazioni.DB.ExecQry("UPDATE ENT_TARSUOggetti SET FoglioCatastale='', NumeroMappaleCatastale='', SubalternoCatastale=''")
+        Dim report = Path.Combine(Cartella, "bonifica.csv")
+        Dim messaggi = Ambiente.Usa(Of Tares.frmReportBonificaBancaDatiDenunceTarsu)(
+            AddressOf Principale.btnEsportaCSV.PerformClick,
+            Sub(f)
+                f.tabSelezionaElaborazione.SelectedIndex = 1
+                Ambiente.ScegliFile(AddressOf f.btnElaborazione2SalvaNome.PerformClick, report)
+                f.btnElaborazione2Avvia.PerformClick()
+                Ambiente.Attendi(Function() f.btnElaborazione2Avvia.Visible)
+            End Sub)
+        Assert.StartsWith("Elaborazione conclusa con successo:", messaggi.Single())
+        Assert.Contains(" - Generati 0 errori", messaggi.Single())
+        ' The summary row: found in the cadastre (S), with its one unit.
+        Dim righe = File.ReadAllLines(Path.Combine(Cartella, "bonifica_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv"))
+        Assert.Contains(righe, Function(r) r.StartsWith("""1"";D;DTIMMSOG;""0 Imm.DatiMetrici"";""RSSMRA60C15H501X"";") AndAlso r.EndsWith(";S;""1"";N;N;"))
+    End Sub
+
     ''' <summary>The street register generated from the addresses of the metric data, then searched.</summary>
     <Fact>
     Public Sub StradarioInizializzatoECercato()
