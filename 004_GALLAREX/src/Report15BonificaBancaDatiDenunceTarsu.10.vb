@@ -113,7 +113,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
             Dim tblDatiMetriciTarsu As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
             ' Immobile
-            riga = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) & "    ;" & "T" & ";" & "DMIMM" & ";" &
+            riga = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) & ";" & "T" & ";" & "DMIMM" & ";" &
                 Fn.FormattaValoreCsv(codicefiscale) & ";" &
                 Fn.FormattaValoreCsv(partitaiva) & ";" &
                 IIf(pertinenza, "PERTINENZA", "") & ";" &
@@ -128,7 +128,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 "Superficie TARES;"
             sw.WriteLine(riga)
 
-            righaDatiMetrici = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) & "    ;" & "D" & ";" & "DMIMM" & ";" &
+            righaDatiMetrici = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) & ";" & "D" & ";" & "DMIMM" & ";" &
                 Fn.FormattaValoreCsv(codicefiscale) & ";" &
                 Fn.FormattaValoreCsv(partitaiva) & ";" &
                 IIf(pertinenza, "PERTINENZA", "") & ";" &
@@ -147,7 +147,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
             Dim tblDatiMetriciSoggettiTarsu As DataTable = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
             ' This title row is written even when the unit has no subjects.
-            riga = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) & "    ;" & "T;DMSOGG;" &
+            riga = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) & ";" & "T;DMSOGG;" &
                 Fn.FormattaValoreCsv(codicefiscale) & ";" &
                 Fn.FormattaValoreCsv(partitaiva) & ";" &
                 IIf(pertinenza, "PERTINENZA", "") & ";" &

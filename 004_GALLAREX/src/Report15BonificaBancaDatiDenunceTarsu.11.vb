@@ -461,11 +461,8 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' Unit columns come from the first row returned for this Uiu_Id; an id with no row
                 ' raises an exception at the data row below.
                 Dim tblImmobileDatiMetrici As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(D)("Uiu_Id").ToString)
-                ' These DMIMM and DMSOGG header lines start with extra spaces after the check
-                ' number, and their data rows do not. Any parser that splits on the tag has to
-                ' allow for this.
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    "    ;T;DMIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";Sezione                                                            ;Foglio                                                             ;Numero                                                             ;Subalterno                                                      ;Indirizzo                                                                       ;Categoria                                                             ;Superifcie;"
+                    ";T;DMIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";Sezione                                                            ;Foglio                                                             ;Numero                                                             ;Subalterno                                                      ;Indirizzo                                                                       ;Categoria                                                             ;Superifcie;"
                 sw.WriteLine(tstr)
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
@@ -484,7 +481,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 Dim tblIntestari As DataTable = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(D)("Uiu_Id").ToString)
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    "    ;T;DMSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";Cod.Fiscale/P.IVA                                             ;Cognome/Denominazione                                                     ;Nome                                                              ;Sesso                                                             ;DataNascita                                                             ;Comune                                                             ;Provincia                                                              ;"
+                    ";T;DMSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";Cod.Fiscale/P.IVA                                             ;Cognome/Denominazione                                                     ;Nome                                                              ;Sesso                                                             ;DataNascita                                                             ;Comune                                                             ;Provincia                                                              ;"
                 sw.WriteLine(tstr)
 
                 ' Every holder of the unit is listed, in table order.

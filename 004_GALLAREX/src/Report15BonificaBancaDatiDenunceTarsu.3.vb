@@ -182,7 +182,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' Nothing or empty. This differs from DTSOGG above.
         If Not tblIntestatariDatiMetriciSister Is Nothing AndAlso tblIntestatariDatiMetriciSister.Rows.Count > 0 Then
             ' intestazione soggetti
-            riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport2) & "    " & ";" & _
+            riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport2) & ";" & _
                    "T;" & _
                    "DMSOGG;" & _
                    ";" & _
@@ -194,8 +194,6 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                    "DataNascita                                                                                    ;" & _
                    "Comune                                                                                    ;" & _
                    "Provincia                                                                                   ;"
-            ' The title row's first cell is the check number followed by four spaces. The data
-            ' rows below carry the number alone, so grouping on that cell needs a trim.
             sw.WriteLine(riga)
             ' stampa del dato degli intestatari
             For i As Integer = 0 To tblIntestatariDatiMetriciSister.Rows.Count - 1
@@ -481,7 +479,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' empty.
         If Not tblIntestatariDatiMetriciSister Is Nothing AndAlso tblIntestatariDatiMetriciSister.Rows.Count > 0 Then
             ' intestazione soggetti
-            riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport3) & "    " & ";" & _
+            riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport3) & ";" & _
                    "T;" & _
                    "DMSOGG;" & _
                    Fn.FormattaValoreCsv(codContribuente) & ";" & _

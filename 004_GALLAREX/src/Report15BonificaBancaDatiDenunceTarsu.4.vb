@@ -119,7 +119,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' Each of the cadastral owner, Docfa and ICI blocks, header included, is written only when
         ' its table is not Nothing and has rows.
         If Not tblIntestatariDatiMetriciSister Is Nothing AndAlso tblIntestatariDatiMetriciSister.Rows.Count > 0 Then
-            riga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport4) + "    ;T;DMSOGG;;;" + "Cod.Fiscale/P.IVA                                                                     " + ";" +
+            riga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport4) + ";T;DMSOGG;;;" + "Cod.Fiscale/P.IVA                                                                     " + ";" +
                 "Cognome/Denominazione                                                                            " + ";" +
                 "Nome                                                                                    " + ";" +
                 "Sesso                                                                                    " + ";" +

@@ -602,7 +602,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' resolve to a property row.
                 tblImmobileTares = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
-                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & "    ;T;DMIMM;" _
+                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";T;DMIMM;" _
                  & FormattaValoreCsv(nImmDatiMetrici) & ";" _
                  & "Sezione                                                            ;" _
                  & "Foglio                                                             ;" _
@@ -615,7 +615,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 sw.WriteLine(sRiga)
 
                 'dati immobile 
-                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & "    ;D;DMIMM;" _
+                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";D;DMIMM;" _
                  & FormattaValoreCsv(nImmDatiMetrici) & ";" _
                  & FormattaValoreCsv(tblImmobileTares.Rows(0).Item("SezUrb").ToString()) & ";" _
                  & FormattaValoreCsv(tblImmobileTares.Rows(0).Item("Foglio").ToString()) & ";" _
@@ -631,7 +631,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' both blocks describe the same unit.
                 tblIntestatariTares = Elaborazione1OttieniIntestatarioDatiMetriciTarsu(tblImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
-                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & "    ;T;DMSOGG;" _
+                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";T;DMSOGG;" _
                  & FormattaValoreCsv(nImmDatiMetrici) & ";" _
                  & "Cod.Fiscale/P.IVA                                             ;" _
                  & "Cognome/Denominazione                                                     ;" _

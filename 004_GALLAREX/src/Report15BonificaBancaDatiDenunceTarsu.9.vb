@@ -180,7 +180,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         Next
 
         'Intestatari dell'immobile Metrici Tarsu
-        stringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & "    " & ";" & "T" & ";" & "DMSOGG" & ";" & Fn.FormattaValoreCsv(tblUiuIntestatariDatiMetriciTarsu.Rows.Count.ToString) & ";" & ";" & ";Cod.Fiscale/P.IVA                                                     ;Cognome/Denominazione                                                              ;Nome                                                                     ;Sesso                                                                     ;DataNascita                                                                    ;Comune                                                                      ;Provincia                                                                     ;"
+        stringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & ";" & "T" & ";" & "DMSOGG" & ";" & Fn.FormattaValoreCsv(tblUiuIntestatariDatiMetriciTarsu.Rows.Count.ToString) & ";" & ";" & ";Cod.Fiscale/P.IVA                                                     ;Cognome/Denominazione                                                              ;Nome                                                                     ;Sesso                                                                     ;DataNascita                                                                    ;Comune                                                                      ;Provincia                                                                     ;"
         sw.WriteLine(stringa)
 
         For row As Integer = 0 To tblUiuIntestatariDatiMetriciTarsu.Rows.Count - 1

@@ -555,11 +555,8 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' rows are ignored and an empty result throws.
                 Dim tblImmobiliDatiMetrici As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
-                ' The four spaces go into the first field of the DMIMM rows and of the DMSOGG
-                ' header, but not into the DMSOGG detail rows. That field only matches the other
-                ' sections' first field after trimming.
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                & "    ;T;" & "DMIMM" & ";" _
+                & ";T;" & "DMIMM" & ";" _
                 & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
                 & "Sezione                                                            " & ";" _
                 & "Foglio                                                             " & ";" _
@@ -572,7 +569,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 sw.WriteLine(riga)
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                               & "    ;D;" & "DMIMM" & ";" _
+                               & ";D;" & "DMIMM" & ";" _
                                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("SezUrb").ToString) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("Foglio").ToString) & ";" _
@@ -589,7 +586,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 Dim tblIntestatariDatiMetrici As DataTable = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                    & "    ;T;" & "DMSOGG" & ";" _
+                    & ";T;" & "DMSOGG" & ";" _
                     & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
                     & "Cod.Fiscale/P.IVA                                             " & ";" _
                     & "Cognome/Denominazione                                                     " & ";" _

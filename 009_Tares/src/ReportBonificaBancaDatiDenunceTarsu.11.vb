@@ -149,7 +149,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         ' The two empty columns after DMSOGG match the ";;" in the data rows below, keeping CF in
         ' the same column.
-        tmpStringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & "    ;T;DMSOGG;;;Cod.Fiscale/P.IVA                                                      ;Cognome/Denominazione                                                             ;Nome                                                                     ;Sesso                                                                     ;DataNascita                                                                      ;Comune                                                                    ;Provincia                                                                     ;"
+        tmpStringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & ";T;DMSOGG;;;Cod.Fiscale/P.IVA                                                      ;Cognome/Denominazione                                                             ;Nome                                                                     ;Sesso                                                                     ;DataNascita                                                                      ;Comune                                                                    ;Provincia                                                                     ;"
         sw.WriteLine(tmpStringa)
 
         For i As Integer = 0 To tblIntestatarioDatiMetrici.Rows.Count - 1

@@ -156,7 +156,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
             ' Unlike the taxpayer section, this header is written only when there are registered
             ' owners, so a block with none has no DMSOGG rows at all. The two empty fields after
             ' the section tag put the fiscal code in the sixth column.
-            campi = FormattaValoreCsv(Elaborazione1NumeroVerificheReport4) & "    ;" &
+            campi = FormattaValoreCsv(Elaborazione1NumeroVerificheReport4) & ";" &
                     "T;" &
                     "DMSOGG;" &
                     ";" &

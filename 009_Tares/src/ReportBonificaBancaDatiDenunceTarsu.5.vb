@@ -601,7 +601,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' Uiu_Id. The owners come from a second lookup on the same key below.
                 Dim tblDM As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblImmobiliDatiMetriciSister.Rows(index).Item("Uiu_Id").ToString)
 
-                Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & "    ;" _
+                Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";" _
                                           & "T;" _
                                           & "DMIMM;" _
                                           & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
@@ -615,7 +615,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
 
                 sw.WriteLine(Riga)
-                Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & "    ;" _
+                Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";" _
                                                              & "D;" _
                                                              & "DMIMM;" _
                                                              & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
@@ -634,7 +634,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' blocks describe the same unit.
                 Dim tblCF As DataTable = Elaborazione1OttieniIntestatarioDatiMetriciTarsu(tblImmobiliDatiMetriciSister.Rows(index).Item("Uiu_Id").ToString)
 
-                Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & "    ;" _
+                Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";" _
                                                                & "T;" _
                                                                & "DMSOGG;" _
                                                                & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _

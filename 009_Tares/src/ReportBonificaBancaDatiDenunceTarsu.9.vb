@@ -138,7 +138,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
             ' One lookup per metric unit, keyed by Uiu_Id. Only row 0 of the result is read, so
             ' each unit must yield at least one row.
             Dim tblDati As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblIntestatariDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
-            rigaCSV = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) + "    ;T;DMIMM;" + Fn.FormattaValoreCsv(CodiceFiscale) + ";" + Fn.FormattaValoreCsv(PartitaIVA) + ";" + IIf(pertinenza, "PERTINENZA", "") & ";" & Fn.FormattaValoreCsv(numeroDenunce & " altre den.") & ";" & _
+            rigaCSV = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) + ";T;DMIMM;" + Fn.FormattaValoreCsv(CodiceFiscale) + ";" + Fn.FormattaValoreCsv(PartitaIVA) + ";" + IIf(pertinenza, "PERTINENZA", "") & ";" & Fn.FormattaValoreCsv(numeroDenunce & " altre den.") & ";" & _
             "Sezione                                                            " & ";" & _
             "Foglio                                                             " & ";" & _
             "Numero                                                             " & ";" & _
@@ -148,7 +148,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
             "Superifcie;" & _
             ""
             sw.WriteLine(rigaCSV)
-            rigaCSV = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) + "    ;D;DMIMM;" + Fn.FormattaValoreCsv(CodiceFiscale) + ";" + Fn.FormattaValoreCsv(PartitaIVA) + ";" + IIf(pertinenza, "PERTINENZA", "") & ";" & Fn.FormattaValoreCsv(numeroDenunce & " altre den.") & ";" & _
+            rigaCSV = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) + ";D;DMIMM;" + Fn.FormattaValoreCsv(CodiceFiscale) + ";" + Fn.FormattaValoreCsv(PartitaIVA) + ";" + IIf(pertinenza, "PERTINENZA", "") & ";" & Fn.FormattaValoreCsv(numeroDenunce & " altre den.") & ";" & _
             Fn.FormattaValoreCsv(tblDati.Rows(0).Item("SezUrb").ToString) + ";" + _
             Fn.FormattaValoreCsv(tblDati.Rows(0).Item("Foglio").ToString) + ";" + _
             Fn.FormattaValoreCsv(tblDati.Rows(0).Item("Numero").ToString) + ";" + _
@@ -161,7 +161,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
             Dim tblInte As DataTable = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblIntestatariDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
             ' The two empty cells after the key columns shift the owner fields two places to the
             ' right. The data rows below keep the same two empty cells, so they stay aligned.
-            rigaCSV = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) + "    ;T;DMSOGG;" + Fn.FormattaValoreCsv(CodiceFiscale) + ";" + Fn.FormattaValoreCsv(PartitaIVA) + ";" + IIf(pertinenza, "PERTINENZA", "") & ";" & Fn.FormattaValoreCsv(numeroDenunce & " altre den.") & ";" & _
+            rigaCSV = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport2) + ";T;DMSOGG;" + Fn.FormattaValoreCsv(CodiceFiscale) + ";" + Fn.FormattaValoreCsv(PartitaIVA) + ";" + IIf(pertinenza, "PERTINENZA", "") & ";" & Fn.FormattaValoreCsv(numeroDenunce & " altre den.") & ";" & _
             ";" + _
             ";" + _
             "Cod.Fiscale/P.IVA                                                                     " + ";" + _
