@@ -313,8 +313,8 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
     ''' <summary>
     ''' Returns the building-change filings whose IntestatariCF matches any code in cfpiva, with
-    ''' change description, category, surface and protocol. Each filing is joined to all of its
-    ''' holders, so one filing gives one row per holder.
+    ''' change description, category, surface and protocol. Each filing gives one row per holder
+    ''' whose code is in cfpiva.
     ''' </summary>
     Public Function Elaborazione2DocfaRicercaIntestatario(cfpiva As List(Of String)) As DataTable
 
@@ -351,15 +351,16 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' DescrizioneVariazione is then null.
         SQL += "        LEFT JOIN " & cDocfaVariazioni & "  ON " & cDocfaImmobile & ".TipoOperazione = " & cDocfaVariazioni & ".CodiceVariazione) "
 
-        ' The holders are joined by import id and not filtered by tax code. Every holder of a
-        ' matching filing is returned, including holders whose code is not in cfpiva.
+        ' The holders are joined by import id; the filter below keeps those whose code is in
+        ' cfpiva.
         SQL += "        LEFT JOIN " & cDocfaIntestati & "       ON " & cDocfaImmobile & ".fIDImportIDDocfa = " & cDocfaIntestati & ".fIDImportIDDocfa "
 
         'Filtri
         SQL += " WHERE 1=1 "
         ' WHERE 1=1 lets every filter start with AND. The match is made on the filing's
-        ' IntestatariCF column, not on DCF_Intestati.CodiceFiscale.
+        ' IntestatariCF column and on DCF_Intestati.CodiceFiscale.
         SQL += "        AND " & PreparaFiltroCF(cfpiva, cDocfaImmobile & ".IntestatariCF", True)
+        SQL += "        AND " & PreparaFiltroCF(cfpiva, cDocfaIntestati & ".CodiceFiscale", True)
 
         'Seleziona 
         Dichiarazioni.DBDocfa.ExecQry(SQL, tblDati, Nothing, Nothing)

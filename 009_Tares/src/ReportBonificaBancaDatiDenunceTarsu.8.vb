@@ -54,10 +54,11 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' 1=1 lets every filter be appended starting with AND.
         sSQL += " WHERE 1=1 "
 
-        ' The list is matched against the index's IntestatariCF column, but CFPIVA comes from
-        ' Intestati joined by import id, so each matching filing returns a row for every one of
-        ' its holders, not only the listed ones.
+        ' The list is matched against the index's IntestatariCF column, and CFPIVA comes from
+        ' Intestati joined by import id, so Intestati.CodiceFiscale is filtered too and each
+        ' matching filing returns rows only for the listed holders.
         sSQL += "        AND " & PreparaFiltroCF(cfpiva, DocfaIndicizzazione & ".IntestatariCF", True)
+        sSQL += "        AND " & PreparaFiltroCF(cfpiva, Intestati & ".CodiceFiscale", True)
 
         Dichiarazioni.DBDocfa.ExecQry(sSQL, tblImmobili, Nothing, Nothing)
 
