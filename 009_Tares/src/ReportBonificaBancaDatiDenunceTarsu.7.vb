@@ -157,13 +157,18 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' at the end: "out.csv" becomes
         ' "out_E2_Rep1_IncrocioCodFiscaleUnaCorrispondenzaDatiMetrici.csv". A path shorter than
         ' four characters makes Insert throw before any file is opened.
-        Dim swReport1 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E2_Rep1_IncrocioCodFiscaleUnaCorrispondenzaDatiMetrici"), False, System.Text.Encoding.Default)
-        Dim swReport2 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E2_Rep2_IncrocioCodFiscalePiuCorrispondenzaDatiMetrici"), False, System.Text.Encoding.Default)
-        Dim swReport3 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici"), False, System.Text.Encoding.Default)
+        Dim swReport1 As StreamWriter = Nothing
+        Dim swReport2 As StreamWriter = Nothing
+        Dim swReport3 As StreamWriter = Nothing
+        Dim swLog As StreamWriter = Nothing
+        Try
+        swReport1 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E2_Rep1_IncrocioCodFiscaleUnaCorrispondenzaDatiMetrici"), False, System.Text.Encoding.Default)
+        swReport2 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E2_Rep2_IncrocioCodFiscalePiuCorrispondenzaDatiMetrici"), False, System.Text.Encoding.Default)
+        swReport3 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici"), False, System.Text.Encoding.Default)
         ' The log name is relative to the current working directory and has one-second resolution.
         ' StreamWriter(path) overwrites any file with the same name.
         Dim nomeFileLog As String = String.Format("report15Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
-        Dim swLog As New StreamWriter(nomeFileLog)
+        swLog = New StreamWriter(nomeFileLog)
 
         ConnessionUtilizzare = Dichiarazioni.DB.GetNewConnection()
         tblSoggetti = Elaborazione2OttieniSoggettiAnalizzareDenunceTarsu(filtroSoloAttive, filtroCategoria, escludiIdentificativiSoloFoglioNumero)
@@ -247,10 +252,12 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
             End Try
         Next
 
-        swLog.Close()
-        swReport1.Close()
-        swReport2.Close()
-        swReport3.Close()
+        Finally
+        If swLog IsNot Nothing Then swLog.Close()
+        If swReport1 IsNot Nothing Then swReport1.Close()
+        If swReport2 IsNot Nothing Then swReport2.Close()
+        If swReport3 IsNot Nothing Then swReport3.Close()
+        End Try
     End Sub
 
     ''' <summary>

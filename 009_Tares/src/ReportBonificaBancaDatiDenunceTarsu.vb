@@ -171,15 +171,22 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' A name shorter than four characters makes Insert throw before any file is opened. With
         ' False, an earlier report of the same name is overwritten. Encoding.Default writes in the
         ' system ANSI code page.
-        Dim BonificaBancaDati1ReportSuperficie0 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep1_DatiMetriciSup0"), False, System.Text.Encoding.Default)
-        Dim BonificaBancaDati1ReportMaggiore80 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep2_DenunceSupDatiMetrici"), False, System.Text.Encoding.Default)
-        Dim BonificaBancaDati1ReportMinore80 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep3_DenunceInfDatiMetrici"), False, System.Text.Encoding.Default)
-        Dim BonificaBancaDati1ReportUguale80 As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep4_DenunceUgualeDatiMetrici"), False, System.Text.Encoding.Default)
-        Dim BonificaBancaDati1ReportNonTrovato As New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep5_NonTrovatoDatiMetrici"), False, System.Text.Encoding.Default)
+        Dim BonificaBancaDati1ReportSuperficie0 As StreamWriter = Nothing
+        Dim BonificaBancaDati1ReportMaggiore80 As StreamWriter = Nothing
+        Dim BonificaBancaDati1ReportMinore80 As StreamWriter = Nothing
+        Dim BonificaBancaDati1ReportUguale80 As StreamWriter = Nothing
+        Dim BonificaBancaDati1ReportNonTrovato As StreamWriter = Nothing
+        Dim sw As StreamWriter = Nothing
+        Try
+        BonificaBancaDati1ReportSuperficie0 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep1_DatiMetriciSup0"), False, System.Text.Encoding.Default)
+        BonificaBancaDati1ReportMaggiore80 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep2_DenunceSupDatiMetrici"), False, System.Text.Encoding.Default)
+        BonificaBancaDati1ReportMinore80 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep3_DenunceInfDatiMetrici"), False, System.Text.Encoding.Default)
+        BonificaBancaDati1ReportUguale80 = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep4_DenunceUgualeDatiMetrici"), False, System.Text.Encoding.Default)
+        BonificaBancaDati1ReportNonTrovato = New StreamWriter(fileOutput.Insert(fileOutput.Length - 4, "_E1_Rep5_NonTrovatoDatiMetrici"), False, System.Text.Encoding.Default)
         ' The name is relative, so the log goes to the process's current directory. Two runs
         ' started in the same second get the same name, and the second overwrites the first.
         Dim nomeFileErrore As String = String.Format("report15Err_{0}.log", DateTime.Now.ToString("yyyyMMddHHmmss"))
-        Dim sw As New StreamWriter(nomeFileErrore)
+        sw = New StreamWriter(nomeFileErrore)
 
         'Setto le connessioni per le elaborazioni multi thread
         ConnessionUtilizzare = DB.GetNewConnection
@@ -353,12 +360,14 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         Next
 
-        sw.Close()
-        BonificaBancaDati1ReportSuperficie0.Close()
-        BonificaBancaDati1ReportMaggiore80.Close()
-        BonificaBancaDati1ReportMinore80.Close()
-        BonificaBancaDati1ReportUguale80.Close()
-        BonificaBancaDati1ReportNonTrovato.Close()
+        Finally
+        If sw IsNot Nothing Then sw.Close()
+        If BonificaBancaDati1ReportSuperficie0 IsNot Nothing Then BonificaBancaDati1ReportSuperficie0.Close()
+        If BonificaBancaDati1ReportMaggiore80 IsNot Nothing Then BonificaBancaDati1ReportMaggiore80.Close()
+        If BonificaBancaDati1ReportMinore80 IsNot Nothing Then BonificaBancaDati1ReportMinore80.Close()
+        If BonificaBancaDati1ReportUguale80 IsNot Nothing Then BonificaBancaDati1ReportUguale80.Close()
+        If BonificaBancaDati1ReportNonTrovato IsNot Nothing Then BonificaBancaDati1ReportNonTrovato.Close()
+        End Try
 
     End Sub
 
