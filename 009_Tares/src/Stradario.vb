@@ -49,15 +49,39 @@ Public Class Stradario
             ' StradaPredefinita are lost and must be redone.
             sql = " DELETE FROM STRD_StradarioDatiMetrici "
             DBTarsu.ExecQry(sql)
-            sql = "  INSERT INTO STRD_StradarioDatiMetrici(IDStrada,Specifica,Denominazione,fIDStradaUnione) "
             ' IDStrada is '1', then the part of Uiu_Id before the dash, then '0', then the part
             ' after it: "123-45" gives "1123045". MAX keeps one value per group and compares them
-            ' as text. fIDStradaUnione starts equal to IDStrada, so every street first maps to
-            ' itself.
-            sql &= "    SELECT MAX('1' & MID(Uiu_Id,1,Instr(Uiu_Id,'-')-1) & '0' &  RIGHT(Uiu_Id,LEN(Uiu_id)- Instr(Uiu_Id,'-'))), Toponimo,Denom,MAX('1' & MID(Uiu_Id,1,Instr(Uiu_Id,'-')-1) & '0' &  RIGHT(Uiu_Id,LEN(Uiu_id)- Instr(Uiu_Id,'-'))) "
+            ' as text. A value already given to another group moves up to the next number that is
+            ' no group's own value, so the other streets keep theirs. fIDStradaUnione starts equal
+            ' to IDStrada, so every street first maps to itself.
+            sql = "    SELECT MAX('1' & MID(Uiu_Id,1,Instr(Uiu_Id,'-')-1) & '0' &  RIGHT(Uiu_Id,LEN(Uiu_id)- Instr(Uiu_Id,'-'))) AS IDBase, Toponimo,Denom "
             sql &= "    FROM Indirizzo "
             sql &= "    GROUP BY Toponimo,Denom"
-            DBTarsu.ExecQry(sql)
+            Dim dt As DataTable = Nothing
+            DBTarsu.ExecQry(sql, dt, Nothing, Nothing)
+            Dim propri As New HashSet(Of Long)(dt.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("IDBase").ToString)))
+            Dim usati As New HashSet(Of Long)
+            ' The names go in as parameters, so a missing Toponimo or Denom stays NULL as before.
+            Using conn = DBTarsu.GetNewConnection(), cmd = conn.CreateCommand()
+                cmd.CommandText = "INSERT INTO STRD_StradarioDatiMetrici(IDStrada,Specifica,Denominazione,fIDStradaUnione) VALUES(@p0,@p1,@p2,@p0)"
+                For Each nome In {"@p0", "@p1", "@p2"}
+                    Dim p = cmd.CreateParameter()
+                    p.ParameterName = nome
+                    cmd.Parameters.Add(p)
+                Next
+                For Each riga As DataRow In dt.Rows
+                    Dim id As Long = CLng(riga("IDBase").ToString)
+                    While Not usati.Add(id)
+                        Do
+                            id += 1
+                        Loop While propri.Contains(id)
+                    End While
+                    cmd.Parameters(0).Value = id
+                    cmd.Parameters(1).Value = riga("Toponimo")
+                    cmd.Parameters(2).Value = riga("Denom")
+                    cmd.ExecuteNonQuery()
+                Next
+            End Using
         Catch ex As Exception
             Throw ex
 

@@ -248,6 +248,30 @@ Public Class BancheDatiTests
         Assert.Equal(1, strade)
     End Sub
 
+    ''' <summary>
+    ''' A second supply whose first unit stands on a corner (VIA VERDI and PIAZZA GARIBALDI, unit key
+    ''' "2-0") and whose second unit is in VIA ZANARDELLI ("2-1"): every street gets an id of its own,
+    ''' and VIA ZANARDELLI keeps the one its unit gives it.
+    ''' </summary>
+    <Fact>
+    Public Sub StradarioConUnImmobileSuDueStrade()
+        Dim xml = Path.Combine(Cartella, "angolo.xml")
+        File.WriteAllText(xml, "<Fornitura><DatiRichiesta><DataIniziale>20140101</DataIniziale><N_File>1</N_File><N_File_Tot>1</N_File_Tot></DatiRichiesta><DatiOut><Comune>H501</Comune>" &
+                          "<Uiu><Categoria>C01</Categoria><Indirizzo><Toponimo>VIA</Toponimo><Denom>VERDI</Denom><Civico>1</Civico></Indirizzo>" &
+                          "<Indirizzo><Toponimo>PIAZZA</Toponimo><Denom>GARIBALDI</Denom><Civico>2</Civico></Indirizzo></Uiu>" &
+                          "<Uiu><Categoria>A02</Categoria><Indirizzo><Toponimo>VIA</Toponimo><Denom>ZANARDELLI</Denom><Civico>3</Civico></Indirizzo></Uiu></DatiOut></Fornitura>")
+        Call New Tares.TarsuImport().ImportaFile(xml)
+        Ambiente.Usa(Of Tares.frmEnterpriseStradarioBonifica)(
+            AddressOf Principale.btnStradario.PerformClick,
+            Sub(f) Ambiente.Usa(Of Tares.frmEnterpriseStradarioDatiMetriciInizializza)(AddressOf f.tlsmnDatiMetriciInizializzaStradario.PerformClick,
+                                                                                       Sub(i) i.btnDatiMetriciAvviaGenerazione.PerformClick(), rispondiSi:=True))
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DBTarsu.ExecQry("SELECT Denominazione, IDStrada FROM STRD_StradarioDatiMetrici ORDER BY Denominazione", dt)
+        Dim strade = dt.Rows.Cast(Of DataRow).ToDictionary(Function(r) r(0).ToString(), Function(r) r(1).ToString())
+        Assert.Equal(4, strade.Values.Distinct().Count())
+        Assert.Equal("1201", strade("ZANARDELLI"))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         Principale.Dispose()
         Login.Dispose()

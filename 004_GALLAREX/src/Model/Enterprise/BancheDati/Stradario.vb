@@ -528,16 +528,39 @@ Namespace Model.Enterprise.BancheDati
                 DB.ExecQry(strSQL)
 
                 'Cerco tutte le strade presenti in tutti i fabbricati
-                strSQL = "  INSERT INTO STRD_StradarioDatiMetrici(IDStrada,Specifica,Denominazione,fIDStradaUnione) "
                 ' IDStrada is built from text: '1' is put before Uiu_Id and each '-' becomes '0',
                 ' so "045-2" gives "104502". The leading '1' keeps the zeros of "045". MAX works
-                ' on these strings, so it compares them alphabetically, not as numbers. IDStrada
-                ' and fIDStradaUnione get the same value, so every street starts as its own merge
-                ' target.
-                strSQL += "    SELECT MAX('1'+ REPLACE( [Uiu_Id],'-','0')), Toponimo,Denom,MAX('1'+ REPLACE( [Uiu_Id],'-','0')) "
+                ' on these strings, so it compares them alphabetically, not as numbers. A value
+                ' already given to another group (a unit on two streets) moves up to the next
+                ' number that is no group's own value. IDStrada and fIDStradaUnione get the same
+                ' value, so every street starts as its own merge target.
+                strSQL = "    SELECT MAX('1'+ REPLACE( [Uiu_Id],'-','0')) AS IDBase, Toponimo,Denom "
                 strSQL += "    FROM TRS_Indirizzo "
                 strSQL += "    GROUP BY Toponimo,Denom"
-                DB.ExecQry(strSQL)
+                Dim dt As DataTable = Nothing
+                DB.ExecQry(strSQL, dt)
+                Dim propri As New HashSet(Of Long)(dt.Rows.Cast(Of DataRow).Select(Function(r) CLng(r("IDBase").ToString)))
+                Dim usati As New HashSet(Of Long)
+                Using conn = DB.GetNewConnection(), cmd = conn.CreateCommand()
+                    cmd.CommandText = "INSERT INTO STRD_StradarioDatiMetrici(IDStrada,Specifica,Denominazione,fIDStradaUnione) VALUES(@p0,@p1,@p2,@p0)"
+                    For Each nome In {"@p0", "@p1", "@p2"}
+                        Dim p = cmd.CreateParameter()
+                        p.ParameterName = nome
+                        cmd.Parameters.Add(p)
+                    Next
+                    For Each riga As DataRow In dt.Rows
+                        Dim id As Long = CLng(riga("IDBase").ToString)
+                        While Not usati.Add(id)
+                            Do
+                                id += 1
+                            Loop While propri.Contains(id)
+                        End While
+                        cmd.Parameters(0).Value = id
+                        cmd.Parameters(1).Value = riga("Toponimo")
+                        cmd.Parameters(2).Value = riga("Denom")
+                        cmd.ExecuteNonQuery()
+                    Next
+                End Using
             Catch ex As Exception
                 Throw ex
             End Try
