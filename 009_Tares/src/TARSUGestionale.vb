@@ -151,7 +151,13 @@ Public Class TARSUGestionale
         conn = DB.GetNewConnection
         ' The StreamWriter path constructor overwrites an existing log file, so each run
         ' starts a new log.
-        Dim errorStream As New IO.StreamWriter(fileLog)
+        Dim errorStream As IO.StreamWriter
+        Try
+            errorStream = New IO.StreamWriter(fileLog)
+        Catch ex As Exception
+            conn.Close()
+            Throw
+        End Try
 
         ' The files are imported in this order: denunce, then oggetti, then contribuenti. A
         ' cancel or a file-level error stops the files that follow. Each file replaces the

@@ -51,13 +51,14 @@ Public Class TARSUGestionaleImport2
         Dim cn As Common.DbConnection = Dichiarazioni.DB.GetNewConnection
         ' The log is overwritten on each run, not appended to. It is written in the system's
         ' default ANSI code page.
-        Dim errw As New System.IO.StreamWriter(fileLogErrori, False, System.Text.Encoding.Default)
+        Dim errw As System.IO.StreamWriter = Nothing
 
         Dim sql As String
         Dim dt As DataTable = Nothing
         ' Only the first sheet of the workbook is read.
         Dim TARES As NExcel.Workbook = Nothing
         Try
+            errw = New System.IO.StreamWriter(fileLogErrori, False, System.Text.Encoding.Default)
             TARES = NExcel.Workbook.getWorkbook(pathFile)
             ' The import replaces the data rather than adding to it. All four tables are emptied
             ' before any row is read, and ENT_TARSUTipiEsenzione is rebuilt from the declarations
@@ -331,7 +332,7 @@ Public Class TARSUGestionaleImport2
             Dichiarazioni.DB.ExecQry(sql, cn)
             errw.Close()
         Catch ex As Exception
-            errw.Close()
+            If errw IsNot Nothing Then errw.Close()
             Throw ex
         Finally
             If TARES IsNot Nothing Then TARES.close()
