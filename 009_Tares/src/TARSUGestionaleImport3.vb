@@ -188,6 +188,8 @@ Public Class TARSUGestionaleImport3
 			' The message is prefixed with the 1-based number of the line being processed when the
 			' failure happened.
 			Throw New Exception("Riga " & indiceRiga & ": " & ex.Message)
+		Finally
+			conn.Dispose()
 		End Try
 
 	End Sub
