@@ -151,12 +151,14 @@ Public Class TARSUInfoField
             Case Tipo.NumericoIIIIIIIDD
 
                 If RimuoviZeroIniziali Then v = RimuoviZeroIniziale(v, -1)
+                If v <> "" Then v = v.PadLeft(3, "0"c)
                 If v <> "" Then v = v.Substring(0, v.Length - 2) & "." & v.Substring(v.Length - 2, 2)
                 Out = DB.fNum(v)
 
             Case Tipo.NumericoIIIIIIIDDD
 
                 If RimuoviZeroIniziali Then v = RimuoviZeroIniziale(v, -1)
+                If v <> "" Then v = v.PadLeft(4, "0"c)
                 If v <> "" Then v = v.Substring(0, v.Length - 3) & "." & v.Substring(v.Length - 3, 3)
                 Out = DB.fNum(v)
 
@@ -455,6 +457,7 @@ Public Class TARSUInfoField
                 End If
 
                 If valore <> "" Then
+                    If valore.Length < 3 Then valore = valore.PadLeft(3, "0"c)
                     valore = valore.Substring(0, valore.Length - 2) & "." & valore.Substring(valore.Length - 2, 2)
                 End If
 
