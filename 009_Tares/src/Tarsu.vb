@@ -83,6 +83,7 @@ Public Class Tarsu
         Dim PrecNum As String = ""
         Dim PrecDen As String = ""
         Dim PrecSub As String = ""
+        Dim PrecUiu As String = ""
 
         ' The upper bound is read once, before the loop starts. Removing rows shrinks the table,
         ' so without the check below the loop would index past the end.
@@ -90,16 +91,18 @@ Public Class Tarsu
 
             If i >= tbl.Rows.Count Then Exit For
 
-            ' Values are compared as text, so DBNull counts as "". The Prec values also start as
-            ' "", so a first row whose five fields are all empty is treated as a duplicate and
-            ' removed.
-            If tbl.Rows(i)("SezUrb").ToString <> PrecSez Or tbl.Rows(i)("Foglio").ToString <> PrecFog Or tbl.Rows(i)("Numero").ToString <> PrecNum _
+            ' Values are compared as text, so DBNull counts as "". A row whose five fields are all
+            ' empty has no cadastral key, so it is a duplicate only of the row before it for the
+            ' same unit (the joins give one row per floor or holder).
+            If ((tbl.Rows(i)("SezUrb").ToString & tbl.Rows(i)("Foglio").ToString & tbl.Rows(i)("Numero").ToString & tbl.Rows(i)("Denominatore").ToString & tbl.Rows(i)("Sub").ToString) = "" And tbl.Rows(i)("Uiu_Id").ToString <> PrecUiu) _
+                Or tbl.Rows(i)("SezUrb").ToString <> PrecSez Or tbl.Rows(i)("Foglio").ToString <> PrecFog Or tbl.Rows(i)("Numero").ToString <> PrecNum _
                 Or tbl.Rows(i)("Denominatore").ToString <> PrecDen Or tbl.Rows(i)("Sub").ToString <> PrecSub Then
                 PrecSez = tbl.Rows(i)("SezUrb").ToString
                 PrecFog = tbl.Rows(i)("Foglio").ToString
                 PrecNum = tbl.Rows(i)("Numero").ToString
                 PrecDen = tbl.Rows(i)("Denominatore").ToString
                 PrecSub = tbl.Rows(i)("Sub").ToString
+                PrecUiu = tbl.Rows(i)("Uiu_Id").ToString
             Else
                 'Rimuovo i sub doppioni!
                 tbl.Rows.RemoveAt(i)

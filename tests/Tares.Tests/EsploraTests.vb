@@ -135,6 +135,29 @@ Public Class EsploraTests
     End Sub
 
     ''' <summary>
+    ''' A second supply of metric data with a garage of the same taxpayer, on two floors and without its
+    ''' cadastral identifier: the double click on the taxpayer lists it once beside the unit 10/200/3.
+    ''' </summary>
+    <Fact>
+    Public Sub ImmobileSenzaIdentificativoNeiDatiMetriciDellIntestatario()
+        Dim xml = Path.Combine(Cartella, "box.xml")
+        File.WriteAllText(xml, Ambiente.FornituraDatiMetrici.Replace("<Categoria>A02</Categoria><Superficie>85</Superficie>" &
+                          "<Identificativo><Foglio>10</Foglio><Numero>200</Numero><Denominatore>0</Denominatore><Sub>3</Sub></Identificativo>",
+                          "<Categoria>C06</Categoria><Superficie>18</Superficie><Ubicazione><Piano>S1</Piano></Ubicazione><Ubicazione><Piano>T</Piano></Ubicazione>"))
+        Call New Tares.TarsuImport().ImportaFile(xml)
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                f.txtRIFiltroCodFiscale.Text = "RSSMRA60C15H501X"
+                f.btnRICerca.PerformClick()
+                DoppioClic(f.grdRIIntestatari)
+                Assert.Equal("DATI METRICI - 2 elementi visualizzati", f.tabRIDatiMetrici.Text)
+                Assert.Equal({"C06", "A02"}, f.grdRIDatiMetrici.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Categoria").Value.ToString))
+            End Sub)
+        Assert.Empty(messaggi)
+    End Sub
+
+    ''' <summary>
     ''' Another Leggi Catasto database, holding the unit 10/200/3, named in File > Configurazione connessione
     ''' prodotti: Esplora dati, opened next in the same run, finds the unit there.
     ''' </summary>
