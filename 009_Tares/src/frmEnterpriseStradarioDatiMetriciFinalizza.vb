@@ -3,6 +3,7 @@ Public Class frmEnterpriseStradarioDatiMetriciFinalizza
     Private WithEvents myStr As New Stradario
 
     Private Sub btnDatiMetriciVerificaSomiglianze_Click(sender As Object, e As EventArgs) Handles btnDatiMetriciAvviaFinalizzazione.Click
+        If bckDatiMetriciFinalizzaStradario.IsBusy Then Exit Sub
         If MessageBox.Show("Avviando la procedura, l'operazione potrebbe durare alcuni minuti e non sarà possibili interromperla. Continuare?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then Exit Sub
         bckDatiMetriciFinalizzaStradario.RunWorkerAsync()
     End Sub
@@ -25,6 +26,8 @@ Public Class frmEnterpriseStradarioDatiMetriciFinalizza
     End Sub
 
     Private Sub bckDatiMetriciFinalizzaStradario_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bckDatiMetriciFinalizzaStradario.RunWorkerCompleted
-
+        If e.Error IsNot Nothing Then
+            MessageBox.Show(e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
     End Sub
 End Class
