@@ -32,6 +32,7 @@ Public Class frmEnterpriseStradarioCatastoInizializza
 
     Private Sub btnCatastoVerificaSomiglianze_Click(sender As Object, e As EventArgs) Handles btnCatastoVerificaSomiglianze.Click
 
+        If bckCatastoControllaSomiglianze.IsBusy Then Exit Sub
         If MessageBox.Show("Avviando la procedura, l'operazione potrebbe durare alcuni minuti e non sarà possibili interromperla. Continuare?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If

@@ -26,6 +26,7 @@ Public Class frmEnterpriseStradarioDatiMetriciInizializza
     End Sub
 
     Private Sub btnDatiMetriciVerificaSomiglianze_Click(sender As Object, e As EventArgs) Handles btnDatiMetriciVerificaSomiglianze.Click
+        If bckDatiMetriciControllaSomiglianze.IsBusy Then Return
         If MessageBox.Show("Avviando la procedura, l'operazione potrebbe durare alcuni minuti e non sarà possibili interromperla. Continuare?", "Attenzione", MessageBoxButtons.YesNo, MessageBoxIcon.Question) <> Windows.Forms.DialogResult.No Then
             ' The other two actions stay disabled until RunWorkerCompleted re-enables them.
             gbxAvviaCreazioneStradario.Enabled = False
@@ -58,6 +59,11 @@ Public Class frmEnterpriseStradarioDatiMetriciInizializza
     Private Sub bckDatiMetriciControllaSomiglianze_RunWorkerCompleted(ByVal sender As System.Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bckDatiMetriciControllaSomiglianze.RunWorkerCompleted
         gbxAvviaCreazioneStradario.Enabled = True
         gbxAssociazioneIdentificativi.Enabled = True
+        If e.Error IsNot Nothing Then
+            MessageBox.Show("Errore durante l'esecuzione: " & e.Error.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Else
+            MessageBox.Show("Operazione completata", "Completo", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
     End Sub
 
     Private Sub btnDatiMetriciStradarioAssociaIdentificativi_Click(sender As Object, e As EventArgs) Handles btnDatiMetriciStradarioAssociaIdentificativi.Click
