@@ -217,6 +217,7 @@ Public Class frmUtenzeElettricheRicerca
         f.Griglia = grdUtenze
         f.Intestazione = "Utenze elettriche"
         f.ShowDialog()
+        f.Dispose()
     End Sub
 
     Private Sub btnRiepilogoDatiSoggetto_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRiepilogoDatiSoggetto.Click

@@ -215,6 +215,7 @@ Public Class frmUtenzeGasRicerca
         frm.Griglia = grdUtenze
         frm.Intestazione = "Utenza gas"
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 

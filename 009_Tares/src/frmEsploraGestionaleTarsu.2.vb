@@ -56,6 +56,7 @@ Partial Class frmEsploraGestionaleTarsu
         form.Intestazione = "Elenco intestatari"
         ' The dialog is modal, so the grid cannot be changed while it is open.
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     ''' <summary>
@@ -183,6 +184,7 @@ Partial Class frmEsploraGestionaleTarsu
     ''' property on it throws.
     ''' </summary>
     Sub IntestatarioDatiDocfaSettaGriglia()
+        If grdRIDocfa.Columns.Count = 0 Then Exit Sub
         Dim _griglia As DataGridView = grdRIDocfa
         _griglia.Columns("fIDImport").Visible = False
         _griglia.Columns("fIDImportIDDocfa").Visible = False
@@ -520,6 +522,7 @@ Partial Class frmEsploraGestionaleTarsu
         Catch ex As Exception
             ' Any failure while searching or setting up the grid ends up here as a message box
             ' instead of escaping the handler.
+            CaricamentoNascondi()
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
@@ -548,6 +551,7 @@ Partial Class frmEsploraGestionaleTarsu
         form.Griglia = grdRDDenunceImmobili
         form.Intestazione = "Denunce/Immobili"
         form.ShowDialog()
+        form.Dispose()
     End Sub
 
     Sub ImmobileScaricaDatiIntestatari()
@@ -576,6 +580,7 @@ Partial Class frmEsploraGestionaleTarsu
     ''' the property assignment throw.
     ''' </summary>
     Sub ImmobileIntestatariSettaGriglia()
+        If grdRDIntestatari.Columns.Count = 0 Then Exit Sub
         Dim _griglia As DataGridView = grdRDIntestatari
         _griglia.Columns("CodiceContribuente").Visible = False
         _griglia.Columns("CodiceFiscale").HeaderText = "Cod.Fiscale"
@@ -636,8 +641,8 @@ Partial Class frmEsploraGestionaleTarsu
     Private Sub grdRDDenunceImmobili_CellDoubleClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdRDDenunceImmobili.CellDoubleClick
         CaricamentoMostra()
         ImmobileScaricaDatiIntestatari()
-        ' ImmobileIntestatariSettaGriglia has no column-count guard, so it relies on the owner
-        ' download having filled grdRDIntestatari.
+        ' ImmobileIntestatariSettaGriglia returns early when the owner download left
+        ' grdRDIntestatari without columns.
         ImmobileIntestatariSettaGriglia()
         ImmobileScaricaDatiDocfa()
         ImmobileDatiDocfaSettaGriglia()

@@ -158,6 +158,30 @@ Public Class EsploraTests
     End Sub
 
     ''' <summary>
+    ''' A search that finds no taxpayer and one that finds no property: a double click on their empty
+    ''' grids brings nothing and leaves the window free.
+    ''' </summary>
+    <Fact>
+    Public Sub DoppioClicSenzaRigheTrovate()
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                ' A double click on the column headers: .NET raises CellDoubleClick with row -1 (Mono's grid raises none).
+                Dim doppioClic = Sub(gestore As String) GetType(Tares.frmEsploraGestionaleTarsu).GetMethod(gestore, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New DataGridViewCellEventArgs(0, -1)})
+                f.txtRIFiltroCodFiscale.Text = "VRDGPP80A01H501Z"
+                f.btnRICerca.PerformClick()
+                doppioClic("grdRIIntestatari_CellDoubleClick")
+                Assert.False(f.pnlCaricamento.Visible)
+                f.tabcGestionaleTarsu.SelectedTab = f.tabImmobile
+                f.txtRDFiltroFoglio.Text = "99"
+                f.btnRDCerca.PerformClick()
+                doppioClic("grdRDDenunceImmobili_CellDoubleClick")
+                Assert.False(f.pnlCaricamento.Visible)
+            End Sub)
+        Assert.Empty(messaggi)
+    End Sub
+
+    ''' <summary>
     ''' Another Leggi Catasto database, holding the unit 10/200/3, named in File > Configurazione connessione
     ''' prodotti: Esplora dati, opened next in the same run, finds the unit there.
     ''' </summary>
