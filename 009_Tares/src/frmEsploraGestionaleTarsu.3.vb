@@ -443,7 +443,7 @@ Partial Public Class frmEsploraGestionaleTarsu
             ' chosen Docfa row. The test is a case-insensitive substring match, and the codice
             ' fiscale is tried before the partita IVA. This reads the selected row of
             ' grdRIIntestatari as well as grdRIDocfa.
-            If grdRIDocfa.SelectedRows(0).Cells("CF").Value.ToString.ToUpper.Contains(grdRIIntestatari.SelectedRows(0).Cells("CodiceFiscale").Value.ToString.ToUpper) Then
+            If grdRIIntestatari.SelectedRows(0).Cells("CodiceFiscale").Value.ToString.Trim <> "" AndAlso grdRIDocfa.SelectedRows(0).Cells("CF").Value.ToString.ToUpper.Contains(grdRIIntestatari.SelectedRows(0).Cells("CodiceFiscale").Value.ToString.ToUpper) Then
                 CF = grdRIIntestatari.SelectedRows(0).Cells("CodiceFiscale").Value.ToString
 
             ElseIf grdRIDocfa.SelectedRows(0).Cells("CF").Value.ToString.ToUpper.Contains(grdRIIntestatari.SelectedRows(0).Cells("PartitaIVA").Value.ToString.ToUpper) Then

@@ -182,6 +182,29 @@ Public Class EsploraTests
     End Sub
 
     ''' <summary>
+    ''' A company without tax code, found by its VAT number with its DOCFA declaration: the declaration
+    ''' opened in Leggi Docfa is searched there by the VAT number.
+    ''' </summary>
+    <Fact>
+    Public Sub DocfaDellaSocietaApertoInLeggiDocfaPerPartitaIVA()
+        Tares.Dichiarazioni.DB.ExecQry("UPDATE ENT_TARSUAnagraficheContribuenti SET CodiceFiscale='', PartitaIVA='01234567890' WHERE CodiceContribuente=1002")
+        Tares.Dichiarazioni.DBDocfa.ExecQry("INSERT INTO DocfaIndicizzazione (fIDDocfa, IntestatariCF) VALUES ('12345678', '01234567890')")
+        Dim programma = ProgrammaCollegato("LeggiDocfa")
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.LeggiDocfa, "Programma", programma)
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                f.txtRIFiltroPIVA.Text = "01234567890"
+                f.btnRICerca.PerformClick()
+                DoppioClic(f.grdRIIntestatari)
+                f.btnRIApriLeggiDocfa.PerformClick()
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal({"Comando=EsploraDati_CF", "Utente=admin", "Password=admin", "Parametro=01234567890"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat")))
+    End Sub
+
+    ''' <summary>
     ''' Another Leggi Catasto database, holding the unit 10/200/3, named in File > Configurazione connessione
     ''' prodotti: Esplora dati, opened next in the same run, finds the unit there.
     ''' </summary>
