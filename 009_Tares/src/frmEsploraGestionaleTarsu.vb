@@ -113,7 +113,8 @@ Partial Public Class frmEsploraGestionaleTarsu
         Catch ex As Exception
 
             ' Any exception from search, grid fill or loading display is reported here and not
-            ' rethrown. The steps after the failing one are skipped.
+            ' rethrown. The loading indicator is hidden; the other steps after the failing one are skipped.
+            CaricamentoNascondi()
             MessageBox.Show(ex.Message, "Errore", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
 
