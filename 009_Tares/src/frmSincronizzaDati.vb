@@ -115,6 +115,7 @@ Public Class frmSincronizzaDati
             Dim dbCDocfa As System.Data.Common.DbConnection = Nothing
             Dim dbCTarsu As System.Data.Common.DbConnection = Nothing
             Dim dbCCatasto As System.Data.Common.DbConnection = Nothing
+            Try
 
             If lblDocfaConnesso.Visible Then
                 dbCDocfa = DBDocfa.GetNewConnection
@@ -235,6 +236,12 @@ Public Class frmSincronizzaDati
                     If annullaOperazione Then Exit For
                 End If
             Next
+            Finally
+                If dbCCatasto IsNot Nothing Then dbCCatasto.Dispose()
+                If dbCTarsu IsNot Nothing Then dbCTarsu.Dispose()
+                If dbCDocfa IsNot Nothing Then dbCDocfa.Dispose()
+                If dbC IsNot Nothing Then dbC.Dispose()
+            End Try
            
         End If
     End Sub
@@ -264,6 +271,7 @@ Public Class frmSincronizzaDati
             Dim dbCDocfa As System.Data.Common.DbConnection = Nothing
             Dim dbCTarsu As System.Data.Common.DbConnection = Nothing
             Dim dbCCatasto As System.Data.Common.DbConnection = Nothing
+            Try
 
             If lblDocfaConnesso.Visible Then
                 dbCDocfa = DBDocfa.GetNewConnection
@@ -393,6 +401,12 @@ Public Class frmSincronizzaDati
                 ' written.
                 If annullaOperazione Then Exit For
             Next
+            Finally
+                If dbCCatasto IsNot Nothing Then dbCCatasto.Dispose()
+                If dbCTarsu IsNot Nothing Then dbCTarsu.Dispose()
+                If dbCDocfa IsNot Nothing Then dbCDocfa.Dispose()
+                If dbC IsNot Nothing Then dbC.Dispose()
+            End Try
         End If
     End Sub
 
