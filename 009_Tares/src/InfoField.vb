@@ -272,10 +272,10 @@ Public Class InfoField
             Case InfoField.Tipo.DataGGMMAA
                 If valore = "000000" Then valore = ""
                 If valore <> "" Then
+                    Dim gg As String = valore.Substring(0, 2)
                     Dim mm As String = valore.Substring(2, 2)
-                    Dim gg As String = valore.Substring(4, 2)
-                    Dim aaaa As String = "20" & valore.Substring(0, 2)
-                    valore = aaaa & "/" & mm & "/" & gg
+                    Dim aaaa As String = "20" & valore.Substring(4, 2)
+                    valore = gg & "/" & mm & "/" & aaaa
                 End If
                 res = valore
             Case Else
@@ -422,10 +422,10 @@ Public Class InfoField
             Case InfoField.Tipo.DataGGMMAA
                 If valore = "000000" Then valore = ""
                 If valore <> "" Then
+                    Dim gg As String = valore.Substring(0, 2)
                     Dim mm As String = valore.Substring(2, 2)
-                    Dim gg As String = valore.Substring(4, 2)
-                    Dim aaaa As String = "20" & valore.Substring(0, 2)
-                    valore = aaaa & "/" & mm & "/" & gg
+                    Dim aaaa As String = "20" & valore.Substring(4, 2)
+                    valore = gg & "/" & mm & "/" & aaaa
                 End If
                 If confronto Then
                     res = DB.fDateCmp(valore)
@@ -658,7 +658,7 @@ Public Class InfoField
                 End If
 
             Case InfoField.Tipo.DataAAAAMMGG
-                If valore = "000000" Then valore = ""
+                If valore = "00000000" Then valore = ""
                 If valore <> "" Then
                     Dim mm As String = valore.Substring(4, 2)
                     Dim gg As String = valore.Substring(6, 2)
@@ -722,6 +722,7 @@ Public Class InfoField
                     valore = Fn.RimuoviZeroIniziale(valore, -1)
                 End If
                 If valore <> "" Then
+                    If valore.Length < 3 Then valore = valore.PadLeft(3, "0"c)
                     valore = valore.Substring(0, valore.Length - 2) & "." & valore.Substring(valore.Length - 2, 2)
                 End If
                 res = DB.fNum(valore)
