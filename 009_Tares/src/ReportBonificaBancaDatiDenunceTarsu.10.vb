@@ -25,8 +25,8 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 , ByVal tblUiuImmobiliDatiMetriciSister As DataTable)
 
         Dim riga As String = ""
-        ' This is written to the "Catasto SISTER Num.Imm" column. Nothing in this method assigns
-        ' it again, so that column always receives "0", whatever dtCatastoSister holds.
+        ' This is written to the "Catasto SISTER Num.Imm" column. It takes the row count of
+        ' dtCatastoSister once that lookup runs, and stays "0" when the lookup returns Nothing.
         Dim DettaglioCatasto As String = "0"
         Dim dtDocfa As DataTable
         Dim dtCatastoSister As DataTable
@@ -50,6 +50,9 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' its section disagree.
         dtDocfa = Elaborazione2DocfaRicercaIntestatario(cfpiva)
         dtCatastoSister = Elaborazione2OttieniImmobiliCatastoSISTER(fIDCatastoSister, "", "", "", "", False, cfpiva)
+        If Not dtCatastoSister Is Nothing Then
+            DettaglioCatasto = dtCatastoSister.Rows.Count.ToString
+        End If
 
         Dim CodiceFiscale As String = String.Empty
         Dim PIVA As String = String.Empty
@@ -552,11 +555,8 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' rows are ignored and an empty result throws.
                 Dim tblImmobiliDatiMetrici As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
-                ' The four spaces go into the first field of the DMIMM rows and of the DMSOGG
-                ' header, but not into the DMSOGG detail rows. That field only matches the other
-                ' sections' first field after trimming.
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                & "    ;T;" & "DMIMM" & ";" _
+                & ";T;" & "DMIMM" & ";" _
                 & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
                 & "Sezione                                                            " & ";" _
                 & "Foglio                                                             " & ";" _
@@ -569,7 +569,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 sw.WriteLine(riga)
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                               & "    ;D;" & "DMIMM" & ";" _
+                               & ";D;" & "DMIMM" & ";" _
                                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("SezUrb").ToString) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("Foglio").ToString) & ";" _
@@ -586,7 +586,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 Dim tblIntestatariDatiMetrici As DataTable = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(i).Item("Uiu_Id").ToString)
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                    & "    ;T;" & "DMSOGG" & ";" _
+                    & ";T;" & "DMSOGG" & ";" _
                     & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
                     & "Cod.Fiscale/P.IVA                                             " & ";" _
                     & "Cognome/Denominazione                                                     " & ";" _

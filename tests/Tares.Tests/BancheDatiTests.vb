@@ -205,6 +205,33 @@ Public Class BancheDatiTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' Elaborazione 2 of the clean-up reports, on a declared property without its cadastral identifier,
+    ''' with the cadastre supply and without the metric data: its taxpayer, not found in them, goes to
+    ''' report 3, whose summary row counts his cadastral unit.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportDiBonificaElaborazione2ContaGliImmobiliDelCatasto()
+        Dim catasto As New LeggiCatasto.Catasto
+        catasto.EseguiImport(Path.GetDirectoryName(FornituraCatasto()), "H501")
+        Call New Tares.TarsuImport().EliminaFlusso("1")
+        Tares.Dichiarazioni.DB.ExecQry("UPDATE ENT_TARSUOggetti SET FoglioCatastale='', NumeroMappaleCatastale='', SubalternoCatastale=''")
+        Dim report = Path.Combine(Cartella, "bonifica.csv")
+        Dim messaggi = Ambiente.Usa(Of Tares.frmReportBonificaBancaDatiDenunceTarsu)(
+            AddressOf Principale.btnEsportaCSV.PerformClick,
+            Sub(f)
+                f.tabSelezionaElaborazione.SelectedIndex = 1
+                Ambiente.ScegliFile(AddressOf f.btnElaborazione2SalvaNome.PerformClick, report)
+                f.btnElaborazione2Avvia.PerformClick()
+                Ambiente.Attendi(Function() f.btnElaborazione2Avvia.Visible)
+            End Sub)
+        Assert.StartsWith("Elaborazione conclusa con successo:", messaggi.Single())
+        Assert.Contains(" - Generati 0 errori", messaggi.Single())
+        ' The summary row: found in the cadastre (S), with its one unit.
+        Dim righe = File.ReadAllLines(Path.Combine(Cartella, "bonifica_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv"))
+        Assert.Contains(righe, Function(r) r.StartsWith("""1"";D;DTIMMSOG;""0 Imm.DatiMetrici"";""RSSMRA60C15H501X"";") AndAlso r.EndsWith(";S;""1"";N;N;"))
+    End Sub
+
     ''' <summary>The street register generated from the addresses of the metric data, then searched.</summary>
     <Fact>
     Public Sub StradarioInizializzatoECercato()
@@ -219,6 +246,30 @@ Public Class BancheDatiTests
                 strade = f.grdDatiMetriciStradario.Rows.Count
             End Sub)
         Assert.Equal(1, strade)
+    End Sub
+
+    ''' <summary>
+    ''' A second supply whose first unit stands on a corner (VIA VERDI and PIAZZA GARIBALDI, unit key
+    ''' "2-0") and whose second unit is in VIA ZANARDELLI ("2-1"): every street gets an id of its own,
+    ''' and VIA ZANARDELLI keeps the one its unit gives it.
+    ''' </summary>
+    <Fact>
+    Public Sub StradarioConUnImmobileSuDueStrade()
+        Dim xml = Path.Combine(Cartella, "angolo.xml")
+        File.WriteAllText(xml, "<Fornitura><DatiRichiesta><DataIniziale>20140101</DataIniziale><N_File>1</N_File><N_File_Tot>1</N_File_Tot></DatiRichiesta><DatiOut><Comune>H501</Comune>" &
+                          "<Uiu><Categoria>C01</Categoria><Indirizzo><Toponimo>VIA</Toponimo><Denom>VERDI</Denom><Civico>1</Civico></Indirizzo>" &
+                          "<Indirizzo><Toponimo>PIAZZA</Toponimo><Denom>GARIBALDI</Denom><Civico>2</Civico></Indirizzo></Uiu>" &
+                          "<Uiu><Categoria>A02</Categoria><Indirizzo><Toponimo>VIA</Toponimo><Denom>ZANARDELLI</Denom><Civico>3</Civico></Indirizzo></Uiu></DatiOut></Fornitura>")
+        Call New Tares.TarsuImport().ImportaFile(xml)
+        Ambiente.Usa(Of Tares.frmEnterpriseStradarioBonifica)(
+            AddressOf Principale.btnStradario.PerformClick,
+            Sub(f) Ambiente.Usa(Of Tares.frmEnterpriseStradarioDatiMetriciInizializza)(AddressOf f.tlsmnDatiMetriciInizializzaStradario.PerformClick,
+                                                                                       Sub(i) i.btnDatiMetriciAvviaGenerazione.PerformClick(), rispondiSi:=True))
+        Dim dt As DataTable = Nothing
+        Tares.Dichiarazioni.DBTarsu.ExecQry("SELECT Denominazione, IDStrada FROM STRD_StradarioDatiMetrici ORDER BY Denominazione", dt)
+        Dim strade = dt.Rows.Cast(Of DataRow).ToDictionary(Function(r) r(0).ToString(), Function(r) r(1).ToString())
+        Assert.Equal(4, strade.Values.Distinct().Count())
+        Assert.Equal("1201", strade("ZANARDELLI"))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose

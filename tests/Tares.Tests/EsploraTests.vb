@@ -135,6 +135,76 @@ Public Class EsploraTests
     End Sub
 
     ''' <summary>
+    ''' A second supply of metric data with a garage of the same taxpayer, on two floors and without its
+    ''' cadastral identifier: the double click on the taxpayer lists it once beside the unit 10/200/3.
+    ''' </summary>
+    <Fact>
+    Public Sub ImmobileSenzaIdentificativoNeiDatiMetriciDellIntestatario()
+        Dim xml = Path.Combine(Cartella, "box.xml")
+        File.WriteAllText(xml, Ambiente.FornituraDatiMetrici.Replace("<Categoria>A02</Categoria><Superficie>85</Superficie>" &
+                          "<Identificativo><Foglio>10</Foglio><Numero>200</Numero><Denominatore>0</Denominatore><Sub>3</Sub></Identificativo>",
+                          "<Categoria>C06</Categoria><Superficie>18</Superficie><Ubicazione><Piano>S1</Piano></Ubicazione><Ubicazione><Piano>T</Piano></Ubicazione>"))
+        Call New Tares.TarsuImport().ImportaFile(xml)
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                f.txtRIFiltroCodFiscale.Text = "RSSMRA60C15H501X"
+                f.btnRICerca.PerformClick()
+                DoppioClic(f.grdRIIntestatari)
+                Assert.Equal("DATI METRICI - 2 elementi visualizzati", f.tabRIDatiMetrici.Text)
+                Assert.Equal({"C06", "A02"}, f.grdRIDatiMetrici.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("Categoria").Value.ToString))
+            End Sub)
+        Assert.Empty(messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' A search that finds no taxpayer and one that finds no property: a double click on their empty
+    ''' grids brings nothing and leaves the window free.
+    ''' </summary>
+    <Fact>
+    Public Sub DoppioClicSenzaRigheTrovate()
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                ' A double click on the column headers: .NET raises CellDoubleClick with row -1 (Mono's grid raises none).
+                Dim doppioClic = Sub(gestore As String) GetType(Tares.frmEsploraGestionaleTarsu).GetMethod(gestore, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f, New DataGridViewCellEventArgs(0, -1)})
+                f.txtRIFiltroCodFiscale.Text = "VRDGPP80A01H501Z"
+                f.btnRICerca.PerformClick()
+                doppioClic("grdRIIntestatari_CellDoubleClick")
+                Assert.False(f.pnlCaricamento.Visible)
+                f.tabcGestionaleTarsu.SelectedTab = f.tabImmobile
+                f.txtRDFiltroFoglio.Text = "99"
+                f.btnRDCerca.PerformClick()
+                doppioClic("grdRDDenunceImmobili_CellDoubleClick")
+                Assert.False(f.pnlCaricamento.Visible)
+            End Sub)
+        Assert.Empty(messaggi)
+    End Sub
+
+    ''' <summary>
+    ''' A company without tax code, found by its VAT number with its DOCFA declaration: the declaration
+    ''' opened in Leggi Docfa is searched there by the VAT number.
+    ''' </summary>
+    <Fact>
+    Public Sub DocfaDellaSocietaApertoInLeggiDocfaPerPartitaIVA()
+        Tares.Dichiarazioni.DB.ExecQry("UPDATE ENT_TARSUAnagraficheContribuenti SET CodiceFiscale='', PartitaIVA='01234567890' WHERE CodiceContribuente=1002")
+        Tares.Dichiarazioni.DBDocfa.ExecQry("INSERT INTO DocfaIndicizzazione (fIDDocfa, IntestatariCF) VALUES ('12345678', '01234567890')")
+        Dim programma = ProgrammaCollegato("LeggiDocfa")
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.LeggiDocfa, "Programma", programma)
+        Dim messaggi = Ambiente.Usa(Of Tares.frmEsploraGestionaleTarsu)(
+            AddressOf Principale.btnEsploraDati.PerformClick,
+            Sub(f)
+                f.txtRIFiltroPIVA.Text = "01234567890"
+                f.btnRICerca.PerformClick()
+                DoppioClic(f.grdRIIntestatari)
+                f.btnRIApriLeggiDocfa.PerformClick()
+            End Sub)
+        Assert.Empty(messaggi)
+        Assert.Equal({"Comando=EsploraDati_CF", "Utente=admin", "Password=admin", "Parametro=01234567890"},
+                     File.ReadAllLines(Path.Combine(Path.GetDirectoryName(programma), "Comandi.dat")))
+    End Sub
+
+    ''' <summary>
     ''' Another Leggi Catasto database, holding the unit 10/200/3, named in File > Configurazione connessione
     ''' prodotti: Esplora dati, opened next in the same run, finds the unit there.
     ''' </summary>
