@@ -380,11 +380,7 @@ Public Class frmReportConfronto
 
         myDocument.Close()
         Catch
-            Try
-                myDocument.Close()
-            Catch
-            End Try
-            fsPdf.Close()
+            ChiudiPdfInterrotto(myDocument, fsPdf)
             Throw
         End Try
     End Sub
@@ -539,11 +535,7 @@ Public Class frmReportConfronto
 
         myDocument.Close()
         Catch
-            Try
-                myDocument.Close()
-            Catch
-            End Try
-            fsPdf.Close()
+            ChiudiPdfInterrotto(myDocument, fsPdf)
             Throw
         End Try
 
@@ -751,11 +743,7 @@ Public Class frmReportConfronto
 
         myDocument.Close()
         Catch
-            Try
-                myDocument.Close()
-            Catch
-            End Try
-            fsPdf.Close()
+            ChiudiPdfInterrotto(myDocument, fsPdf)
             Throw
         End Try
 
@@ -906,11 +894,7 @@ Public Class frmReportConfronto
 
         myDocument.Close()
         Catch
-            Try
-                myDocument.Close()
-            Catch
-            End Try
-            fsPdf.Close()
+            ChiudiPdfInterrotto(myDocument, fsPdf)
             Throw
         End Try
     End Sub
@@ -1088,7 +1072,7 @@ Public Class frmReportConfronto
 
         ' Reached only when the loop runs to the end, since a cancel leaves through Exit Sub
         ' above. The message is shown from the worker thread.
-        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MostraEsportazioneCompletata(conta_errori)
 
     End Sub
     ''' <summary>
@@ -1190,7 +1174,7 @@ Public Class frmReportConfronto
             Throw
         End Try
 
-        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MostraEsportazioneCompletata(conta_errori)
 
     End Sub
 
@@ -1409,7 +1393,7 @@ Public Class frmReportConfronto
             Throw
         End Try
 
-        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MostraEsportazioneCompletata(conta_errori)
 
     End Sub
 
@@ -1664,7 +1648,7 @@ Public Class frmReportConfronto
             Throw
         End Try
 
-        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        MostraEsportazioneCompletata(conta_errori)
     End Sub
     ''' <summary>
     ''' Every value is wrapped in double quotes and any quote inside is doubled, so semicolons and
@@ -1679,6 +1663,23 @@ Public Class frmReportConfronto
             Return """" & valore.Replace("""", """""") & """"
         End If
     End Function
+
+    ''' <summary>
+    ''' Releases the file of a PDF export that failed: the document is closed if it can be, then its
+    ''' stream.
+    ''' </summary>
+    Private Shared Sub ChiudiPdfInterrotto(myDocument As Document, fsPdf As FileStream)
+        Try
+            myDocument.Close()
+        Catch
+        End Try
+        fsPdf.Close()
+    End Sub
+
+    ''' <summary>The completion message of the CSV exports, with the count of the subjects that failed, if any.</summary>
+    Private Sub MostraEsportazioneCompletata(conta_errori As Integer)
+        MessageBox.Show("Esportazione dati completata" & IIf(conta_errori > 0, " con " & conta_errori & " soggetti non esportati o incompleti", "").ToString, "Processo terminato", MessageBoxButtons.OK, MessageBoxIcon.Information)
+    End Sub
     ''' <summary>
     ''' The signature must match AggiornaTestoProgress so Invoke can call it back on the UI thread.
     ''' </summary>
