@@ -32,7 +32,7 @@ Public Class DocfaEsplora
         Dim Tabella As DataTable = Nothing
 
         DB.ExecQry("SELECT fIDTipoImport FROM ImportDocfa WHERE IDImport=" & DB.fnum(idflusso), Tabella)
-        If CDbl(Tabella.Rows(0)("fIDTipoImport").ToString) = 0 Then ' DOCFA
+        If CDbl(Tabella.Rows(0)("fIDTipoImport").ToString) = DocfaImport.TipoImport.File Then ' DOCFA
             DB.ExecQry("DELETE FROM Annotazioni WHERE fIDImport=" & DB.fnum(idflusso))
             DB.ExecQry("DELETE FROM BeniComuniNonCensibili WHERE fIDImport=" & DB.fnum(idflusso))
             DB.ExecQry("DELETE FROM DatiCensuari WHERE fIDImport=" & DB.fnum(idflusso))
@@ -63,7 +63,7 @@ Public Class DocfaEsplora
                 Directory.Delete(ProductConfiguration.Current.PathFile & "\Archivio\" & idflusso, True)
             End If
 
-        ElseIf CDbl(Tabella.Rows(0)("fIDTipoImport").ToString) = 2 Then ' FMD
+        ElseIf CDbl(Tabella.Rows(0)("fIDTipoImport").ToString) = DocfaImport.TipoImport.FabbricatiMaiDichiarati Then ' FMD
             DB.ExecQry("DELETE FROM FMDDatiCensuari WHERE fIDImport=" & DB.fnum(idflusso))
             DB.ExecQry("DELETE FROM FMDDatiMetrici WHERE fIDImport=" & DB.fnum(idflusso))
             DB.ExecQry("DELETE FROM FMDImmobili WHERE fIDImport=" & DB.fnum(idflusso))
@@ -74,7 +74,7 @@ Public Class DocfaEsplora
             If Directory.Exists(ProductConfiguration.Current.PathFile & "\Archivio\" & idflusso) Then
                 Directory.Delete(ProductConfiguration.Current.PathFile & "\Archivio\" & idflusso, True)
             End If
-        ElseIf CDbl(Tabella.Rows(0)("fIDTipoImport").ToString) = 1 Then ' IMMOBILI E PLANIMETRIE
+        ElseIf CDbl(Tabella.Rows(0)("fIDTipoImport").ToString) = DocfaImport.TipoImport.Cartella Then ' IMMOBILI E PLANIMETRIE
             DB.ExecQry("DELETE FROM ImportCartelleIdentificativi WHERE fIDImport=" & DB.fnum(idflusso))
             DB.ExecQry("DELETE FROM ImportCartelleImmobili WHERE fIDImport=" & DB.fnum(idflusso))
             DB.ExecQry("DELETE FROM ImportCartellePlanimetrie WHERE fIDImport=" & DB.fnum(idflusso))

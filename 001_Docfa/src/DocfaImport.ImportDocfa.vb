@@ -136,7 +136,7 @@ Partial Public Class DocfaImport
             ' when the query is run.
             sql = " VALUES (" & _
                        Dichiarazioni.DB.fNum(IDImport) & "," & _
-                       Dichiarazioni.DB.fNum(0.ToString) & ""
+                       Dichiarazioni.DB.fNum(CInt(TipoImport.File).ToString) & ""
 
             sr = New StreamReader(pathArchivio & nomeFileIniziale & "_DOC.LIS")
             Dim leggiriga As String

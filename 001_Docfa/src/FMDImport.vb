@@ -174,7 +174,7 @@ Public Class FMDImport
         Next
         ' The type value 2 is the same one ImportCSV writes into fIDTipoImport, so only imports of
         ' this kind are compared.
-        Qry &= " AND fIDTipoImport=" & DB.fNum((2).ToString)
+        Qry &= " AND fIDTipoImport=" & DB.fNum(CInt(DocfaImport.TipoImport.FabbricatiMaiDichiarati).ToString)
         DB.ExecQry(Qry, sIDImport, Nothing, Nothing)
         ' The Controllo folder is removed only after the query has run; its contents are not
         ' needed to read the result.
@@ -346,7 +346,7 @@ Public Class FMDImport
             Dim linea As Integer = 1
             cmdField = "  INSERT INTO ImportDocfa(IDImport,fIDTipoImport"
             ' The type value 2 written here is what ControllaFileNonImportato filters on.
-            cmdValue = " VALUES (" & DB.fNum(IDImport) & "," & DB.fNum((2).ToString)
+            cmdValue = " VALUES (" & DB.fNum(IDImport) & "," & DB.fNum(CInt(DocfaImport.TipoImport.FabbricatiMaiDichiarati).ToString)
 
             ' Only _DOC.LIS is read with the system ANSI code page. The other files use
             ' StreamReader's default UTF-8 decoding.
