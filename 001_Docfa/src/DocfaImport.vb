@@ -109,8 +109,8 @@ Partial Public Class DocfaImport
         'Vengono ciclati gli n files passati e ciclati nello stesso ordine
         Dim fi As FileInfo() = di.GetFiles(fileNameParteIniziale & "*.zip")
         For Each archiveFile As FileInfo In fi
-            Dim dns As Zip.FastZip = New Zip.FastZip
-            dns.ExtractZip(archiveFile.FullName, directoryDestinazione, "")
+            Dim fastZip As Zip.FastZip = New Zip.FastZip
+            fastZip.ExtractZip(archiveFile.FullName, directoryDestinazione, "")
         Next
 
         Dim sqlControllo As String = "SELECT IDImport FROM ImportDocfa WHERE 1=1 "
@@ -222,8 +222,8 @@ Partial Public Class DocfaImport
             'Vengono ciclati gli n files passati e ciclati nello stesso ordine
             Dim fi As FileInfo() = di.GetFiles(nomeFileIniziale & "*.zip")
             For Each archiveFile As FileInfo In fi
-                Dim dns As Zip.FastZip = New Zip.FastZip
-                dns.ExtractZip(archiveFile.FullName, directoryDestinazione, "")
+                Dim fastZip As Zip.FastZip = New Zip.FastZip
+                fastZip.ExtractZip(archiveFile.FullName, directoryDestinazione, "")
             Next
 
             'Creo la cartella per filtrare le planimetrie
@@ -234,8 +234,8 @@ Partial Public Class DocfaImport
             Dim fiPlanimetrie As FileInfo() = diPlanimetrie.GetFiles(nomeFileIniziale & "*.zip")
             For Each archiveFileP As FileInfo In fiPlanimetrie
                 If archiveFileP.Length = 0 Then Continue For
-                Dim dnsPlanimetrie As Zip.FastZip = New Zip.FastZip
-                dnsPlanimetrie.ExtractZip(archiveFileP.FullName, directoryDestinazione & "\" & NOME_CARTELLA_IMMAGINI_PLANIMETRIE, "")
+                Dim fastZipPlanimetrie As Zip.FastZip = New Zip.FastZip
+                fastZipPlanimetrie.ExtractZip(archiveFileP.FullName, directoryDestinazione & "\" & NOME_CARTELLA_IMMAGINI_PLANIMETRIE, "")
                 File.Delete(archiveFileP.FullName) 'Cancello il file ZIP subito dopo l'estrazione
             Next
             Dim dirPl As New DirectoryInfo(directoryDestinazione & "\" & NOME_CARTELLA_IMMAGINI_PLANIMETRIE)
