@@ -41,10 +41,10 @@ namespace EncModel.Services
             f.GetFromDatabase(new Frontespizio { IDFrontespizio = IDFrontespizio}, true);
 
             PdfContentByte pdfContent;
-            MemoryStream stringWriter = new MemoryStream();
+            MemoryStream pdfStream = new MemoryStream();
             Document doc = new Document(PageSize.A4, 0f, 0f, 0f, 0f);
 
-            PdfWriter writer = PdfWriter.GetInstance(doc, stringWriter);
+            PdfWriter writer = PdfWriter.GetInstance(doc, pdfStream);
             doc.Open();
 
             pdfContent = writer.DirectContent;
@@ -94,7 +94,7 @@ namespace EncModel.Services
                 PrintFields(5, f.QuadriCD[0], 0, pdfContent);
 
             doc.Close();
-            Byte[] b = stringWriter.ToArray();
+            Byte[] b = pdfStream.ToArray();
             return b;
 
         }
