@@ -121,7 +121,7 @@ Public Class AggiornamentiVersione
         Try
             ' Probe: the SELECT throws when the table is missing, and only then does the Catch
             ' create it. Any other error on the SELECT also lands in the Catch.
-            Dim tst = DB.ExecQry("SELECT COUNT(*) FROM DocfaIndicizzazione ")
+            DB.ExecQry("SELECT COUNT(*) FROM DocfaIndicizzazione ")
         Catch ex As Exception
             Dim stSql As String = " CREATE TABLE `DocfaIndicizzazione` ( "
             stSql &= " `IDIndicizzazione` INTEGER ,"
@@ -189,7 +189,7 @@ Public Class AggiornamentiVersione
     End Sub
     Shared Sub ApplicaDocfaMessaggiBeniComuniNonCensibili()
         Try
-            Dim tst = DB.ExecQry("SELECT COUNT(*) FROM DocfaMessaggi")
+            DB.ExecQry("SELECT COUNT(*) FROM DocfaMessaggi")
         Catch ex As Exception
             Dim stSql As String = " CREATE TABLE `DocfaMessaggi` ( "
             stSql &= " `IDMessaggio` INTEGER ,"
@@ -225,7 +225,7 @@ Public Class AggiornamentiVersione
         Try
             ' The probe is Sincronizzazione, the last table this step creates, so its presence
             ' marks the whole step as done.
-            Dim tst = DB.ExecQry("SELECT COUNT(*) FROM Sincronizzazione")
+            DB.ExecQry("SELECT COUNT(*) FROM Sincronizzazione")
         Catch ex As Exception
             Dim stSql As String = " CREATE TABLE `FMDImmobili` ( "
             stSql &= " `IDFMDImmobile` INTEGER ,"
@@ -346,7 +346,7 @@ Public Class AggiornamentiVersione
     Shared Sub ApplicaTabellaTipoDichiarazione()
 
         Try
-            Dim tst = DB.ExecQry("SELECT COUNT(*) FROM TipoDichiarazione")
+            DB.ExecQry("SELECT COUNT(*) FROM TipoDichiarazione")
         Catch ex As Exception
             Dim stSql As String = " CREATE TABLE `TipoDichiarazione` ( "
             stSql &= " `Codice` VARCHAR(255),"

@@ -306,7 +306,6 @@ Public Class DocfaEsplora
     Public Sub MostraPDFDocfaFMD(ByVal IDFMDImmobile As String)
         Dim SQL As String = ""
         Dim DT As DataTable = Nothing
-        Dim MsgPDF As String = ""
 
         ' Recupero il protocollo
         SQL = "SELECT DISTINCT fIDImport,fIDDocfa FROM FMDImmobili WHERE IDFMDImmobile=" & DB.fnum(IDFMDImmobile)
