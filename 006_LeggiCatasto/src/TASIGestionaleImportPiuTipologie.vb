@@ -268,7 +268,6 @@ Public Class TASIGestionaleImportPiuTipologie
         ' The first progress event uses 0 of 100 because the line count is not known yet.
         RaiseEvent MessaggioImport("Inizializzazione import in corso", 0, 100, ImportNumeroErrori)
 
-        Dim numeroCampi As Integer
         Dim insertQry As String
         Dim valuesQry As String
         Dim StrQry As String = String.Empty
