@@ -1,4 +1,0 @@
-Partial Class frmEsploraCatasto
-    Inherits LeggiCatasto.LeggiCatastoForm
-
-End Class
