@@ -403,7 +403,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
     ''' <remarks></remarks>
     Public Function Elaborazione1ImmobiliSupArt15D1201(ByVal tblImmobiliDatiMetriciSister As DataTable) As String
         ' Returns "" when there is no row or the surface is blank.
-        If tblImmobiliDatiMetriciSister Is Nothing OrElse tblImmobiliDatiMetriciSister.Rows.Count = 0 OrElse tblImmobiliDatiMetriciSister.Rows(0)("Superficie").ToString.ToString.Trim = "" Then
+        If tblImmobiliDatiMetriciSister Is Nothing OrElse tblImmobiliDatiMetriciSister.Rows.Count = 0 OrElse tblImmobiliDatiMetriciSister.Rows(0)("Superficie").ToString.Trim = "" Then
             Return ""
         Else
             ' Keeps PERCENTUALE_SUPERFICIE_TASSARE percent of the metric surface: 120 gives 120 /

@@ -7,7 +7,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         Dim SuperficieTassata As String = ""
 
         ' A null table, an empty table or a blank area returns "" rather than "0".
-        If tblImmobiliDatiMetriciSister Is Nothing OrElse tblImmobiliDatiMetriciSister.Rows.Count = 0 OrElse tblImmobiliDatiMetriciSister.Rows(0)("Superficie").ToString.ToString.Trim = "" Then
+        If tblImmobiliDatiMetriciSister Is Nothing OrElse tblImmobiliDatiMetriciSister.Rows.Count = 0 OrElse tblImmobiliDatiMetriciSister.Rows(0)("Superficie").ToString.Trim = "" Then
             Return ""
         End If
 
