@@ -286,7 +286,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         Dim res As String = ""
 
         Select Case tipoConfrontoIndirizzo
-            Case 0
+            Case eTipoConfrontoIndirizzo.ConfrontoNomeVia
                 'CONFRONTO PER TOPONIMO
                 'Versione senza confronto civico
                 If Not includiConfrontoCivico Then
@@ -311,7 +311,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                         res = "N"
                     End If
                 End If
-            Case 1
+            Case eTipoConfrontoIndirizzo.ConfrontoCodificaVia
                 'CONFRONTO PER STRADARIO
                 If tblImmDM.Rows(0)("fIDStrada").ToString.Trim <> "" Then
                     ' These start empty and are passed to StradarioDatiMetriciOttieniInformazioni.
