@@ -8,7 +8,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
     ''' Writes every section of the report for one checked property to sw. Every row carries
     ''' Elaborazione2NumeroVerificheReport3 in the first field and T (header) or D (detail) in the
     ''' second. The third field holds a section tag and the fourth holds
-    ''' DescrizioneAbitazinePrincipale. Sections follow in fixed order: DTIMMSOG, DTSOGG, DOC,
+    ''' NumeroImmobiliDatiMetrici. Sections follow in fixed order: DTIMMSOG, DTSOGG, DOC,
     ''' CATIMM with CATS, succession, lease, metric data, ICI. tblIntestatariDenunceTarsu must not
     ''' be Nothing, and tblImmobiliDenunceTarsu must hold at least one row. The sections built from
     ''' tblSuccessioni, tblLocazioni, tblUiuImmobiliDatiMetriciSister and tblOggettiICI are skipped
@@ -34,15 +34,15 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' principale" column of the DTIMMSOG detail row.
         Dim abitazionePrincipale As String = Elaborazione2ICIAbitazionePrincipale(tblOggettiICI)
 
-        Dim DescrizioneAbitazinePrincipale As String
+        Dim NumeroImmobiliDatiMetrici As String
 
         ' This text is the fourth field of every row, e.g. "3 Imm.DatiMetrici" for three
         ' metric-data units. It is "0 Imm.DatiMetrici" when the table is Nothing, and also when it
         ' is empty.
         If tblUiuImmobiliDatiMetriciSister Is Nothing Then
-            DescrizioneAbitazinePrincipale = "0 Imm.DatiMetrici"
+            NumeroImmobiliDatiMetrici = "0 Imm.DatiMetrici"
         Else
-            DescrizioneAbitazinePrincipale = tblUiuImmobiliDatiMetriciSister.Rows.Count.ToString & " Imm.DatiMetrici"
+            NumeroImmobiliDatiMetrici = tblUiuImmobiliDatiMetriciSister.Rows.Count.ToString & " Imm.DatiMetrici"
         End If
 
         ' Both lookups run once here because their results drive the S/N flags in the DTIMMSOG row
@@ -67,7 +67,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' Header labels are literal text with their padding spaces and are not passed through
         ' FormattaValoreCsv, so the padding ends up in the file. The number and order of labels
         ' must match the detail row below.
-        riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & ";T;" & "DTIMMSOG" & ";" & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";Cod.Fiscale" & "                         ;P.IVA" & "                                 ;Sezione                                                                                     ;Foglio                                                                                     ;Numero                                                                                            ;Subalterno                                                                                     ;DT Superfice                                                                                    ;DT Cat.                                                                                             ;DT Indirizzo                                                                                                                                                 ;Abitazione principale                                    ;Docfa                                                                             ;Catasto SISTER                                                                                                    ;Catasto SISTER Num.Imm                              ;Successioni                                                                                   ;Locazioni                                                                                 ;"
+        riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & ";T;" & "DTIMMSOG" & ";" & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Cod.Fiscale" & "                         ;P.IVA" & "                                 ;Sezione                                                                                     ;Foglio                                                                                     ;Numero                                                                                            ;Subalterno                                                                                     ;DT Superfice                                                                                    ;DT Cat.                                                                                             ;DT Indirizzo                                                                                                                                                 ;Abitazione principale                                    ;Docfa                                                                             ;Catasto SISTER                                                                                                    ;Catasto SISTER Num.Imm                              ;Successioni                                                                                   ;Locazioni                                                                                 ;"
         sw.WriteLine(riga)
 
         ' Only the first row of tblImmobiliDenunceTarsu is reported, and the table must hold at
@@ -77,7 +77,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' written just above.
         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
             & ";D;" & "DTIMMSOG" & ";" _
-            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
             & FormattaValoreCsv(CodiceFiscale) & ";" _
             & FormattaValoreCsv(PIVA) & ";" _
             & FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0).Item("SezioneCatastale").ToString) & ";" _
@@ -97,7 +97,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         ' The DTSOGG header is written even when there are no owners, so the section always
         ' appears.
-        riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & ";T;" & "DTSOGG" & ";" & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";Cod.Contribuente;PartitaIVA;CodiceFiscale;Cognome;Nome;RagioneSociale;Via;Civico"
+        riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & ";T;" & "DTSOGG" & ";" & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Cod.Contribuente;PartitaIVA;CodiceFiscale;Cognome;Nome;RagioneSociale;Via;Civico"
         sw.WriteLine(riga)
 
         ' One DTSOGG detail row is written per owner, in table order.
@@ -105,7 +105,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
             riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                 & ";D;" & "DTSOGG" & ";" _
-                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                 & FormattaValoreCsv(tblIntestatariDenunceTarsu.Rows(i).Item("CodiceContribuente").ToString) & ";" _
                 & FormattaValoreCsv(tblIntestatariDenunceTarsu.Rows(i).Item("PartitaIVA").ToString) & ";" _
                 & FormattaValoreCsv(tblIntestatariDenunceTarsu.Rows(i).Item("CodiceFiscale").ToString) & ";" _
@@ -119,7 +119,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         Next
 
-        'le variabili con DescrizioneAbitazinePrincipale
+        'le variabili con NumeroImmobiliDatiMetrici
         '(Elaborazione2NumeroVerificheReport3) e il tipo (T,D,T,...)
         'indicano le partite verificate e l'elaborazione sulle medesime
         'Al codice fiscale per ogni abitazione principale
@@ -127,7 +127,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         If Not dtDocfa Is Nothing AndAlso dtDocfa.Rows.Count > 0 Then
             ' The tag here is "DOC" followed by spaces, while the detail rows use plain "DOC".
             ' Grouping rows by the third field needs trimming.
-            riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & ";T;" & "DOC    " & ";" & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" & "Periodo Riferimento                                                            " & ";" & "Prot.DOCFA                                                                   " & ";" & "Cod.Fiscale/P.IVA                                                 " & ";" & "Denominazione                                                             " & ";" & "Indirizzo                                                                     " & ";" & "Tipo Variazione                                                       " & ";" & "Categoria                                                                      " & ";" & "Superfice"
+            riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & ";T;" & "DOC    " & ";" & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & "Periodo Riferimento                                                            " & ";" & "Prot.DOCFA                                                                   " & ";" & "Cod.Fiscale/P.IVA                                                 " & ";" & "Denominazione                                                             " & ";" & "Indirizzo                                                                     " & ";" & "Tipo Variazione                                                       " & ";" & "Categoria                                                                      " & ";" & "Superfice"
 
             sw.WriteLine(riga)
 
@@ -137,7 +137,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' detail row carries one extra empty trailing field.
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "DOC" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & FormattaValoreCsv(dtDocfa.Rows(i).Item("PeriodoRiferimento").ToString) & ";" _
                     & FormattaValoreCsv(dtDocfa.Rows(i).Item("ProtocolloDOCFA").ToString) & ";" _
                     & FormattaValoreCsv(dtDocfa.Rows(i).Item("CFPIVA").ToString) & ";" _
@@ -164,7 +164,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";T;" & "CATIMM" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "SEZIONE                                                                                   " & ";" _
                     & "INDIRIZZO                                                                                   " & ";" _
                     & "Categoria                                                                             " & ";" _
@@ -178,7 +178,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;CATIMM;" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & FormattaValoreCsv(dtCatastoSister.Rows(I).Item("SezioneUrbana").ToString) & ";" _
                     & FormattaValoreCsv(dtCatastoSister.Rows(I).Item("IndirizImmobile").ToString) & ";" _
                     & FormattaValoreCsv(dtCatastoSister.Rows(I).Item("Categoria").ToString) & ";" _
@@ -197,7 +197,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                 & ";T;" & "CATS" & ";" _
-                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                 & "DataReg.                                                                                          " & ";" _
                 & "Num.Nota                                                                                      " & ";" _
                 & "Cod.Fiscale/P.IVA                                                                                    " & ";" _
@@ -215,7 +215,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                     ' raises an ArgumentException here at run time.
                     riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "CATS" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & FormattaValoreCsv(dtCatastoIntestatari.Rows(II)("DataReg").ToString) & ";" _
                     & FormattaValoreCsv(dtCatastoIntestatari.Rows(II)("NumNota").ToString) & ";" _
                     & FormattaValoreCsv(dtCatastoIntestatari.Rows(II)("CodiceFiscale").ToString) & ";" _
@@ -245,7 +245,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";T;" & "SUCCDEF" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "Anno                                                                " & ";" _
                     & "Numero                                                                " & ";" _
                     & "Data apertura                                                               " & ";" _
@@ -265,7 +265,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' throws.
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "SUCCDEF" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & FormattaValoreCsv("20" & tblTestataDenunciaSuccessioni.Rows(0).Item("Anno").ToString) & ";" _
                     & FormattaValoreCsv(tblTestataDenunciaSuccessioni.Rows(0).Item("Numero").ToString) & ";" _
                     & FormattaValoreCsv(tblTestataDenunciaSuccessioni.Rows(0).Item("DataApertura").ToString) & ";" _
@@ -280,7 +280,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";T;" & "SUCCIMM" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "Progressivo                                                                " & ";" _
                     & "Indirizzo                                                                " & ";" _
                     & "Comune                                                " & ";" _
@@ -296,7 +296,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                     riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "SUCCIMM" & ";" _
-                        & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                        & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                         & FormattaValoreCsv(rigo("ProgressivoImmobile").ToString) & ";" _
                         & FormattaValoreCsv(rigo("IndirizzoImmobile").ToString) & ";" _
                         & FormattaValoreCsv(rigo("comune").ToString) & ";" _
@@ -312,7 +312,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";T;" & "SUCCERED" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "Progressivo                                                                " & ";" _
                     & "Cod.Fiscale" & "                                                 " & ";" _
                     & "Denominazione                                                     " & ";" _
@@ -325,7 +325,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                     riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "SUCCERED" & ";" _
-                        & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                        & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                         & FormattaValoreCsv(rigo("ProgressivoErede").ToString) & ";" _
                         & FormattaValoreCsv(rigo("CFErede").ToString) & ";" _
                         & FormattaValoreCsv(rigo("Denominazione").ToString) & ";" _
@@ -341,7 +341,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 ' be told from devolution rows by which header came last.
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";T;" & "SUCCERED" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "Progressivo Erede                                                                " & ";" _
                     & "Progressivo Immobile                                                              " & ";" _
                     & "Quota Devoluta                                                             " & ";" _
@@ -352,7 +352,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                     riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "SUCCERED" & ";" _
-                      & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                      & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                       & FormattaValoreCsv(rigo("ProgressivoErede").ToString) & ";" _
                       & FormattaValoreCsv(rigo("ProgressivoImmobile").ToString) & ";" _
                       & FormattaValoreCsv(rigo("QuotaDevoluta").ToString) & ";" _
@@ -390,7 +390,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";T;" & "LOCT" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & "Anno                                                                " & ";" _
                             & "Serie                                                              " & ";" _
                             & "Numero                                                               " & ";" _
@@ -411,7 +411,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                         ' as spelled, so align any change with the query that feeds each branch.
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";D;" & "LOCT" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & FormattaValoreCsv(tblTestataDenunciaLocazioni.Rows(0).Item("Anno").ToString) & ";" _
                             & FormattaValoreCsv(tblTestataDenunciaLocazioni.Rows(0).Item("Serie").ToString) & ";" _
                             & FormattaValoreCsv(tblTestataDenunciaLocazioni.Rows(0).Item("NUmero").ToString) & ";" _
@@ -430,7 +430,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                         ' The LOCTSOGG header is written even when tblSoggettiLocazioni is empty.
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";T;" & "LOCTSOGG" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & "Progressivo                                                                " & ";" _
                             & "Soggetto                                                                    " & ";" _
                             & "Cod.Fiscale                                                      " & ";" _
@@ -447,7 +447,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                             riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                                 & ";D;" & "LOCTSOGG" & ";" _
-                                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                                 & FormattaValoreCsv(rigo("ProgressivoSoggetto").ToString) & ";" _
                                 & FormattaValoreCsv(rigo("DescrizioneTipoSoggetto").ToString) & ";" _
                                 & FormattaValoreCsv(rigo("CodiceFiscale").ToString) & ";" _
@@ -463,7 +463,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";T;" & "LOCTIMM" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & "Sezione                                                              " & ";" _
                             & "Foglio                                                    " & ";" _
                             & "Particella                                                      " & ";" _
@@ -473,7 +473,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                         For Each rigo As DataRow In tblImmobiliLocazioni.Rows
                             riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                                 & ";D;" & "LOCTIMM" & ";" _
-                                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                                 & FormattaValoreCsv(rigo("SezioneUrbana").ToString) & ";" _
                                 & FormattaValoreCsv(rigo("Foglio").ToString) & ";" _
                                 & FormattaValoreCsv(rigo("Particella").ToString) & ";" _
@@ -493,7 +493,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";T;" & "LOCM" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & "Anno                                                                " & ";" _
                             & "Serie                                                              " & ";" _
                             & "Numero                                                               " & ";" _
@@ -508,7 +508,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                         ' the IDDati.
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";D;" & "LOCM" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & FormattaValoreCsv(tblTestataDenunciaLocazioni.Rows(0).Item("Anno").ToString) & ";" _
                             & FormattaValoreCsv(tblTestataDenunciaLocazioni.Rows(0).Item("Serie").ToString) & ";" _
                             & FormattaValoreCsv(tblTestataDenunciaLocazioni.Rows(0).Item("NUmero").ToString) & ";" _
@@ -521,7 +521,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                         riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                             & ";T;" & "LOCMSOGG" & ";" _
-                            & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                            & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                             & "Progressivo                                                                " & ";" _
                             & "Soggetto                                                                    " & ";" _
                             & "Cod.Fiscale                                                      " & ";" _
@@ -532,7 +532,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                         For Each rigo As DataRow In tblSoggettiLocazioni.Rows
                             riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                                 & ";D;" & "LOCMSOGG" & ";" _
-                                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                                 & FormattaValoreCsv(rigo("ProgressivoSoggetto").ToString) & ";" _
                                 & FormattaValoreCsv(rigo("DescrizioneTipoSoggetto").ToString) & ";" _
                                 & FormattaValoreCsv(rigo("CodiceFiscale").ToString) & ";" _
@@ -557,7 +557,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                 & ";T;" & "DMIMM" & ";" _
-                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                 & "Sezione                                                            " & ";" _
                 & "Foglio                                                             " & ";" _
                 & "Numero                                                             " & ";" _
@@ -570,7 +570,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                                & ";D;" & "DMIMM" & ";" _
-                               & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                               & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("SezUrb").ToString) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("Foglio").ToString) & ";" _
                                & FormattaValoreCsv(tblImmobiliDatiMetrici.Rows(0).Item("Numero").ToString) & ";" _
@@ -587,7 +587,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";T;" & "DMSOGG" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "Cod.Fiscale/P.IVA                                             " & ";" _
                     & "Cognome/Denominazione                                                     " & ";" _
                     & "Nome                                                              " & ";" _
@@ -602,7 +602,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
                     riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                        & ";D;" & "DMSOGG" & ";" _
-                       & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                       & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                        & FormattaValoreCsv(tblIntestatariDatiMetrici.Rows(z).Item("CF").ToString) & ";" _
                        & FormattaValoreCsv(tblIntestatariDatiMetrici.Rows(z).Item("Denominazione").ToString) & ";" _
                        & FormattaValoreCsv(tblIntestatariDatiMetrici.Rows(z).Item("Nome").ToString) & ";" _
@@ -625,7 +625,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
             ' before matching on it.
             riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                 & ";T;" & "ICI     " & ";" _
-                & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                 & "AnnoDich.                                                                      " & ";" _
                 & "Num.Dich.                                                                         " & ";" _
                 & "CodiceFiscale                                                               " & ";" _
@@ -654,7 +654,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                                                                                                   , tblOggettiICI.Rows(I).Item("CodiceOggetto").ToString)
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
                     & ";D;" & "ICI" & ";" _
-                    & FormattaValoreCsv(DescrizioneAbitazinePrincipale) & ";" _
+                    & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & FormattaValoreCsv(tblDettaglioOggettiICI.Rows(0).Item("AnnoDichiarazione").ToString) & ";" _
                     & FormattaValoreCsv(tblDettaglioOggettiICI.Rows(0).Item("NumeroDichiarazione").ToString) & ";" _
                     & FormattaValoreCsv(tblDettaglioOggettiICI.Rows(0).Item("CodiceFiscale").ToString) & ";" _
