@@ -75,8 +75,8 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         Dim tblImmobileDatiMetrici As DataTable
         Dim tblIntestatarioDatiMetrici As DataTable
-        Dim tblImmobiliIndirizzoDifferente As String
-        Dim tblImmobiliIntestatarioDifferente As String
+        Dim immobileIndirizzoDifferente As String
+        Dim intestatarioDifferente As String
         Dim SupArt14Dl201_11 As String
         Dim calcDifferenzaInMq As String
         Dim calcDifferenzaInPerc As String
@@ -95,8 +95,8 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         tblIntestatarioDatiMetrici = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(0)("Uiu_Id").ToString)
 
-        tblImmobiliIndirizzoDifferente = Elaborazione2ImmobiliIndirizzoDifferente(tblImmobiliDenunceTarsu, tblImmobileDatiMetrici, tipoConfrontoIndirizzo, includiConfrontoCivico)
-        tblImmobiliIntestatarioDifferente = Elaborazione2ImmobiliIntestatarioDifferente(tblIntestatariDenunceTarsu, tblIntestatarioDatiMetrici)
+        immobileIndirizzoDifferente = Elaborazione2ImmobiliIndirizzoDifferente(tblImmobiliDenunceTarsu, tblImmobileDatiMetrici, tipoConfrontoIndirizzo, includiConfrontoCivico)
+        intestatarioDifferente = Elaborazione2ImmobiliIntestatarioDifferente(tblIntestatariDenunceTarsu, tblIntestatarioDatiMetrici)
 
         ' The reference area must be computed before both differences, which read it. Both
         ' differences return "" when it is not numeric.
@@ -136,7 +136,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
         ' Reads Rows(0) of tblImmobiliDenunceTarsu and tblImmobileDatiMetrici without checks, so
         ' both must have a row. The last column is "S" only when the cadastral lookup returned
         ' rows.
-        tmpStringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & ";D;DTIMMSOG;" & Fn.FormattaValoreCsv(cf) & ";" & Fn.FormattaValoreCsv(pi) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SezioneCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("FoglioCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("NumeroMappaleCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SubalternoCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("SezUrb").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Foglio").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Numero").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Sub").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SuperficieDichiarata").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Superficie").ToString) & ";" & Fn.FormattaValoreCsv(SupArt14Dl201_11) & ";" & Fn.FormattaValoreCsv(calcDifferenzaInMq) & ";" & Fn.FormattaValoreCsv(calcDifferenzaInPerc) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("CodiceCategoriaCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Categoria").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("DescrizioneVia").ToString & " " & tblImmobiliDenunceTarsu.Rows(0)("NumeroCivico").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("IndirizzoFabbricato").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliIntestatarioDifferente) & ";" & Fn.FormattaValoreCsv(tblImmobiliIndirizzoDifferente) & ";" & Fn.FormattaValoreCsv(abitazionePrincipale) & ";" & IIf((Not tblCatSicImmobili Is Nothing AndAlso tblCatSicImmobili.Rows.Count > 0), "S", "N") & ";"
+        tmpStringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & ";D;DTIMMSOG;" & Fn.FormattaValoreCsv(cf) & ";" & Fn.FormattaValoreCsv(pi) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SezioneCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("FoglioCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("NumeroMappaleCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SubalternoCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("SezUrb").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Foglio").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Numero").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Sub").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SuperficieDichiarata").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Superficie").ToString) & ";" & Fn.FormattaValoreCsv(SupArt14Dl201_11) & ";" & Fn.FormattaValoreCsv(calcDifferenzaInMq) & ";" & Fn.FormattaValoreCsv(calcDifferenzaInPerc) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("CodiceCategoriaCatastale").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Categoria").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("DescrizioneVia").ToString & " " & tblImmobiliDenunceTarsu.Rows(0)("NumeroCivico").ToString) & ";" & Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("IndirizzoFabbricato").ToString) & ";" & Fn.FormattaValoreCsv(intestatarioDifferente) & ";" & Fn.FormattaValoreCsv(immobileIndirizzoDifferente) & ";" & Fn.FormattaValoreCsv(abitazionePrincipale) & ";" & IIf((Not tblCatSicImmobili Is Nothing AndAlso tblCatSicImmobili.Rows.Count > 0), "S", "N") & ";"
         sw.WriteLine(tmpStringa)
 
         tmpStringa = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport1) & ";T;DTSOGG;Cod.Contribuente;PartitaIVA;CodiceFiscale;Cognome;Nome;RagioneSociale;Via;Civico"
