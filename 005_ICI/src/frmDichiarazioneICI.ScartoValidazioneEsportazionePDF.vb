@@ -304,7 +304,6 @@ Partial Public Class frmDichiarazioneICI
                             ", " & DB.fStr(grdIntestatario.Rows(indiceRigaSelezionata).Cells("luogonascitasede").Value.ToString) & _
                             ", " & DB.fStr(cmbAnnoDichiarazione.Text) & ")"
                 Else
-                    Dim NextScartoID As String = DB.ProssimoID("IDDichiarazione", "Scarti", Nothing, Nothing)
                     MyQry = " DELETE FROM Scarti" & _
                             " WHERE " & _
                             " CodiceFiscale=" & DB.fStr(grdIntestatario.Rows(indiceRigaSelezionata).Cells("CodiceFiscale").Value.ToString) & _
@@ -376,7 +375,6 @@ Partial Public Class frmDichiarazioneICI
                             ", " & DB.fStr(grdIntestatario.Rows(indiceRigaSelezionata).Cells("luogonascitasede").Value.ToString) & _
                             ", " & DB.fStr(cmbAnnoDichiarazione.Text) & ")"
                 Else
-                    Dim NextDichiarazioneID As String = DB.ProssimoID("IDDichiarazione", "Dichiarazioni", Nothing, Nothing)
                     MyQry = " DELETE FROM Dichiarazioni" & _
                             " WHERE " & _
                             " CodiceFiscale=" & DB.fStr(grdIntestatario.Rows(indiceRigaSelezionata).Cells("CodiceFiscale").Value.ToString) & _
