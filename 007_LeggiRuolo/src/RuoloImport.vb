@@ -299,7 +299,7 @@ Public Class RuoloImport
     Public Sub EseguiImport(ByVal pathFile As String)
         Dim conn As DbConnection
         Dim trans As DbTransaction
-        Dim sql As String, sqlCampi As String, sqlValori As String
+        Dim sql As String, sqlValori As String
         Dim IDImport As String
         Dim NomeTabella As String = String.Empty
         Dim NomeIDTabella As String = String.Empty
