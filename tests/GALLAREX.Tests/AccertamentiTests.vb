@@ -17,7 +17,7 @@ Public Class AccertamentiTests
         Directory.CreateDirectory(Cartella)
     End Sub
 
-    ''' <summary>76: a reason of assessment of a module.</summary>
+    ''' <summary>A reason of assessment of a module.</summary>
     <Fact>
     Public Sub Motivazioni_NuovaMotivazione()
         P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmMotivazioni)(P.Principale.MotivazioniToolStripMenuItem,
@@ -50,7 +50,7 @@ Public Class AccertamentiTests
             End Sub)
     End Sub
 
-    ''' <summary>77: a letter model from a folder with its HTML page (a folder without one is refused).</summary>
+    ''' <summary>A letter model from a folder with its HTML page (a folder without one is refused).</summary>
     <Fact>
     Public Sub ModelliLettere_ModelloDaCartellaHtml()
         Dim vuota = Directory.CreateDirectory(Path.Combine(Cartella, "vuota")).FullName
@@ -62,7 +62,7 @@ Public Class AccertamentiTests
         Assert.True(File.Exists(Path.Combine(GALLAREX.Model.Moduli.Accertamenti.ModelloLettera.PathModelli, id.ToString(), "lettera.htm")))
     End Sub
 
-    ''' <summary>78: a state of the cases, flagged as a default for new ones.</summary>
+    ''' <summary>A state of the cases, flagged as a default for new ones.</summary>
     <Fact>
     Public Sub Stati_NuovoStatoPredefinito()
         P.Apri(Of GALLAREX.Forms.Moduli.Accertamenti.frmStati)(P.Principale.StatiToolStripMenuItem,
@@ -75,7 +75,7 @@ Public Class AccertamentiTests
         Assert.Equal(1, CInt(Programma.Leggi("SELECT predefinito FROM accertamenti_stati WHERE DescrizioneStato='In notifica'").Single()(0)))
     End Sub
 
-    ''' <summary>79: the municipality's data of the letters, saved and shown again.</summary>
+    ''' <summary>The municipality's data of the letters, saved and shown again.</summary>
     <Fact>
     Public Sub ConfigurazioneDatiEnte_DatiSalvati()
         P.Apri(Of GALLAREX.frmConfigurazioneDatiEnte)(P.Principale.mnyAccertamentiTipolificheConfigurazioneEnte,
@@ -91,7 +91,7 @@ Public Class AccertamentiTests
     End Sub
 
     ''' <summary>
-    ''' 80: a new case (refused with a wrong tax code), the cases exported to CSV, and the mass PDF of the
+    ''' A new case (refused with a wrong tax code), the cases exported to CSV, and the mass PDF of the
     ''' letters: a case whose reason and year have no letter model is listed in the error log of the chosen folder;
     ''' the letter of a case with a model has its placeholders filled with the taxpayer's data, accents and all.
     ''' </summary>
@@ -144,7 +144,7 @@ Public Class AccertamentiTests
         Assert.Equal("01/01/2005", GALLAREX.AnagrafeValidaService.EstraiDataNascitaCF("RSSMRA05A01H501X"))
     End Sub
 
-    ''' <summary>81: the tutorial documents the menu lists are shipped in the archive the program unpacks at start.</summary>
+    ''' <summary>The tutorial documents the menu lists are shipped in the archive the program unpacks at start.</summary>
     <Fact>
     Public Sub Tutorial_DocumentiDelMenuNellArchivio()
         Dim voci = P.Principale.mnuAccertamentiTutorial.DropDownItems.Cast(Of ToolStripItem)().Select(Function(v) CStr(v.Tag)).ToList()
@@ -155,7 +155,7 @@ Public Class AccertamentiTests
         Assert.All(voci, Sub(v) Assert.True(File.Exists(Path.Combine(Cartella, GALLAREX.Model.Moduli.Accertamenti.BestPractices.PATH_BEST_PRACTICES, v)), v))
     End Sub
 
-    ''' <summary>82, 83: cases imported from a worksheet with the chosen reason (a wrong letter date refused first), then the flow listed.</summary>
+    ''' <summary>Cases imported from a worksheet with the chosen reason (a wrong letter date refused first), then the flow listed.</summary>
     <Fact>
     Public Sub ImportDati_CasiDaFoglioExcelERiepilogo()
         Dim xls = Path.Combine(Cartella, "casi.xls")

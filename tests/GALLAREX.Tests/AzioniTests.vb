@@ -10,7 +10,7 @@ Public Class AzioniTests
         P = programma
     End Sub
 
-    ''' <summary>25: an activity created as the officer, then handed to another user (the change is listed).</summary>
+    ''' <summary>An activity created as the officer, then handed to another user (the change is listed).</summary>
     <Fact>
     Public Sub GestioneAttivita_NuovaAttivitaECambioResponsabile()
         Programma.Esegui("INSERT INTO settori (idsettore, descrizione) VALUES (1, 'Tributi')")

@@ -102,7 +102,7 @@ Public Class EnterpriseTests
         LicenseManager.ProductSettings.Ricarica()
     End Sub
 
-    ''' <summary>35.3: the cross search in this edition lists the supplies of a taxpayer, a water one with blank spending and a gas one with blank year among them.</summary>
+    ''' <summary>The cross search in this edition lists the supplies of a taxpayer, a water one with blank spending and a gas one with blank year among them.</summary>
     <Fact>
     Public Sub RicercaIncrociataUtenzeConSpesaEAnnoVuoti()
         Aggiorna()

@@ -32,7 +32,7 @@ Public Class MenuAvvioTests
             End Sub)
     End Sub
 
-    ''' <summary>15, 4: the database of Leggi ICI set in the products' connections; at the next login the users are copied into it.</summary>
+    ''' <summary>The database of Leggi ICI set in the products' connections; at the next login the users are copied into it.</summary>
     <Fact>
     Public Sub ConnessioneProdotti_UtentiCopiatiAllAccesso()
         Dim ici = Path.Combine(Cartella, "ICI.db")
@@ -48,7 +48,7 @@ Public Class MenuAvvioTests
     End Sub
 
     ''' <summary>
-    ''' 5: the commands another program leaves in Comandi.dat: the cross search of a tax code opens with the
+    ''' The commands another program leaves in Comandi.dat: the cross search of a tax code opens with the
     ''' code, the assessment command opens the dashboard; each command is taken once.
     ''' </summary>
     <Fact>
@@ -65,7 +65,7 @@ Public Class MenuAvvioTests
     End Sub
 
     ''' <summary>
-    ''' 7: the expert's service (a reserved address here) gives no answer: the button shows no new answers; the
+    ''' The expert's service (a reserved address here) gives no answer: the button shows no new answers; the
     ''' question window opens (its page can't be had, it is not sent).
     ''' </summary>
     <Fact>
@@ -78,7 +78,7 @@ Public Class MenuAvvioTests
     End Sub
 
     ''' <summary>
-    ''' 16, 9: the program of Leggi ICI set in the products' links (a stand-in that writes what it was given):
+    ''' The program of Leggi ICI set in the products' links (a stand-in that writes what it was given):
     ''' its button starts it with the user's credentials; a product with no link is refused.
     ''' </summary>
     <Fact>
@@ -95,7 +95,7 @@ Public Class MenuAvvioTests
     End Sub
 
     ''' <summary>
-    ''' 8: a subscription that expires in ten days: at the login the notice comes up with the functions it leaves,
+    ''' A subscription that expires in ten days: at the login the notice comes up with the functions it leaves,
     ''' and the first opens the cross search limited to them. The notice reads its icon beside the running program
     ''' (here the test runner), where the test puts the program's icon for its time.
     ''' </summary>
@@ -122,7 +122,7 @@ Public Class MenuAvvioTests
         End Try
     End Sub
 
-    ''' <summary>11: the update check when the update service can't be reached: the user is told, the program goes on.</summary>
+    ''' <summary>The update check when the update service can't be reached: the user is told, the program goes on.</summary>
     <Fact>
     Public Sub ControllaAggiornamenti_ServizioNonRaggiungibile()
         P.Corrente.btnControllaAggiornamenti.PerformClick()

@@ -29,7 +29,7 @@ Public Class MenuAzioniAnagrafeTests
                                 224, "000000", 270, "000", 283, "000000", 329, "VIA ROMA 1", 529, "000002", 815, "000000", 821, "00", 873, "00", 935, "00001", 954, "21013")
     End Function
 
-    ''' <summary>57: the registry of the LAC layout imported for a year (refused first without the file).</summary>
+    ''' <summary>The registry of the LAC layout imported for a year (refused first without the file).</summary>
     <Fact>
     Public Sub AnagrafeLAC_Import()
         Dim file = Path.Combine(Cartella, "lac.xls")
@@ -48,7 +48,7 @@ Public Class MenuAzioniAnagrafeTests
         Assert.Equal("ROSSI", Programma.Leggi("SELECT ANA_COGNOME FROM ENT_AnagrafeResidenti WHERE ANA_ANNO_ANAGRAFICA=2015 AND ANA_COD_FIS='RSSMRA80A01H501U'").Single()(0))
     End Sub
 
-    ''' <summary>37.3: a LAC registry row with a blank family code is listed by the cross search, twice in the same window.</summary>
+    ''' <summary>A LAC registry row with a blank family code is listed by the cross search, twice in the same window.</summary>
     <Fact>
     Public Sub AnagrafeLAC_SenzaFamigliaNellaRicercaIncrociata()
         Dim file = Path.Combine(Cartella, "lac.xls")
@@ -77,7 +77,7 @@ Public Class MenuAzioniAnagrafeTests
         Assert.Equal({"1", "1"}, contatori)
     End Sub
 
-    ''' <summary>58: the registry of the yearly text files imported (refused first without the file).</summary>
+    ''' <summary>The registry of the yearly text files imported (refused first without the file).</summary>
     <Fact>
     Public Sub AnagrafeFilesAnnuali_Import()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "anagrafe2016.txt"), Residente("2016", "VRDLGU70B02F205X", "VERDI", "LUIGI"))
@@ -95,7 +95,7 @@ Public Class MenuAzioniAnagrafeTests
         Assert.Equal(77, CInt(persona(1)))
     End Sub
 
-    ''' <summary>58: after an import, a second file chosen with the browse button is imported in the same window.</summary>
+    ''' <summary>After an import, a second file chosen with the browse button is imported in the same window.</summary>
     <Fact>
     Public Sub AnagrafeFilesAnnuali_SecondoFileNellaStessaFinestra()
         Dim primo = Tracciati.Scrivi(Path.Combine(Cartella, "anagrafe2018.txt"), Residente("2018", "BNCLRA82C41F205P", "BIANCHI", "LAURA"))
@@ -115,7 +115,7 @@ Public Class MenuAzioniAnagrafeTests
         Assert.Equal("GRIGI", Programma.Leggi("SELECT ANA_COGNOME FROM ENT_AnagrafeResidenti WHERE ANA_ANNO_ANAGRAFICA=2019 AND ANA_COD_FIS='GRGPLA77D12F205Q'").Single()(0))
     End Sub
 
-    ''' <summary>59: the registry of the single Excel layout imported for a year (refused first without the log file).</summary>
+    ''' <summary>The registry of the single Excel layout imported for a year (refused first without the log file).</summary>
     <Fact>
     Public Sub AnagrafeExcelUnico_Import()
         Dim file = Path.Combine(Cartella, "anagrafe.xls")
@@ -135,7 +135,7 @@ Public Class MenuAzioniAnagrafeTests
     End Sub
 
     ''' <summary>
-    ''' 60, 61, 62: the current registry imported (the start with no file refused), a year built from it (refused
+    ''' The current registry imported (the start with no file refused), a year built from it (refused
     ''' first without the year), then the years listed with the current registry's count and the year deleted.
     ''' </summary>
     <Fact>

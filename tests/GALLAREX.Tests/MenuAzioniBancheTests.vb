@@ -22,7 +22,7 @@ Public Class MenuAzioniBancheTests
         Directory.Delete(Cartella, True)
     End Sub
 
-    ''' <summary>47, 48, 49: a succession with its heir and building imported, found by the surname (the deceased and the heir) with the heir in its detail, the flow listed; 26: the cross search of the heir finds it.</summary>
+    ''' <summary>A succession with its heir and building imported, found by the surname (the deceased and the heir) with the heir in its detail, the flow listed; the cross search of the heir finds it.</summary>
     <Fact>
     Public Sub Successioni_ImportRicercaERiepilogo()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "successioni.txt"),
@@ -68,7 +68,7 @@ Public Class MenuAzioniBancheTests
         Assert.Equal("1", successioni)
     End Sub
 
-    ''' <summary>51, 52: VAT numbers imported from a worksheet, found by name with their detail, the flow listed.</summary>
+    ''' <summary>VAT numbers imported from a worksheet, found by name with their detail, the flow listed.</summary>
     <Fact>
     Public Sub PartiteIVA_RicercaERiepilogo()
         Dim file = Path.Combine(Cartella, "partiteiva.xls")
@@ -97,7 +97,7 @@ Public Class MenuAzioniBancheTests
         Return Tracciati.Scrivi(nome, Tracciati.Record(22, 0, "0", 1, identificativo, 10, "0001", 14, "20130131"), dettaglio, Tracciati.Record(31, 0, "9", 22, "000000003"))
     End Function
 
-    ''' <summary>53, 56: bank transfers of the layout up to 2012 imported, found by the payer's code, the flow listed.</summary>
+    ''' <summary>Bank transfers of the layout up to 2012 imported, found by the payer's code, the flow listed.</summary>
     <Fact>
     Public Sub BonificiFino2012_ImportRicercaERiepilogo()
         Dim file = Bonifici(Path.Combine(Cartella, "bonifici2012.run"), "BONIF2012",
@@ -118,7 +118,7 @@ Public Class MenuAzioniBancheTests
         Assert.Contains("BONIF2012", flussi)
     End Sub
 
-    ''' <summary>54: bank transfers of the layout from 2013 (the transfer number of 35 characters moving the fields after it).</summary>
+    ''' <summary>Bank transfers of the layout from 2013 (the transfer number of 35 characters moving the fields after it).</summary>
     <Fact>
     Public Sub BonificiDa2013_Import()
         Dim file = Bonifici(Path.Combine(Cartella, "bonifici2013.run"), "BONIF2013",

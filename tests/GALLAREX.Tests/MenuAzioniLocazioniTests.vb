@@ -36,7 +36,7 @@ Public Class MenuAzioniLocazioniTests
                                 79, "GALLARATE", 109, "VA", 111, "VIA ROMA", 146, "10")
     End Function
 
-    ''' <summary>39, 45, 46: a telematic contract imported, found by the landlord's code with its rent, the flow listed.</summary>
+    ''' <summary>A telematic contract imported, found by the landlord's code with its rent, the flow listed.</summary>
     <Fact>
     Public Sub ContrattiTelematici_ImportRicercaERiepilogo()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "ACCLOC2014.txt"), Testa("CONTRATTI TELEMATICI"),
@@ -64,7 +64,7 @@ Public Class MenuAzioniLocazioniTests
         Assert.Contains(flussi, Function(r) r.Contains("CONTRATTI TELEMATICI"))
     End Sub
 
-    ''' <summary>40: a telematic contract with its building's identifiers (layout of 2011).</summary>
+    ''' <summary>A telematic contract with its building's identifiers (layout of 2011).</summary>
     <Fact>
     Public Sub ContrattiConIdentificativi2011_Import()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "ACCLOC2011.txt"), Testa("CONTRATTI CON IDENTIFICATIVI 2011"),
@@ -77,7 +77,7 @@ Public Class MenuAzioniLocazioniTests
         Assert.Equal("VIA MANZONI 3", immobile(1).ToString())
     End Sub
 
-    ''' <summary>41: a telematic contract with its building's identifiers (layout of 2012), found by the sheet of the building; its subject keeps the contract's number.</summary>
+    ''' <summary>A telematic contract with its building's identifiers (layout of 2012), found by the sheet of the building; its subject keeps the contract's number.</summary>
     <Fact>
     Public Sub ContrattiConIdentificativi2012_ImportERicercaPerFoglio()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "ACCLOC2012.txt"), Testa("CONTRATTI CON IDENTIFICATIVI 2012"),
@@ -98,7 +98,7 @@ Public Class MenuAzioniLocazioniTests
         Assert.Equal(303, CInt(Programma.Leggi("SELECT Numero FROM locazionicontrattitelematicisoggetti WHERE CodiceFiscale='NREMRC75D04F205Z'").Single()(0)))
     End Sub
 
-    ''' <summary>42: a variation of a telematic contract with its subject.</summary>
+    ''' <summary>A variation of a telematic contract with its subject.</summary>
     <Fact>
     Public Sub VariazioniContratti_Import()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "VARLOC2014.txt"), Testa("VARIAZIONI"),
@@ -111,7 +111,7 @@ Public Class MenuAzioniLocazioniTests
         Assert.Equal("BNCGNN60C03L219Y", variazione(1).ToString())
     End Sub
 
-    ''' <summary>43: a manual lease deed (ATTLOC) imported, then found by its tenant's code.</summary>
+    ''' <summary>A manual lease deed (ATTLOC) imported, then found by its tenant's code.</summary>
     <Fact>
     Public Sub AttiManuali_ImportERicerca()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "ATTLOC2014.txt"),

@@ -22,7 +22,7 @@ Public Class MenuAzioniUtenzeTests
         Directory.Delete(Cartella, True)
     End Sub
 
-    ''' <summary>27, 29, 30: supplies of 2010 imported (the start with an empty list refused), found by the holder's code, the flow listed.</summary>
+    ''' <summary>Supplies of 2010 imported (the start with an empty list refused), found by the holder's code, the flow listed.</summary>
     <Fact>
     Public Sub UtenzeElettriche_ImportFino2011RicercaERiepilogo()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "ele2010.run"),
@@ -54,7 +54,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Contains("ENEL02010", flussi)
     End Sub
 
-    ''' <summary>28: supplies of 2012 imported (kinds 1-3 of the supply read as 0-2 from 2011 on); the same file again is refused.</summary>
+    ''' <summary>Supplies of 2012 imported (kinds 1-3 of the supply read as 0-2 from 2011 on); the same file again is refused.</summary>
     <Fact>
     Public Sub UtenzeElettriche_ImportDa2012UnaSolaVolta()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "ele2012.run"),
@@ -75,7 +75,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal("File già importato, impossibile importare", stato)
     End Sub
 
-    ''' <summary>31, 32, 33: gas supplies of 2010 imported, found by the holder's code, the flow listed.</summary>
+    ''' <summary>Gas supplies of 2010 imported, found by the holder's code, the flow listed.</summary>
     <Fact>
     Public Sub UtenzeGas_ImportRicercaERiepilogo()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "gas2010.run"),
@@ -102,7 +102,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal({"UTGAS2010"}, flussi)
     End Sub
 
-    ''' <summary>34, 37: water supplies of the ministerial layout imported, then found by the holder's code.</summary>
+    ''' <summary>Water supplies of the ministerial layout imported, then found by the holder's code.</summary>
     <Fact>
     Public Sub UtenzeIdriche_ImportMinisterialeERicerca()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "acqua2011.run"),
@@ -121,7 +121,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal(1, trovate)
     End Sub
 
-    ''' <summary>35: water supplies of the 2012 ministerial layout imported: the year from the header, the name from surname and name.</summary>
+    ''' <summary>Water supplies of the 2012 ministerial layout imported: the year from the header, the name from surname and name.</summary>
     <Fact>
     Public Sub UtenzeIdriche_ImportTracciato2012()
         Dim file = Tracciati.Scrivi(Path.Combine(Cartella, "acqua2012.txt"),
@@ -135,7 +135,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal("GIALLI PAOLA", utenza(1).ToString())
     End Sub
 
-    ''' <summary>35: a second file of the 2012 layout shifts the supply types of its own rows only, not those of the file imported before.</summary>
+    ''' <summary>A second file of the 2012 layout shifts the supply types of its own rows only, not those of the file imported before.</summary>
     <Fact>
     Public Sub UtenzeIdriche_SecondoFileTracciato2012()
         Dim primo = Tracciati.Scrivi(Path.Combine(Cartella, "acqua2012a.txt"),
@@ -155,7 +155,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal("0", Programma.Leggi("SELECT TipoUtenza FROM utenzeacqua WHERE CodiceFiscaleTitolare='VRDLCU72A01D869Y'").Single()(0).ToString().Trim())
     End Sub
 
-    ''' <summary>36, 38: water supplies of the single Excel layout imported (the log file chosen), then listed among the imported files.</summary>
+    ''' <summary>Water supplies of the single Excel layout imported (the log file chosen), then listed among the imported files.</summary>
     <Fact>
     Public Sub UtenzeIdriche_ImportExcelERiepilogo()
         Dim file = Path.Combine(Cartella, "acqua.xls")
@@ -181,7 +181,7 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal("LUIGI", Programma.Leggi("SELECT Nome FROM utenzeacqua WHERE CodiceFiscaleTitolare='RSSLGI60A01H501U'").Single()(0).ToString())
     End Sub
 
-    ''' <summary>26: the cross search of a tax code (refused without one) finds its supply; the search by name lists the subject.</summary>
+    ''' <summary>The cross search of a tax code (refused without one) finds its supply; the search by name lists the subject.</summary>
     <Fact>
     Public Sub RicercaIncrociata_PerCodiceFiscaleEPerDenominazione()
         Programma.Esegui("INSERT INTO utenzeelettriche (IDUtenzaElettrica, fIDUtenzaElettricaImport, AnnoRiferimento, CodiceFiscaleTitolare, Denominazione, IndirizzoSede) VALUES (900, 900, 2015, 'CNTFNC55E05F205W', 'CONTI FRANCO', 'VIA DANTE 7')")

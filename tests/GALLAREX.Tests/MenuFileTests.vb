@@ -27,7 +27,7 @@ Public Class MenuFileTests
         End Get
     End Property
 
-    ''' <summary>13: the archive folder changed in the initial configuration, saved and in use.</summary>
+    ''' <summary>The archive folder changed in the initial configuration, saved and in use.</summary>
     <Fact>
     Public Sub ConfigurazioneIniziale_CartellaArchiviSalvata()
         Dim archivio = Path.Combine(Cartella, "Archivio")
@@ -41,7 +41,7 @@ Public Class MenuFileTests
         Assert.Contains("Enterprise.db", GALLAREX.Dichiarazioni.DB.DatabaseName)
     End Sub
 
-    ''' <summary>14: a new serial refused by the licence service (its stand-in): the window stays, the program does not restart.</summary>
+    ''' <summary>A new serial refused by the licence service (its stand-in): the window stays, the program does not restart.</summary>
     <Fact>
     Public Sub NuovoSeriale_RifiutatoDalServizioLicenze()
         P.Apri(Of LicenseManager.frmMailSeriale)(P.Principale.mnuInsertNewSerial,
@@ -55,7 +55,7 @@ Public Class MenuFileTests
         Assert.DoesNotContain("Seriale", Configurazione)
     End Sub
 
-    ''' <summary>17: a copy of the database in the proposed folder (a start with no folder refused).</summary>
+    ''' <summary>A copy of the database in the proposed folder (a start with no folder refused).</summary>
     <Fact>
     Public Sub BackupDatabase_CopiaNellaCartellaProposta()
         Dim proposta = ""
@@ -74,14 +74,14 @@ Public Class MenuFileTests
         Assert.Single(Directory.GetFiles(proposta, "GALLAREX_*.db"))
     End Sub
 
-    ''' <summary>18: the folder of the database is handed to the desktop (which has no handler here: only that may fail).</summary>
+    ''' <summary>The folder of the database is handed to the desktop (which has no handler here: only that may fail).</summary>
     <Fact>
     Public Sub ApriCartellaDatabase()
         Dim errore = Record.Exception(Sub() P.Principale.ToolStripMenuItem1.PerformClick())
         Assert.True(errore Is Nothing OrElse TypeOf errore Is ComponentModel.Win32Exception, If(errore?.ToString, ""))
     End Sub
 
-    ''' <summary>19: the course package holds the program's database.</summary>
+    ''' <summary>The course package holds the program's database.</summary>
     <Fact>
     Public Sub CorsoAccertaTU_PacchettoConIlDatabase()
         Dim pacchetto = Path.Combine(Cartella, "corso.zip")
@@ -94,7 +94,7 @@ Public Class MenuFileTests
     End Sub
 
     ''' <summary>
-    ''' 20, 6: the online contents switched on show the news panel (the news page itself can't be had here) and
+    ''' The online contents switched on show the news panel (the news page itself can't be had here) and
     ''' its close link, switched off hide it again; the choice is kept in the configuration.
     ''' </summary>
     <Fact>
@@ -111,7 +111,7 @@ Public Class MenuFileTests
         Assert.Contains("<AbiltaContenutiOnline>0</AbiltaContenutiOnline>", Configurazione)
     End Sub
 
-    ''' <summary>21: with the query log on, the queries of a screen are written to the log; off again, no longer.</summary>
+    ''' <summary>With the query log on, the queries of a screen are written to the log; off again, no longer.</summary>
     <Fact>
     Public Sub LogQuery_QueryRegistrate()
         Dim registro = Path.Combine(P.Cartella, "log", "logQuery.log")
@@ -141,7 +141,7 @@ Public Class MenuFileEsciTests
         P = programma
     End Sub
 
-    ''' <summary>23: every window of the program is closed.</summary>
+    ''' <summary>Every window of the program is closed.</summary>
     <Fact>
     Public Sub Esci_ChiudeIlProgramma()
         P.Principale.mnuFileEsci.PerformClick()
@@ -162,7 +162,7 @@ Public Class MenuFileNuovoDatabaseTests
         P = programma
     End Sub
 
-    ''' <summary>13: the new database made from the template and brought up to date; a cross search on it in the same run; the next start logs in on it.</summary>
+    ''' <summary>The new database made from the template and brought up to date; a cross search on it in the same run; the next start logs in on it.</summary>
     <Fact>
     Public Sub ConfigurazioneIniziale_NuovoDatabase()
         P.Apri(Of LicenseManager.frmConfigurazione)(P.Principale.mnuFileConfigurazioneIniziale,

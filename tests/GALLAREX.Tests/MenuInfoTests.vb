@@ -11,7 +11,7 @@ Public Class MenuInfoTests
         P = programma
     End Sub
 
-    ''' <summary>158: the version of the program with the notes of its releases.</summary>
+    ''' <summary>The version of the program with the notes of its releases.</summary>
     <Fact>
     Public Sub InfoSullaVersione()
         Dim testi As New List(Of String)
@@ -19,7 +19,7 @@ Public Class MenuInfoTests
         Assert.Contains(testi, Function(t) t.EndsWith("v. 7.5 Build 178"))
     End Sub
 
-    ''' <summary>159: the program's version and the assistance contacts.</summary>
+    ''' <summary>The program's version and the assistance contacts.</summary>
     <Fact>
     Public Sub InformazioniSulProgramma()
         Dim versione = "", contatti = ""
@@ -32,7 +32,7 @@ Public Class MenuInfoTests
         Assert.Contains("Telefono:", contatti)
     End Sub
 
-    ''' <summary>157: the manual is shipped where the menu opens it; the desktop opens it (here it has no handler: only that may fail).</summary>
+    ''' <summary>The manual is shipped where the menu opens it; the desktop opens it (here it has no handler: only that may fail).</summary>
     <Fact>
     Public Sub ManualeOperativo()
         Dim manuale = Path.Combine(Path.GetDirectoryName(GetType(MenuInfoTests).Assembly.Location), "Documents", "Manuale operativo_AccertaTU.pdf")

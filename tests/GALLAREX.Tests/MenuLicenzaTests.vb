@@ -14,7 +14,7 @@ Public Class MenuLicenzaTests
         P = programma
     End Sub
 
-    ''' <summary>24: two licences; the program starts on the last one, the menu switches to the other (its database brought up to date).</summary>
+    ''' <summary>Two licences; the program starts on the last one, the menu switches to the other (its database brought up to date).</summary>
     <Fact>
     Public Sub LicenzaDelComune_SceltaDalMenu()
         Dim busto = Path.Combine(P.Cartella, "Database", "Busto.db")

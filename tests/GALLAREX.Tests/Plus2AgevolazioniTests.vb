@@ -38,7 +38,7 @@ Public Class Plus2AgevolazioniTests
     End Sub
 
     ''' <summary>
-    ''' 119: the requirement check of ROSSI finds the declared scale right; the automatic outcomes
+    ''' The requirement check of ROSSI finds the declared scale right; the automatic outcomes
     ''' (refused first without the year filter) accept ROSSI and refuse VERDI.
     ''' </summary>
     <Fact>
@@ -62,7 +62,7 @@ Public Class Plus2AgevolazioniTests
         Assert.Equal({"ROSSI 1", "VERDI 2"}, esiti.Select(Function(r) r(0) & " " & r(1)))
     End Sub
 
-    ''' <summary>119: the filters cleared with the button, the property and unit codes among them, no longer restrict the search.</summary>
+    ''' <summary>The filters cleared with the button, the property and unit codes among them, no longer restrict the search.</summary>
     <Fact>
     Public Sub Richieste_SvuotaFiltri()
         Dim righe = 0
@@ -78,7 +78,7 @@ Public Class Plus2AgevolazioniTests
     End Sub
 
     ''' <summary>
-    ''' 119: the four CSV exports of the requests found (refused first without the filters) and the
+    ''' The four CSV exports of the requests found (refused first without the filters) and the
     ''' summary of the selected request written as a PDF.
     ''' </summary>
     <Fact>

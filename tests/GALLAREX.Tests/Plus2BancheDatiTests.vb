@@ -39,7 +39,7 @@ Public Class Plus2BancheDatiTests
     End Function
 
     ''' <summary>
-    ''' 84: a utility of GALLAREX's own bank and a return of the Redditi product (its database made from
+    ''' A utility of GALLAREX's own bank and a return of the Redditi product (its database made from
     ''' its template) copied into the Enterprise database; refused first without the log file. The
     ''' windows opened afterwards read the Enterprise database again.
     ''' </summary>
@@ -71,7 +71,7 @@ Public Class Plus2BancheDatiTests
     End Sub
 
     ''' <summary>
-    ''' 89, 90, 91: a supply of analytical returns of tax year 2014 (head, a 730 front page, its
+    ''' A supply of analytical returns of tax year 2014 (head, a 730 front page, its
     ''' accounting details, tail) imported beside one of a year no layout serves, listed among the
     ''' imported flows, then the 730 found by surname and its details shown.
     ''' </summary>
@@ -133,7 +133,7 @@ Public Class Plus2BancheDatiTests
         Assert.Equal({"AB", "3", "CD", "1", "EF", "2"}, riga.ItemArray.Select(Function(v) v.ToString()).ToArray())
     End Sub
 
-    ''' <summary>94: the ICI management data of the four ';' files, refused first without the declarations file.</summary>
+    ''' <summary>The ICI management data of the four ';' files, refused first without the declarations file.</summary>
     <Fact>
     Public Sub GestionaleIciPiuTipologie_Import()
         For Each riga In {"2010;1;15/03/2010;7;7",
@@ -161,7 +161,7 @@ Public Class Plus2BancheDatiTests
         Assert.Single(Programma.Leggi("SELECT * FROM ENT_ICIAgevolazioni WHERE CodiceOggetto=100"))
     End Sub
 
-    ''' <summary>95: the ICI amounts due and paid, refused first with no file.</summary>
+    ''' <summary>The ICI amounts due and paid, refused first with no file.</summary>
     <Fact>
     Public Sub IciDovutoVersato_Import()
         P.FileDaScegliere.Enqueue(Scrivi("dovuto.txt", "7;2010;100;50;50;N;BNCNNA62A41H501U"))
@@ -182,7 +182,7 @@ Public Class Plus2BancheDatiTests
     End Sub
 
     ''' <summary>
-    ''' 96: the ICI management data of the single Excel layout (columns by name): the row without a
+    ''' The ICI management data of the single Excel layout (columns by name): the row without a
     ''' surname goes to the log; refused first when the rendita is to be computed with no year.
     ''' </summary>
     <Fact>
@@ -224,7 +224,7 @@ Public Class Plus2BancheDatiTests
     End Sub
 
     ''' <summary>
-    ''' 97: the ICI declarations of the ANCI/CNC layout (head, front page, a block of properties), the
+    ''' The ICI declarations of the ANCI/CNC layout (head, front page, a block of properties), the
     ''' rendita computed from the declared value with the multipliers of the year; refused first with
     ''' an empty list.
     ''' </summary>
@@ -253,7 +253,7 @@ Public Class Plus2BancheDatiTests
         Assert.Equal("ROSSI", Programma.Leggi("SELECT Cognome FROM ENT_ICIAnagraficheContribuenti WHERE CodiceFiscale='RSSMRA70A01F205X'").Single()(0))
     End Sub
 
-    ''' <summary>111: a TARSU roll of the modified L290 layout (head, holder, accounting line, tail) replaces the TARSU management data.</summary>
+    ''' <summary>A TARSU roll of the modified L290 layout (head, holder, accounting line, tail) replaces the TARSU management data.</summary>
     <Fact>
     Public Sub TarsuL290Modificato_Import()
         P.FileDaScegliere.Enqueue(Scrivi("l290.txt",

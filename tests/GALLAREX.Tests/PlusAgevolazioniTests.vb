@@ -16,7 +16,7 @@ Public Class PlusAgevolazioniTests
     End Sub
 
     ''' <summary>
-    ''' 119: a request refused without its protocol, then saved with the system's ISEE data (no CAF section):
+    ''' A request refused without its protocol, then saved with the system's ISEE data (no CAF section):
     ''' ISR 18.000 + 20% of ISP 25.000 = ISE 23.000, over a scale of 1,57 = 14.649,68, on screen before SALVA
     ''' and as the saved request reloads; then its summary printed, with the household of the ISEE registry.
     ''' </summary>

@@ -58,7 +58,7 @@ Public Class PlusBancheDatiTests
         Return esito
     End Function
 
-    ''' <summary>100, 103: building permits of the ASL imported, then listed among the imported files with their kind.</summary>
+    ''' <summary>Building permits of the ASL imported, then listed among the imported files with their kind.</summary>
     <Fact>
     Public Sub PermessiCostruireASL_ImportERiepilogo()
         Dim file = Xlsx("asl.xlsx", {New String() {"DATA_ARRIVO", "PROTOCOLLO_ASL", "COMMITTENTE", "INDIRIZZO", "NUMERO_OPERAI"},
@@ -72,7 +72,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal("ASL", tipo)
     End Sub
 
-    ''' <summary>101, 102: building permits of the technical office imported, then found by the owner's name.</summary>
+    ''' <summary>Building permits of the technical office imported, then found by the owner's name.</summary>
     <Fact>
     Public Sub PermessiCostruireUT_ImportERicerca()
         Dim file = Xlsx("ut.xlsx", {New String() {"PR_COD_PRAT", "PR_PRAT_DESC", "NOMINATIVO", "M1_MAST_CODFIS", "DES_VIA", "M1_COD_FG", "M1_COD_PART"},
@@ -94,7 +94,7 @@ Public Class PlusBancheDatiTests
             griglia.Rows.Cast(Of DataGridViewRow).Select(Function(r) String.Join(" | ", r.Cells.Cast(Of DataGridViewCell).Select(Function(c) c.FormattedValue)))).ToArray()
     End Function
 
-    ''' <summary>98, 99: the arrears of the TARSU imported (two rows), then listed among the imported files with the columns of the import.</summary>
+    ''' <summary>The arrears of the TARSU imported (two rows), then listed among the imported files with the columns of the import.</summary>
     <Fact>
     Public Sub Morosi_ImportERiepilogo()
         Dim file = Xlsx("morosi.xlsx", {New String() {"Anno", "C.Fiscale", "Cognome", "Nome", "Da Pagare", "Pagato", "Differenza"},
@@ -107,7 +107,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal({"Codice flusso | Nome file | Importato il | N°Record", "1 | morosi.xlsx | " & Date.Today.ToString("dd/MM/yyyy") & " | 2"}, flussi)
     End Sub
 
-    ''' <summary>86, 88, 87: the housing allowance's requests (two) and payments imported (two sheets), listed under their own title with the columns of the import, then found.</summary>
+    ''' <summary>The housing allowance's requests (two) and payments imported (two sheets), listed under their own title with the columns of the import, then found.</summary>
     <Fact>
     Public Sub ContributoAlloggiativo_ImportERiepilogo()
         Dim file = Xlsx("contributo.xlsx",
@@ -122,7 +122,7 @@ Public Class PlusBancheDatiTests
         P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRiepilogoFussi)(P.Principale.ContributoAlloggiativoRiepilogoFlussi,
             Sub(f) flussi = {f.Text & " " & f.lblNumeroFlussiImportati.Text}.Concat(Riepilogo(f.grdRiepilogoFlussi)).ToArray())
         Assert.Equal({"Riepilogo flussi contributo alloggiativo 1", "Codice flusso | Nome file | Importato il", "1 | contributo.xlsx | " & Date.Today.ToString("dd/MM/yyyy")}, flussi)
-        ' 87: the request found by name.
+        ' The request found by name.
         Dim domande As Integer = -1
         P.Apri(Of GALLAREX.frmEnterpriseContributoAlloggiativoRicerca)(P.Principale.ContributoAlloggiativoVisualizza,
             Sub(f)
@@ -133,7 +133,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, domande)
     End Sub
 
-    ''' <summary>110: the TARSU management data of the single Excel layout: a contributor with one declaration.</summary>
+    ''' <summary>The TARSU management data of the single Excel layout: a contributor with one declaration.</summary>
     <Fact>
     Public Sub TarsuTracciatoUnicoExcel_Import()
         Dim file = Xlsx("tarsu.xlsx", {New String() {"CodiceAnagrafica", "Cognome", "Nome", "CodFiscale", "NumeroPratica", "DataInizioPratica", "Mq", "UbicazioneIndirizzo", "UbicazioneCivico", "Foglio", "Numero", "Subalterno", "Categoria"},
@@ -143,7 +143,7 @@ Public Class PlusBancheDatiTests
         Assert.Single(Programma.Leggi("SELECT NumeroDichiarazione FROM ENT_TARSUOggetti WHERE DescrizioneVia='VIA VERDI'"))
     End Sub
 
-    ''' <summary>85: the ISEE registry of the LAC layout imported for a year (refused first without the year).</summary>
+    ''' <summary>The ISEE registry of the LAC layout imported for a year (refused first without the year).</summary>
     <Fact>
     Public Sub AnagrafeIseeLac_Import()
         Dim file = Xlsx("lac.xlsx", {New String() {"Codfiscale", "Codicefam", "Cognome", "Nome", "Datanas", "Sesso", "Relpar", "Denominazione", "Civico", "Cap", "Ncomp"},
@@ -163,7 +163,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal("M", persona(1))
     End Sub
 
-    ''' <summary>85: an ISEE import that clears the year, on a file that is no workbook, keeps the year's registry.</summary>
+    ''' <summary>An ISEE import that clears the year, on a file that is no workbook, keeps the year's registry.</summary>
     <Fact>
     Public Sub AnagrafeIseeLac_FileIlleggibileConservaAnno()
         Programma.Esegui("INSERT INTO ENT_AnagrafeISEE (ANA_ANNO_ANAGRAFICA, IdIndividuo, ANA_COD_FIS) VALUES (2015, 1, 'VRDLGU70B02F205X')")
@@ -182,7 +182,7 @@ Public Class PlusBancheDatiTests
         Assert.Single(Programma.Leggi("SELECT ANA_COD_FIS FROM ENT_AnagrafeISEE WHERE ANA_ANNO_ANAGRAFICA=2015"))
     End Sub
 
-    ''' <summary>92, 93: benefit requests imported from a worksheet, then listed among the imported files.</summary>
+    ''' <summary>Benefit requests imported from a worksheet, then listed among the imported files.</summary>
     <Fact>
     Public Sub DomandeAgevolazione_ImportERiepilogo()
         Dim file = Xlsx("domande.xlsx", {New String() {"AnnoRiferimento", "NumeroDomanda", "CodiceFiscale", "Cognome", "Nome", "Redditi"},
@@ -203,7 +203,7 @@ Public Class PlusBancheDatiTests
         Return New String(riga)
     End Function
 
-    ''' <summary>105, 106, 107: a flow of the collection status (head, one notice, tail) imported, the notice found by tax code, the flow listed.</summary>
+    ''' <summary>A flow of the collection status (head, one notice, tail) imported, the notice found by tax code, the flow listed.</summary>
     <Fact>
     Public Sub StatoRiscossione_ImportRicercaERiepilogo()
         Dim file = Path.Combine(Cartella, "riscossione.txt")
@@ -224,7 +224,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
-    ''' <summary>104, 108: a flow of the rolls of the L750 layout (head, one roll start, tail) imported, then listed.</summary>
+    ''' <summary>A flow of the rolls of the L750 layout (head, one roll start, tail) imported, then listed.</summary>
     <Fact>
     Public Sub RuoliL750_ImportERiepilogo()
         Dim file = Path.Combine(Cartella, "ruoli750.txt")
@@ -237,7 +237,7 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, flussi)
     End Sub
 
-    ''' <summary>112, 113: the bankruptcy state of VAT numbers imported from the menu, then the flow listed.</summary>
+    ''' <summary>The bankruptcy state of VAT numbers imported from the menu, then the flow listed.</summary>
     <Fact>
     Public Sub PartiteIVAStatoFallimentare_ImportERiepilogo()
         Dim file = Xlsx("fallimenti.xlsx", {New String() {"C-FISCALE", "DENOMINAZIONE", "STATO-IMPRESA"},

@@ -24,7 +24,7 @@ Public Class PlusSincronizzazioneImportTests
 
     ''' <summary>
     ''' 27, 41, 53, 31, 34-36, 47, 51 with 30, 46, 56, 33, 38, 49, 52, then 84, then 29, 45, 55, 48, 32 and
-    ''' 26: an electricity supply (layout up to 2011), a telematic lease with its building (layout of 2012),
+    ''' An electricity supply (layout up to 2011), a telematic lease with its building (layout of 2012),
     ''' a bank transfer, a water supply from each of the three water imports, a succession and a VAT number
     ''' of one taxpayer and a gas supply (layout of 2012) of another imported and their flows listed, the
     ''' banks synchronised, then each found by its search (the gas supply with its kind) and by the cross

@@ -15,7 +15,7 @@ Public Class PlusTipologicheTests
     End Sub
 
     ''' <summary>
-    ''' 115: a reason of benefit, refused without a name, then saved under a code of its own (after reasons 9 and 10);
+    ''' A reason of benefit, refused without a name, then saved under a code of its own (after reasons 9 and 10);
     ''' its yearly amounts (2017: 20-120, contribution 60) and its requirements of 2016 (the equivalence scale
     ''' ticked) saved on their tabs, then found again as the tabs reload for the reason; the yearly amount,
     ''' saved with the percentage empty, then deleted.
@@ -61,7 +61,7 @@ Public Class PlusTipologicheTests
         Assert.Equal(0, CInt(Programma.Leggi("SELECT COUNT(*) - COUNT(DISTINCT IDAgevolazioneMotivazione) FROM ENT_AgevolazioniMotivazioni").Single()(0)))
     End Sub
 
-    ''' <summary>116: an outcome of the requests, refused without a description, then saved.</summary>
+    ''' <summary>An outcome of the requests, refused without a description, then saved.</summary>
     <Fact>
     Public Sub AgevolazioniEsiti_NuovoEsito()
         P.Apri(Of GALLAREX.frmEnterpriseAgevolazioniEsiti)(P.Principale.btnEnterpriseAgevolazioniEsiti,
@@ -75,7 +75,7 @@ Public Class PlusTipologicheTests
         Assert.Single(Programma.Leggi("SELECT IDAgevolazioneEsito FROM ENT_AgevolazioniEsiti WHERE DescrizioneAgevolazioneEsito='Accolta'"))
     End Sub
 
-    ''' <summary>117: the control parameters of a year and reason, refused without the year, then saved.</summary>
+    ''' <summary>The control parameters of a year and reason, refused without the year, then saved.</summary>
     <Fact>
     Public Sub AgevolazioniParametri_NuoviParametri()
         Programma.Esegui("INSERT INTO ENT_AgevolazioniMotivazioni (IDAgevolazioneMotivazione, DescrizioneAgevolazioneMotivazione) VALUES (50, 'Bonus idrico')")
@@ -97,7 +97,7 @@ Public Class PlusTipologicheTests
         Assert.Equal(7000, CDbl(parametri(1)))
     End Sub
 
-    ''' <summary>118: a reason of benefit associated with a profile by ticking it.</summary>
+    ''' <summary>A reason of benefit associated with a profile by ticking it.</summary>
     <Fact>
     Public Sub AgevolazioniProfiliMotivazioni_AssociazioneSalvata()
         Programma.Esegui("INSERT INTO ENT_AgevolazioniMotivazioni (IDAgevolazioneMotivazione, DescrizioneAgevolazioneMotivazione) VALUES (51, 'Bonus gas')")
@@ -110,7 +110,7 @@ Public Class PlusTipologicheTests
         Assert.Equal(0, CInt(Programma.Leggi("SELECT fIDProfilo FROM AgevolazioniProfiliMotivazioni WHERE fIDMotivazione=51").Single()(0)))
     End Sub
 
-    ''' <summary>114: the internal banks counted per year; the management data of the TARSU deleted after a confirmation.</summary>
+    ''' <summary>The internal banks counted per year; the management data of the TARSU deleted after a confirmation.</summary>
     <Fact>
     Public Sub RiepilogoBancheDatiInterne_EliminaDatiTarsu()
         Programma.Esegui("INSERT INTO ENT_TARSUDenunce (NumeroDenuncia, AnnoDenuncia, CodiceContribuenteTARSU) VALUES (10, 2015, 1)")

@@ -176,7 +176,7 @@ Public Class RicercaTests
         Return frm
     End Function
 
-    ''' <summary>35.3: an electricity supply and a water supply whose spending is blank (as the water imports keep it) are both listed.</summary>
+    ''' <summary>An electricity supply and a water supply whose spending is blank (as the water imports keep it) are both listed.</summary>
     <Fact>
     Public Sub RicercaIncrociata_UtenzaElettricaEIdricaSenzaSpesa()
         Esegui("INSERT INTO utenzeelettriche (IDUtenzaElettrica,fIDUtenzaElettricaImport,AnnoRiferimento,CodiceFiscaleTitolare,SpesaConsumo,KWhFatturati) VALUES (1,1,2015,'CNTFNC55E05F205W',123.5,2500)")
@@ -255,7 +255,7 @@ Public Class RicercaTests
     End Sub
 
     ''' <summary>
-    ''' 43.3: a building in sezione urbana B, 7/89, kept in Leggi ICI's database as its flow import keeps a building's
+    ''' A building in sezione urbana B, 7/89, kept in Leggi ICI's database as its flow import keeps a building's
     ''' section (IdentificativoDefinitivo.sezioneUrbana): "Ricerca dati incrociati" with Sezione B, Foglio 7, Numero 89 lists its ICI row.
     ''' </summary>
     <Fact>
@@ -278,7 +278,7 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
-    ''' <summary>35.4: each section's counter gives the rows it lists (a lease and a registry entry here).</summary>
+    ''' <summary>Each section's counter gives the rows it lists (a lease and a registry entry here).</summary>
     <Fact>
     Public Sub RicercaIncrociata_ContatoriDelleSezioni()
         Esegui("INSERT INTO locazioniimport (IDImport,fIDLocazioniTipoImport) VALUES (1,1)")
@@ -290,7 +290,7 @@ Public Class RicercaTests
         frm.Dispose()
     End Sub
 
-    ''' <summary>43.2: after a search on "Ricerca dati incrociati" the first tab keeps its sections, and ICI and Redditi scroll into its visible area.</summary>
+    ''' <summary>After a search on "Ricerca dati incrociati" the first tab keeps its sections, and ICI and Redditi scroll into its visible area.</summary>
     <Fact>
     Public Sub RicercaIncrociata_SezioniVisibiliDopoLaRicercaDatiIncrociati()
         Esegui("INSERT INTO ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_COGNOME,ANA_NOME) VALUES (2014,'CNTFNC55E05F205W','CONTI','FRANCO')")

@@ -46,7 +46,7 @@ Public Class StatisticheTests
         Return CType(viewer.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument).Tables(0)
     End Function
 
-    ''' <summary>68: the activities of March per user.</summary>
+    ''' <summary>The activities of March per user.</summary>
     <Fact>
     Public Sub AttivitaUtentiTorta_AttivitaDelPeriodo()
         Dim dati As DataTable = Nothing
@@ -60,7 +60,7 @@ Public Class StatisticheTests
         Assert.Equal({"admin", "admin", "mrossi"}, dati.Rows.Cast(Of DataRow).Select(Function(r) r("username").ToString()).OrderBy(Function(u) u))
     End Sub
 
-    ''' <summary>69: the hours of the three activities of March (an impossible date refused first).</summary>
+    ''' <summary>The hours of the three activities of March (an impossible date refused first).</summary>
     <Fact>
     Public Sub DistribuzioneOre_OreDelPeriodo()
         Dim dati As DataTable = Nothing
@@ -77,7 +77,7 @@ Public Class StatisticheTests
         Assert.Equal(12, dati.Rows.Cast(Of DataRow).Sum(Function(r) CDbl(r("orepreviste"))))
     End Sub
 
-    ''' <summary>70: the hours of each user per activity type, in the CSV file chosen.</summary>
+    ''' <summary>The hours of each user per activity type, in the CSV file chosen.</summary>
     <Fact>
     Public Sub VerificaAttivita_CsvConLeOreDegliUtenti()
         P.FileDaScegliere.Enqueue(Csv)
@@ -93,7 +93,7 @@ Public Class StatisticheTests
         Assert.StartsWith("""Tributi - Verifica ICI"";""9"";""No"";"""";""3""", righe(2))
     End Sub
 
-    ''' <summary>71: the yearly summary of all sectors in CSV: months without activities read "-", March totals 12.</summary>
+    ''' <summary>The yearly summary of all sectors in CSV: months without activities read "-", March totals 12.</summary>
     <Fact>
     Public Sub RiepilogoAttivitaAnnuali_CsvGenerale()
         P.FileDaScegliere.Enqueue(Csv)
@@ -111,7 +111,7 @@ Public Class StatisticheTests
         Assert.EndsWith(";""17"";", tipo)
     End Sub
 
-    ''' <summary>71: the yearly summary of all sectors in CSV, every sector listed, one of them without activity types.</summary>
+    ''' <summary>The yearly summary of all sectors in CSV, every sector listed, one of them without activity types.</summary>
     <Fact>
     Public Sub RiepilogoAttivitaAnnuali_CsvGeneraleSettoreSenzaTipi()
         Programma.Esegui("INSERT INTO settori (idsettore, descrizione) VALUES (2, 'Catasto')")

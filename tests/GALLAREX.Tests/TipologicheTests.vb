@@ -11,7 +11,7 @@ Public Class TipologicheTests
         P.Messaggi.Clear()
     End Sub
 
-    ''' <summary>72: a sector, refused without its short code, then saved.</summary>
+    ''' <summary>A sector, refused without its short code, then saved.</summary>
     <Fact>
     Public Sub Settori_NuovoSettore()
         P.Apri(Of GALLAREX.frmSettori)(P.Principale.mnuTipologicheSettori,
@@ -26,7 +26,7 @@ Public Class TipologicheTests
         Assert.Equal("TRB", Programma.Leggi("SELECT mnemonico FROM settori WHERE descrizione='Tributi'").Single()(0))
     End Sub
 
-    ''' <summary>73: an activity type of a sector, with its default hours.</summary>
+    ''' <summary>An activity type of a sector, with its default hours.</summary>
     <Fact>
     Public Sub TipologieAttivita_NuovaTipologia()
         Programma.Esegui("INSERT INTO settori (idsettore, descrizione, mnemonico) VALUES (5, 'Catasto', 'CAT')")
@@ -44,7 +44,7 @@ Public Class TipologicheTests
         Assert.Equal(3, CDbl(tipo(1)))
     End Sub
 
-    ''' <summary>74: a tax and one of its deeds (a deed without a name is refused).</summary>
+    ''' <summary>A tax and one of its deeds (a deed without a name is refused).</summary>
     <Fact>
     Public Sub TributiAtti_TributoConUnAtto()
         P.Apri(Of GALLAREX.frmTrbutiAtti)(P.Principale.mnuTipologicheTributiAtti,
@@ -65,7 +65,7 @@ Public Class TipologicheTests
         Assert.Equal("Avviso di accertamento", Programma.Leggi("SELECT a.nome FROM tributiatti a INNER JOIN tributi t ON a.fidtributo=t.idtributo WHERE t.nome='IMU'").Single()(0))
     End Sub
 
-    ''' <summary>75: a progress state.</summary>
+    ''' <summary>A progress state.</summary>
     <Fact>
     Public Sub StatiAvanzamento_NuovoStato()
         P.Apri(Of GALLAREX.frmStatiAvanzamento)(P.Principale.StatiAvanzamentoToolStripMenuItem,

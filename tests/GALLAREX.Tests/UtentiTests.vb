@@ -14,7 +14,7 @@ Public Class UtentiTests
         P.Messaggi.Clear()
     End Sub
 
-    ''' <summary>63: a new user, refused without a role, then saved.</summary>
+    ''' <summary>A new user, refused without a role, then saved.</summary>
     <Fact>
     Public Sub GestioneUtenti_NuovoUtente()
         P.Apri(Of GALLAREX.frmUtente)(P.Principale.mnuUtentiGestioneUtenti,
@@ -35,7 +35,7 @@ Public Class UtentiTests
         Assert.Equal("pw1", Programma.Leggi("SELECT password FROM utenti WHERE username='lbianchi'").Single()(0))
     End Sub
 
-    ''' <summary>37.1: a new user's municipality from the picker, its name search narrowed to the province of Varese.</summary>
+    ''' <summary>A new user's municipality from the picker, its name search narrowed to the province of Varese.</summary>
     <Fact>
     Public Sub GestioneUtenti_ComuneSceltoPerProvincia()
         Dim province = 0, tutti = 0, comuni As New List(Of String)
@@ -67,7 +67,7 @@ Public Class UtentiTests
         Assert.Equal("012070", Programma.Leggi("SELECT fcodice_istat FROM utenti WHERE username='aneri'").Single()(0))
     End Sub
 
-    ''' <summary>64: a profile with one function enabled.</summary>
+    ''' <summary>A profile with one function enabled.</summary>
     <Fact>
     Public Sub Profili_NuovoProfiloConUnaFunzione()
         P.Apri(Of GALLAREX.frmProfili)(P.Principale.mnuUtentiProfili,
@@ -82,7 +82,7 @@ Public Class UtentiTests
         Assert.Equal({"Statistiche"}, Programma.Leggi("SELECT f.descrizione FROM profilifunzioni pf INNER JOIN funzioni f ON pf.fidfunzione=f.idfunzione WHERE pf.fidprofilo=" & profilo).Select(Function(r) r(0).ToString()))
     End Sub
 
-    ''' <summary>65: the password changed where the next login reads it (a wrong current password is refused).</summary>
+    ''' <summary>The password changed where the next login reads it (a wrong current password is refused).</summary>
     <Fact>
     Public Sub CambioPassword_LaNuovaPasswordValeAlLogin()
         P.Apri(Of GALLAREX.frmModificaPassword)(P.Principale.CambioPasswordToolStripMenuItem,
@@ -99,7 +99,7 @@ Public Class UtentiTests
         GALLAREX.Sicurezza.ModificaPassword("admin")
     End Sub
 
-    ''' <summary>66: a user's password set back to the username (after a first "No").</summary>
+    ''' <summary>A user's password set back to the username (after a first "No").</summary>
     <Fact>
     Public Sub ResetPassword_PasswordUgualeAllUsername()
         Programma.Esegui("INSERT INTO utenti (idutente, username, password, denominazione, cognome, nome, fidprofilo, bloccato) VALUES (7, 'mverdi', 'dimenticata', 'Maria Verdi', 'Verdi', 'Maria', 0, 0)")
@@ -117,7 +117,7 @@ Public Class UtentiTests
         Assert.Equal("mverdi", Programma.Leggi("SELECT password FROM utenti WHERE idutente=7").Single()(0))
     End Sub
 
-    ''' <summary>67: the log of a user's operations, by user and operation (a wrong date is refused).</summary>
+    ''' <summary>The log of a user's operations, by user and operation (a wrong date is refused).</summary>
     <Fact>
     Public Sub LogUtenti_OperazioniDellUtente()
         GALLAREX.Log.Registra("Visualizzate statistiche di prova", "", "")
