@@ -38,7 +38,7 @@ Namespace Orm.Data
         End Class
 
         Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
-        Private Const AlterMark As Char = ChrW(1)
+        Private Const SqliteStepMark As Char = ChrW(1)
 
 #Region "Tokens"
 
@@ -547,7 +547,7 @@ Namespace Orm.Data
             Dim rest = stmt.Where(Function(t) t IsNot s(at) AndAlso t IsNot target).ToList()
             Dim query = Render(Xform(rest, my), my).Trim()
             If Not my AndAlso at = 2 AndAlso s(1).IsOp("*") AndAlso s.Count > 5 AndAlso s(4).IsWord("FROM") AndAlso (s(5).Kind = K.Word OrElse s(5).Kind = K.QId) Then
-                Return New List(Of String) From {AlterMark & "LIKE" & AlterMark & s(5).Text & AlterMark & target.Text, "INSERT INTO " & Render({target}, my) & " " & query}
+                Return New List(Of String) From {SqliteStepMark & "LIKE" & SqliteStepMark & s(5).Text & SqliteStepMark & target.Text, "INSERT INTO " & Render({target}, my) & " " & query}
             End If
             Return New List(Of String) From {"CREATE TABLE " & Render({target}, my) & " AS " & query}
         End Function
@@ -643,7 +643,7 @@ Namespace Orm.Data
                 If my Then
                     result.Add("ALTER TABLE " & name & " MODIFY COLUMN " & def)
                 Else
-                    result.Add(AlterMark & "ALTER" & AlterMark & s(2 + If(s(3).IsOp("."), 2, 0)).Text & AlterMark & s(i + 2).Text & AlterMark & def)
+                    result.Add(SqliteStepMark & "ALTER" & SqliteStepMark & s(2 + If(s(3).IsOp("."), 2, 0)).Text & SqliteStepMark & s(i + 2).Text & SqliteStepMark & def)
                 End If
                 Return result
             End If
@@ -652,7 +652,7 @@ Namespace Orm.Data
         End Function
 
         Friend Function IsSqliteStep(stmt As String) As Boolean
-            Return stmt.Length > 0 AndAlso stmt(0) = AlterMark
+            Return stmt.Length > 0 AndAlso stmt(0) = SqliteStepMark
         End Function
 
         ''' <summary>Runs what SQLite has no statement for, from the table's stored definition:
@@ -660,7 +660,7 @@ Namespace Orm.Data
         ''' indexes recreated, so the new type applies to the stored values too); LIKE (Jet SELECT *
         ''' INTO) creates a new empty table with the columns of another.</summary>
         Friend Sub RunSqliteStep(stmt As String, conn As DbConnection, trans As DbTransaction)
-            Dim p = stmt.Split(AlterMark)
+            Dim p = stmt.Split(SqliteStepMark)
             Dim kind = p(1), table = p(2)
             Dim run = Function(sql As String, scalar As Boolean) As Object
                           Using cmd = conn.CreateCommand()
