@@ -473,15 +473,15 @@ Public Class OrmEngineSettingTests
 
     <Fact>
     Public Sub TheEngineOfADialectIsAnAppConfigSetting()
-        ' App.config of the tests serves Builder with MariaDB; a bare name for Jet is a file in Orm.SqliteFolder.
+        ' App.config of the tests serves Builder with MariaDB; a bare name for SQLServer (SQLite by default) is a file in Orm.SqliteFolder.
         Dim builder As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.Builder, .Username = "tax", .Password = "tax", .DatabaseName = "orm_tests_builder"}
         Using conn = builder.GetNewConnection()
             Assert.IsType(Of MySqlConnection)(conn)
         End Using
         builder.ExecQry("DROP DATABASE orm_tests_builder")
 
-        Dim jet As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.SQLServer, .DatabaseName = "OrmTestsGallarex"}
-        jet.ExecQry("CREATE TABLE t (a INTEGER)")
+        Dim sqlServer As New OrmDb With {.SelctedSQLDialect = OrmDb.SqlDialect.SQLServer, .DatabaseName = "OrmTestsGallarex"}
+        sqlServer.ExecQry("CREATE TABLE t (a INTEGER)")
         Dim file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "OrmTestsDatabase", "OrmTestsGallarex.db")
         Assert.True(IO.File.Exists(file))
         IO.Directory.Delete(Path.GetDirectoryName(file), True)
