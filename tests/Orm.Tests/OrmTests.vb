@@ -212,7 +212,7 @@ Public MustInherit Class OrmContract
 
     <Fact>
     Public Sub SelectIntoCopiesTheTableWithItsTypes()
-        ' 004 AggiornamentiVersione.4: the rows wait in a copy while the table is rebuilt.
+        ' 004 AggiornamentiVersione.Release201506_201510: the rows wait in a copy while the table is rebuilt.
         DB.ExecQry("CREATE TABLE ENT_AnagrafeResidenti(ANA_COD_FIS varchar(16) NULL, ANA_DATA_NAS date NULL)")
         DB.ExecQry("INSERT INTO ENT_AnagrafeResidenti VALUES ('RSSMRA', " & DB.fDate("15/03/1960") & ")")
         Using conn = DB.GetNewConnection(), trans = conn.BeginTransaction()
@@ -225,7 +225,7 @@ Public MustInherit Class OrmContract
 
     <Fact>
     Public Sub EnterpriseTSqlDdlRuns()
-        ' 004 AggiornamentiVersione.3/.4/.9 (GALLAREX Enterprise): SQL Server DDL.
+        ' 004 AggiornamentiVersione.Release201510_201709/.Release201506_201510/.Release201303_201410 (GALLAREX Enterprise): SQL Server DDL.
         DB.ExecQry("IF OBJECT_ID('GDT_utenzeacquabonifica', 'U') IS NOT NULL
                                   DROP TABLE GDT_utenzeacquabonifica; ")
         DB.ExecQry("CREATE TABLE [GDT_utenzeacquabonifica](	[FIDUtenzaAcqua] [bigint] NOT NULL,	[codfiscBonificato] [varchar](15) NULL," &
