@@ -27,7 +27,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Dim PosizioneABS As Integer = 83
 
         Dim Quadro As Integer = 0
-        For I As Integer = 1 To 56
+        For I As Integer = 1 To RP_NUMERO_QUADRI
             Quadro += 1
 
             Tracciato_RECORD_P_Dati770.Add(New InfoFieldV2("Quadro" & Quadro.ToString.PadLeft(2, "0"c), InfoFieldV2.Tipo.Alfanumerico, PosizioneABS, 2, True))
@@ -43,7 +43,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         PosizioneABS = 85
         Dim Numero_Riga As Integer = 0
 
-        For I As Integer = 1 To 56
+        For I As Integer = 1 To RP_NUMERO_QUADRI
 
             Numero_Riga += 1
             Tracciato_RECORD_P_Dati770.Add(New InfoFieldV2("Riga" & Numero_Riga.ToString.PadLeft(2, "0"c), InfoFieldV2.Tipo.Alfanumerico, PosizioneABS, 3, True))
@@ -55,7 +55,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         PosizioneABS = 88
         Dim Numero_Colonna As Integer = 0
 
-        For I As Integer = 1 To 56
+        For I As Integer = 1 To RP_NUMERO_QUADRI
 
             Numero_Colonna += 1
             Tracciato_RECORD_P_Dati770.Add(New InfoFieldV2("Colonna" & Numero_Colonna.ToString.PadLeft(2, "0"c), InfoFieldV2.Tipo.Alfanumerico, PosizioneABS, 3, True))
@@ -66,7 +66,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         PosizioneABS = 91
         Dim Numero_Modul As Integer = 0
 
-        For I As Integer = 1 To 56
+        For I As Integer = 1 To RP_NUMERO_QUADRI
 
             Numero_Modul += 1
             Tracciato_RECORD_P_Dati770.Add(New InfoFieldV2("Modulo" & Numero_Modul.ToString.PadLeft(2, "0"c), InfoFieldV2.Tipo.Numerico, PosizioneABS, 5, True))
@@ -78,7 +78,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         PosizioneABS = 96
         Dim TipoDato As Integer = 0
 
-        For I As Integer = 1 To 56
+        For I As Integer = 1 To RP_NUMERO_QUADRI
 
             TipoDato += 1
             Tracciato_RECORD_P_Dati770.Add(New InfoFieldV2("TipoDato" & TipoDato.ToString.PadLeft(2, "0"c), InfoFieldV2.Tipo.Alfanumerico, PosizioneABS, 1, True, Nothing, "", Nothing, "", True))
@@ -90,7 +90,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         PosizioneABS = 97
 
         Dim Numero_Valore As Integer = 0
-        For I As Integer = 1 To 56
+        For I As Integer = 1 To RP_NUMERO_QUADRI
 
             Numero_Valore += 1
             Tracciato_RECORD_P_Dati770.Add(New InfoFieldV2("ValoreContabile" & Numero_Valore.ToString.PadLeft(2, "0"c), InfoFieldV2.Tipo.Alfanumerico, PosizioneABS, 18, True))

@@ -16,7 +16,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         ' of numbered column sets in RDA_RA_FrontespizioUnicoPF; a higher limit names a column
         ' that does not exist and the statement fails. Example: 3 records for this import give 3 x
         ' 65 = 195 rows before the empty ones are deleted.
-        For numeroQuadro As Integer = 1 To 65
+        For numeroQuadro As Integer = 1 To RA_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RA_FrontespizioUnicoPFQuadri "
             ' The section number is padded to two digits to build the column names, so 7 gives
@@ -37,7 +37,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Qry = "DELETE FROM RDA_RA_FrontespizioUnicoPFQuadri WHERE (QuadroDichiarato IS NULL OR RTRIM(LTRIM(QuadroDichiarato))='') AND (QuadroEffettivo IS NULL OR RTRIM(LTRIM(QuadroEffettivo))='') AND (QuadroEffettivoCodiceStato IS NULL OR RTRIM(LTRIM(QuadroEffettivoCodiceStato))='')"
         Dichiarazioni.DB.ExecQry(Qry)
 
-        For numeroQuadro As Integer = 1 To 65
+        For numeroQuadro As Integer = 1 To RB_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RB_FrontespizioUnicoSPQuadri "
             Qry = Qry + " SELECT IDFrontespizioUnicoSP,fIDImport,QuadroDichiarato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivoCodiceStato" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -51,7 +51,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Qry = "DELETE FROM RDA_RB_FrontespizioUnicoSPQuadri WHERE (QuadroDichiarato IS NULL OR RTRIM(LTRIM(QuadroDichiarato))='') AND (QuadroEffettivo IS NULL OR RTRIM(LTRIM(QuadroEffettivo))='') AND (QuadroEffettivoCodiceStato IS NULL OR RTRIM(LTRIM(QuadroEffettivoCodiceStato))='')"
         Dichiarazioni.DB.ExecQry(Qry)
 
-        For numeroQuadro As Integer = 1 To 65
+        For numeroQuadro As Integer = 1 To RC_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RC_FrontespizioUnicoSCQuadri "
             Qry = Qry + " SELECT IDFrontespizioUnicoSC,fIDImport,QuadroDichiarato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivoCodiceStato" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -64,7 +64,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Qry = "DELETE FROM RDA_RC_FrontespizioUnicoSCQuadri WHERE (QuadroDichiarato IS NULL OR RTRIM(LTRIM(QuadroDichiarato))='') AND (QuadroEffettivo IS NULL OR RTRIM(LTRIM(QuadroEffettivo))='') AND (QuadroEffettivoCodiceStato IS NULL OR RTRIM(LTRIM(QuadroEffettivoCodiceStato))='')"
         Dichiarazioni.DB.ExecQry(Qry)
 
-        For numeroQuadro As Integer = 1 To 65
+        For numeroQuadro As Integer = 1 To RD_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RD_Frontespizio760BisQuadri "
             Qry = Qry + " SELECT IDFrontespizio760Bis,fIDImport,QuadroDichiarato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivoCodiceStato" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -95,7 +95,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         ' as NULL.
         Qry = "DELETE FROM RDA_RE_Frontespizio730Quadri WHERE (QuadroDichiarato IS NULL OR RTRIM(LTRIM(QuadroDichiarato))='') AND (QuadroDichiaratoCodiceStato IS NULL OR RTRIM(LTRIM(QuadroDichiaratoCodiceStato))='') AND (QuadroDichiaratoConiuge IS NULL OR RTRIM(LTRIM(QuadroDichiaratoConiuge))='')  AND (QuadroDichiaratoConiugeCodiceStato IS NULL OR RTRIM(LTRIM(QuadroDichiaratoConiugeCodiceStato))='')"
         Dichiarazioni.DB.ExecQry(Qry)
-        For numeroQuadro As Integer = 1 To 65
+        For numeroQuadro As Integer = 1 To RF_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RF_FrontespizioIVAQuadri "
             Qry = Qry + " SELECT IDFrontespizioIVA,fIDImport,QuadroDichiarato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivoCodiceStato" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -110,7 +110,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Dichiarazioni.DB.ExecQry(Qry)
         ' Record H has 7 sections, and its columns are QuadroCompilato and
         ' QuadroCompilatoCodiceStato rather than QuadroEffettivo.
-        For numeroQuadro As Integer = 1 To 7
+        For numeroQuadro As Integer = 1 To RH_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RH_FrontespizioIRAPQuadri "
             Qry = Qry + " SELECT IDFrontespizioIRAP,fIDImport,QuadroDichiarato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroCompilato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroCompilatoCodiceStato" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -123,7 +123,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
 
         Qry = "DELETE FROM RDA_RH_FrontespizioIRAPQuadri WHERE (QuadroDichiarato IS NULL OR RTRIM(LTRIM(QuadroDichiarato))='') AND (QuadroCompilato IS NULL OR RTRIM(LTRIM(QuadroCompilato))='') AND (QuadroCompilatoCodiceStato IS NULL OR RTRIM(LTRIM(QuadroCompilatoCodiceStato))='')"
         Dichiarazioni.DB.ExecQry(Qry)
-        For numeroQuadro As Integer = 1 To 65
+        For numeroQuadro As Integer = 1 To RI_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RI_FrontespizioCNMQuadri "
             Qry = Qry + " SELECT IDFrontespizioCNM,fIDImport,QuadroDichiarato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",QuadroEffettivoCodiceStato" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -138,7 +138,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Dichiarazioni.DB.ExecQry(Qry)
         ' Record P and the other detail records (Q, R, T, U, V) carry six fields per entry. An
         ' entry row is kept if any one of the six holds a non-blank value.
-        For numeroQuadro As Integer = 1 To 56
+        For numeroQuadro As Integer = 1 To RP_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RP_Dati770Quadri "
             Qry = Qry + " SELECT IDDati770,fIDImport,Quadro" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Riga" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Colonna" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Modulo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",TipoDato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",ValoreContabile" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -151,7 +151,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
 
         Qry = "DELETE FROM RDA_RP_Dati770Quadri  WHERE (Quadro IS NULL OR RTRIM(LTRIM(Quadro))='') AND (Riga IS NULL OR RTRIM(LTRIM(Riga))='') AND (Colonna IS NULL OR RTRIM(LTRIM(Colonna))='') AND (Modulo IS NULL OR RTRIM(LTRIM(Modulo))='') AND (TipoDato IS NULL OR RTRIM(LTRIM(TipoDato))='') AND (ValoreContabile IS NULL OR RTRIM(LTRIM(ValoreContabile))='')"
         Dichiarazioni.DB.ExecQry(Qry)
-        For numeroQuadro As Integer = 1 To 56
+        For numeroQuadro As Integer = 1 To RQ_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RQ_DettagliContabiliIRAPQuadri "
             Qry = Qry + " SELECT IDDettagliContabiliIRAP,fIDImport,Quadro" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Riga" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Colonna" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Modulo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",TipoDato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",ValoreContabile" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -163,7 +163,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Next
         Qry = "DELETE FROM RDA_RQ_DettagliContabiliIRAPQuadri  WHERE (Quadro IS NULL OR RTRIM(LTRIM(Quadro))='') AND (Riga IS NULL OR RTRIM(LTRIM(Riga))='') AND (Colonna IS NULL OR RTRIM(LTRIM(Colonna))='') AND (Modulo IS NULL OR RTRIM(LTRIM(Modulo))='') AND (TipoDato IS NULL OR RTRIM(LTRIM(TipoDato))='') AND (ValoreContabile IS NULL OR RTRIM(LTRIM(ValoreContabile))='')"
         Dichiarazioni.DB.ExecQry(Qry)
-        For numeroQuadro As Integer = 1 To 56
+        For numeroQuadro As Integer = 1 To RR_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RR_DettagliContabiliRedditiQuadri "
             Qry = Qry + " SELECT IDDettagliContabiliRedditi,fIDImport,Quadro" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Riga" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Colonna" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Modulo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",TipoDato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",ValoreContabile" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -190,7 +190,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Qry = "DELETE FROM RDA_RT_RecordTotaliQuadri WHERE (Quadro IS NULL OR RTRIM(LTRIM(Quadro))='') AND (Riga IS NULL OR RTRIM(LTRIM(Riga))='') AND (Colonna IS NULL OR RTRIM(LTRIM(Colonna))='') AND (Modulo IS NULL OR RTRIM(LTRIM(Modulo))='') AND (TipoDato IS NULL OR RTRIM(LTRIM(TipoDato))='') AND (ValoreContabile IS NULL OR RTRIM(LTRIM(ValoreContabile))='')"
         Dichiarazioni.DB.ExecQry(Qry)
 
-        For numeroQuadro As Integer = 1 To 56
+        For numeroQuadro As Integer = 1 To RU_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RU_DatiCertificazioneLavoroAutonomoQuadri "
             Qry = Qry + " SELECT IDDatiCertificazioneLavoroAutonomo,fIDImport,Quadro" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Riga" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Colonna" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Modulo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",TipoDato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",ValoreContabile" + numeroQuadro.ToString.PadLeft(2, "0"c)
@@ -202,7 +202,7 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         Next
         Qry = "DELETE FROM RDA_RU_DatiCertificazioneLavoroAutonomoQuadri WHERE (Quadro IS NULL OR RTRIM(LTRIM(Quadro))='') AND (Riga IS NULL OR RTRIM(LTRIM(Riga))='') AND (Colonna IS NULL OR RTRIM(LTRIM(Colonna))='') AND (Modulo IS NULL OR RTRIM(LTRIM(Modulo))='') AND (TipoDato IS NULL OR RTRIM(LTRIM(TipoDato))='') AND (ValoreContabile IS NULL OR RTRIM(LTRIM(ValoreContabile))='')"
         Dichiarazioni.DB.ExecQry(Qry)
-        For numeroQuadro As Integer = 1 To 56
+        For numeroQuadro As Integer = 1 To RV_NUMERO_QUADRI
 
             Qry = "  INSERT INTO RDA_RV_DettagliContabiliIVAQuadri "
             Qry = Qry + " SELECT IDDettagliContabiliIVA,fIDImport,Quadro" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Riga" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Colonna" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",Modulo" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",TipoDato" + numeroQuadro.ToString.PadLeft(2, "0"c) + ",ValoreContabile" + numeroQuadro.ToString.PadLeft(2, "0"c)
