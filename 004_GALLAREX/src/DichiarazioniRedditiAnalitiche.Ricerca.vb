@@ -30,33 +30,33 @@ Partial Public Class DichiarazioniRedditiAnalitiche
         ' a column fill it with NULL or ''. Only the 770 branch has a real
         ' ProgressivoComunicazione and CodiceFiscaleSostituto.
         Dim DT As DataTable = Nothing
-        Dim WHERE As String
+        Dim QRY As String
         '******************************'
         ' Estrazione frontespizio UPF '
-        WHERE = "  SELECT RDA_RA_FrontespizioUnicoPF.IDFrontespizioUnicoPF AS IDDichiarazione,RDA_R0_Testa.AnnoImposta,'UPF' AS TipoDichiarazione,RDA_R0_Testa.fIDImport,CodiceFiscaleDichiarante,IdentificativoTelematicoDichiarazione,NULL AS ProgressivoComunicazione,'' AS CodiceFiscaleSostituto,RDA_RA_FrontespizioUnicoPF.Cognome AS CognomeDich,RDA_RA_FrontespizioUnicoPF.Nome AS NomeDich "
-        WHERE &= " FROM RDA_RA_FrontespizioUnicoPF INNER JOIN RDA_R0_Testa ON RDA_RA_FrontespizioUnicoPF.fIDImport=RDA_R0_Testa.fIDImport"
-        WHERE &= " WHERE " & DB.InFilter(lstCf, "CodiceFiscaleDichiarante", False, False)
+        QRY = "  SELECT RDA_RA_FrontespizioUnicoPF.IDFrontespizioUnicoPF AS IDDichiarazione,RDA_R0_Testa.AnnoImposta,'UPF' AS TipoDichiarazione,RDA_R0_Testa.fIDImport,CodiceFiscaleDichiarante,IdentificativoTelematicoDichiarazione,NULL AS ProgressivoComunicazione,'' AS CodiceFiscaleSostituto,RDA_RA_FrontespizioUnicoPF.Cognome AS CognomeDich,RDA_RA_FrontespizioUnicoPF.Nome AS NomeDich "
+        QRY &= " FROM RDA_RA_FrontespizioUnicoPF INNER JOIN RDA_R0_Testa ON RDA_RA_FrontespizioUnicoPF.fIDImport=RDA_R0_Testa.fIDImport"
+        QRY &= " WHERE " & DB.InFilter(lstCf, "CodiceFiscaleDichiarante", False, False)
         ' A blank year returns every tax year. The year filter has to be repeated in each branch
         ' because each SELECT of the UNION has its own WHERE.
-        If annoRedditi.Trim <> "" Then WHERE &= " AND RDA_R0_Testa.AnnoImposta=" & DB.fNum(annoRedditi)
+        If annoRedditi.Trim <> "" Then QRY &= " AND RDA_R0_Testa.AnnoImposta=" & DB.fNum(annoRedditi)
 
         '********************************'
         ' Estrazione frontespizio 730 '
-        WHERE &= "        UNION "
-        WHERE &= " SELECT RDA_RE_Frontespizio730.IDFrontespizio730 AS IDDichiarazione,RDA_R0_Testa.AnnoImposta,'730' AS TipoDichiarazione,RDA_R0_Testa.fIDImport,CodiceFiscaleDichiarante,IdentificativoTelematicoDichiarazione,NULL AS ProgressivoComunicazione,'' AS CodiceFiscaleSostituto,RDA_RE_Frontespizio730.CognomeDichiarante AS CognomeDich,RDA_RE_Frontespizio730.NomeDichiarante AS NomeDich "
-        WHERE &= " FROM RDA_RE_Frontespizio730 INNER JOIN RDA_R0_Testa ON RDA_RE_Frontespizio730.fIDImport=RDA_R0_Testa.fIDImport"
-        WHERE &= " WHERE " & DB.InFilter(lstCf, "CodiceFiscaleDichiarante", False, False)
-        If annoRedditi.Trim <> "" Then WHERE &= " AND RDA_R0_Testa.AnnoImposta=" & DB.fNum(annoRedditi)
+        QRY &= "        UNION "
+        QRY &= " SELECT RDA_RE_Frontespizio730.IDFrontespizio730 AS IDDichiarazione,RDA_R0_Testa.AnnoImposta,'730' AS TipoDichiarazione,RDA_R0_Testa.fIDImport,CodiceFiscaleDichiarante,IdentificativoTelematicoDichiarazione,NULL AS ProgressivoComunicazione,'' AS CodiceFiscaleSostituto,RDA_RE_Frontespizio730.CognomeDichiarante AS CognomeDich,RDA_RE_Frontespizio730.NomeDichiarante AS NomeDich "
+        QRY &= " FROM RDA_RE_Frontespizio730 INNER JOIN RDA_R0_Testa ON RDA_RE_Frontespizio730.fIDImport=RDA_R0_Testa.fIDImport"
+        QRY &= " WHERE " & DB.InFilter(lstCf, "CodiceFiscaleDichiarante", False, False)
+        If annoRedditi.Trim <> "" Then QRY &= " AND RDA_R0_Testa.AnnoImposta=" & DB.fNum(annoRedditi)
 
         '*******************************'
         ' Estrazione frontespizio 770 '
-        WHERE &= "        UNION "
-        WHERE &= " SELECT RDA_RO_Frontespisizio770.IDFrontespisizio770 AS IDDichiarazione,RDA_R0_Testa.AnnoImposta,'770' AS TipoDichiarazione,RDA_R0_Testa.fIDImport,CodiceFiscaleDichiarante,IdentificativoTelematicoDichiarazione,ProgressivoComunicazione,RDA_RO_Frontespisizio770.CodiceFiscaleDichiarante2 AS CodiceFiscaleSostituto,RDA_RO_Frontespisizio770.Cognome AS CognomeDich,RDA_RO_Frontespisizio770.Nome AS NomeDich "
-        WHERE &= " FROM RDA_RO_Frontespisizio770 INNER JOIN RDA_R0_Testa ON RDA_RO_Frontespisizio770.fIDImport=RDA_R0_Testa.fIDImport"
-        WHERE &= " WHERE " & DB.InFilter(lstCf, "CodiceFiscaleDichiarante", False, False)
-        If annoRedditi.Trim <> "" Then WHERE &= " AND RDA_R0_Testa.AnnoImposta=" & DB.fNum(annoRedditi)
+        QRY &= "        UNION "
+        QRY &= " SELECT RDA_RO_Frontespisizio770.IDFrontespisizio770 AS IDDichiarazione,RDA_R0_Testa.AnnoImposta,'770' AS TipoDichiarazione,RDA_R0_Testa.fIDImport,CodiceFiscaleDichiarante,IdentificativoTelematicoDichiarazione,ProgressivoComunicazione,RDA_RO_Frontespisizio770.CodiceFiscaleDichiarante2 AS CodiceFiscaleSostituto,RDA_RO_Frontespisizio770.Cognome AS CognomeDich,RDA_RO_Frontespisizio770.Nome AS NomeDich "
+        QRY &= " FROM RDA_RO_Frontespisizio770 INNER JOIN RDA_R0_Testa ON RDA_RO_Frontespisizio770.fIDImport=RDA_R0_Testa.fIDImport"
+        QRY &= " WHERE " & DB.InFilter(lstCf, "CodiceFiscaleDichiarante", False, False)
+        If annoRedditi.Trim <> "" Then QRY &= " AND RDA_R0_Testa.AnnoImposta=" & DB.fNum(annoRedditi)
 
-        DB.ExecQry(WHERE, DT, Nothing, Nothing)
+        DB.ExecQry(QRY, DT, Nothing, Nothing)
         Return DT
     End Function
 
