@@ -15,7 +15,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
     ''' <summary>
     ''' Writes one property's cross-check block to sw. Every line starts with the current
     ''' Elaborazione2NumeroVerificheReport3 value, then T for a header row or D for a data row, then
-    ''' a section tag, then tipoimport, so all rows of one check can be grouped and split by
+    ''' a section tag, then NumeroImmobiliDatiMetrici, so all rows of one check can be grouped and split by
     ''' section. Each section writes its header before its data rows.
     ''' </summary>
     Public Sub Elaborazione2StampaReport3(ByVal sw As StreamWriter, _
@@ -39,14 +39,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' property-tax table before any section is written.
         datiICI_AbitazionePrincipale = Elaborazione2ICIAbitazionePrincipale(tblOggettiICI)
 
-        Dim tipoimport As String
+        Dim NumeroImmobiliDatiMetrici As String
 
         If tblUiuImmobiliDatiMetriciSister Is Nothing Then
-            tipoimport = "0" & " Imm.DatiMetrici"
+            NumeroImmobiliDatiMetrici = "0" & " Imm.DatiMetrici"
         Else
-            ' tipoimport is repeated on every line. It holds the floor-area row count, for example
+            ' NumeroImmobiliDatiMetrici is repeated on every line. It holds the floor-area row count, for example
             ' 12 rows gives "12 Imm.DatiMetrici" and Nothing gives "0 Imm.DatiMetrici".
-            tipoimport = tblUiuImmobiliDatiMetriciSister.Rows.Count.ToString & " Imm.DatiMetrici"
+            NumeroImmobiliDatiMetrici = tblUiuImmobiliDatiMetriciSister.Rows.Count.ToString & " Imm.DatiMetrici"
         End If
 
 
@@ -78,7 +78,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' Header of the summary row. The column labels carry literal space padding, which ends up
         ' as part of each header cell.
         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";T;DTIMMSOG;" & Fn.FormattaValoreCsv(tipoimport) & ";Cod.Fiscale                         ;P.IVA                                 ;Sezione                                                                                     ;Foglio                                                                                     ;Numero                                                                                            ;Subalterno                                                                                     ;DT Superfice                                                                                    ;DT Cat.                                                                                             ;DT Indirizzo                                                                                                                                                 ;Abitazione principale                                   ;Docfa                                                                             ;Catasto SISTER                                                                                                    ;Catasto SISTER Num.Imm                              ;Successioni                                                                                   ;Locazioni                                                                                 ;"
+                    ";T;DTIMMSOG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Cod.Fiscale                         ;P.IVA                                 ;Sezione                                                                                     ;Foglio                                                                                     ;Numero                                                                                            ;Subalterno                                                                                     ;DT Superfice                                                                                    ;DT Cat.                                                                                             ;DT Indirizzo                                                                                                                                                 ;Abitazione principale                                   ;Docfa                                                                             ;Catasto SISTER                                                                                                    ;Catasto SISTER Num.Imm                              ;Successioni                                                                                   ;Locazioni                                                                                 ;"
 
         sw.WriteLine(tstr)
 
@@ -86,7 +86,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' needs at least one row; an empty table raises an exception here. Any further rows are
         ' not reported.
         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;DTIMMSOG;" & Fn.FormattaValoreCsv(tipoimport) & ";" & Fn.FormattaValoreCsv(CFContribuente) & ";" & Fn.FormattaValoreCsv(PIVAContribuente) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SezioneCatastale").ToString()) & ";" & _
+                    ";D;DTIMMSOG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & Fn.FormattaValoreCsv(CFContribuente) & ";" & Fn.FormattaValoreCsv(PIVAContribuente) & ";" & Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SezioneCatastale").ToString()) & ";" & _
                      Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("FoglioCatastale").ToString()) & ";" & _
                      Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("NumeroMappaleCatastale").ToString()) & ";" & _
                      Fn.FormattaValoreCsv(tblImmobiliDenunceTarsu.Rows(0)("SubalternoCatastale").ToString()) & ";" & _
@@ -105,14 +105,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
 
         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-            ";T;DTSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";Cod.Contribuente;PartitaIVA;CodiceFiscale;Cognome;Nome;RagioneSociale;Via;Civico"
+            ";T;DTSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Cod.Contribuente;PartitaIVA;CodiceFiscale;Cognome;Nome;RagioneSociale;Via;Civico"
 
         sw.WriteLine(tstr)
         ' Every holder row of the declaration is listed here, not only the first one used in the
         ' summary row.
         For k As Integer = 0 To tblIntestatariDenunceTarsu.Rows.Count - 1
             tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                ";D;DTSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                ";D;DTSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                 Fn.FormattaValoreCsv(tblIntestatariDenunceTarsu.Rows(k)("CodiceContribuente").ToString()) & ";" & _
                 Fn.FormattaValoreCsv(tblIntestatariDenunceTarsu.Rows(k)("PartitaIVA").ToString()) & ";" & _
                 Fn.FormattaValoreCsv(tblIntestatariDenunceTarsu.Rows(k)("CodiceFiscale").ToString()) & ";" & _
@@ -127,14 +127,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         ' out once, before all filings.
         If Not tblDocfa Is Nothing AndAlso tblDocfa.Rows.Count > 0 Then
             tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                ";T;DOC    ;" & Fn.FormattaValoreCsv(tipoimport) & ";Periodo Riferimento                                                            ;Prot.DOCFA                                                                   ;Cod.Fiscale/P.IVA                                                 ;Denominazione                                                             ;Indirizzo                                                                     ;Tipo Variazione                                                       ;Categoria                                                                      ;Superfice"
+                ";T;DOC    ;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Periodo Riferimento                                                            ;Prot.DOCFA                                                                   ;Cod.Fiscale/P.IVA                                                 ;Denominazione                                                             ;Indirizzo                                                                     ;Tipo Variazione                                                       ;Categoria                                                                      ;Superfice"
 
             sw.WriteLine(tstr)
 
             ' One row per filing, in the order the lookup returns them.
             For k As Integer = 0 To tblDocfa.Rows.Count - 1
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;DOC;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;DOC;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(tblDocfa.Rows(k)("PeriodoRiferimento").ToString()) & ";" & _
                     Fn.FormattaValoreCsv(tblDocfa.Rows(k)("ProtocolloDOCFA").ToString()) & ";" & _
                     Fn.FormattaValoreCsv(tblDocfa.Rows(k)("CFPIVA").ToString()) & ";" & _
@@ -158,10 +158,10 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' Unlike the other sections, this header is rewritten for every cadastral unit,
                 ' because each unit is followed by its own holder block.
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-               ";T;CATIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";SEZIONE                                                                                   ;INDIRIZZO                                                                                   ;Categoria                                                                             ;Classe                                                                             ;Consistenza                                                                             ;Superficie                                                                             ;RenditaLire                                                                             ;RenditaEuro                                                                             ;Annotazione; "
+               ";T;CATIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";SEZIONE                                                                                   ;INDIRIZZO                                                                                   ;Categoria                                                                             ;Classe                                                                             ;Consistenza                                                                             ;Superficie                                                                             ;RenditaLire                                                                             ;RenditaEuro                                                                             ;Annotazione; "
                 sw.WriteLine(tstr)
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;CATIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;CATIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(tblCatasto.Rows(k)("SezioneUrbana").ToString()) & ";" & _
                     Fn.FormattaValoreCsv(tblCatasto.Rows(k)("IndirizImmobile").ToString()) & ";" & _
                     Fn.FormattaValoreCsv(tblCatasto.Rows(k)("Categoria").ToString()) & ";" & _
@@ -179,13 +179,13 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 Dim tblIntestatari As Object = Elaborazione2OttieniIntestatariCatastoSISTER(tblCatasto.Rows(k)("fIDImport").ToString(), tblCatasto.Rows(k)("IdentificativoImmobile").ToString())
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-               ";T;CATS;" & Fn.FormattaValoreCsv(tipoimport) & ";DataReg.                                                                                          ;Num.Nota                                                                                      ;Cod.Fiscale/P.IVA                                                                                    ;Denominazione                                                                                       ;DataNas                                                                                      ;Quota                                                                                      ;Descrizione diritto                                                                                       ;"
+               ";T;CATS;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";DataReg.                                                                                          ;Num.Nota                                                                                      ;Cod.Fiscale/P.IVA                                                                                    ;Denominazione                                                                                       ;DataNas                                                                                      ;Quota                                                                                      ;Descrizione diritto                                                                                       ;"
                 sw.WriteLine(tstr)
                 ' The holder table comes back as Object, so Rows and the column reads are bound
                 ' late at run time.
                 For m As Integer = 0 To tblIntestatari.Rows.Count - 1
                     tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;CATS;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;CATS;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(tblIntestatari.Rows(m)("DataReg").ToString()) & ";" & _
                     Fn.FormattaValoreCsv(tblIntestatari.Rows(m)("NumNota").ToString()) & ";" & _
                     Fn.FormattaValoreCsv(tblIntestatari.Rows(m)("CodiceFiscale").ToString()) & ";" & _
@@ -220,14 +220,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 tblDevoluzioni = Successioni.DettaglioDevoluzioni(tblSuccessioni.Rows(k)("fiddefunto").ToString())
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";T;SUCCDEF;" & Fn.FormattaValoreCsv(tipoimport) & ";Anno                                                                ;Numero                                                                ;Data apertura                                                               ;Cod.Fiscale                                                              ;Cognome                                                                       ;Nome                                                                       ;Data nascita                                                                      ;Indirizzo residenza                                                                      ;Città residenza                                                                      ;Tipo dichiarazione; "
+                    ";T;SUCCDEF;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Anno                                                                ;Numero                                                                ;Data apertura                                                               ;Cod.Fiscale                                                              ;Cognome                                                                       ;Nome                                                                       ;Data nascita                                                                      ;Indirizzo residenza                                                                      ;Città residenza                                                                      ;Tipo dichiarazione; "
 
                 sw.WriteLine(tstr)
 
                 ' Anno is written with "20" in front, so a stored "15" comes out as "2015". This
                 ' assumes a two-digit year.
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;SUCCDEF;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;SUCCDEF;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv("20" & tblDefunti.Rows(0)("Anno").ToString) & ";" & _
                     Fn.FormattaValoreCsv(tblDefunti.Rows(0)("Numero").ToString) & ";" & _
                     Fn.FormattaValoreCsv(tblDefunti.Rows(0)("DataApertura").ToString) & ";" & _
@@ -243,7 +243,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                   ";T;SUCCIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";Progressivo                                                                ;Indirizzo                                                                ;Comune                                                ;Diritto                                                              ;Sezione                                                     ;Foglio                                                    ;Numero                                                         ;Subalterno                                                     ;Quota defunto                                                   ;"
+                   ";T;SUCCIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo                                                                ;Indirizzo                                                                ;Comune                                                ;Diritto                                                              ;Sezione                                                     ;Foglio                                                    ;Numero                                                         ;Subalterno                                                     ;Quota defunto                                                   ;"
 
                 sw.WriteLine(tstr)
 
@@ -251,7 +251,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' is empty, so a header can appear with no data rows under it.
                 For Each dr As DataRow In tblImmobiliDef.Rows
                     tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;SUCCIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;SUCCIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(dr("ProgressivoImmobile").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("IndirizzoImmobile").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("comune").ToString) & ";" & _
@@ -266,7 +266,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 Next
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                   ";T;SUCCERED;" & Fn.FormattaValoreCsv(tipoimport) & ";Progressivo                                                                ;Cod.Fiscale                                                 ;Denominazione                                                     ;Data nascita                                                      ;Indirizzo residenza                                           ;Comune residenza                                                     ;"
+                   ";T;SUCCERED;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo                                                                ;Cod.Fiscale                                                 ;Denominazione                                                     ;Data nascita                                                      ;Indirizzo residenza                                           ;Comune residenza                                                     ;"
 
                 sw.WriteLine(tstr)
 
@@ -274,7 +274,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' rows below.
                 For Each dr As DataRow In tblEredi.Rows
                     tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;SUCCERED;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;SUCCERED;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(dr("ProgressivoErede").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("CFErede").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("Denominazione").ToString) & ";" & _
@@ -289,7 +289,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' This devolution block uses the SUCCERED tag, the same tag as the heir block
                 ' above. A reader can tell the two apart only by their header labels.
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                   ";T;SUCCERED;" & Fn.FormattaValoreCsv(tipoimport) & ";Progressivo Erede                                                                ;Progressivo Immobile                                                              ;Quota Devoluta                                                             ;Agevolazione prima casa;"
+                   ";T;SUCCERED;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo Erede                                                                ;Progressivo Immobile                                                              ;Quota Devoluta                                                             ;Agevolazione prima casa;"
 
                 sw.WriteLine(tstr)
 
@@ -297,7 +297,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' rows above.
                 For Each dr As DataRow In tblDevoluzioni.Rows
                     tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;SUCCERED;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;SUCCERED;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(dr("ProgressivoErede").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("ProgressivoImmobile").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("QuotaDevoluta").ToString) & ";" & _
@@ -335,13 +335,13 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                         Dim tblImmobili As DataTable = Locazioni.LocazioneTelematicaDettaglioImmobili(tblLocazioni.Rows(k)("IDDati").ToString)
 
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";T;LOCT;" & Fn.FormattaValoreCsv(tipoimport) & ";Anno                                                                ;Serie                                                              ;Numero                                                               ;Data registrazione                                                              ;Data stipula                                                                ;Oggetto                                                                          ;Importo canone                                                                     ;Tipo canone                                                    ;Data inizio                                                               ;Data fine                                                               ;Indirizzo                                                               ;Comune "
+                            ";T;LOCT;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Anno                                                                ;Serie                                                              ;Numero                                                               ;Data registrazione                                                              ;Data stipula                                                                ;Oggetto                                                                          ;Importo canone                                                                     ;Tipo canone                                                    ;Data inizio                                                               ;Data fine                                                               ;Indirizzo                                                               ;Comune "
                         sw.WriteLine(tstr)
 
                         ' Contract columns come from the first detail row only; an IDDati with no
                         ' detail row raises an exception here.
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";D;LOCT;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                            ";D;LOCT;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                             Fn.FormattaValoreCsv(tblContratto.Rows(0)("Anno").ToString) & ";" & _
                             Fn.FormattaValoreCsv(tblContratto.Rows(0)("Serie").ToString) & ";" & _
                             Fn.FormattaValoreCsv(tblContratto.Rows(0)("NUmero").ToString) & ";" & _
@@ -358,7 +358,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                         sw.WriteLine(tstr)
 
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                                 ";T;LOCTSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";Progressivo                                                                ;Soggetto                                                                    ;Cod.Fiscale                                                      ;Data nascita                                                      ;Indrizzo residenza                                                     ;Civico                                                     ;Comune residenza                                                  ;Data subentro                                                      ;Data cessione                                                     ;"
+                                 ";T;LOCTSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo                                                                ;Soggetto                                                                    ;Cod.Fiscale                                                      ;Data nascita                                                      ;Indrizzo residenza                                                     ;Civico                                                     ;Comune residenza                                                  ;Data subentro                                                      ;Data cessione                                                     ;"
 
                         sw.WriteLine(tstr)
 
@@ -366,7 +366,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                         ' dates.
                         For Each dr As DataRow In tblSoggetti.Rows
                             tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";D;LOCTSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                            ";D;LOCTSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                             Fn.FormattaValoreCsv(dr("ProgressivoSoggetto").ToString) & ";" & _
                              Fn.FormattaValoreCsv(dr("DescrizioneTipoSoggetto").ToString) & ";" & _
                              Fn.FormattaValoreCsv(dr("CodiceFiscale").ToString) & ";" & _
@@ -381,7 +381,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
 
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                         ";T;LOCTIMM;" & Fn.FormattaValoreCsv(tipoimport) & "; Sezione                                                              ;Foglio                                                    ;Particella                                                      ;Subalterno                                                  ;Indirizzo ;"
+                         ";T;LOCTIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & "; Sezione                                                              ;Foglio                                                    ;Particella                                                      ;Subalterno                                                  ;Indirizzo ;"
 
                         sw.WriteLine(tstr)
 
@@ -389,7 +389,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                         ' column.
                         For Each dr As DataRow In tblImmobili.Rows
                             tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";D;LOCTIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                            ";D;LOCTIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                             Fn.FormattaValoreCsv(dr("SezioneUrbana").ToString) & ";" & _
                              Fn.FormattaValoreCsv(dr("Foglio").ToString) & ";" & _
                              Fn.FormattaValoreCsv(dr("Particella").ToString) & ";" & _
@@ -414,14 +414,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                         Dim tblSoggetti_LocManuale As DataTable = Locazioni.AttiLocazioneSoggetto(tblLocazioni.Rows(k)("IDDati").ToString)
 
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";T;LOCM;" & Fn.FormattaValoreCsv(tipoimport) & ";Anno                                                                ;Serie                                                              ;Numero                                                               ;Data registrazione                                                              ;Data stipula                                                               ;Importo canone                                                          ;Data inizio                                                               ;Data fine                                                               ;"
+                            ";T;LOCM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Anno                                                                ;Serie                                                              ;Numero                                                               ;Data registrazione                                                              ;Data stipula                                                               ;Importo canone                                                          ;Data inizio                                                               ;Data fine                                                               ;"
                         sw.WriteLine(tstr)
 
                         ' Manual deed columns come from the first detail row only;
                         ' DataRegistrazione is read here, whereas telematic contracts read
                         ' FDataRegistrazione.
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";D;LOCM;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                            ";D;LOCM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                             Fn.FormattaValoreCsv(tblAtto_LocManuale.Rows(0)("Anno").ToString) & ";" & _
                             Fn.FormattaValoreCsv(tblAtto_LocManuale.Rows(0)("Serie").ToString) & ";" & _
                             Fn.FormattaValoreCsv(tblAtto_LocManuale.Rows(0)("NUmero").ToString) & ";" & _
@@ -433,14 +433,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                         sw.WriteLine(tstr)
 
                         tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                                 ";T;LOCMSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";Progressivo                                                                ;Soggetto                                                                    ;Cod.Fiscale                                                      ;Data subentro                                                      ;Data cessione                                                     ;"
+                                 ";T;LOCMSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo                                                                ;Soggetto                                                                    ;Cod.Fiscale                                                      ;Data subentro                                                      ;Data cessione                                                     ;"
 
                         sw.WriteLine(tstr)
 
                         ' Parties of a manual deed carry no birth or residence columns.
                         For Each dr As DataRow In tblSoggetti_LocManuale.Rows
                             tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                            ";D;LOCMSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                            ";D;LOCMSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                             Fn.FormattaValoreCsv(dr("ProgressivoSoggetto").ToString) & ";" & _
                              Fn.FormattaValoreCsv(dr("DescrizioneTipoSoggetto").ToString) & ";" & _
                              Fn.FormattaValoreCsv(dr("CodiceFiscale").ToString) & ";" & _
@@ -462,11 +462,11 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' raises an exception at the data row below.
                 Dim tblImmobileDatiMetrici As DataTable = Elaborazione2OttieniImmobileDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(D)("Uiu_Id").ToString)
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";T;DMIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";Sezione                                                            ;Foglio                                                             ;Numero                                                             ;Subalterno                                                      ;Indirizzo                                                                       ;Categoria                                                             ;Superifcie;"
+                    ";T;DMIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Sezione                                                            ;Foglio                                                             ;Numero                                                             ;Subalterno                                                      ;Indirizzo                                                                       ;Categoria                                                             ;Superifcie;"
                 sw.WriteLine(tstr)
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    "    ;D;DMIMM;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    "    ;D;DMIMM;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("SezUrb").ToString) & ";" & _
                     Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Foglio").ToString) & ";" & _
                     Fn.FormattaValoreCsv(tblImmobileDatiMetrici.Rows(0)("Numero").ToString) & ";" & _
@@ -481,14 +481,14 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 Dim tblIntestari As DataTable = Elaborazione2OttieniIntestatarioDatiMetriciTarsu(tblUiuImmobiliDatiMetriciSister.Rows(D)("Uiu_Id").ToString)
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";T;DMSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";Cod.Fiscale/P.IVA                                             ;Cognome/Denominazione                                                     ;Nome                                                              ;Sesso                                                             ;DataNascita                                                             ;Comune                                                             ;Provincia                                                              ;"
+                    ";T;DMSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Cod.Fiscale/P.IVA                                             ;Cognome/Denominazione                                                     ;Nome                                                              ;Sesso                                                             ;DataNascita                                                             ;Comune                                                             ;Provincia                                                              ;"
                 sw.WriteLine(tstr)
 
                 ' Every holder of the unit is listed, in table order.
                 For K As Integer = 0 To tblIntestari.Rows.Count - 1
 
                     tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;DMSOGG;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                    ";D;DMSOGG;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(tblIntestari.Rows(K)("CF").ToString) & ";" & _
                     Fn.FormattaValoreCsv(tblIntestari.Rows(K)("Denominazione").ToString) & ";" & _
                     Fn.FormattaValoreCsv(tblIntestari.Rows(K)("Nome").ToString) & ";" & _
@@ -509,7 +509,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
 
             tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-            ";T;ICI     ;" & Fn.FormattaValoreCsv(tipoimport) & ";AnnoDich.                                                                      ;Num.Dich.                                                                         ;CodiceFiscale                                                               ;PartitaIVA                                                               ;Cognome                                                              ;Nome                                                                ;RagioneSociale                                                               ;CodiceOggetto                                                               ;Abit.Princ.                                                                        ;Sezione                                                                        ;Foglio                                                                        ;Numero                                                                ;Subalterno                                                               ;Indirizzo                                                                      ;Civico;"
+            ";T;ICI     ;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";AnnoDich.                                                                      ;Num.Dich.                                                                         ;CodiceFiscale                                                               ;PartitaIVA                                                               ;Cognome                                                              ;Nome                                                                ;RagioneSociale                                                               ;CodiceOggetto                                                               ;Abit.Princ.                                                                        ;Sezione                                                                        ;Foglio                                                                        ;Numero                                                                ;Subalterno                                                               ;Indirizzo                                                                      ;Civico;"
             sw.WriteLine(tstr)
             ' One data row per property-tax object, in the order of tblOggettiICI.
             For s As Integer = 0 To tblOggettiICI.Rows.Count - 1
@@ -519,7 +519,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 Dim tblOggetti As DataTable = Elaborazione2OggettiICIDettaglio(tblOggettiICI.Rows(s)("AnnoDichiarazione").ToString, tblOggettiICI.Rows(s)("NumeroDichiarazione").ToString, tblOggettiICI.Rows(s)("CodiceOggetto").ToString)
 
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                   ";D;ICI;" & Fn.FormattaValoreCsv(tipoimport) & ";" & _
+                   ";D;ICI;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                    Fn.FormattaValoreCsv(tblOggetti.Rows(0)("AnnoDichiarazione").ToString) & ";" & _
                    Fn.FormattaValoreCsv(tblOggetti.Rows(0)("NumeroDichiarazione").ToString) & ";" & _
                    Fn.FormattaValoreCsv(tblOggetti.Rows(0)("CodiceFiscale").ToString) & ";" & _
