@@ -148,16 +148,16 @@ Partial Public Class DichiarazioniRedditiAnalitiche
     ''' </summary>
     Public Shared Sub OttieniRedditiUltimeDichiarazioni(ByVal lst As List(Of DichiarazioneInfo), ByRef rimosseDichiarazioni As Boolean)
         rimosseDichiarazioni = False
-        Dim lstEscludi As New List(Of DatiUltimaDichiarazione)
+        Dim lstUltimeDichiarazioni As New List(Of DatiUltimaDichiarazione)
 
         For Each rec In lst
             Dim trovato As Boolean = False
-            For i = 0 To lstEscludi.Count - 1
-                If lstEscludi(i).CFSoggetto.ToUpper = rec.TestataDichiarazione("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And lstEscludi(i).CFSostitutoImposta.ToUpper = rec.TestataDichiarazione("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
+            For i = 0 To lstUltimeDichiarazioni.Count - 1
+                If lstUltimeDichiarazioni(i).CFSoggetto.ToUpper = rec.TestataDichiarazione("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And lstUltimeDichiarazioni(i).CFSostitutoImposta.ToUpper = rec.TestataDichiarazione("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                     ' There is no exit after a match, so each later return overwrites the
                     ' identifier and the last one wins. Example: identifiers T1 then T2 for the
                     ' same pair keep T2, and the T1 return is removed in the next pass.
-                    lstEscludi(i).IdentificativoTelematico = rec.TestataDichiarazione("IdentificativoTelematicoDichiarazione").ToString.ToUpper
+                    lstUltimeDichiarazioni(i).IdentificativoTelematico = rec.TestataDichiarazione("IdentificativoTelematicoDichiarazione").ToString.ToUpper
                     trovato = True
                 End If
             Next
@@ -167,14 +167,14 @@ Partial Public Class DichiarazioniRedditiAnalitiche
                 rr.IdentificativoTelematico = rec.TestataDichiarazione("IdentificativoTelematicoDichiarazione").ToString.Trim.ToUpper
                 rr.CFSostitutoImposta = rec.TestataDichiarazione("CodiceFiscaleSostituto").ToString.Trim.ToUpper
 
-                lstEscludi.Add(rr)
+                lstUltimeDichiarazioni.Add(rr)
             End If
         Next
 
         ' Walks backwards so that RemoveAt does not shift the rows still to be visited.
         For i = lst.Count - 1 To 0 Step -1
             Dim trovato As Boolean = False
-            For Each jj In lstEscludi
+            For Each jj In lstUltimeDichiarazioni
                 If jj.CFSoggetto.Trim.ToUpper = lst(i).TestataDichiarazione("CodiceFiscaleDichiarante").ToString.Trim.ToUpper And jj.IdentificativoTelematico.Trim.ToUpper = lst(i).TestataDichiarazione("IdentificativoTelematicoDichiarazione").ToString.Trim.ToUpper And jj.CFSostitutoImposta.Trim.ToUpper = lst(i).TestataDichiarazione("CodiceFiscaleSostituto").ToString.Trim.ToUpper Then
                     trovato = True
                 End If
