@@ -91,7 +91,7 @@ Public Class TracciatoCNC
             ' than two characters throws, and the Catch records that as an error.
             rec &= fN(annoDichiarazione.Substring(2), 2) 'annualità 
             rec &= fS(EnteFornitore, 25) 'ente fornitore
-            rec &= fN(ProgressivoInvio, 3) 'progressivo invio
+            rec &= fN(Me.ProgressivoInvio, 3) 'progressivo invio
             rec &= fN(FormattaDataGGMMAA(DataInvio), 6) 'data invio
             rec &= fS("", 404) 'filler
             swExport.WriteLine(rec)
@@ -399,7 +399,7 @@ Public Class TracciatoCNC
             rec &= fS("VARIAZIONI DICHIARAZIONI ICI", 28) 'titolo supporto
             rec &= fN(annoDichiarazione.Substring(2), 2) 'annualità 
             rec &= fS(EnteFornitore, 25) 'ente fornitore
-            rec &= fS("0", 3) 'progressivo invio
+            rec &= fN(Me.ProgressivoInvio, 3) 'progressivo invio
             rec &= fN(numDichiarazioniIntestatariEsportate.ToString, 13) 'numero record di tipo 2
             rec &= fN(numDichiarazioniContitolariEsportate.ToString, 13) 'numero record di tipo 3
             rec &= fN(numDichiarazioniVariazioneImmobileEsportate.ToString, 13) 'numero totale di immobili

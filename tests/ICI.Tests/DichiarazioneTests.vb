@@ -301,7 +301,7 @@ Public Class DichiarazioneTests
                                                         frm.txtDataInvio.Text = "15/01/2013"
                                                         frm.txtNomeComune.Text = "ROMA"
                                                         frm.txtSiglaProvincia.Text = "RM"
-                                                        frm.txtProgressivoInvio.Text = "1"
+                                                        frm.txtProgressivoInvio.Text = "7"
                                                         frm.txtCodiceISTATComune.Text = "058091"
                                                         frm.cmbAnnoDichiarazione.Text = "2012"
                                                         Dim t = Ambiente.RispondiAlDialogo(cnc)
@@ -317,6 +317,9 @@ Public Class DichiarazioneTests
         Assert.Equal(3, record.Count(Function(r) r.StartsWith("2")))
         Assert.Contains(record, Function(r) r.StartsWith("2") AndAlso r.Contains("RSSMRA60C15H501X"))
         Assert.StartsWith("6", record.Last())
+        ' The opening and closing records carry the sending progressive given.
+        Assert.Equal("007", record.First().Substring(85, 3))
+        Assert.Equal("007", record.Last().Substring(82, 3))
         Assert.All(record, Sub(r) Assert.Equal(498, r.Length))
         ' The parameters stay for the next export.
         Assert.Equal("ROMA", Ambiente.Righe("SELECT NomeComune FROM TracciatoCNCParametri").Rows(0)(0))
