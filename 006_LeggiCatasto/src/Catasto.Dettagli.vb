@@ -51,6 +51,9 @@ Partial Public Class Catasto
         src &= "        AND " & DB.Trim("CAT_TracciatoCNC_Immobili.Numero") & "= " & DB.fStr(num)
         src &= "        AND " & DB.Trim("CAT_TracciatoCNC_Immobili.Subalterno") & "=" & DB.fStr(subalt)
         src &= "        AND " & DB.Trim("CAT_TracciatoCNC_Immobili.Indirizzo") & "=" & DB.fStr(indirizzo)
+        If EscludiSoggettiSenzaCF = True Then
+            src &= " AND CAT_TracciatoCNC_Frontespizio.ContribuenteCF IS NOT NULL AND LTRIM(RTRIM(CAT_TracciatoCNC_Frontespizio.ContribuenteCF)) <> '' "
+        End If
         ' The first SELECT left-joins Contitolari, so a contribuente row repeats once per
         ' co-owner. UNION, not UNION ALL, collapses those repeats back to one row.
         src &= "    UNION "
@@ -72,9 +75,10 @@ Partial Public Class Catasto
         src &= "        AND " & DB.Trim("CAT_TracciatoCNC_Immobili.Numero") & "= " & DB.fStr(num)
         src &= "        AND " & DB.Trim("CAT_TracciatoCNC_Immobili.Subalterno") & "=" & DB.fStr(subalt)
         src &= "        AND " & DB.Trim("CAT_TracciatoCNC_Immobili.Indirizzo") & "=" & DB.fStr(indirizzo)
-        ' Appended after the UNION, this condition belongs to the co-owner SELECT's WHERE only.
+        ' Appended after the UNION, this condition belongs to the co-owner SELECT's WHERE only, so
+        ' it tests the co-owner's own code.
         If EscludiSoggettiSenzaCF = True Then
-            src &= " AND CAT_TracciatoCNC_Frontespizio.ContribuenteCF IS NOT NULL AND LTRIM(RTRIM(CAT_TracciatoCNC_Frontespizio.ContribuenteCF)) <> '' "
+            src &= " AND CAT_TracciatoCNC_Contitolari.ContitolareCF IS NOT NULL AND LTRIM(RTRIM(CAT_TracciatoCNC_Contitolari.ContitolareCF)) <> '' "
         End If
 
         ' After a UNION the sort must refer to result columns: this orders by Anno, then

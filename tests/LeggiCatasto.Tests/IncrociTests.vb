@@ -70,6 +70,36 @@ Public Class IncrociTests
         Return dt.Rows(0)(0).ToString()
     End Function
 
+    ''' <summary>
+    ''' The GE.DA.T. database named in the product connections, from its template with the registry
+    ''' table its version updates add: the export with the other databases reads it.
+    ''' </summary>
+    Private Sub CollegaGallarex()
+        Dim gallarex = Path.Combine(Cartella, "Database", "GALLAREX.db")
+        Ambiente.CreaDatabase("GALLAREX", gallarex)
+        Call New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Sqlite, .DatabaseName = gallarex}.ExecQry(
+            "CREATE TABLE ENT_AnagrafeResidenti (ANA_ANNO_ANAGRAFICA INTEGER, ANA_COD_FIS VARCHAR(16), ANA_NUM_FAM VARCHAR(20), ANA_INDIRIZZO VARCHAR(100), ANA_NUM_CIVICO VARCHAR(10))")
+        LicenseManager.ProductSettings.Current.Imposta(LicenseManager.ProductInfo.ProductType.Gallarex30, LicenseManager.ProductSettings.DATABASE, "Database/GALLAREX.db")
+        LeggiCatasto.Dichiarazioni.InizializzaConnessioneDatabaseProdotti()
+    End Sub
+
+    ''' <summary>
+    ''' Incrocia Catasto-Gest.ICI searched, then one of its CSV exports (the one with the other databases,
+    ''' or the simple one) into nome.csv, its window first set by imposta; the export must end with success.
+    ''' </summary>
+    Private Sub Esporta(altreBancheDati As Boolean, nome As String, Optional imposta As Action(Of Form) = Nothing)
+        Incroci(Sub(f)
+                    Ambiente.Esegui(AddressOf If(altreBancheDati, f.btnEsportazione2, f.btnEsportazione1).PerformClick,
+                                    Sub(e)
+                                        e.Controls.Find("txtFile", True).OfType(Of TextBox).Single().Text = Path.Combine(Cartella, nome & ".csv")
+                                        imposta?.Invoke(e)
+                                        e.Controls.Find("btnEsporta", True).OfType(Of Button).Single().PerformClick()
+                                        Ambiente.Attendi(Function() Ambiente.Messaggi.Any(Function(m) m.StartsWith("Esportazione") OrElse m.StartsWith("Si ")))
+                                    End Sub)
+                End Sub)
+        Assert.Equal("Esportazione completata", Ambiente.Messaggi.Last())
+    End Sub
+
     <Fact>
     Public Sub SincronizzazioneConLePlanimetrie()
         Dim sincronizzate As Boolean
@@ -237,6 +267,25 @@ Public Class IncrociTests
         Assert.Equal({"I;T", "I;D", "C;T", "C;D", "G;T", "G;D"}, righe.Select(Function(r) String.Join(";", r.Split(";"c).Skip(1).Take(2)).Replace("""", "")))
         Assert.Contains("RSSMRA60B01H501U", righe(3))
         Assert.Contains("RSSMRA60B01H501U", righe(5))
+    End Sub
+
+    <Fact>
+    Public Sub EsportazioneConLeAltreBancheDatiSenzaISoggettiSenzaCodiceFiscaleDellaDenunciaCNC()
+        ' The building declared in the ANCI CNC layout instead: by a taxpayer with no tax code, with ROSSI as co-owner.
+        Dim db = LeggiCatasto.Dichiarazioni.DB
+        db.ExecQry("DELETE FROM ENT_ICIOggetti")
+        db.ExecQry("INSERT INTO CAT_TracciatoCNC_TestataSupporto (fIDImport, AnnoDichiarazione) VALUES (1, '2014')")
+        db.ExecQry("INSERT INTO CAT_TracciatoCNC_Frontespizio (fIDImport, ProtocolloDichiarazione, ContribuenteCF, ContribuenteDenominazione, ContribuenteNome) VALUES (1, 'P1', '', 'BIANCHI', 'ANNA')")
+        db.ExecQry("INSERT INTO CAT_TracciatoCNC_Immobili (IDImmobile, fIDImport, ProtocolloDichiarazione, Protocollo, Indirizzo, Sezione, Foglio, Numero, Subalterno, Categoria, PercentualePossesso, MesiPossesso, Rendita) " &
+                   "VALUES (1, 1, 'P1', '1', 'VIA ROMA 12', '', '12', '345', '3', 'A02', 50, 12, 516.46)")
+        db.ExecQry("INSERT INTO CAT_TracciatoCNC_Contitolari (fIDImport, ProtocolloDichiarazione, ContitolareCF, Possesso, MesiPossesso) VALUES (1, 'P1', 'RSSMRA60B01H501U', 50, 12)")
+        Sincronizza()
+        CollegaGallarex()
+        Esporta(True, "altre", Sub(e) e.Controls.Find("chkEscludiSoggettiSenzaCF", True).OfType(Of CheckBox).Single().Checked = True)
+        ' The declaration block (G): its title line and one line, for the co-owner ROSSI.
+        Dim dichiarazione = File.ReadAllLines(Path.Combine(Cartella, "altre_1.csv")).Where(Function(r) r.Replace("""", "").Split(";"c)(1) = "G").ToList()
+        Assert.Equal(2, dichiarazione.Count)
+        Assert.Contains("RSSMRA60B01H501U", dichiarazione(1))
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
