@@ -103,8 +103,8 @@ Public Class ReportExportIncrociAltreBancheDati
                     End If
                 End If
 
-                'Non incrocio i dati se manca Foglio/Numero
-                If report IsNot Nothing AndAlso DatiExport.Rows(i).Item("Foglio").ToString.Length > 0 AndAlso DatiExport.Rows(i).Item("Numero").ToString.Length > 0 Then
+                'Non incrocio i dati se manca Foglio/Numero, salvo le righe del file NO_IDENTIFIC
+                If report IsNot Nothing AndAlso (report Is Report_NO_IDENTIFICATIVO_IMMOBILE OrElse DatiExport.Rows(i).Item("Foglio").ToString.Length > 0 AndAlso DatiExport.Rows(i).Item("Numero").ToString.Length > 0) Then
                     Dim datiCatasto As DataTable = Nothing
                     'datiCatasto 
                     If DatiExport.Rows(i).Item("Catasto").ToString = "S" Then
@@ -137,8 +137,9 @@ Public Class ReportExportIncrociAltreBancheDati
                     Dim datitable = New Docfa().CercaDettagli("TipoVariazione.DescrizioneVariazione,ImportDocfa.PeriodoRiferimento," & Dichiarazioni.DBDocfa.fDateR("DatiGenerali.DataRealizzazioneVariazione") & " AS FDataRealizzazioneVariazione", "", _
                                              DatiExport.Rows(i).Item("Sezione").ToString, DatiExport.Rows(i).Item("Foglio").ToString, DatiExport.Rows(i).Item("Numero").ToString, "", DatiExport.Rows(i).Item("Subalterno").ToString)
                     ' Only the first DOCFA filing returned is used, both for the SI/NO flag and
-                    ' for the three DOCFA columns.
-                    Dim dichDocfa As DataRow = If(datitable.Rows.Count > 0, datitable.Rows(0), Nothing)
+                    ' for the three DOCFA columns. A row of the NO_IDENTIFIC file gets none: its
+                    ' blank identifiers filter nothing, so every filing would be returned.
+                    Dim dichDocfa As DataRow = If(datitable.Rows.Count > 0 AndAlso report IsNot Report_NO_IDENTIFICATIVO_IMMOBILE, datitable.Rows(0), Nothing)
 
 
                     Dim dichPlanimetrica = Planimetrie.Ricerca(DatiExport.Rows(i).Item("Sezione").ToString, DatiExport.Rows(i).Item("Foglio").ToString, DatiExport.Rows(i).Item("Numero").ToString, DatiExport.Rows(i).Item("Subalterno").ToString)

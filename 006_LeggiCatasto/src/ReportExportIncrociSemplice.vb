@@ -85,17 +85,18 @@ Public Class ReportExportIncrociSemplice
 
                 End If
 
-                ' Only rows with both Foglio and Numero produce output; other rows still
-                ' advance progress.
-                If (DatiExport.Rows(rigaCorrenteIncrocio)("Foglio").ToString.Length > 0 AndAlso DatiExport.Rows(rigaCorrenteIncrocio)("Numero").ToString.Length > 0) Then
+                ' Only rows with both Foglio and Numero, or sent to the unidentified file,
+                ' produce output; other rows still advance progress.
+                If reportFileCorrente Is n OrElse (DatiExport.Rows(rigaCorrenteIncrocio)("Foglio").ToString.Length > 0 AndAlso DatiExport.Rows(rigaCorrenteIncrocio)("Numero").ToString.Length > 0) Then
 
 
                     Dim DoctableRows As DataTable = (New Docfa).CercaDettagli("TipoVariazione.DescrizioneVariazione,ImportDocfa.PeriodoRiferimento," & Dichiarazioni.DBDocfa.fDateR("DatiGenerali.DataRealizzazioneVariazione") & " AS FDataRealizzazioneVariazione", "", DatiExport.Rows(rigaCorrenteIncrocio)("Sezione").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Foglio").ToString, DatiExport.Rows(rigaCorrenteIncrocio)("Numero").ToString, , DatiExport.Rows(rigaCorrenteIncrocio)("Subalterno").ToString)
 
 
                     ' Only the first matching DOCFA record is used; its presence drives the
-                    ' SI/NO column repeated on every line of the row.
-                    recordDatiGenerali = If(DoctableRows.Rows.Count > 0, DoctableRows.Rows(0), Nothing)
+                    ' SI/NO column repeated on every line of the row. A row of the unidentified
+                    ' file gets none: its blank identifiers filter nothing.
+                    recordDatiGenerali = If(DoctableRows.Rows.Count > 0 AndAlso reportFileCorrente IsNot n, DoctableRows.Rows(0), Nothing)
                     rigaCorrente = Fn.FormattaValoreCsv(CStr(rigaCorrenteIncrocio + 1)) & ";" & Fn.FormattaValoreCsv("I") & ";" & Fn.FormattaValoreCsv("T") & ";" & Fn.FormattaValoreCsv("DOCFA") & ";" & Fn.FormattaValoreCsv("SEZ.") & ";" & Fn.FormattaValoreCsv("FOG.") & ";" & Fn.FormattaValoreCsv("NUM.") & ";" & Fn.FormattaValoreCsv("SUB.") & ";" & Fn.FormattaValoreCsv("INDIRIZZO GEST.") & ";" & Fn.FormattaValoreCsv("INDIRIZZO CATAS.") & ";" & Fn.FormattaValoreCsv("CAT.GEST.") & ";" & Fn.FormattaValoreCsv("CAT.CATAS.") & ";" & Fn.FormattaValoreCsv("CAT.DIFF.") & ";" & Fn.FormattaValoreCsv("REND.GEST.") & ";" & Fn.FormattaValoreCsv("REND.CAT.") & ";" & Fn.FormattaValoreCsv("REND.DIFF.") & ";" & Fn.FormattaValoreCsv("GEST.") & ";" & Fn.FormattaValoreCsv("CATAST.") & ";" & Fn.FormattaValoreCsv("TIPO DOCFA") & ";" & Fn.FormattaValoreCsv("PERIODO RIF.") & ";" & Fn.FormattaValoreCsv("DATA ULTIM.LAVORI") & ";"
 
                     reportFileCorrente.sw.WriteLine(rigaCorrente)

@@ -270,6 +270,33 @@ Public Class IncrociTests
     End Sub
 
     <Fact>
+    Public Sub EsportazioniCSVSuPiuFileMettonoLaDichiarazioneSenzaIdentificativiNelSuoFile()
+        ' A second declaration of ROSSI, VIA VERDI 3, with no sheet, number or sub.
+        Dim db = LeggiCatasto.Dichiarazioni.DB
+        db.ExecQry("INSERT INTO ENT_ICIOggetti SELECT * FROM ENT_ICIOggetti")
+        db.ExecQry("UPDATE ENT_ICIOggetti SET NumeroDichiarazione=2, FoglioCatastale='', Mappale='', Subalterno='', DenominazioneVia='VIA VERDI', NumeroCivico=3 WHERE rowid=(SELECT MAX(rowid) FROM ENT_ICIOggetti)")
+        db.ExecQry("INSERT INTO ENT_ICIAnagraficheContribuenti SELECT * FROM ENT_ICIAnagraficheContribuenti")
+        db.ExecQry("UPDATE ENT_ICIAnagraficheContribuenti SET NumeroDichiarazione=2 WHERE rowid=(SELECT MAX(rowid) FROM ENT_ICIAnagraficheContribuenti)")
+        ' A DOCFA filing of the building on sheet 12, number 345, sub 3.
+        Call New Orm.Data.OrmDb With {.SelctedSQLDialect = Orm.Data.OrmDb.SqlDialect.Sqlite, .DatabaseName = Path.Combine(Cartella, "Database", "Docfa.db")}.ExecQry(
+            "INSERT INTO UnitaImmobiliari (fIDImport, Foglio, Numero, Subalterno) VALUES (1, '12', '345', '3')")
+        Sincronizza()
+        CollegaGallarex()
+        Dim esportati As New List(Of String)
+        For Each nome In {"semplice", "altre"}
+            Esporta(nome = "altre", nome, Sub(e) e.Controls.Find("rdbFileMultiplo", True).OfType(Of RadioButton).Single().Checked = True)
+            esportati.Add(File.ReadAllText(Path.Combine(Cartella, nome & "_NO_IDENTIFIC_1.csv")))
+        Next
+        ' Each file of the properties with no identifiers holds the declaration: VIA VERDI 3, owned by ROSSI,
+        ' with no DOCFA filing or floor plan (SI) of another building.
+        For Each esportato In esportati
+            Assert.Contains("VIA VERDI 3", esportato)
+            Assert.Contains("RSSMRA60B01H501U", esportato)
+            Assert.DoesNotContain(";SI;", esportato)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub EsportazioneConLeAltreBancheDatiSenzaISoggettiSenzaCodiceFiscaleDellaDenunciaCNC()
         ' The building declared in the ANCI CNC layout instead: by a taxpayer with no tax code, with ROSSI as co-owner.
         Dim db = LeggiCatasto.Dichiarazioni.DB
