@@ -1022,7 +1022,7 @@ Public Class Report20VerificaEvasoriTarsu
                 retSql = retSql & " ORDER BY CodiceFiscaleTitolare"
 
             Case 2
-                retSql = "  SELECT IDUtenzaAcqua AS ID,AnnoRiferimento,CodiceCatastale,CodiceFiscaleErogante,CodiceFiscaleTitolare,Denominazione,DataNascita,ComuneNascita,CodiceIdentificativo,IndirizzoSede,ConsumoFatturato AS [Consumo],SpesaConsumo,NumeroMesiFatturazione,GDT_utenzeacquatipi.Descrizione AS TipoUtenza,GDT_utenzeacquatipisoggetti.Descrizione AS TipoSoggetto,TipoUtenza AS CodiceTipoUtenza "
+                retSql = "  SELECT IDUtenzaAcqua AS ID,AnnoRiferimento,CodiceCatastale,CodiceFiscaleErogante,CodiceFiscaleTitolare,Denominazione,DataNascita,ComuneNascita,CodiceIdentificativo,NULL AS CodiceMerceologico,IndirizzoSede,ConsumoFatturato AS [Consumo],SpesaConsumo,NumeroMesiFatturazione,GDT_utenzeacquatipi.Descrizione AS TipoUtenza,GDT_utenzeacquatipisoggetti.Descrizione AS TipoSoggetto,TipoUtenza AS CodiceTipoUtenza "
                 retSql &= " FROM GDT_utenzeacqua "
                 retSql &= "    LEFT JOIN GDT_utenzeacquatipi ON GDT_utenzeacqua.TipoUtenza=GDT_utenzeacquatipi.IDTipo "
                 retSql &= "    LEFT JOIN GDT_utenzeacquatipisoggetti ON GDT_utenzeacqua.TipoSoggetto=GDT_utenzeacquatipisoggetti.IDTipoSoggetto "

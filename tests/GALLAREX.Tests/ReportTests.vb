@@ -658,6 +658,19 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report20_UtenzaIdricaSenzaDenunciaTarsu()
+        Inserisci("INSERT INTO GDT_utenzeacqua (IDUtenzaAcqua,fIDImport,AnnoRiferimento,CodiceCatastale,CodiceFiscaleErogante,CodiceFiscaleTitolare,TipoSoggetto,Denominazione,DataNascita,ComuneNascita,CodiceIdentificativo,TipoUtenza,IndirizzoSede,CapSede,SpesaConsumo,ConsumoFatturato,NumeroMesiFatturazione) " &
+                  "VALUES (1,1,2009,'H501','EROG0002','" & CF & "',1,'ROSSI MARIO','1960-01-01','ROMA','ACQ1','1','VIA ROMA 1','00100',200,150,12)")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport20)(Menu.Report20VerificaEvasoriTARSUDaUtenzeElettricheToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.cmbTipoUtenza.SelectedIndex = 2
+                                                                  f.cmbTipoSoggetto.SelectedIndex = 0
+                                                              End Sub, "report20.csv")
+        VerificaRiga(esito, "report20.csv", """UTENZE"";2009;" & CF, "150;200;12")
+    End Sub
+
+    <Fact>
     Public Sub Report21_ImmobileICISenzaDenunciaTarsu()
         DichiarazioneICI()
         Anagrafe(2009)
