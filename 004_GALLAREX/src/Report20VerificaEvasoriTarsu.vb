@@ -211,22 +211,29 @@ Public Class Report20VerificaEvasoriTarsu
 
                 Else
 
-                    ' A fresh table for every group, so a household loaded for the previous holder
-                    ' cannot carry over when OttieniNucleoFamiliare returns early without
-                    ' assigning it.
-                    NucleoFamiliareCitUtenza = New DataTable
+                    ' A failure while analysing the previous holder is counted and logged here, so
+                    ' the steps below still start the group of the current row.
+                    Try
+                        ' A fresh table for every group, so a household loaded for the previous holder
+                        ' cannot carry over when OttieniNucleoFamiliare returns early without
+                        ' assigning it.
+                        NucleoFamiliareCitUtenza = New DataTable
 
-                    ' When verificaAnagrafe is True, only the holder's code goes into CFDaCercare
-                    ' and NucleoFamiliareCitUtenza stays an empty table. The report then shows no
-                    ' INC.ANAG flag and no ANARES block for this holder.
-                    If verificaAnagrafe Then
-                        CFDaCercare.Add(codiceUtenza)
-                    Else
-                        OttieniNucleoFamiliare(codiceUtenza, annoAnagrafe, NucleoFamiliareCitUtenza, CFDaCercare)
-                    End If
+                        ' When verificaAnagrafe is True, only the holder's code goes into CFDaCercare
+                        ' and NucleoFamiliareCitUtenza stays an empty table. The report then shows no
+                        ' INC.ANAG flag and no ANARES block for this holder.
+                        If verificaAnagrafe Then
+                            CFDaCercare.Add(codiceUtenza)
+                        Else
+                            OttieniNucleoFamiliare(codiceUtenza, annoAnagrafe, NucleoFamiliareCitUtenza, CFDaCercare)
+                        End If
 
-                    'analisi dei dati
-                    AnalizzaBancheDatiNucleo(sw, CFDaCercare, NucleoFamiliareTutteUtenze, NucleoFamiliareCitUtenza, tipoUtenza)
+                        'analisi dei dati
+                        AnalizzaBancheDatiNucleo(sw, CFDaCercare, NucleoFamiliareTutteUtenze, NucleoFamiliareCitUtenza, tipoUtenza)
+                    Catch exErr As Exception
+                        mNumeroErrori += 1
+                        swRepairLog.WriteLine("Errore durante l'elaborazione dell'utenza Cod.Fiscale:" & codiceUtenza & ", Err:" & exErr.Message)
+                    End Try
 
                     ' Cancellation is tested only here, after a group has been analysed, so
                     ' Annulla takes effect at the next holder change. The holder whose first row

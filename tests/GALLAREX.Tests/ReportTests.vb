@@ -670,6 +670,27 @@ Public Class ReportTests
         VerificaRiga(esito, "report20.csv", """UTENZE"";2009;" & CF, "150;200;12")
     End Sub
 
+    ''' <summary>A second holder of an electricity supply, BIANCHI LUIGI, whose code sorts before ROSSI MARIO's.</summary>
+    Private Const CFPrimo As String = "BNCLGU70A01H501X"
+
+    <Fact>
+    Public Sub Report20_TitolareSuccessivoAdUnoInErrore()
+        UtenzaElettrica()
+        ' The first holder is only a cohabitant of his household, which leaves no code to search: his analysis fails.
+        Inserisci("INSERT INTO GDT_utenzeelettriche (IDUtenzaElettrica,fIDUtenzaElettricaImport,AnnoRiferimento,CodiceFiscaleTitolare,TipoSoggetto,Denominazione,TipoUtenza,IndirizzoSede,SpesaConsumo,KWhFatturati,NumeroMesiFatturazione) " &
+                  "VALUES (2,1,2009,'" & CFPrimo & "',1,'BIANCHI LUIGI','1','VIA MILANO 2',300,1500,12)",
+                  "INSERT INTO ENT_AnagrafeResidenti (IDAnagrafeResidenti,ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_NUM_FAM,ANA_COGNOME,ANA_NOME,ANA_COD_RELAZ_PAR) VALUES (2,2009,'" & CFPrimo & "',200,'BIANCHI','LUIGI','31')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport20)(Menu.Report20VerificaEvasoriTARSUDaUtenzeElettricheToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.txtPVAnnoAnagrafe.Text = "2009"
+                                                                  f.cmbTipoUtenza.SelectedIndex = 0
+                                                                  f.cmbTipoSoggetto.SelectedIndex = 0
+                                                              End Sub, "report20.csv")
+        Assert.Contains("Generati 1 errori", esito)
+        Assert.Contains(Righe("report20.csv"), Function(r) r.Contains("""UTENZE"";2009;" & CF))
+    End Sub
+
     <Fact>
     Public Sub Report21_ImmobileICISenzaDenunciaTarsu()
         DichiarazioneICI()
