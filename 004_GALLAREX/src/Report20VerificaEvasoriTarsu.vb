@@ -194,7 +194,7 @@ Public Class Report20VerificaEvasoriTarsu
                 If codiceUtenza = Utenze.Rows(numScanSione)("CodiceFiscaleTitolare").ToString() Then
 
                     ' verificaAnagrafe starts True for each holder and stays True only while every
-                    ' row handled in this branch is non-domestic and
+                    ' row of the holder is non-domestic and
                     ' nonIncrociareAnafrafeUtenzeNonDomestiche is set. A single domestic row, or
                     ' the flag being off, makes it False for the rest of the group. While it is
                     ' True, the household lookup is skipped and only the holder's own code is
@@ -247,9 +247,9 @@ Public Class Report20VerificaEvasoriTarsu
                         Return
                     End If
 
-                    ' Each new holder starts with verificaAnagrafe True; only rows handled in the
-                    ' matching branch above can turn it False.
-                    verificaAnagrafe = True
+                    ' Each new holder starts with the verificaAnagrafe its first row gives; the
+                    ' matching branch above handles the holder's further rows.
+                    verificaAnagrafe = Utenze.Rows(numScanSione)("CodiceTipoUtenza").ToString().Trim() = TIPO_FORNITURA_NON_DOMESTICA And nonIncrociareAnafrafeUtenzeNonDomestiche
                     codiceUtenza = Utenze.Rows(numScanSione)("CodiceFiscaleTitolare").ToString()
 
                     ' Clear must follow AnalizzaBancheDatiNucleo, which prints the previous

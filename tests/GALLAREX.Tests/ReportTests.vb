@@ -692,6 +692,23 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report20_TitolareSuccessivoDomesticoCercatoNelNucleo()
+        UtenzaElettrica()
+        Anagrafe(2009)
+        Inserisci("INSERT INTO GDT_utenzeelettriche (IDUtenzaElettrica,fIDUtenzaElettricaImport,AnnoRiferimento,CodiceFiscaleTitolare,TipoSoggetto,Denominazione,TipoUtenza,IndirizzoSede,SpesaConsumo,KWhFatturati,NumeroMesiFatturazione) " &
+                  "VALUES (2,1,2009,'" & CFPrimo & "',1,'BIANCHI LUIGI','1','VIA MILANO 2',300,1500,12)")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport20)(Menu.Report20VerificaEvasoriTARSUDaUtenzeElettricheToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.txtPVAnnoAnagrafe.Text = "2009"
+                                                                  f.cmbTipoUtenza.SelectedIndex = 0
+                                                                  f.cmbTipoSoggetto.SelectedIndex = 0
+                                                              End Sub, "report20.csv")
+        ' ROSSI MARIO's supply is domestic: his household is looked up, though he comes after another holder.
+        VerificaRiga(esito, "report20.csv", """ANARES"";100;" & CF)
+    End Sub
+
+    <Fact>
     Public Sub Report21_ImmobileICISenzaDenunciaTarsu()
         DichiarazioneICI()
         Anagrafe(2009)
