@@ -306,7 +306,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         qry &= "                                       AND etd.CodiceOggetto= eto.CodiceOggetto) "
         ' Starting from 1=0 makes each filter below an OR alternative. If both codes are blank or
         ' all zeros, no filter is added, the query returns no rows and the count is 0.
-        qry &= " WHERE 1=0 "
+        qry &= " WHERE (1=0 "
         ' Trimming zeros and spaces only decides whether the code is usable, so a code made only
         ' of zeros or blanks is skipped. The filter itself still uses the untrimmed value.
         If filtroCF.Trim(New Char() {"0"c, " "c}) <> "" Then
@@ -314,6 +314,11 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
         End If
         If filtroPIVA.Trim(New Char() {"0"c, " "c}) <> "" Then
             qry &= " OR etc.PartitaIVA=" & DB.fStr(filtroPIVA)
+        End If
+        qry &= ")"
+        ' Active means the end date is still in the future or has never been set.
+        If filtroSoloPosizioniAttive = True Then
+            qry &= " AND (DataFineDenuncia>GETDATE() OR DataFineDenuncia IS NULL)"
         End If
 
         DB.ExecQry(qry, tblDenunce)

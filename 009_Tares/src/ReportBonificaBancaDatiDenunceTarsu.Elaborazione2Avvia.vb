@@ -132,12 +132,17 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
 
         ' Each filter is OR-ed onto a false base. With both codes blank or all zeros, the query
         ' matches nothing and the result is 0.
-        sql &= " WHERE 1=0 "
+        sql &= " WHERE (1=0 "
         If filtroCF.Trim(" "c, "0"c) <> "" Then
             sql &= " OR etc.CodiceFiscale=" & Dichiarazioni.DB.fStr(filtroCF)
         End If
         If filtroPIVA.Trim(" "c, "0"c) <> "" Then
             sql &= " OR etc.PartitaIVA=" & Dichiarazioni.DB.fStr(filtroPIVA)
+        End If
+        sql &= ")"
+        ' Active means an end date still in the future or no end date at all.
+        If filtroSoloPosizioniAttive = True Then
+            sql &= " AND (DataFineDenuncia>Now() OR DataFineDenuncia IS NULL)"
         End If
 
         Dichiarazioni.DB.ExecQry(sql, tbl, Nothing, Nothing)

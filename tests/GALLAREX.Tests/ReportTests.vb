@@ -529,6 +529,31 @@ Public Class ReportTests
         VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, ";S;""1"";")
     End Sub
 
+    <Fact>
+    Public Sub Report15_AltreDenunceSoloAttive()
+        ' Declaration 2009/1 ended in 2009; 2009/2, still open, lacks its subaltern.
+        DenunciaTARSU()
+        Db.ExecQry("UPDATE ENT_TARSUDenunce SET DataFineDenuncia='2009-12-31'")
+        Inserisci("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,SuperficieDichiarata,NumeroOccupanti) VALUES (2009,2,1,'2009-02-10','2009-02-10',2,30,1)",
+                  "INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuente,CodiceOggetto,DescrizioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale,CodiceCategoriaCatastale) " &
+                  "VALUES (2009,2,'2009-02-10',1,2,'VIA ROMA',1,'','10','20','','C06')",
+                  "INSERT INTO TRS_Pf (IDImport,Pf_Id,Soggetti_Id,CF,Cognome,Nome) VALUES (1,'P1','S1','" & CF & "','ROSSI','MARIO')",
+                  "INSERT INTO TRS_Pf (IDImport,Pf_Id,Soggetti_Id,CF,Cognome,Nome) VALUES (1,'P2','S2','" & CF & "','ROSSI','MARIO')",
+                  "INSERT INTO TRS_Soggetti (IDImport,Soggetti_Id,Uiu_Id) VALUES (1,'S1','U1')",
+                  "INSERT INTO TRS_Soggetti (IDImport,Soggetti_Id,Uiu_Id) VALUES (1,'S2','U2')",
+                  "INSERT INTO TRS_Identificativo (IDImport,Uiu_Id,SezUrb,Foglio,Numero,Sub) VALUES (1,'U1','','10','20','3')",
+                  "INSERT INTO TRS_Identificativo (IDImport,Uiu_Id,SezUrb,Foglio,Numero,Sub) VALUES (1,'U2','','10','20','4')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport15)(Menu.Report15BonificaBancaDatiDenunceTARSUToolStripMenuItem,
+                                                          Sub(f)
+                                                              f.tabSelezionaElaborazione.SelectedIndex = 1
+                                                              f.chkElaborazione2FiltroSoloAttive.Checked = True
+                                                              f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                                                              f.txtElaborazione2NomeFile.Text = Path.Combine(Avvio.Cartella, "report15.csv")
+                                                          End Sub, Nothing, "btnElaborazione2Avvia")
+        ' Two units of the metric data: report 2, where the ended declaration is no other active one.
+        VerificaRiga(esito, "report15_E2_Rep2_IncrocioCodFiscalePiuCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, """0 altre den.""")
+    End Sub
+
     ''' <summary>A row of the tax notices' workbook report 16 reads (headers in the first row).</summary>
     Public Class Avviso
         <DataExporter.Engine.ExportDefinition(1, "NUMERO")> Public Property Numero As String

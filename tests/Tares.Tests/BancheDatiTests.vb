@@ -232,6 +232,34 @@ Public Class BancheDatiTests
         Assert.Contains(righe, Function(r) r.StartsWith("""1"";D;DTIMMSOG;""0 Imm.DatiMetrici"";""RSSMRA60C15H501X"";") AndAlso r.EndsWith(";S;""1"";N;N;"))
     End Sub
 
+    ''' <summary>
+    ''' Elaborazione 2 on active positions only, for a taxpayer owning two units of the metric data
+    ''' (report 2): his declaration ended in 2011 is not counted among his other declarations.
+    ''' </summary>
+    <Fact>
+    Public Sub ReportDiBonificaElaborazione2ContaSoloLeAltreDenunceAttive()
+        Dim xml = Path.Combine(Cartella, "datimetrici2.xml")
+        File.WriteAllText(xml, Ambiente.FornituraDatiMetrici)
+        Call New Tares.TarsuImport().ImportaFile(xml)
+        Tares.Dichiarazioni.DB.ExecQry("UPDATE ENT_TARSUOggetti SET SubalternoCatastale=''")
+        Tares.Dichiarazioni.DB.ExecQry("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataFineDenuncia,CodiceOggetto) VALUES (2010,3,1001,'2010-01-10','2011-12-31',7)")
+        Tares.Dichiarazioni.DB.ExecQry("INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,CodiceContribuente,CodiceOggetto,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale) VALUES (2010,3,1001,7,'10','200','3')")
+        Dim report = Path.Combine(Cartella, "bonifica.csv")
+        Dim messaggi = Ambiente.Usa(Of Tares.frmReportBonificaBancaDatiDenunceTarsu)(
+            AddressOf Principale.btnEsportaCSV.PerformClick,
+            Sub(f)
+                f.tabSelezionaElaborazione.SelectedIndex = 1
+                f.chkElaborazione2FiltroSoloAttive.Checked = True
+                f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                Ambiente.ScegliFile(AddressOf f.btnElaborazione2SalvaNome.PerformClick, report)
+                f.btnElaborazione2Avvia.PerformClick()
+                Ambiente.Attendi(Function() f.btnElaborazione2Avvia.Visible)
+            End Sub)
+        Assert.Contains(" - Generati 0 errori", messaggi.Single())
+        Dim righe = File.ReadAllLines(Path.Combine(Cartella, "bonifica_E2_Rep2_IncrocioCodFiscalePiuCorrispondenzaDatiMetrici.csv"))
+        Assert.Contains(righe, Function(r) r.Contains(";D;DTIMMSOG;") AndAlso r.Contains("""0 altre den."""))
+    End Sub
+
     ''' <summary>The street register generated from the addresses of the metric data, then searched.</summary>
     <Fact>
     Public Sub StradarioInizializzatoECercato()
