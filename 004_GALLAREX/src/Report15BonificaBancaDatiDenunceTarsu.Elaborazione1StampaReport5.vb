@@ -366,7 +366,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
 
                 'Devoluzioni
 
-                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";T;SUCCERED;" _
+                sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";T;SUCCDEV;" _
                       & FormattaValoreCsv(nImmDatiMetrici) & ";" _
                       & "Progressivo Erede                                                                ;" _
                       & "Progressivo Immobile                                                              ;" _
@@ -376,7 +376,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 sw.WriteLine(sRiga)
 
                 For Each row As DataRow In tblDevoluzioni.Rows
-                    sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";D;SUCCERED;" _
+                    sRiga = FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";D;SUCCDEV;" _
                       & FormattaValoreCsv(nImmDatiMetrici) & ";" _
                       & FormattaValoreCsv(row.Item("ProgressivoErede").ToString()) & ";" _
                       & FormattaValoreCsv(row.Item("ProgressivoImmobile").ToString()) & ";" _

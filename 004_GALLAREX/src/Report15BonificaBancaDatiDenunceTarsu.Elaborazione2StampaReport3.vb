@@ -286,10 +286,10 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 Next
 
 
-                ' This devolution block uses the SUCCERED tag, the same tag as the heir block
-                ' above. A reader can tell the two apart only by their header labels.
+                ' The devolution block has its own tag, SUCCDEV, as its columns differ from the
+                ' heir block's.
                 tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                   ";T;SUCCERED;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo Erede                                                                ;Progressivo Immobile                                                              ;Quota Devoluta                                                             ;Agevolazione prima casa;"
+                   ";T;SUCCDEV;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";Progressivo Erede                                                                ;Progressivo Immobile                                                              ;Quota Devoluta                                                             ;Agevolazione prima casa;"
 
                 sw.WriteLine(tstr)
 
@@ -297,7 +297,7 @@ Partial Public Class Report15BonificaBancaDatiDenunceTarsu
                 ' rows above.
                 For Each dr As DataRow In tblDevoluzioni.Rows
                     tstr = Fn.FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) & _
-                    ";D;SUCCERED;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
+                    ";D;SUCCDEV;" & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" & _
                     Fn.FormattaValoreCsv(dr("ProgressivoErede").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("ProgressivoImmobile").ToString) & ";" & _
                      Fn.FormattaValoreCsv(dr("QuotaDevoluta").ToString) & ";" & _

@@ -378,13 +378,11 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                                                     & Fn.FormattaValoreCsv(drow.Item("CittaResidenza").ToString) & ";"
                     sw.WriteLine(Riga)
                 Next
-                ' Devolutions reuse the SUCCERED tag of the heir block above. The two sets are
-                ' told apart only by the T row that opens each one, so this header must stay after
-                ' the heir rows and before the devolution rows. Otherwise anything that splits the
-                ' file by tag will mix heirs with devolved quotas.
+                ' Devolutions have their own tag, SUCCDEV, as their columns differ from the heir
+                ' block's above.
                 Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";" _
                                                  & "T;" _
-                                                 & "SUCCERED;" _
+                                                 & "SUCCDEV;" _
                                                  & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                                                  & "Progressivo Erede                                                                ;" _
                                                  & "Progressivo Immobile                                                              ;" _
@@ -396,7 +394,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 For Each drow As DataRow In tblDev.Rows
                     Riga = Fn.FormattaValoreCsv(Elaborazione1NumeroVerificheReport5) & ";" _
                                                     & "D;" _
-                                                    & "SUCCERED;" _
+                                                    & "SUCCDEV;" _
                                                     & Fn.FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                                                     & Fn.FormattaValoreCsv(drow.Item("ProgressivoErede").ToString) & ";" _
                                                     & Fn.FormattaValoreCsv(drow.Item("ProgressivoImmobile").ToString) & ";" _

@@ -336,11 +336,10 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                     sw.WriteLine(riga)
                 Next
 
-                ' This block reuses the SUCCERED tag of the heirs block. Each succession therefore
-                ' yields two SUCCERED header rows with different columns, and heir rows can only
-                ' be told from devolution rows by which header came last.
+                ' The devolution block has its own tag, SUCCDEV, as its columns differ from the
+                ' heirs block's.
                 riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                    & ";T;" & "SUCCERED" & ";" _
+                    & ";T;" & "SUCCDEV" & ";" _
                     & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                     & "Progressivo Erede                                                                " & ";" _
                     & "Progressivo Immobile                                                              " & ";" _
@@ -351,7 +350,7 @@ Partial Public Class ReportBonificaBancaDatiDenunceTarsu
                 For Each rigo As DataRow In tblDevoluzioni.Rows
 
                     riga = FormattaValoreCsv(Elaborazione2NumeroVerificheReport3) _
-                    & ";D;" & "SUCCERED" & ";" _
+                    & ";D;" & "SUCCDEV" & ";" _
                       & FormattaValoreCsv(NumeroImmobiliDatiMetrici) & ";" _
                       & FormattaValoreCsv(rigo("ProgressivoErede").ToString) & ";" _
                       & FormattaValoreCsv(rigo("ProgressivoImmobile").ToString) & ";" _

@@ -554,6 +554,27 @@ Public Class ReportTests
         VerificaRiga(esito, "report15_E2_Rep2_IncrocioCodFiscalePiuCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, """0 altre den.""")
     End Sub
 
+    <Fact>
+    Public Sub Report15_SuccessioneConErediEDevoluzioni()
+        DenunciaTARSU()
+        Inserisci("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,SuperficieDichiarata,NumeroOccupanti) VALUES (2009,2,1,'2009-02-10','2009-02-10',2,30,1)",
+                  "INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuente,CodiceOggetto,DescrizioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale,CodiceCategoriaCatastale) " &
+                  "VALUES (2009,2,'2009-02-10',1,2,'VIA ROMA',1,'','10','20','','C06')",
+                  "INSERT INTO GDT_successionidefunti (IDDefunto,fIDSuccessione,Anno,Comune,CFDefunto,CognomeDefunto,NomeDefunto) VALUES (5,1,'14','H501','RSSGNN30A01H501U','ROSSI','GIOVANNI')",
+                  "INSERT INTO GDT_successionieredi (IDErede,fIDSuccessione,fIDDefunto,Comune,ProgressivoErede,CFErede,Denominazione) VALUES (1,1,5,'H501',1,'" & CF & "','ROSSI MARIO')",
+                  "INSERT INTO GDT_successioniimmobili (IDImmobile,fIDSuccessione,fIDDefunto,Comune,ProgressivoImmobile,Foglio,QuotaDefuntoNumeratore,QuotaDefuntoDenominatore) VALUES (1,1,5,'H501',1,'10',1,1)",
+                  "INSERT INTO GDT_successionidevoluzioni (IDDevoluzione,fIDSuccessione,fIDDefunto,Comune,ProgressivoImmobile,ProgressivoErede,QuotaDevoluzioneNumeratore,QuotaDevoluzioneDenominatore,AgevolazionePrimaCasa) VALUES (1,1,5,'H501',1,1,1,1,'0')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport15)(Menu.Report15BonificaBancaDatiDenunceTARSUToolStripMenuItem,
+                                                          Sub(f)
+                                                              f.tabSelezionaElaborazione.SelectedIndex = 1
+                                                              f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                                                              f.txtElaborazione2NomeFile.Text = Path.Combine(Avvio.Cartella, "report15.csv")
+                                                          End Sub, Nothing, "btnElaborazione2Avvia")
+        ' The heir rows and the devolution rows, with other columns, under tags of their own.
+        VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", ";D;SUCCDEV;", """1"";""1"";""100,00%"";""No""")
+        Assert.All(Righe("report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv").Where(Function(r) r.Contains(";D;SUCCERED;")), Sub(r) Assert.Contains(CF, r))
+    End Sub
+
     ''' <summary>A row of the tax notices' workbook report 16 reads (headers in the first row).</summary>
     Public Class Avviso
         <DataExporter.Engine.ExportDefinition(1, "NUMERO")> Public Property Numero As String
