@@ -194,7 +194,7 @@ Public Class Report20VerificaEvasoriTarsu
                 If codiceUtenza = Utenze.Rows(numScanSione)("CodiceFiscaleTitolare").ToString() Then
 
                     ' verificaAnagrafe starts True for each holder and stays True only while every
-                    ' row handled in this branch is non-domestic and
+                    ' row of the holder is non-domestic and
                     ' nonIncrociareAnafrafeUtenzeNonDomestiche is set. A single domestic row, or
                     ' the flag being off, makes it False for the rest of the group. While it is
                     ' True, the household lookup is skipped and only the holder's own code is
@@ -211,22 +211,29 @@ Public Class Report20VerificaEvasoriTarsu
 
                 Else
 
-                    ' A fresh table for every group, so a household loaded for the previous holder
-                    ' cannot carry over when OttieniNucleoFamiliare returns early without
-                    ' assigning it.
-                    NucleoFamiliareCitUtenza = New DataTable
+                    ' A failure while analysing the previous holder is counted and logged here, so
+                    ' the steps below still start the group of the current row.
+                    Try
+                        ' A fresh table for every group, so a household loaded for the previous holder
+                        ' cannot carry over when OttieniNucleoFamiliare returns early without
+                        ' assigning it.
+                        NucleoFamiliareCitUtenza = New DataTable
 
-                    ' When verificaAnagrafe is True, only the holder's code goes into CFDaCercare
-                    ' and NucleoFamiliareCitUtenza stays an empty table. The report then shows no
-                    ' INC.ANAG flag and no ANARES block for this holder.
-                    If verificaAnagrafe Then
-                        CFDaCercare.Add(codiceUtenza)
-                    Else
-                        OttieniNucleoFamiliare(codiceUtenza, annoAnagrafe, NucleoFamiliareCitUtenza, CFDaCercare)
-                    End If
+                        ' When verificaAnagrafe is True, only the holder's code goes into CFDaCercare
+                        ' and NucleoFamiliareCitUtenza stays an empty table. The report then shows no
+                        ' INC.ANAG flag and no ANARES block for this holder.
+                        If verificaAnagrafe Then
+                            CFDaCercare.Add(codiceUtenza)
+                        Else
+                            OttieniNucleoFamiliare(codiceUtenza, annoAnagrafe, NucleoFamiliareCitUtenza, CFDaCercare)
+                        End If
 
-                    'analisi dei dati
-                    AnalizzaBancheDatiNucleo(sw, CFDaCercare, NucleoFamiliareTutteUtenze, NucleoFamiliareCitUtenza, tipoUtenza)
+                        'analisi dei dati
+                        AnalizzaBancheDatiNucleo(sw, CFDaCercare, NucleoFamiliareTutteUtenze, NucleoFamiliareCitUtenza, tipoUtenza)
+                    Catch exErr As Exception
+                        mNumeroErrori += 1
+                        swRepairLog.WriteLine("Errore durante l'elaborazione dell'utenza Cod.Fiscale:" & codiceUtenza & ", Err:" & exErr.Message)
+                    End Try
 
                     ' Cancellation is tested only here, after a group has been analysed, so
                     ' Annulla takes effect at the next holder change. The holder whose first row
@@ -240,9 +247,9 @@ Public Class Report20VerificaEvasoriTarsu
                         Return
                     End If
 
-                    ' Each new holder starts with verificaAnagrafe True; only rows handled in the
-                    ' matching branch above can turn it False.
-                    verificaAnagrafe = True
+                    ' Each new holder starts with the verificaAnagrafe its first row gives; the
+                    ' matching branch above handles the holder's further rows.
+                    verificaAnagrafe = Utenze.Rows(numScanSione)("CodiceTipoUtenza").ToString().Trim() = TIPO_FORNITURA_NON_DOMESTICA And nonIncrociareAnafrafeUtenzeNonDomestiche
                     codiceUtenza = Utenze.Rows(numScanSione)("CodiceFiscaleTitolare").ToString()
 
                     ' Clear must follow AnalizzaBancheDatiNucleo, which prints the previous
@@ -1022,7 +1029,7 @@ Public Class Report20VerificaEvasoriTarsu
                 retSql = retSql & " ORDER BY CodiceFiscaleTitolare"
 
             Case 2
-                retSql = "  SELECT IDUtenzaAcqua AS ID,AnnoRiferimento,CodiceCatastale,CodiceFiscaleErogante,CodiceFiscaleTitolare,Denominazione,DataNascita,ComuneNascita,CodiceIdentificativo,IndirizzoSede,ConsumoFatturato AS [Consumo],SpesaConsumo,NumeroMesiFatturazione,GDT_utenzeacquatipi.Descrizione AS TipoUtenza,GDT_utenzeacquatipisoggetti.Descrizione AS TipoSoggetto,TipoUtenza AS CodiceTipoUtenza "
+                retSql = "  SELECT IDUtenzaAcqua AS ID,AnnoRiferimento,CodiceCatastale,CodiceFiscaleErogante,CodiceFiscaleTitolare,Denominazione,DataNascita,ComuneNascita,CodiceIdentificativo,NULL AS CodiceMerceologico,IndirizzoSede,ConsumoFatturato AS [Consumo],SpesaConsumo,NumeroMesiFatturazione,GDT_utenzeacquatipi.Descrizione AS TipoUtenza,GDT_utenzeacquatipisoggetti.Descrizione AS TipoSoggetto,TipoUtenza AS CodiceTipoUtenza "
                 retSql &= " FROM GDT_utenzeacqua "
                 retSql &= "    LEFT JOIN GDT_utenzeacquatipi ON GDT_utenzeacqua.TipoUtenza=GDT_utenzeacquatipi.IDTipo "
                 retSql &= "    LEFT JOIN GDT_utenzeacquatipisoggetti ON GDT_utenzeacqua.TipoSoggetto=GDT_utenzeacquatipisoggetti.IDTipoSoggetto "

@@ -529,6 +529,52 @@ Public Class ReportTests
         VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, ";S;""1"";")
     End Sub
 
+    <Fact>
+    Public Sub Report15_AltreDenunceSoloAttive()
+        ' Declaration 2009/1 ended in 2009; 2009/2, still open, lacks its subaltern.
+        DenunciaTARSU()
+        Db.ExecQry("UPDATE ENT_TARSUDenunce SET DataFineDenuncia='2009-12-31'")
+        Inserisci("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,SuperficieDichiarata,NumeroOccupanti) VALUES (2009,2,1,'2009-02-10','2009-02-10',2,30,1)",
+                  "INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuente,CodiceOggetto,DescrizioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale,CodiceCategoriaCatastale) " &
+                  "VALUES (2009,2,'2009-02-10',1,2,'VIA ROMA',1,'','10','20','','C06')",
+                  "INSERT INTO TRS_Pf (IDImport,Pf_Id,Soggetti_Id,CF,Cognome,Nome) VALUES (1,'P1','S1','" & CF & "','ROSSI','MARIO')",
+                  "INSERT INTO TRS_Pf (IDImport,Pf_Id,Soggetti_Id,CF,Cognome,Nome) VALUES (1,'P2','S2','" & CF & "','ROSSI','MARIO')",
+                  "INSERT INTO TRS_Soggetti (IDImport,Soggetti_Id,Uiu_Id) VALUES (1,'S1','U1')",
+                  "INSERT INTO TRS_Soggetti (IDImport,Soggetti_Id,Uiu_Id) VALUES (1,'S2','U2')",
+                  "INSERT INTO TRS_Identificativo (IDImport,Uiu_Id,SezUrb,Foglio,Numero,Sub) VALUES (1,'U1','','10','20','3')",
+                  "INSERT INTO TRS_Identificativo (IDImport,Uiu_Id,SezUrb,Foglio,Numero,Sub) VALUES (1,'U2','','10','20','4')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport15)(Menu.Report15BonificaBancaDatiDenunceTARSUToolStripMenuItem,
+                                                          Sub(f)
+                                                              f.tabSelezionaElaborazione.SelectedIndex = 1
+                                                              f.chkElaborazione2FiltroSoloAttive.Checked = True
+                                                              f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                                                              f.txtElaborazione2NomeFile.Text = Path.Combine(Avvio.Cartella, "report15.csv")
+                                                          End Sub, Nothing, "btnElaborazione2Avvia")
+        ' Two units of the metric data: report 2, where the ended declaration is no other active one.
+        VerificaRiga(esito, "report15_E2_Rep2_IncrocioCodFiscalePiuCorrispondenzaDatiMetrici.csv", "DTIMMSOG", CF, """0 altre den.""")
+    End Sub
+
+    <Fact>
+    Public Sub Report15_SuccessioneConErediEDevoluzioni()
+        DenunciaTARSU()
+        Inserisci("INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,SuperficieDichiarata,NumeroOccupanti) VALUES (2009,2,1,'2009-02-10','2009-02-10',2,30,1)",
+                  "INSERT INTO ENT_TARSUOggetti (AnnoDichiarazione,NumeroDichiarazione,DataDichiarazione,CodiceContribuente,CodiceOggetto,DescrizioneVia,NumeroCivico,SezioneCatastale,FoglioCatastale,NumeroMappaleCatastale,SubalternoCatastale,CodiceCategoriaCatastale) " &
+                  "VALUES (2009,2,'2009-02-10',1,2,'VIA ROMA',1,'','10','20','','C06')",
+                  "INSERT INTO GDT_successionidefunti (IDDefunto,fIDSuccessione,Anno,Comune,CFDefunto,CognomeDefunto,NomeDefunto) VALUES (5,1,'14','H501','RSSGNN30A01H501U','ROSSI','GIOVANNI')",
+                  "INSERT INTO GDT_successionieredi (IDErede,fIDSuccessione,fIDDefunto,Comune,ProgressivoErede,CFErede,Denominazione) VALUES (1,1,5,'H501',1,'" & CF & "','ROSSI MARIO')",
+                  "INSERT INTO GDT_successioniimmobili (IDImmobile,fIDSuccessione,fIDDefunto,Comune,ProgressivoImmobile,Foglio,QuotaDefuntoNumeratore,QuotaDefuntoDenominatore) VALUES (1,1,5,'H501',1,'10',1,1)",
+                  "INSERT INTO GDT_successionidevoluzioni (IDDevoluzione,fIDSuccessione,fIDDefunto,Comune,ProgressivoImmobile,ProgressivoErede,QuotaDevoluzioneNumeratore,QuotaDevoluzioneDenominatore,AgevolazionePrimaCasa) VALUES (1,1,5,'H501',1,1,1,1,'0')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport15)(Menu.Report15BonificaBancaDatiDenunceTARSUToolStripMenuItem,
+                                                          Sub(f)
+                                                              f.tabSelezionaElaborazione.SelectedIndex = 1
+                                                              f.chkElaborazione2EscludiSoloFoglioNumero.Checked = False
+                                                              f.txtElaborazione2NomeFile.Text = Path.Combine(Avvio.Cartella, "report15.csv")
+                                                          End Sub, Nothing, "btnElaborazione2Avvia")
+        ' The heir rows and the devolution rows, with other columns, under tags of their own.
+        VerificaRiga(esito, "report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv", ";D;SUCCDEV;", """1"";""1"";""100,00%"";""No""")
+        Assert.All(Righe("report15_E2_Rep3_IncrocioCodFiscaleNessunaCorrispondenzaDatiMetrici.csv").Where(Function(r) r.Contains(";D;SUCCERED;")), Sub(r) Assert.Contains(CF, r))
+    End Sub
+
     ''' <summary>A row of the tax notices' workbook report 16 reads (headers in the first row).</summary>
     Public Class Avviso
         <DataExporter.Engine.ExportDefinition(1, "NUMERO")> Public Property Numero As String
@@ -655,6 +701,57 @@ Public Class ReportTests
                                                               End Sub, "report20.csv")
         VerificaRiga(esito, "report20.csv", """UTENZE"";2009;" & CF, "2700;500;12")
         VerificaRiga(esito, "report20.csv", """GESICI"";""" & CF & """", """2008"";""5""")
+    End Sub
+
+    <Fact>
+    Public Sub Report20_UtenzaIdricaSenzaDenunciaTarsu()
+        Inserisci("INSERT INTO GDT_utenzeacqua (IDUtenzaAcqua,fIDImport,AnnoRiferimento,CodiceCatastale,CodiceFiscaleErogante,CodiceFiscaleTitolare,TipoSoggetto,Denominazione,DataNascita,ComuneNascita,CodiceIdentificativo,TipoUtenza,IndirizzoSede,CapSede,SpesaConsumo,ConsumoFatturato,NumeroMesiFatturazione) " &
+                  "VALUES (1,1,2009,'H501','EROG0002','" & CF & "',1,'ROSSI MARIO','1960-01-01','ROMA','ACQ1','1','VIA ROMA 1','00100',200,150,12)")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport20)(Menu.Report20VerificaEvasoriTARSUDaUtenzeElettricheToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.cmbTipoUtenza.SelectedIndex = 2
+                                                                  f.cmbTipoSoggetto.SelectedIndex = 0
+                                                              End Sub, "report20.csv")
+        VerificaRiga(esito, "report20.csv", """UTENZE"";2009;" & CF, "150;200;12")
+    End Sub
+
+    ''' <summary>A second holder of an electricity supply, BIANCHI LUIGI, whose code sorts before ROSSI MARIO's.</summary>
+    Private Const CFPrimo As String = "BNCLGU70A01H501X"
+
+    <Fact>
+    Public Sub Report20_TitolareSuccessivoAdUnoInErrore()
+        UtenzaElettrica()
+        ' The first holder is only a cohabitant of his household, which leaves no code to search: his analysis fails.
+        Inserisci("INSERT INTO GDT_utenzeelettriche (IDUtenzaElettrica,fIDUtenzaElettricaImport,AnnoRiferimento,CodiceFiscaleTitolare,TipoSoggetto,Denominazione,TipoUtenza,IndirizzoSede,SpesaConsumo,KWhFatturati,NumeroMesiFatturazione) " &
+                  "VALUES (2,1,2009,'" & CFPrimo & "',1,'BIANCHI LUIGI','1','VIA MILANO 2',300,1500,12)",
+                  "INSERT INTO ENT_AnagrafeResidenti (IDAnagrafeResidenti,ANA_ANNO_ANAGRAFICA,ANA_COD_FIS,ANA_NUM_FAM,ANA_COGNOME,ANA_NOME,ANA_COD_RELAZ_PAR) VALUES (2,2009,'" & CFPrimo & "',200,'BIANCHI','LUIGI','31')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport20)(Menu.Report20VerificaEvasoriTARSUDaUtenzeElettricheToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.txtPVAnnoAnagrafe.Text = "2009"
+                                                                  f.cmbTipoUtenza.SelectedIndex = 0
+                                                                  f.cmbTipoSoggetto.SelectedIndex = 0
+                                                              End Sub, "report20.csv")
+        Assert.Contains("Generati 1 errori", esito)
+        Assert.Contains(Righe("report20.csv"), Function(r) r.Contains("""UTENZE"";2009;" & CF))
+    End Sub
+
+    <Fact>
+    Public Sub Report20_TitolareSuccessivoDomesticoCercatoNelNucleo()
+        UtenzaElettrica()
+        Anagrafe(2009)
+        Inserisci("INSERT INTO GDT_utenzeelettriche (IDUtenzaElettrica,fIDUtenzaElettricaImport,AnnoRiferimento,CodiceFiscaleTitolare,TipoSoggetto,Denominazione,TipoUtenza,IndirizzoSede,SpesaConsumo,KWhFatturati,NumeroMesiFatturazione) " &
+                  "VALUES (2,1,2009,'" & CFPrimo & "',1,'BIANCHI LUIGI','1','VIA MILANO 2',300,1500,12)")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport20)(Menu.Report20VerificaEvasoriTARSUDaUtenzeElettricheToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnno.Text = "2009"
+                                                                  f.txtPVAnnoAnagrafe.Text = "2009"
+                                                                  f.cmbTipoUtenza.SelectedIndex = 0
+                                                                  f.cmbTipoSoggetto.SelectedIndex = 0
+                                                              End Sub, "report20.csv")
+        ' ROSSI MARIO's supply is domestic: his household is looked up, though he comes after another holder.
+        VerificaRiga(esito, "report20.csv", """ANARES"";100;" & CF)
     End Sub
 
     <Fact>
