@@ -774,7 +774,7 @@ Public Class Report01VerificaEsenzione
             End If
 
             'VERIFICA UTENZE GAS
-            sql = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & DB.fStr(cf)
+            sql = " SELECT * FROM GDT_utenzegas WHERE CodiceFiscaleTitolare=" & DB.fStr(cf)
             DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
@@ -1038,8 +1038,8 @@ Public Class Report01VerificaEsenzione
                          FormattaValoreCsv(IIf(flagRichiestaRedditi770_730_Unico = "S", sommaRedditi, flagRichiestaRedditi770_730_Unico)) & ";" & _
                          FormattaValoreCsv(flagLocazioni) & ";" & _
                          FormattaValoreCsv(flagICI) & ";" & _
-                         FormattaValoreCsv(flagUtGas) & ";" & _
                          FormattaValoreCsv(flagUtEl) & ";" & _
+                         FormattaValoreCsv(flagUtGas) & ";" & _
                          FormattaValoreCsv(flagCatasto))
 
         Next

@@ -648,7 +648,7 @@ Public Class Report28VerificaRedditiPosizioniTARSU
             Else
                 newRow("UtenzeElettrichePresente") = "N"
             End If
-            strSQL = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & DB.fStr(myCF)
+            strSQL = " SELECT * FROM GDT_utenzegas WHERE CodiceFiscaleTitolare=" & DB.fStr(myCF)
             DB.ExecQry(strSQL, dtTemp, ConnessionUtilizzare)
             If dtTemp.Rows.Count > 0 Then
                 presenteAltreBancheDati = True

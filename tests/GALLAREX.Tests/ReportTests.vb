@@ -286,6 +286,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report01_UtenzaElettricaSenzaUtenzaGasDaVerificare()
+        DenunciaTARSU("E1")
+        Anagrafe(2009)
+        UtenzaElettrica()
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport01)(Menu.Report1VerificaDellesenzioneDovutaToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoNucleoFamiliare.Text = "2009"
+                                                                  f.txtPVAnnoRedditi.Text = "2009"
+                                                                  f.txtPVMaxImportoRedditoEsenzione.Text = "10000"
+                                                              End Sub, "report1.csv")
+        ' The household row ends with its flags, under its headers: income, leases, ICI, electricity, gas, cadastre.
+        VerificaRiga(esito, "report1_VERIFICARE.csv", "ANAGRA", """" & CF & """", """N"";""N"";""N"";""S"";""N"";""N""")
+    End Sub
+
+    <Fact>
     Public Sub Report02_NucleoSenzaDenunciaTarsuConImmobileICIDaAccertare()
         Anagrafe(2009)
         DichiarazioneICI()
