@@ -286,6 +286,21 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report01_QuadroDel730InUnUnicoNonContatoNel2007()
+        DenunciaTARSU("E1")
+        Anagrafe(2009)
+        Redditi(2007, "U", "PL002001", 30000)
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport01)(Menu.Report1VerificaDellesenzioneDovutaToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoNucleoFamiliare.Text = "2009"
+                                                                  f.txtPVAnnoRedditi.Text = "2007"
+                                                                  f.txtPVMaxImportoRedditoEsenzione.Text = "10000"
+                                                              End Sub, "report1.csv")
+        ' A 730 box counts only on a 730: the Unico's row adds nothing, so the exemption is only to be checked.
+        VerificaRiga(esito, "report1_VERIFICARE.csv", "DENTAR", """ESENZIONE E1"";""0"";""0""")
+    End Sub
+
+    <Fact>
     Public Sub Report01_UtenzaElettricaSenzaUtenzaGasDaVerificare()
         DenunciaTARSU("E1")
         Anagrafe(2009)
