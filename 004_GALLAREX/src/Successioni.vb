@@ -1633,12 +1633,13 @@ Public Class Successioni
                         ByVal progImmobile As String, _
                         ByVal sez As String, _
                         ByVal foglio As String, _
+                        ByVal particella As String, _
                         ByVal subalt As String, _
                         ByVal tipoDat As String, _
                         ByVal diritto As String) As DataTable
         ' Returns only distinct deceased IDs with year and name, using the same joins as Ricerca.
-        ' tipoSoggetto decides which branch may contribute, as in Ricerca. There is no Particella1
-        ' filter here; numero filters the declaration number.
+        ' tipoSoggetto decides which branch may contribute, as in Ricerca. particella filters
+        ' Particella1, as Ricerca's numero does; numero here filters the declaration number.
         Dim tbl As New DataTable
         Dim tabEredi As String = Sincronizzazione.MappaTabella("successionieredi", Sincronizzazione.BancaDati.Successioni)
         Dim tabDevoluzioni As String = Sincronizzazione.MappaTabella("successionidevoluzioni", Sincronizzazione.BancaDati.Successioni)
@@ -1708,6 +1709,9 @@ Public Class Successioni
         If diritto.Trim <> "" Then
             cmd &= " AND " & tabImmobili & ".fIDCodiceDirittoTrasferito = " & DB.fStr(diritto)
 
+        End If
+        If particella.Trim <> "" Then
+            cmd &= " AND " & tabImmobili & ".Particella1 = " & DB.fStr(particella)
         End If
         If subalt.Trim <> "" Then
             cmd &= " AND " & tabImmobili & ".Subalterno1 = " & DB.fNum(subalt)
@@ -1781,6 +1785,9 @@ Public Class Successioni
         If diritto.Trim <> "" Then
             cmd &= " AND " & tabImmobili & ".fIDCodiceDirittoTrasferito = " & DB.fStr(diritto)
 
+        End If
+        If particella.Trim <> "" Then
+            cmd &= " AND " & tabImmobili & ".Particella1 = " & DB.fStr(particella)
         End If
         If subalt.Trim <> "" Then
             cmd &= " AND " & tabImmobili & ".Subalterno1 = " & DB.fNum(subalt)

@@ -324,6 +324,7 @@ Public Class frmSuccessioniRicerca
                                           txtFiltroProgressivoImmobile.Text, _
                                           txtFiltroSezione.Text, _
                                           txtFiltroFoglio.Text, _
+                                          txtFiltroNumero.Text, _
                                           txtFiltroSubalterno.Text, _
                                           ComboOttieniValore(cmbFiltroTipoDati), _
                                           ComboOttieniValore(cmbFiltroDiritto))

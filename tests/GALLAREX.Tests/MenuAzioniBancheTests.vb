@@ -68,6 +68,30 @@ Public Class MenuAzioniBancheTests
         Assert.Equal("1", successioni)
     End Sub
 
+    ''' <summary>Two successions of the NERI, buildings 12/345 and 12/999: the search by parcel number 345 lists the first, and the CSV export takes its deceased only.</summary>
+    <Fact>
+    Public Sub Successioni_EsportazioneCsvColFiltroDellaParticella()
+        For Each dati In {"801,'NREGNN30A01H501X','GIOVANNI','345'", "802,'NREPLA30A41H501Y','PAOLA','999'"}
+            Dim v = dati.Split(","c)
+            Programma.Esegui("INSERT INTO successionidefunti (IDDefunto,fIDSuccessione,Anno,Numero,CFDefunto,CognomeDefunto,NomeDefunto) VALUES (" & v(0) & ",80,'2014','1'," & v(1) & ",'NERI'," & v(2) & ")")
+            Programma.Esegui("INSERT INTO successionieredi (IDErede,fIDSuccessione,fIDDefunto,Anno,ProgressivoErede,CFErede,Denominazione) VALUES (" & v(0) & ",80," & v(0) & ",'2014',1,'NRELCU60A01H501U','NERI LUCA')")
+            Programma.Esegui("INSERT INTO successioniimmobili (IDImmobile,fIDSuccessione,fIDDefunto,ProgressivoImmobile,Foglio,Particella1) VALUES (" & v(0) & ",80," & v(0) & ",1,'12'," & v(3) & ")")
+            Programma.Esegui("INSERT INTO successionidevoluzioni (IDDevoluzione,fIDSuccessione,fIDDefunto,Anno,Comune,ProgressivoImmobile,ProgressivoErede) VALUES (" & v(0) & ",80," & v(0) & ",'2014','D869',1,1)")
+        Next
+        Dim trovate = 0, esportati = 0
+        P.Apri(Of GALLAREX.frmSuccessioniRicerca)(P.Principale.btnSuccessioni,
+            Sub(f)
+                f.txtFiltroCognome.Text = "NERI"
+                f.txtFiltroNumero.Text = "345"
+                f.btnRicerca.PerformClick()
+                trovate = f.grdSuccessioni.Rows.Count
+                P.Apri(Of GALLAREX.frmSuccessioniEsportCSV)(Sub() f.btnEsportaCSV.PerformClick(), Sub(e) esportati = CType(e.DatiExport, DataTable).Rows.Count)
+            End Sub)
+        ' The deceased and the heir of 12/345.
+        Assert.Equal(2, trovate)
+        Assert.Equal(1, esportati)
+    End Sub
+
     ''' <summary>VAT numbers imported from a worksheet, found by name with their detail, the flow listed.</summary>
     <Fact>
     Public Sub PartiteIVA_RicercaERiepilogo()
