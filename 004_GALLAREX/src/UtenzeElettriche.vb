@@ -726,10 +726,10 @@ Public Class UtenzeElettriche
         Return dt
     End Function
     ''' <summary>
-    ''' Same as Ricerca but without the provider and flow filters. The name is matched as one
-    ''' literal substring, without the space handling, and DataNascita is returned unformatted.
+    ''' Same filters as Ricerca, but the name is matched as one literal substring, without the
+    ''' space handling, and DataNascita is returned unformatted.
     ''' </summary>
-    Public Shared Function RicercaCsv(ByVal codfisc As String, ByVal nomecognome As String, ByVal indirizzo As String, ByVal anno As String, ByVal tipoUtenza As String) As DataTable
+    Public Shared Function RicercaCsv(ByVal codfisc As String, ByVal nomecognome As String, ByVal indirizzo As String, ByVal anno As String, ByVal tipoUtenza As String, ByVal codFiscErog As String, ByVal filtroCodFlusso As String) As DataTable
         Dim dt As New DataTable
         Dim tblUtenzeElettriche As String = Sincronizzazione.MappaTabella("utenzeelettriche", Sincronizzazione.BancaDati.UtenzeElettriche)
         Dim tblUtenzeElettricheTipi As String = Sincronizzazione.MappaTabella("utenzeelettrichetipi", Sincronizzazione.BancaDati.UtenzeElettriche)
@@ -741,6 +741,8 @@ Public Class UtenzeElettriche
         If indirizzo <> "" Then Qry += " AND " & tblUtenzeElettriche & ".IndirizzoSede LIKE " & DB.fStr("%" & indirizzo & "%")
         If anno <> "" Then Qry += " AND " & tblUtenzeElettriche & ".AnnoRiferimento = " & DB.fNum(anno)
         If tipoUtenza <> "" Then Qry += " AND " & tblUtenzeElettriche & ".TipoUtenza = " & DB.fStr(tipoUtenza)
+        If codFiscErog.Trim <> "" Then Qry += " AND " & tblUtenzeElettriche & ".CodiceFiscaleErogante LIKE " & DB.fStr("%" & codFiscErog & "%")
+        If Not String.IsNullOrWhiteSpace(filtroCodFlusso) Then Qry += " AND " & tblUtenzeElettriche & ".fIDUtenzaElettricaImport=" & DB.fNum(filtroCodFlusso)
         Qry += " ORDER BY " & tblUtenzeElettriche & ".AnnoRiferimento DESC," & tblUtenzeElettriche & ".denominazione"
 
         DB.ExecQry(Qry, dt)

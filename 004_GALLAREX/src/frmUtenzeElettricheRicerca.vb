@@ -199,7 +199,7 @@ Public Class frmUtenzeElettricheRicerca
 
         ' Runs a new query with the current filter boxes, not the grid contents, so filters edited
         ' since the last search do apply.
-        table = UtenzeElettriche.RicercaCsv(txtFiltroCodiceFiscale.Text, txtFiltroDenominazione.Text, txtFiltroIndirizzo.Text, txtFiltroAnno.Text, Fn.ComboOttieniValore(cmbFiltroTipoUtenza))
+        table = UtenzeElettriche.RicercaCsv(txtFiltroCodiceFiscale.Text, txtFiltroDenominazione.Text, txtFiltroIndirizzo.Text, txtFiltroAnno.Text, Fn.ComboOttieniValore(cmbFiltroTipoUtenza), txtFiltroCodiceFiscaleErogante.Text, txtFiltroCodFlusso.Text)
 
         If table.Rows.Count = 0 Then
             MessageBox.Show("Non sono presenti utenze elettriche da esportare in base ai filtri immessi", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)

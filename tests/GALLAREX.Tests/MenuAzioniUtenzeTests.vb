@@ -75,6 +75,24 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal("File già importato, impossibile importare", stato)
     End Sub
 
+    ''' <summary>Two supplies of one holder from two suppliers: the search by the supplier's code lists one, and the CSV export takes that one only.</summary>
+    <Fact>
+    Public Sub UtenzeElettriche_EsportazioneCsvColFiltroDelFornitore()
+        Programma.Esegui("INSERT INTO utenzeelettriche (IDUtenzaElettrica, fIDUtenzaElettricaImport, AnnoRiferimento, CodiceFiscaleTitolare, CodiceFiscaleErogante) VALUES (910, 910, 2015, 'GLLLSU70A41F205X', '01234567890')")
+        Programma.Esegui("INSERT INTO utenzeelettriche (IDUtenzaElettrica, fIDUtenzaElettricaImport, AnnoRiferimento, CodiceFiscaleTitolare, CodiceFiscaleErogante) VALUES (911, 911, 2015, 'GLLLSU70A41F205X', '09876543210')")
+        Dim trovate = 0, esportate = 0
+        P.Apri(Of GALLAREX.frmUtenzeElettricheRicerca)(P.Principale.btnUtenzeElettriche,
+            Sub(f)
+                f.txtFiltroCodiceFiscale.Text = "GLLLSU70A41F205X"
+                f.txtFiltroCodiceFiscaleErogante.Text = "01234567890"
+                f.btnRicerca.PerformClick()
+                trovate = f.grdUtenze.Rows.Count
+                P.Apri(Of GALLAREX.frmUtenzeElettricheEsportCSV)(Sub() f.btnEsportaCSV.PerformClick(), Sub(e) esportate = CType(e.DatiExport, DataTable).Rows.Count)
+            End Sub)
+        Assert.Equal(1, trovate)
+        Assert.Equal(1, esportate)
+    End Sub
+
     ''' <summary>Gas supplies of 2010 imported, found by the holder's code, the flow listed.</summary>
     <Fact>
     Public Sub UtenzeGas_ImportRicercaERiepilogo()
