@@ -846,10 +846,10 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
     End Function
 
     ''' <summary>
-    ''' This is like Ricerca, but without ConsumoFatturato, the erogante filter or the space
-    ''' expansion. A multi-word name must therefore match as typed.
+    ''' This is like Ricerca, but without ConsumoFatturato or the space expansion. A multi-word
+    ''' name must therefore match as typed.
     ''' </summary>
-    Shared Function RicercaCsv(ByVal codfisc As String, ByVal nomecognome As String, ByVal indirizzo As String, ByVal anno As String, ByVal tipoUtenza As String) As DataTable
+    Shared Function RicercaCsv(ByVal codfisc As String, ByVal nomecognome As String, ByVal indirizzo As String, ByVal anno As String, ByVal tipoUtenza As String, ByVal filtroCodFiscErogante As String) As DataTable
 
         Dim dt As New DataTable
         Dim tableau As String = Sincronizzazione.MappaTabella("utenzeacqua", Sincronizzazione.BancaDati.UtenzeIdriche)
@@ -870,6 +870,9 @@ Public Class UtenzeAcquaImportTracciatoMinisteriale
         End If
         If tipoUtenza <> "" Then
             qry &= " AND " & tableau & ".TipoUtenza = " & DB.fstr(tipoUtenza)
+        End If
+        If filtroCodFiscErogante.Trim() <> "" Then
+            qry &= " AND " & tableau & ".CodiceFiscaleErogante LIKE " & DB.fStr("%" & filtroCodFiscErogante & "%")
         End If
 
         qry &= " ORDER BY " & tableau & ".AnnoRiferimento DESC," & tableau & ".denominazione"

@@ -1051,10 +1051,10 @@ Public Class UtenzeGas
 
     ''' <summary>
     ''' Returns the same columns as Ricerca, with these differences: DataNascita is returned raw
-    ''' instead of through fDateR, the name is matched literally (spaces are not turned into "[
-    ''' ]%"), and there are no erogante or import filters.
+    ''' instead of through fDateR, and the name is matched literally (spaces are not turned into "[
+    ''' ]%").
     ''' </summary>
-    Public Shared Function RicercaCsv(ByVal codfisc As String, ByVal nomecognome As String, ByVal indirizzo As String, ByVal anno As String, ByVal tipoUtenza As String) As DataTable
+    Public Shared Function RicercaCsv(ByVal codfisc As String, ByVal nomecognome As String, ByVal indirizzo As String, ByVal anno As String, ByVal tipoUtenza As String, ByVal filtroCodFiscErogante As String, ByVal filtroCodFlusso As String) As DataTable
         Dim dt As New DataTable
 
         Dim sTableUtenzegas As String = Sincronizzazione.MappaTabella("utenzegas", Sincronizzazione.BancaDati.UtenzeGas)
@@ -1086,6 +1086,14 @@ Public Class UtenzeGas
 
         If (tipoUtenza <> "") Then
             q = q & " AND " & sTableUtenzegas & ".TipoUtenza = " & DB.fStr(tipoUtenza)
+        End If
+
+        If filtroCodFiscErogante.Trim() <> "" Then
+            q = q & " AND " & sTableUtenzegas & ".CodiceFiscaleErogante LIKE " & DB.fStr("%" & filtroCodFiscErogante & "%")
+        End If
+
+        If Not String.IsNullOrWhiteSpace(filtroCodFlusso) Then
+            q = q & " AND " & sTableUtenzegas & ".fIDImport=" & DB.fNum(filtroCodFlusso)
         End If
 
         q = q & " ORDER BY " & sTableUtenzegas & ".AnnoRiferimento DESC," & sTableUtenzegas & ".denominazione"

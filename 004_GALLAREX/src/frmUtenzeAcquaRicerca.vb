@@ -250,7 +250,7 @@ Public Class frmUtenzeAcquaRicerca
         ' The export queries again using the filter boxes as they are now, not the rows in the
         ' grid. If the filters were edited after the last search, the file can differ from what is
         ' shown.
-        risultati = UtenzeAcquaImportTracciatoMinisteriale.RicercaCsv(txtFiltroCodiceFiscale.Text, txtFiltroDenominazione.Text, txtFiltroIndirizzo.Text, txtFiltroAnno.Text, Fn.ComboOttieniValore(cmbFiltroTipoUtenza))
+        risultati = UtenzeAcquaImportTracciatoMinisteriale.RicercaCsv(txtFiltroCodiceFiscale.Text, txtFiltroDenominazione.Text, txtFiltroIndirizzo.Text, txtFiltroAnno.Text, Fn.ComboOttieniValore(cmbFiltroTipoUtenza), txtFiltroCodiceFiscaleErogante.Text)
         ' No rows means the export window is never opened.
         If risultati.Rows.Count = 0 Then
             MessageBox.Show("Non sono presenti utenze acqua da esportare in base ai filtri immessi", "Attenzione", MessageBoxButtons.OK, MessageBoxIcon.Information)

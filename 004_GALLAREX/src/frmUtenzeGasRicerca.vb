@@ -193,7 +193,7 @@ Public Class frmUtenzeGasRicerca
 
     Private Sub btnEsportaCSV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnEsportaCSV.Click
 
-        Dim dt As DataTable = UtenzeGas.RicercaCsv(txtFiltroCodiceFiscale.Text, txtFiltroDenominazione.Text, txtFiltroIndirizzo.Text, txtFiltroAnno.Text, Fn.ComboOttieniValore(cmbFiltroTipoUtenza))
+        Dim dt As DataTable = UtenzeGas.RicercaCsv(txtFiltroCodiceFiscale.Text, txtFiltroDenominazione.Text, txtFiltroIndirizzo.Text, txtFiltroAnno.Text, Fn.ComboOttieniValore(cmbFiltroTipoUtenza), txtFiltroCodiceFiscaleErogante.Text, txtFiltroCodFlusso.Text)
 
         If dt.Rows.Count = 0 Then
 

@@ -120,6 +120,24 @@ Public Class MenuAzioniUtenzeTests
         Assert.Equal({"UTGAS2010"}, flussi)
     End Sub
 
+    ''' <summary>Two gas supplies of one holder from two suppliers: the search by the supplier's code lists one, and the CSV export takes that one only.</summary>
+    <Fact>
+    Public Sub UtenzeGas_EsportazioneCsvColFiltroDelFornitore()
+        Programma.Esegui("INSERT INTO utenzegas (IDUtenzaGas, fIDImport, AnnoRiferimento, CodiceFiscaleTitolare, CodiceFiscaleErogante) VALUES (910, 910, 2015, 'GLLLSU70A41F205X', '01234567890')")
+        Programma.Esegui("INSERT INTO utenzegas (IDUtenzaGas, fIDImport, AnnoRiferimento, CodiceFiscaleTitolare, CodiceFiscaleErogante) VALUES (911, 911, 2015, 'GLLLSU70A41F205X', '09876543210')")
+        Dim trovate = 0, esportate = 0
+        P.Apri(Of GALLAREX.frmUtenzeGasRicerca)(P.Principale.VisualizzaToolStripMenuItem3,
+            Sub(f)
+                f.txtFiltroCodiceFiscale.Text = "GLLLSU70A41F205X"
+                f.txtFiltroCodiceFiscaleErogante.Text = "01234567890"
+                f.btnRicerca.PerformClick()
+                trovate = f.grdUtenze.Rows.Count
+                P.Apri(Of GALLAREX.frmUtenzeGasEsportCSV)(Sub() f.btnEsportaCSV.PerformClick(), Sub(e) esportate = CType(e.DatiExport, DataTable).Rows.Count)
+            End Sub)
+        Assert.Equal(1, trovate)
+        Assert.Equal(1, esportate)
+    End Sub
+
     ''' <summary>Water supplies of the ministerial layout imported, then found by the holder's code.</summary>
     <Fact>
     Public Sub UtenzeIdriche_ImportMinisterialeERicerca()
