@@ -149,9 +149,11 @@ Public Class ICIGestionaleImportFileUnicoExcel
 
                 If Not RigaVuota(Wb.Sheets(0), riga) Then
 
-                    ' A row is rejected at the first exception from a field or an insert. Inserts
-                    ' already run for that row stay in the transaction, and the next row is still
-                    ' processed.
+                    ' A row is rejected at the first exception from a field or an insert. The
+                    ' taxpayer and declaration already inserted for that row are deleted again, so
+                    ' no partial record stays, and the next row is still processed.
+                    Dim IDContribuenteRiga As String = ""
+                    Dim IDDichiarazioneRiga As String = ""
                     Try
 
 
@@ -190,6 +192,7 @@ Public Class ICIGestionaleImportFileUnicoExcel
                         ' Every non-blank row gets a new IDContribuente, so a taxpayer who appears
                         ' on several rows gets several records. The spreadsheet's IDAnagrafica is
                         ' kept in CodiceContribuenteICI.
+                        IDContribuenteRiga = Dichiarazioni.DB.ProssimoID("IDContribuente", "ENT_ICIAnagraficheContribuenti", cn, tr)
                         quadro = "  INSERT INTO ENT_ICIAnagraficheContribuenti(" & _
                 "IDContribuente" & _
                 ",AnnoDichiarazione" & _
@@ -210,7 +213,7 @@ Public Class ICIGestionaleImportFileUnicoExcel
                 ",fIDImport  )" & _
                 " VALUES " & _
            "                                    (" & _
-                Dichiarazioni.DB.fNum(Dichiarazioni.DB.ProssimoID("IDContribuente", "ENT_ICIAnagraficheContribuenti", cn, tr)) & _
+                Dichiarazioni.DB.fNum(IDContribuenteRiga) & _
            "," & Dichiarazioni.DB.fNum(annoDichiarazione) & _
            "," & Dichiarazioni.DB.fNum(numeroDichiarazione) & _
            "," & Dichiarazioni.DB.fNum(IDAnagrafica) & _
@@ -243,6 +246,7 @@ Public Class ICIGestionaleImportFileUnicoExcel
                         ' The three records of a row share AnnoDichiarazione, NumeroDichiarazione
                         ' and fIDImport. The declaration links to the taxpayer through
                         ' CodiceContribuenteICI.
+                        IDDichiarazioneRiga = Dichiarazioni.DB.ProssimoID("IDDichiarazione", "ENT_ICIDichiarazioni", cn, tr)
                         quadro = "  INSERT INTO ENT_ICIDichiarazioni(" & _
                    "IDDichiarazione" & _
                    ",AnnoDichiarazione" & _
@@ -252,7 +256,7 @@ Public Class ICIGestionaleImportFileUnicoExcel
                    ",fIDImport)" & _
                    "  VALUES " & _
                    "                         (" & _
-                        Dichiarazioni.DB.fNum(Dichiarazioni.DB.ProssimoID("IDDichiarazione", "ENT_ICIDichiarazioni", cn, tr)) & _
+                        Dichiarazioni.DB.fNum(IDDichiarazioneRiga) & _
                    "," & Dichiarazioni.DB.fNum(AnnoDichiarazione2) & _
                    "," & Dichiarazioni.DB.fNum(NumeroDichiarazione2) & _
                    "," & Dichiarazioni.DB.fDate(DataDichiarazione) & _
@@ -358,6 +362,9 @@ Public Class ICIGestionaleImportFileUnicoExcel
                         Dichiarazioni.DB.ExecQry(quadro, cn, tr)
 
                     Catch ex As Exception
+                        ' An ID still "" gives "=NULL", which deletes nothing.
+                        Dichiarazioni.DB.ExecQry("DELETE FROM ENT_ICIAnagraficheContribuenti WHERE IDContribuente=" & Dichiarazioni.DB.fNum(IDContribuenteRiga), cn, tr)
+                        Dichiarazioni.DB.ExecQry("DELETE FROM ENT_ICIDichiarazioni WHERE IDDichiarazione=" & Dichiarazioni.DB.fNum(IDDichiarazioneRiga), cn, tr)
                         ' The logged number is the sheet row index, and Excel numbers rows from 1.
                         ' "Errore riga 5" therefore points to the row Excel shows as 6.
                         sw.WriteLine("Errore riga " & contatoreRigheLette.ToString & ":" & ex.Message)

@@ -183,7 +183,8 @@ Public Class Plus2BancheDatiTests
 
     ''' <summary>
     ''' The ICI management data of the single Excel layout (columns by name): the row without a
-    ''' surname goes to the log; refused first when the rendita is to be computed with no year.
+    ''' surname goes to the log, and so does the row whose rendita is no number, leaving no taxpayer
+    ''' or declaration of its own; refused first when the rendita is to be computed with no year.
     ''' </summary>
     <Fact>
     Public Sub GestionaleIciExcel_Import()
@@ -191,7 +192,8 @@ Public Class Plus2BancheDatiTests
         Using wb As New ClosedXML.Excel.XLWorkbook(), s As New FileStream(file_, FileMode.Create)
             Dim righe = {"IDAnagrafica;AnagraficaCognome;CodiceFiscale;DataDenuncia;NumeroDichiarazione;ToponimiUbicazioneDescrizione;Foglio;Numero;CategoriaLettera;CategoriaNumero;RenditaEuro;FlagAbitazPr;ComuniResidenzaNomeComune;ComuniResidenzaProvincia",
                          "9;VERDI;VRDLCU70A01H501U;15/05/2011;3;VIA MILANO;12;346;A;2;612,50;VERO;GALLARATE;VA",
-                         "10;;;15/05/2011;4;VIA PO;1;1;A;2;1;FALSO"}
+                         "10;;;15/05/2011;4;VIA PO;1;1;A;2;1;FALSO",
+                         "11;GIALLI;GLLPLA80A41D869K;15/05/2011;5;VIA PO;1;2;A;2;n.d.;FALSO"}
             Dim foglio = wb.Worksheets.Add("Foglio1")
             For r = 0 To righe.Length - 1
                 Dim valori = righe(r).Split(";"c)
@@ -221,6 +223,9 @@ Public Class Plus2BancheDatiTests
         ' The municipality of residence as the file carries it gives its ISTAT code.
         Assert.Equal(12070, CDbl(Programma.Leggi("SELECT ComuneISTATResidenza FROM ENT_ICIAnagraficheContribuenti WHERE Cognome='VERDI'").Single()(0)))
         Assert.Contains("AnagraficaCognome", File.ReadAllText(Path.Combine(Cartella, "excel.log")))
+        Assert.Contains("RenditaEuro", File.ReadAllText(Path.Combine(Cartella, "excel.log")))
+        Assert.Empty(Programma.Leggi("SELECT Cognome FROM ENT_ICIAnagraficheContribuenti WHERE Cognome='GIALLI'"))
+        Assert.Empty(Programma.Leggi("SELECT NumeroDichiarazione FROM ENT_ICIDichiarazioni WHERE CodiceContribuenteICI=11"))
     End Sub
 
     ''' <summary>
