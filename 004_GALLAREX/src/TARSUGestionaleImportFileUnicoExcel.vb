@@ -99,6 +99,7 @@ Public Class TARSUGestionaleImportFileUnicoExcel
         sw.WriteLine("*************************IMPORT FILE '" & Path.GetFileName(pathFile) & "'")
         Dim query As String
         Dim dt As DataTable = Nothing
+        Dim tr As System.Data.Common.DbTransaction = Nothing
         ' The import reads only the first sheet of the workbook.
         Dim wb As Workbook = Nothing
         Try
@@ -124,13 +125,15 @@ Public Class TARSUGestionaleImportFileUnicoExcel
                 Else
                     ' Any exception in a row, including one from Validate or from an insert, is
                     ' logged with the row count and counted, and the import moves on to the next
-                    ' row. Inserts already run for that row stay in the database.
+                    ' row. Each row's inserts run in a transaction of their own, so a failing row
+                    ' leaves no taxpayer or declaration without its object.
                     Try
+                        tr = cn.BeginTransaction
                         'estraiamo i dati...
                         Dim CodiceContribuente As String = AggiungiCampoNomeColonna(wb.Sheets(0), i, "CodiceAnagrafica", lstValidation)
 
                         'inseriamo l'anagrafica se non esiste
-                        Dichiarazioni.DB.ExecQry("SELECT * FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente=" & Dichiarazioni.DB.fNum(CodiceContribuente), dt, cn)
+                        Dichiarazioni.DB.ExecQry("SELECT * FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente=" & Dichiarazioni.DB.fNum(CodiceContribuente), dt, cn, tr)
                         ' A taxpayer is inserted only the first time its code is seen. Later rows
                         ' with the same code add only a declaration and an object, and their
                         ' taxpayer columns are not read or validated.
@@ -178,7 +181,7 @@ Public Class TARSUGestionaleImportFileUnicoExcel
                Dichiarazioni.DB.fStr(ResidenzaCap) & "," &
                Dichiarazioni.DB.fStr(ResidenzaProv) & ")"
 
-                            Dichiarazioni.DB.ExecQry(query, cn)
+                            Dichiarazioni.DB.ExecQry(query, cn, tr)
                         End If
                         'Denuncia
                         Dim DataDenuncia As String = AggiungiCampoNomeColonna(wb.Sheets(0), i, "DataInizioPratica", lstValidation)
@@ -224,7 +227,7 @@ Public Class TARSUGestionaleImportFileUnicoExcel
                             Dichiarazioni.DB.fStr(TipoEsenzione_Riduzione) & "," &
                             Dichiarazioni.DB.fStr(DescrizioneEsenzione_Riduzione) & ")"
 
-                        Dichiarazioni.DB.ExecQry(query, cn)
+                        Dichiarazioni.DB.ExecQry(query, cn, tr)
 
                         'oggetto
                         Dim AnnoDichiarazione As String = Anno2
@@ -278,8 +281,10 @@ Public Class TARSUGestionaleImportFileUnicoExcel
                             Dichiarazioni.DB.fNum(SuperficeCatastale) & "," &
                             Dichiarazioni.DB.fStr(CodiceStradario) & ")"
 
-                        Dichiarazioni.DB.ExecQry(query, cn)
+                        Dichiarazioni.DB.ExecQry(query, cn, tr)
+                        tr.Commit()
                     Catch ex As Exception
+                        tr.Rollback()
                         sw.WriteLine("Errore riga " & numeroRigheEffettive.ToString & ":" & ex.Message)
                         numeroErrori += 1
                     End Try

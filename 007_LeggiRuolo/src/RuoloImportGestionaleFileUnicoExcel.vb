@@ -211,8 +211,10 @@ Public Class RuoloImportGestionaleFileUnicoExcel
 
                 If Not RigaVuota(WSheet.Sheets(0), rigaIndex) Then
 
-                    ' This Catch only logs, so inserts already run for this row before the
-                    ' exception stay in place.
+                    ' A row is rejected at the first exception. The taxpayer and accounting rows
+                    ' already inserted for it are deleted again, so no partial record stays.
+                    Dim IDIntestatario As String = ""
+                    Dim IDDatiContabili As String = ""
                     Try
 
                         '*****160413**************
@@ -243,7 +245,7 @@ Public Class RuoloImportGestionaleFileUnicoExcel
 
                         '*************************************************************
                         '***INSERIMENTO DATI IN INTESTATARIO***
-                        Dim IDIntestatario As String = DB.ProssimoID("IDIntestatario", "Intestatario")
+                        IDIntestatario = DB.ProssimoID("IDIntestatario", "Intestatario")
                         ' Each sheet row gets a new CodicePartita, even when the same taxpayer
                         ' appears on several rows. DatiContabili below reuses it to link back to
                         ' this Intestatario.
@@ -382,7 +384,7 @@ Public Class RuoloImportGestionaleFileUnicoExcel
                                                                                     rigaIndex, "DescrizioneTributo", lstValidation)
 
 
-                        Dim IDDatiContabili As String = DB.ProssimoID("IDDatiContabili", "DatiContabili")
+                        IDDatiContabili = DB.ProssimoID("IDDatiContabili", "DatiContabili")
 
                         ' Blank cadastral parts become "-" and a blank Mq becomes " - ". For
                         ' example Foglio 12, Numero 345, Categoria A/2, Mq 80 gives "Sez:-,
@@ -424,6 +426,9 @@ Public Class RuoloImportGestionaleFileUnicoExcel
 
                     Catch ex As Exception
 
+                        ' An ID still "" gives "=NULL", which deletes nothing.
+                        DB.ExecQry("DELETE FROM Intestatario WHERE IDIntestatario=" & DB.fNum(IDIntestatario), DBNET)
+                        DB.ExecQry("DELETE FROM DatiContabili WHERE IDDatiContabili=" & DB.fNum(IDDatiContabili), DBNET)
                         ' Only the exception message is logged, so the log names the row but not
                         ' which column failed.
                         fileErrori.WriteLine("Errore riga " & i.ToString & ":" & ex.Message)

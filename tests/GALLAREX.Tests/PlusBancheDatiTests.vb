@@ -133,14 +133,17 @@ Public Class PlusBancheDatiTests
         Assert.Equal(1, domande)
     End Sub
 
-    ''' <summary>The TARSU management data of the single Excel layout: a contributor with one declaration.</summary>
+    ''' <summary>The TARSU management data of the single Excel layout: a contributor with one declaration; the row whose civic number is no number leaves no contributor or declaration.</summary>
     <Fact>
     Public Sub TarsuTracciatoUnicoExcel_Import()
         Dim file = Xlsx("tarsu.xlsx", {New String() {"CodiceAnagrafica", "Cognome", "Nome", "CodFiscale", "NumeroPratica", "DataInizioPratica", "Mq", "UbicazioneIndirizzo", "UbicazioneCivico", "Foglio", "Numero", "Subalterno", "Categoria"},
-                                       New String() {"7", "BIANCHI", "ANNA", "BNCNNA62A41H501U", "55", "01/02/2015", "90", "VIA VERDI", "3", "12", "345", "6", "A02"}})
+                                       New String() {"7", "BIANCHI", "ANNA", "BNCNNA62A41H501U", "55", "01/02/2015", "90", "VIA VERDI", "3", "12", "345", "6", "A02"},
+                                       New String() {"8", "NERI", "LUCA", "NRELCU70A01H501U", "56", "01/02/2015", "60", "VIA PO", "3/A", "12", "346", "1", "A02"}})
         Assert.Equal("Import completato con successo", Importa(Of GALLAREX.frmEnterpriseTarsuImporta2)(P.Principale.btnGestionaleTarsuImportaDatiTracciato2, file, Path.Combine(Cartella, "tarsu.log")))
         Assert.Equal("BIANCHI", Programma.Leggi("SELECT Cognome FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente='7'").Single()(0))
         Assert.Single(Programma.Leggi("SELECT NumeroDichiarazione FROM ENT_TARSUOggetti WHERE DescrizioneVia='VIA VERDI'"))
+        Assert.Empty(Programma.Leggi("SELECT Cognome FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente='8'"))
+        Assert.Empty(Programma.Leggi("SELECT NumeroDenuncia FROM ENT_TARSUDenunce WHERE NumeroDenuncia=56"))
     End Sub
 
     ''' <summary>The ISEE registry of the LAC layout imported for a year (refused first without the year).</summary>

@@ -72,14 +72,16 @@ Public Class ImportTests
         Dim file_ = Ambiente.Foglio(Path.Combine(Cartella, "gestionale.xlsx"),
             {"CodiceAnagrafica", "Cognome", "Nome", "CodFiscale", "PartitaIVA", "DataInizioPratica", "NumeroPratica", "Foglio", "Numero", "Mq", "CodiceTributo", "DescrizioneTributo", "Imposta"},
             {"1", "VERDI", "GIULIA", "VRDGLI75C50H501K", "", "15/03/2022", "101", "12", "345", "75", "3944", "TARI", "310.50"},
-            {"2", "", "", "", "09876543210", "", "102", "", "", "", "3944", "TARI", "1000"})
+            {"2", "", "", "", "09876543210", "", "102", "", "", "", "3944", "TARI", "1000"},
+            {"3", "", "", "", "01234567890", "01/06/2022", "103", "", "", "", "3944", "TARI", "50"})
 
         Assert.StartsWith("Importazione completata." & vbCrLf & "Le righe non importate sono elencate nel file ", Importa(Function(f) f.rdoGestionale, file_))
 
-        ' A tax code makes a natural person, a VAT number a company; the taxpayer of a failing row,
-        ' written before the failure, stays (there is no transaction).
-        Assert.Equal({"VRDGLI75C50H501K|1", "09876543210|2"}, Righe("SELECT CFIntestatarioRuolo, NaturaGiuridica FROM Intestatario ORDER BY IDIntestatario"))
-        Assert.Equal({"2022|Sez:-, Fog:12, Num:345, Sub:-, Cat:-, MQ:75|310.5"}, Righe("SELECT AnnoRiferimento, InformazioniCartella, Imposta FROM DatiContabili"))
+        ' A tax code makes a natural person, a VAT number a company; the taxpayer of the failing row,
+        ' written before the failure, is deleted again with it.
+        Assert.Equal({"VRDGLI75C50H501K|1", "01234567890|2"}, Righe("SELECT CFIntestatarioRuolo, NaturaGiuridica FROM Intestatario ORDER BY IDIntestatario"))
+        Assert.Equal({"2022|Sez:-, Fog:12, Num:345, Sub:-, Cat:-, MQ:75|310.5", "2022|Sez:-, Fog:-, Num:-, Sub:-, Cat:-, MQ: - |50"},
+                     Righe("SELECT AnnoRiferimento, InformazioniCartella, Imposta FROM DatiContabili ORDER BY IDDatiContabili"))
         Assert.Equal({"TARI"}, Righe("SELECT DescrizioneTributo FROM TipoTributi WHERE CodiceTributo='3944'"))
         ' The row without the required start date is not imported but written to the log.
         Dim log = File.ReadAllText(Path.Combine(Cartella, "gestionale_errori.log"))
