@@ -681,8 +681,8 @@ Public Class Report01VerificaEsenzione
                     suUnico = suUnico And (tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RN006001"))
                     suModello770 = suModello770 And tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("DB001019")
                 Case "2007"
-                    su730 = su730 And tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL001001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL002001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL003001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL004001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL005001")
-                    suUnico = suUnico And tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RA011009") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RA011010") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RB011008") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RC005002") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RC009001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RD018001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RE025001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RF053001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RG034001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RH018001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL003002") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL019001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL022002") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL030001")
+                    su730 = su730 And (tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL001001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL002001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL003001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL004001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL005001"))
+                    suUnico = suUnico And (tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RA011009") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RA011010") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RB011008") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RC005002") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RC009001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RD018001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RE025001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RF053001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RG034001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RH018001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL003002") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL019001") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL022002") Or tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("RL030001"))
                     suModello770 = suModello770 And tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("DB001001")
                 Case "2008"
                     su730 = su730 And (tblNucleoFamiliareRedditi.Rows(i).Item("CodiceQuadro").ToString.Contains("PL006001"))
@@ -774,7 +774,7 @@ Public Class Report01VerificaEsenzione
             End If
 
             'VERIFICA UTENZE GAS
-            sql = " SELECT * FROM GDT_utenzeelettriche WHERE CodiceFiscaleTitolare=" & DB.fStr(cf)
+            sql = " SELECT * FROM GDT_utenzegas WHERE CodiceFiscaleTitolare=" & DB.fStr(cf)
             DB.ExecQry(sql, tbl, Me.ConnessionUtilizzare)
             If tbl.Rows.Count > 0 Then
                 soggettoInAltreBancheDati = True
@@ -1038,8 +1038,8 @@ Public Class Report01VerificaEsenzione
                          FormattaValoreCsv(IIf(flagRichiestaRedditi770_730_Unico = "S", sommaRedditi, flagRichiestaRedditi770_730_Unico)) & ";" & _
                          FormattaValoreCsv(flagLocazioni) & ";" & _
                          FormattaValoreCsv(flagICI) & ";" & _
-                         FormattaValoreCsv(flagUtGas) & ";" & _
                          FormattaValoreCsv(flagUtEl) & ";" & _
+                         FormattaValoreCsv(flagUtGas) & ";" & _
                          FormattaValoreCsv(flagCatasto))
 
         Next
