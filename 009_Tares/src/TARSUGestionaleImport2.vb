@@ -55,6 +55,7 @@ Public Class TARSUGestionaleImport2
 
         Dim sql As String
         Dim dt As DataTable = Nothing
+        Dim tr As System.Data.Common.DbTransaction = Nothing
         ' Only the first sheet of the workbook is read.
         Dim TARES As NExcel.Workbook = Nothing
         Try
@@ -81,13 +82,14 @@ Public Class TARSUGestionaleImport2
                 ' error count shown does not yet include the current row.
                 RaiseEvent MessaggioImport("Importazione riga " & ii.ToString & " di " & TARES.Sheets(0).Rows.ToString & " con " & Errori.ToString & " errori", pathFile)
                 If Not RigaVuota(TARES.Sheets(0), i) Then
-                    ' A failing row is counted and logged, and the loop goes on to the next row.
-                    ' One bad row does not stop the import.
+                    ' A failing row is counted and logged, and its inserts are rolled back, so it
+                    ' leaves no taxpayer or declaration without its object. The loop goes on.
                     Try
+                        tr = cn.BeginTransaction
                         Dim CodContribuente As String = AggiungiCampoNomeColonna(TARES.Sheets(0), i, "CodiceAnagrafica")
                         'ENT_TARSUAnagraficheContribuenti 
 
-                        Dichiarazioni.DB.ExecQry("SELECT * FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente=" & Dichiarazioni.DB.fNum(CodContribuente), dt, cn)
+                        Dichiarazioni.DB.ExecQry("SELECT * FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente=" & Dichiarazioni.DB.fNum(CodContribuente), dt, cn, tr)
                         ' A taxpayer row is written only for the first sheet row carrying a given
                         ' CodiceAnagrafica. Later rows with the same code still add a declaration
                         ' and a property, but their personal and residence columns are not read.
@@ -168,7 +170,7 @@ Public Class TARSUGestionaleImport2
                                    Dichiarazioni.DB.fStr(CAPResidenza) & "," & _
                                    Dichiarazioni.DB.fStr(ProvinciaResidenza) & ")"
 
-                            Dichiarazioni.DB.ExecQry(sql, cn)
+                            Dichiarazioni.DB.ExecQry(sql, cn, tr)
                         End If
 
                         'ENT_TARSUDenunce
@@ -229,7 +231,7 @@ Public Class TARSUGestionaleImport2
                                Dichiarazioni.DB.fNum(NumeroOccupanti) & "," & _
                                Dichiarazioni.DB.fStr(TipoEsenzioneRiduzione) & "," & _
                                Dichiarazioni.DB.fStr(DescrizioneEsenzioneRiduzione) & ")"
-                        Dichiarazioni.DB.ExecQry(sql, cn)
+                        Dichiarazioni.DB.ExecQry(sql, cn, tr)
 
                         'ENT_TARSUOggetti
 
@@ -310,8 +312,10 @@ Public Class TARSUGestionaleImport2
                                Dichiarazioni.DB.fNum(RenditaCatastale) & "," & _
                                Dichiarazioni.DB.fNum(SuperficeCatastale) & "," & _
                                Dichiarazioni.DB.fStr(CodiceStradaUbicazione) & ")"
-                        Dichiarazioni.DB.ExecQry(sql, cn)
+                        Dichiarazioni.DB.ExecQry(sql, cn, tr)
+                        tr.Commit()
                     Catch ex As Exception
+                        tr.Rollback()
                         Errori += 1
                         ' ii equals the zero-based sheet index, with the header at 0. "Errore riga
                         ' 5" is the sixth row in the spreadsheet's one-based numbering.

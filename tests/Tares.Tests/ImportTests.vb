@@ -120,9 +120,9 @@ Public Class ImportTests
                             New String() {"1002", "BIANCHI", "ANNA", "BNCNNA70A41F205Y", "MILANO", "MI", "non è una data", "17", "70", "VIA MILANO 3", "11", "300", "1", "", ""}})
         Call New Tares.TARSUGestionaleImport2().EseguiImport(foglio, log)
 
-        ' One taxpayer per CodiceAnagrafica; one declaration and one property per good row.
+        ' One taxpayer per CodiceAnagrafica of a good row; one declaration and one property per good row.
         Dim riepilogo = Tares.TARSUGestionale.OttieniRiepilogoDati()
-        Assert.Equal({2, 2, 2}, {CInt(riepilogo.Rows(0)("NContribuenti")), CInt(riepilogo.Rows(0)("NDenunce")), CInt(riepilogo.Rows(0)("NOggetti"))})
+        Assert.Equal({1, 2, 2}, {CInt(riepilogo.Rows(0)("NContribuenti")), CInt(riepilogo.Rows(0)("NDenunce")), CInt(riepilogo.Rows(0)("NOggetti"))})
         Dim dt As DataTable = Nothing
         Tares.Dichiarazioni.DB.ExecQry("SELECT ComuneIstat FROM ENT_TARSUAnagraficheContribuenti WHERE CodiceContribuente=1001", dt)
         Assert.Equal("58091", dt.Rows(0)(0).ToString)
