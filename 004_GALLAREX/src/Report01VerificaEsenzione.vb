@@ -137,6 +137,7 @@ Public Class Report01VerificaEsenzione
                 ' A denuncia without a CF goes to VERIFICARE with no household, income or catasto
                 ' data, and no other checks run for it.
                 If tbl.Rows(i).Item("CodiceFiscale").ToString.Trim = "" Then
+                    ProgressivoVerifica += 1
                     StampaVerifica(swVerificare, tbl.Rows(i), Nothing, Nothing, Nothing, redditoTotaleImponibile, valoreOltreEsenzione, "Codice fiscale del soggetto denunciante non disponibile",
                                    rimosseDichiarazioni, rimosse770, nucleoFamiliareSoggettoAttivoDefunto, tblNucleoFamiliareCatastoFabbricati, tblNucleoFamiliareCatastoTerreni, annoDenuncia,
                                    descSoggettoUnicoOccupante, descSoggettoUltraottantenne)

@@ -316,6 +316,25 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub Report01_DenunciaSenzaCodiceFiscaleColSuoNumeroTraIDaVerificare()
+        DenunciaTARSU("E1")
+        Anagrafe(2009)
+        ' VERDI LUIGI, without a fiscal code, comes after ROSSI MARIO.
+        Inserisci("INSERT INTO ENT_TARSUAnagraficheContribuenti (CodiceContribuente,Cognome,Nome,Sesso,CodiceFiscale) VALUES (2,'VERDI','LUIGI','M','')",
+                  "INSERT INTO ENT_TARSUDenunce (AnnoDenuncia,NumeroDenuncia,CodiceContribuenteTARSU,DataDenuncia,DataVariazioneDenuncia,CodiceOggetto,TipoEsenzioneRiduzione,DescrizioneEsenzioneRiduzione) " &
+                  "VALUES (2009,2,2,'2009-01-10','2009-01-10',2,'E1','ESENZIONE E1')")
+        Dim esito = Avvia(Of GALLAREX.frmEnterpriseReport01)(Menu.Report1VerificaDellesenzioneDovutaToolStripMenuItem,
+                                                              Sub(f)
+                                                                  f.txtPVAnnoNucleoFamiliare.Text = "2009"
+                                                                  f.txtPVAnnoRedditi.Text = "2009"
+                                                                  f.txtPVMaxImportoRedditoEsenzione.Text = "10000"
+                                                              End Sub, "report1.csv")
+        ' Each case has its own number: ROSSI's is 1, VERDI's 2.
+        VerificaRiga(esito, "report1_VERIFICARE.csv", """1"";D;DENTAR", """" & CF & """")
+        VerificaRiga(esito, "report1_VERIFICARE.csv", """2"";D;DENTAR", "non disponibile")
+    End Sub
+
+    <Fact>
     Public Sub Report02_NucleoSenzaDenunciaTarsuConImmobileICIDaAccertare()
         Anagrafe(2009)
         DichiarazioneICI()
